@@ -1,0 +1,67 @@
+Partial Class Form_Col_Ele
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents zfx1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents bzx1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Public WithEvents Label62 As System.Windows.Forms.Label
+    Public WithEvents Label65 As System.Windows.Forms.Label
+    Public WithEvents kai As System.Windows.Forms.TextBox
+    Public WithEvents fug As System.Windows.Forms.TextBox
+    Friend WithEvents Combo_Koz As System.Windows.Forms.ComboBox
+    Public WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents Combo_Src_Bas As System.Windows.Forms.ComboBox
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Public WithEvents Label73 As System.Windows.Forms.Label
+    Friend WithEvents CwakR As System.Windows.Forms.TextBox
+    Public WithEvents Label74 As System.Windows.Forms.Label
+    Public WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents Cwak As System.Windows.Forms.TextBox
+    Public WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents Ccon As System.Windows.Forms.TextBox
+    Public WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents FwakR As System.Windows.Forms.TextBox
+    Public WithEvents Label92 As System.Windows.Forms.Label
+    Public WithEvents Label87 As System.Windows.Forms.Label
+    Friend WithEvents Fwak As System.Windows.Forms.TextBox
+    Public WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Fcon As System.Windows.Forms.TextBox
+    Friend WithEvents ban0 As System.Windows.Forms.TextBox
+    Friend WithEvents Label80 As System.Windows.Forms.Label
+    Friend WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents ban1 As System.Windows.Forms.TextBox
+    Friend WithEvents Combo_pn_tp0 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_pn_tp1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_hp_tp1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_hp_tp0 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label82 As System.Windows.Forms.Label
+    Friend WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents sn_an As System.Windows.Forms.TextBox
+    Friend WithEvents Label83 As System.Windows.Forms.Label
+    Friend WithEvents hj_an As System.Windows.Forms.TextBox
+    Friend WithEvents Label84 As System.Windows.Forms.Label
+    Friend WithEvents Combo_bttp As System.Windows.Forms.ComboBox
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents Combo_bjtp As System.Windows.Forms.ComboBox
+    Friend WithEvents Label85 As System.Windows.Forms.Label
+    Friend WithEvents Combo_bza1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_pn_za0 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_hp_za0 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_bza0 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_pn_za1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_hp_za1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_sn_za As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_hj_za As System.Windows.Forms.ComboBox
+    Friend WithEvents Label86 As System.Windows.Forms.Label
+    Friend WithEvents Combo_b2ttp As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Combo_sjtp As System.Windows.Forms.ComboBox
+    Friend WithEvents Label104 As System.Windows.Forms.Label
+
+End Class

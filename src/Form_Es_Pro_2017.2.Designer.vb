@@ -1,0 +1,50 @@
+Partial Class Form_Es_Pro_2017
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button_Dxf_Dir As System.Windows.Forms.Button
+    Friend WithEvents 外装積算ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 内装積算ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 建具積算ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 外構積算ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 解体積算ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents その他積算ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 複合仕上参照ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 部位名称ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 項目名称ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Combo_Add_Koumoku As System.Windows.Forms.ComboBox
+    Friend WithEvents run_Label_Top As System.Windows.Forms.Label
+    Friend WithEvents user_Label_Top As System.Windows.Forms.Label
+    Friend WithEvents SplitContainer3 As System.Windows.Forms.SplitContainer
+    Friend WithEvents 演算処理ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label_textEditer As System.Windows.Forms.Label
+    Friend WithEvents Button_textEditer As System.Windows.Forms.Button
+    Friend WithEvents OpenFileDialog_textEditer As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Button_Common_Dir As System.Windows.Forms.Button
+    Friend WithEvents Label_Common_Dir As System.Windows.Forms.Label
+    Friend WithEvents FolderBrowserDialog_Common_Dir As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents 土工ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 地業ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 鉄筋ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ｺﾝｸﾘｰﾄToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 型枠ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 鉄骨ﾏｽﾀｰToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 鉄骨材種ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 鋼材ﾏｽﾀｰToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 数値まるめロスToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ｺﾝｸﾘｰﾄ材料ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 鉄筋材料ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 鉄骨材料ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ＲＣ部材条件ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 鉄骨部材条件ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RC積算ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 個別RC基礎ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 個別RC柱ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

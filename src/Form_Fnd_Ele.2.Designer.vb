@@ -1,0 +1,55 @@
+Partial Class Form_Fnd_Ele
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Combo_Ktyp As System.Windows.Forms.ComboBox
+    Public WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents ListBox_mas As System.Windows.Forms.ListBox
+    Public WithEvents List_no As System.Windows.Forms.ListBox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents bpx As System.Windows.Forms.TextBox
+    Friend WithEvents bkx As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents bnx As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Knam As System.Windows.Forms.TextBox
+    Friend WithEvents kku As System.Windows.Forms.TextBox
+    Friend WithEvents k_n As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents cdy As System.Windows.Forms.TextBox
+    Friend WithEvents cdx As System.Windows.Forms.TextBox
+    Friend WithEvents bfu As System.Windows.Forms.TextBox
+    Public WithEvents Label15 As System.Windows.Forms.Label
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Pict1 As System.Windows.Forms.PictureBox
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Copy_fu As System.Windows.Forms.TextBox
+    Public WithEvents sfu As System.Windows.Forms.TextBox
+    Friend WithEvents ContextMenuStrip3 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents コピーToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 貼付けToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Combo_Ftyp As System.Windows.Forms.ComboBox
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents hpy As System.Windows.Forms.TextBox
+    Friend WithEvents hky As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents hny As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents hpx As System.Windows.Forms.TextBox
+    Friend WithEvents hkx As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents hnx As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,49 @@
+Partial Class Form_Gir_Ele
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ContextMenuStrip3 As ContextMenuStrip
+    Friend WithEvents コピーToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 貼付けToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Pict1 As PictureBox
+    Friend WithEvents bfu As TextBox
+    Friend WithEvents TabPage2 As TabPage
+    Friend WithEvents TabControl1 As TabControl
+    Friend WithEvents TabPage1 As TabPage
+    Friend WithEvents Label46 As Label
+    Friend WithEvents hab_k As TextBox
+    Friend WithEvents Label47 As Label
+    Friend WithEvents hab_n0 As TextBox
+    Friend WithEvents Label42 As Label
+    Friend WithEvents har_k As TextBox
+    Friend WithEvents Label43 As Label
+    Friend WithEvents har_n0 As TextBox
+    Friend WithEvents Label31 As Label
+    Friend WithEvents Label32 As Label
+    Friend WithEvents Label33 As Label
+    Friend WithEvents stp_p2 As TextBox
+    Friend WithEvents stp_k2 As TextBox
+    Friend WithEvents stp_n2 As TextBox
+    Friend WithEvents Label28 As Label
+    Friend WithEvents Label29 As Label
+    Friend WithEvents Label30 As Label
+    Friend WithEvents stp_p1 As TextBox
+    Friend WithEvents stp_k1 As TextBox
+    Friend WithEvents stp_n1 As TextBox
+    Friend WithEvents Label24 As Label
+    Friend WithEvents Label25 As Label
+    Friend WithEvents Label26 As Label
+    Friend WithEvents stp_p0 As TextBox
+    Friend WithEvents stp_k0 As TextBox
+    Friend WithEvents Label27 As Label
+    Friend WithEvents stp_n0 As TextBox
+    Friend WithEvents dn_n2 As TextBox
+    Friend WithEvents Label23 As Label
+    Friend WithEvents up_n2 As TextBox
+    Friend WithEvents dn_n1 As TextBox
+    Friend WithEvents Label19 As Label
+    Friend WithEvents up_n1 As TextBox
+    Friend WithEvents Label16 As Label
+    Friend WithEvents yol_i_dn As TextBox
+    Friend WithEvents dn_n0 As TextBox
+    Friend WithEvents Label14 As Label
+End Class

@@ -1,0 +1,51 @@
+Partial Class Form_Gir_Ele
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents zw1 As System.Windows.Forms.TextBox
+    Friend WithEvents zw0 As System.Windows.Forms.TextBox
+    Friend WithEvents zf2 As System.Windows.Forms.TextBox
+    Friend WithEvents zf1 As System.Windows.Forms.TextBox
+    Friend WithEvents zf0 As System.Windows.Forms.TextBox
+    Friend WithEvents sin As System.Windows.Forms.TextBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents cov As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListBox_mas As System.Windows.Forms.ListBox
+    Friend WithEvents Combo_master As System.Windows.Forms.ComboBox
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents dew As System.Windows.Forms.TextBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents sai As System.Windows.Forms.TextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents stc As System.Windows.Forms.TextBox
+    Public WithEvents fug As System.Windows.Forms.TextBox
+    Public WithEvents sou As System.Windows.Forms.TextBox
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Combo_Koz As System.Windows.Forms.ComboBox
+    Public WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Combo_G_b As System.Windows.Forms.ComboBox
+    Public WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Combo_bar_z As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents har_n2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents har_n1 As System.Windows.Forms.TextBox
+    Friend WithEvents yol_j_dn As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents yol_j_up As System.Windows.Forms.TextBox
+    Friend WithEvents yol_c_dn As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents yol_c_up As System.Windows.Forms.TextBox
+    Friend WithEvents Combo_stp_t As System.Windows.Forms.ComboBox
+    Friend WithEvents d_bar As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents bar_tei_j_up As System.Windows.Forms.TextBox
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents bar_tei_i_up As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,57 @@
+Partial Class Form_Manual_Rc
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button_inputData_Get As System.Windows.Forms.Button
+    Friend WithEvents SplitContainer4 As System.Windows.Forms.SplitContainer
+    Public WithEvents List_mas As System.Windows.Forms.ListBox
+    Friend WithEvents Label_Add_koumoku As System.Windows.Forms.Label
+    Friend WithEvents Button_dn As System.Windows.Forms.Button
+    Friend WithEvents Button_up As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuStrip401 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 行追加401ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行コピー401ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 行貼付け401ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行削除401ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 追加ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents コピーToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 貼付けToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OnoffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip501 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 行追加501ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行コピー501ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 行貼付け501ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行削除501ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip301 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 行追加301ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行コピー301ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 行貼付け301ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行削除301ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 行追加2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行コピー2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 行貼付け2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行削除2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip201 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 行貼付201ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行ｸﾘｱ201ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip3 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents OpenFileDialog501 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ContextMenuStrip100 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 行追加100ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,56 @@
+Partial Class Form_RcKobetu_Col
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolStripMenuItem_Put As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents マスターPutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer4 As System.Windows.Forms.SplitContainer
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents SplitContainer3 As System.Windows.Forms.SplitContainer
+    Friend WithEvents Label_mes As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents List_mas As System.Windows.Forms.ListBox
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 追加ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents コピーToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 貼付けToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Column1_1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents sGL As System.Windows.Forms.Label
+    Friend WithEvents gu_lv_L As System.Windows.Forms.TextBox
+    Friend WithEvents gu_fu_L As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label_h_Cu As System.Windows.Forms.Label
+    Friend WithEvents Label_h_GuD As System.Windows.Forms.Label
+    Friend WithEvents gu_lv_R As System.Windows.Forms.TextBox
+    Friend WithEvents Label_h_GuU As System.Windows.Forms.Label
+    Friend WithEvents gu_fu_R As System.Windows.Forms.TextBox
+    Friend WithEvents Label_h_GuR As System.Windows.Forms.Label
+    Friend WithEvents gu_lv_U As System.Windows.Forms.TextBox
+    Friend WithEvents gu_fu_U As System.Windows.Forms.TextBox
+    Friend WithEvents gu_lv_D As System.Windows.Forms.TextBox
+    Friend WithEvents gu_fu_D As System.Windows.Forms.TextBox
+    Friend WithEvents gd_lv_L As System.Windows.Forms.TextBox
+    Friend WithEvents gd_fu_L As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label_h_Cd As System.Windows.Forms.Label
+    Friend WithEvents Label_h_GdD As System.Windows.Forms.Label
+    Friend WithEvents gd_lv_R As System.Windows.Forms.TextBox
+    Friend WithEvents Label_h_GdU As System.Windows.Forms.Label
+    Friend WithEvents gd_fu_R As System.Windows.Forms.TextBox
+    Friend WithEvents Label_h_GdR As System.Windows.Forms.Label
+End Class

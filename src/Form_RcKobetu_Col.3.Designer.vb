@@ -1,0 +1,52 @@
+Partial Class Form_RcKobetu_Col
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents gd_lv_U As System.Windows.Forms.TextBox
+    Friend WithEvents Label_h_GdL As System.Windows.Forms.Label
+    Friend WithEvents gd_fu_U As System.Windows.Forms.TextBox
+    Friend WithEvents Label_h_Fnd As System.Windows.Forms.Label
+    Friend WithEvents gd_lv_D As System.Windows.Forms.TextBox
+    Friend WithEvents gd_fu_D As System.Windows.Forms.TextBox
+    Friend WithEvents Label_v_GuR As System.Windows.Forms.Label
+    Friend WithEvents Label_v_pu As System.Windows.Forms.Label
+    Friend WithEvents Label_v_Cu As System.Windows.Forms.Label
+    Friend WithEvents Label_v_C As System.Windows.Forms.Label
+    Friend WithEvents znm_dn As System.Windows.Forms.TextBox
+    Friend WithEvents Label_kaidaka As System.Windows.Forms.Label
+    Friend WithEvents Label_v_Cd As System.Windows.Forms.Label
+    Friend WithEvents znm_up As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Sl_up As System.Windows.Forms.Label
+    Friend WithEvents Label_Sl_dn As System.Windows.Forms.Label
+    Friend WithEvents Label_v_Fnd As System.Windows.Forms.Label
+    Friend WithEvents Label_v_GdR As System.Windows.Forms.Label
+    Friend WithEvents kaidaka As System.Windows.Forms.TextBox
+    Friend WithEvents cfu_up As System.Windows.Forms.TextBox
+    Friend WithEvents cfu As System.Windows.Forms.TextBox
+    Friend WithEvents pan_dnh As System.Windows.Forms.TextBox
+    Friend WithEvents uch As System.Windows.Forms.TextBox
+    Friend WithEvents pan_uph As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Combo_calc As System.Windows.Forms.ComboBox
+    Friend WithEvents Label_h_GuL As System.Windows.Forms.Label
+    Friend WithEvents Label_v_GuL As System.Windows.Forms.Label
+    Friend WithEvents cfu_dn As System.Windows.Forms.TextBox
+    Friend WithEvents Label_v_GdL As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents fc_gl As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents c_gl As System.Windows.Forms.TextBox
+    Friend WithEvents Label_v_Gd As System.Windows.Forms.Label
+    Friend WithEvents Label_v_Gu As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents fc_h As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Col As System.Windows.Forms.Label
+    Friend WithEvents up_lvl As System.Windows.Forms.TextBox
+    Friend WithEvents dn_lvl As System.Windows.Forms.TextBox
+    Friend WithEvents wme3 As System.Windows.Forms.TextBox
+    Friend WithEvents whh3 As System.Windows.Forms.TextBox
+    Friend WithEvents wat3 As System.Windows.Forms.TextBox
+    Friend WithEvents wfu3 As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,62 @@
+Partial Class Form_RcKobetu_Fnd
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolStripMenuItem_Put As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents マスターPutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents Label_mes As System.Windows.Forms.Label
+    Public WithEvents List_mas As System.Windows.Forms.ListBox
+    Friend WithEvents SplitContainer3 As System.Windows.Forms.SplitContainer
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents SplitContainer4 As System.Windows.Forms.SplitContainer
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cdx As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents gfu_D As System.Windows.Forms.TextBox
+    Friend WithEvents glv_D As System.Windows.Forms.TextBox
+    Friend WithEvents gfu_U As System.Windows.Forms.TextBox
+    Friend WithEvents glv_U As System.Windows.Forms.TextBox
+    Friend WithEvents gfu_R As System.Windows.Forms.TextBox
+    Friend WithEvents glv_R As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents ffu As System.Windows.Forms.TextBox
+    Friend WithEvents cfu As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents gfu_L As System.Windows.Forms.TextBox
+    Friend WithEvents glv_L As System.Windows.Forms.TextBox
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 追加ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents コピーToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 貼付けToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents gb_D As System.Windows.Forms.TextBox
+    Friend WithEvents gb_U As System.Windows.Forms.TextBox
+    Friend WithEvents gb_L As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents flv As System.Windows.Forms.TextBox
+    Friend WithEvents Column1_1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label_Fu As System.Windows.Forms.Label
+    Friend WithEvents Label_Cu As System.Windows.Forms.Label
+    Friend WithEvents Label_sl As System.Windows.Forms.Label
+    Friend WithEvents znam As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Fvh As System.Windows.Forms.Label
+    Friend WithEvents Label_Fvv As System.Windows.Forms.Label
+End Class

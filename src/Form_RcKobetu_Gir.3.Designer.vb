@@ -1,0 +1,57 @@
+Partial Class Form_RcKobetu_Gir
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolStripMenuItem_Put As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents マスターPutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 追加ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents コピーToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 貼付けToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer4 As System.Windows.Forms.SplitContainer
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Public WithEvents List_mas As System.Windows.Forms.ListBox
+    Friend WithEvents SplitContainer3 As System.Windows.Forms.SplitContainer
+    Friend WithEvents Label_mes As System.Windows.Forms.Label
+    Friend WithEvents sGL As System.Windows.Forms.Label
+    Friend WithEvents GroupBox_Wal As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridView_Wal As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox_Slb As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridView_Slb As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox_Gmas As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridView_Gmas As System.Windows.Forms.DataGridView
+    Friend WithEvents Column1_1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label_Gir As System.Windows.Forms.Label
+    Friend WithEvents ContextMenuStrip_Gmas As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 行追加100ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行コピー100ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 行貼付け100ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行削除100ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents gfuR As System.Windows.Forms.TextBox
+    Friend WithEvents gfuL As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Gr As System.Windows.Forms.Label
+    Friend WithEvents Label_Gl As System.Windows.Forms.Label
+    Friend WithEvents Label_Cru As System.Windows.Forms.Label
+    Friend WithEvents Label_Clu As System.Windows.Forms.Label
+    Friend WithEvents Label_Fr As System.Windows.Forms.Label
+    Friend WithEvents Label_Fl As System.Windows.Forms.Label
+    Friend WithEvents Label_Crd As System.Windows.Forms.Label
+    Friend WithEvents Label_Cld As System.Windows.Forms.Label
+    Friend WithEvents spn As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,53 @@
+Partial Class Form_RcKobetu_Slb
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 追加ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents コピーToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 貼付けToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolStripMenuItem_Put As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents マスターPutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents DataGridView1 As DataGridView
+    Friend WithEvents Column1_1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1_8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Public WithEvents List_mas As System.Windows.Forms.ListBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents sfu As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents tei_Lu As System.Windows.Forms.TextBox
+    Friend WithEvents slv As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cig_com As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents cig As System.Windows.Forms.TextBox
+    Friend WithEvents gfu_R As System.Windows.Forms.TextBox
+    Friend WithEvents tei_Rd As System.Windows.Forms.TextBox
+    Friend WithEvents tei_Ru As System.Windows.Forms.TextBox
+    Friend WithEvents gfu_D As System.Windows.Forms.TextBox
+    Friend WithEvents gfu_L As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Gd As System.Windows.Forms.Label
+    Friend WithEvents Label_Gl As System.Windows.Forms.Label
+    Friend WithEvents Label_Gr As System.Windows.Forms.Label
+    Friend WithEvents Label_slb1 As Label
+    Friend WithEvents tei_Dd As TextBox
+    Friend WithEvents tei_Du As TextBox
+    Friend WithEvents tei_Ld As TextBox
+    Friend WithEvents gfu_U As TextBox
+    Friend WithEvents tei_Ud As TextBox
+    Friend WithEvents tei_Uu As TextBox
+End Class

@@ -1,0 +1,53 @@
+Partial Class Form_RcKobetu_Slb
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents dyp As System.Windows.Forms.TextBox
+    Friend WithEvents uyp As System.Windows.Forms.TextBox
+    Friend WithEvents dyk2 As System.Windows.Forms.TextBox
+    Friend WithEvents uyk2 As System.Windows.Forms.TextBox
+    Friend WithEvents dyk1 As System.Windows.Forms.TextBox
+    Friend WithEvents uyk1 As System.Windows.Forms.TextBox
+    Friend WithEvents dxp As System.Windows.Forms.TextBox
+    Friend WithEvents uxp As System.Windows.Forms.TextBox
+    Friend WithEvents dxk2 As System.Windows.Forms.TextBox
+    Friend WithEvents uxk2 As System.Windows.Forms.TextBox
+    Friend WithEvents dxk1 As System.Windows.Forms.TextBox
+    Friend WithEvents uxk1 As System.Windows.Forms.TextBox
+    Friend WithEvents at2 As System.Windows.Forms.TextBox
+    Friend WithEvents at1 As System.Windows.Forms.TextBox
+    Friend WithEvents hxk1 As System.Windows.Forms.TextBox
+    Friend WithEvents hxn1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents hxtj2 As System.Windows.Forms.TextBox
+    Friend WithEvents hxtj1 As System.Windows.Forms.TextBox
+    Friend WithEvents hxti2 As System.Windows.Forms.TextBox
+    Friend WithEvents hxti1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents hxk2 As System.Windows.Forms.TextBox
+    Friend WithEvents hxn2 As System.Windows.Forms.TextBox
+    Friend WithEvents hytj2 As System.Windows.Forms.TextBox
+    Friend WithEvents hytj1 As System.Windows.Forms.TextBox
+    Friend WithEvents hyti2 As System.Windows.Forms.TextBox
+    Friend WithEvents hyti1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents hyk2 As System.Windows.Forms.TextBox
+    Friend WithEvents hyn2 As System.Windows.Forms.TextBox
+    Friend WithEvents hyk1 As System.Windows.Forms.TextBox
+    Friend WithEvents hyn1 As System.Windows.Forms.TextBox
+    Friend WithEvents Combo_wakD As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_wakU As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_wakR As System.Windows.Forms.ComboBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Combo_wakL As System.Windows.Forms.ComboBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Combo_ukeX As System.Windows.Forms.ComboBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents typ As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,57 @@
+Partial Class Form_RcKobetu_Wpl
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As MenuStrip
+    Friend WithEvents ToolStripMenuItem_Put As ToolStripMenuItem
+    Friend WithEvents マスターPutToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As ToolStripSeparator
+    Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
+    Friend WithEvents 追加ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As ToolStripSeparator
+    Friend WithEvents コピーToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 貼付けToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents 削除ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip_Gmas As ContextMenuStrip
+    Friend WithEvents 行追加100ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents 行コピー100ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 行貼付け100ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As ToolStripSeparator
+    Friend WithEvents 行削除100ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SplitContainer1 As SplitContainer
+    Friend WithEvents SplitContainer2 As SplitContainer
+    Friend WithEvents DataGridView1 As DataGridView
+    Public WithEvents List_mas As ListBox
+    Friend WithEvents SplitContainer3 As SplitContainer
+    Friend WithEvents Label_mes As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents croR As TextBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents croL As TextBox
+    Friend WithEvents Label_j As Label
+    Friend WithEvents Label_i As Label
+    Friend WithEvents Label_spn As Label
+    Friend WithEvents Label39 As Label
+    Friend WithEvents Label38 As Label
+    Friend WithEvents cwR As TextBox
+    Friend WithEvents cwL As TextBox
+    Friend WithEvents Label37 As Label
+    Friend WithEvents Combo_hou As ComboBox
+    Friend WithEvents Label34 As Label
+    Friend WithEvents Label31 As Label
+    Friend WithEvents Label32 As Label
+    Friend WithEvents cyoR As TextBox
+    Friend WithEvents cfuR As TextBox
+    Friend WithEvents Label30 As Label
+    Friend WithEvents Label29 As Label
+    Friend WithEvents Combo_calc As ComboBox
+    Friend WithEvents Label23 As Label
+    Friend WithEvents Label22 As Label
+    Friend WithEvents Label21 As Label
+    Friend WithEvents glvU As TextBox
+    Friend WithEvents Label20 As Label
+    Friend WithEvents Label19 As Label
+    Friend WithEvents cyoL As TextBox
+End Class

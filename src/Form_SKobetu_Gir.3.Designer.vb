@@ -1,0 +1,57 @@
+Partial Class Form_SKobetu_Gir
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cfuL As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents gfu As System.Windows.Forms.TextBox
+    Friend WithEvents jnam As System.Windows.Forms.TextBox
+    Friend WithEvents inam As System.Windows.Forms.TextBox
+    Friend WithEvents jntR As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Gr As System.Windows.Forms.Label
+    Friend WithEvents Label_Gl As System.Windows.Forms.Label
+    Friend WithEvents Label_Crd As System.Windows.Forms.Label
+    Friend WithEvents Label_Cld As System.Windows.Forms.Label
+    Friend WithEvents spnl As System.Windows.Forms.TextBox
+    Friend WithEvents Label_G As System.Windows.Forms.Label
+    Friend WithEvents Label_Gir As System.Windows.Forms.Label
+    Friend WithEvents sGL As System.Windows.Forms.Label
+    Friend WithEvents GroupBox_Gmas As System.Windows.Forms.GroupBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents jntL As System.Windows.Forms.TextBox
+    Friend WithEvents Label_jR As System.Windows.Forms.Label
+    Friend WithEvents Label_jL As System.Windows.Forms.Label
+    Friend WithEvents sigR As System.Windows.Forms.TextBox
+    Friend WithEvents sigL As System.Windows.Forms.TextBox
+    Friend WithEvents gzwR As System.Windows.Forms.TextBox
+    Friend WithEvents gzwL As System.Windows.Forms.TextBox
+    Friend WithEvents gzwC As System.Windows.Forms.TextBox
+    Friend WithEvents gzfR As System.Windows.Forms.TextBox
+    Friend WithEvents gzfL As System.Windows.Forms.TextBox
+    Friend WithEvents gzfC As System.Windows.Forms.TextBox
+    Friend WithEvents jntlR As System.Windows.Forms.TextBox
+    Friend WithEvents jntlL As System.Windows.Forms.TextBox
+    Friend WithEvents Label_jRt As System.Windows.Forms.Label
+    Friend WithEvents Label_jLt As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Combo_sigR As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_sigL As System.Windows.Forms.ComboBox
+    Friend WithEvents SplitContainer5 As System.Windows.Forms.SplitContainer
+    Friend WithEvents Combo_pos As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_jntR As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_jntL As System.Windows.Forms.ComboBox
+    Friend WithEvents DataGridView101 As System.Windows.Forms.DataGridView
+    Friend WithEvents Column12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Colum12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class

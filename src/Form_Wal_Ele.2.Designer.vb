@@ -1,0 +1,52 @@
+Partial Class Form_Wal_Ele
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ContextMenuStrip_Grid As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 行追加100ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行コピー100ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 行貼付け100ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行削除100ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip3 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents コピーToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 貼付けToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Public WithEvents List_no As System.Windows.Forms.ListBox
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer4 As System.Windows.Forms.SplitContainer
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents sde_ll As System.Windows.Forms.TextBox
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents bfu As System.Windows.Forms.TextBox
+    Public WithEvents wpl As System.Windows.Forms.TextBox
+    Public WithEvents Copy_fu As System.Windows.Forms.TextBox
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents SplitContainer5 As System.Windows.Forms.SplitContainer
+    Friend WithEvents GroupBox_Opn As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox_Srt As System.Windows.Forms.GroupBox
+    Friend WithEvents SplitContainer3 As System.Windows.Forms.SplitContainer
+    Public WithEvents List_mas As System.Windows.Forms.ListBox
+    Friend WithEvents SplitContainer7 As System.Windows.Forms.SplitContainer
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents spn_x As System.Windows.Forms.TextBox
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents spn_z As System.Windows.Forms.TextBox
+    Friend WithEvents Pict1 As System.Windows.Forms.PictureBox
+    Friend WithEvents DataGridView_Opn As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridView_Srt As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents sde_rl As System.Windows.Forms.TextBox
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Combo_Typ As System.Windows.Forms.ComboBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents yhk As System.Windows.Forms.TextBox
+    Friend WithEvents yhn As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,301 @@
+Option Strict Off
+Option Explicit On
+Module Module_Calc_Rc_Conclusion
+
+    'RC集計マスター用
+    Dim rc_mas_ksy_n As Integer   '工事種別数
+    Dim rc_mas_kom_n As Integer   'コンポーネント数
+    Dim rc_mas_ksy() As String          '工事種別名
+    Dim rc_mas_nam(,) As String          '要素名
+    Dim rc_mas_tek_kek(,,) As Double      '入力要素
+    Dim rc_mas_kob_kek(,,) As Double      '工事用命令
+    Dim rc_mas_ich_kek(,,) As Double      '位置ｼｰﾄ用命令
+    Dim rc_mas_chk_kom() As String      'チェック項目
+
+    ''' <summary>
+    ''' Number of concrete, formwork and rebar quantity lines. It is used as the upper bound of
+    ''' rc_mas_chk_kom, leaving one spare slot.
+    ''' </summary>
+    Dim rc_mas_chk_nnn As Integer
+    '----------------------------------------------------------------------------------------------------
+    '----------------------------------------------------------------------------------------------------
+    '
+    '       サブルーチン名   :  Get_rc_Bui_Syuukei_master
+    '
+    '       機能             :  RC系躯体項目の集計マスターを生成
+    '
+    '-----------------------------------------------------------------------------------
+    '----------------------------------------------------------------------------------------------------
+    Private Sub Get_rc_Bui_Syuukei_master()
+        Dim i As Integer
+        Dim File_Name As String = ""
+        Dim Read_Data As String = ""
+
+        Dim ii As Integer
+
+        'コンポーネント数を調べる
+        rc_mas_ksy_n = 0
+        rc_mas_kom_n = 0
+
+        ReDim rc_mas_ksy(rc_mas_ksy_n)
+        ReDim rc_mas_nam(rc_mas_kom_n, rc_mas_ksy_n)
+        ReDim rc_mas_kob_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
+        ReDim rc_mas_tek_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
+
+        rc_mas_chk_nnn = 0
+        ReDim rc_mas_chk_kom(rc_mas_chk_nnn)
+
+        For i = 0 To mas_Koj_syu_n
+
+            If InStr(1, mas_Koj_syu_kbn(i), "RC") Then
+
+                rc_mas_ksy_n = rc_mas_ksy_n + 1
+                ii = 0
+                If InStr(1, mas_Koj_syu_nam(i), "土工") Then
+                    File_Name = Data_Dir & "\mas_Dokouji.dat"
+
+                ElseIf InStr(1, mas_Koj_syu_nam(i), "地業") Then
+                    File_Name = Data_Dir & "\mas_Chigyou.dat"
+
+                ElseIf InStr(1, mas_Koj_syu_nam(i), "鉄筋") Then
+                    File_Name = Data_Dir & "\mas_SteelBar.dat"
+
+                ElseIf InStr(1, mas_Koj_syu_nam(i), "コンクリート") Then
+                    File_Name = Data_Dir & "\mas_Concrete.dat"
+
+                ElseIf InStr(1, mas_Koj_syu_nam(i), "型枠") Or InStr(1, mas_Koj_syu_nam(i), "左官") Then
+                    File_Name = Data_Dir & "\mas_Katawaku.dat"
+
+                End If
+
+                '----データーを読込む
+                If Len(Dir(File_Name)) > 0 Then
+
+                    If FileLen(File_Name) > 0 Then
+                        ' File number 1 is reused for every master file, so each file must be
+                        ' closed before the next one opens.
+                        FileOpen(1, File_Name, OpenMode.Input)
+
+                        While Not EOF(1)
+
+                            Read_Data = LineInput(1)
+
+                            If Len(Trim(Read_Data)) > 0 Then
+                                rc_mas_kom_n = rc_mas_kom_n + 1
+                                If InStr(1, Read_Data, "ｺﾝｸﾘｰﾄ数量") Then
+                                    rc_mas_chk_nnn = rc_mas_chk_nnn + 1
+                                ElseIf InStr(1, Read_Data, "型枠数量") Then
+                                    rc_mas_chk_nnn = rc_mas_chk_nnn + 1
+                                ElseIf InStr(1, Read_Data, "鉄筋数量") Then
+                                    rc_mas_chk_nnn = rc_mas_chk_nnn + 1
+                                End If
+                                If InStr(1, mas_Koj_syu_nam(i), "鉄筋") Then
+                                    Dim max_ss As Short = 20
+                                    ' Holds fields 0 to 20 of the parsed line. Field 11 carries
+                                    ' the quantity kind tested below.
+                                    Dim pos_ss(max_ss) As Object
+                                    Line_Analysis_IO(Read_Data, pos_ss, max_ss)
+                                    If pos_ss(11) = "鉄筋数量" Then
+                                        ' Counting this line once plus mas_Barzai_n more gives
+                                        ' mas_Barzai_n+1 rows, the same number the 0 To
+                                        ' mas_Barzai_n loop in the second pass writes; for example
+                                        ' mas_Barzai_n = 4 reserves 5 rows.
+                                        rc_mas_kom_n = rc_mas_kom_n + mas_Barzai_n
+                                    End If
+                                End If
+                            End If
+                        End While
+
+                        FileClose(1)
+                    End If
+                End If
+
+            End If
+        Next
+
+        ' Turns the count into an upper bound for ReDim. The count is 0 or 1 in both cases, so one
+        ' slot remains.
+        If rc_mas_ksy_n > 0 Then rc_mas_ksy_n = rc_mas_ksy_n - 1
+        ReDim rc_mas_ksy(rc_mas_ksy_n)
+        ' rc_mas_kom_n is the sum over every file, not the per-file maximum. Rows restart at 0 in
+        ' each column, so this bound covers any single column, including the combined frame
+        ' column.
+        ReDim rc_mas_nam(rc_mas_kom_n, rc_mas_ksy_n)
+        ReDim rc_mas_kob_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
+        ReDim rc_mas_tek_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
+        ReDim rc_mas_chk_kom(rc_mas_chk_nnn)
+
+        Dim iii As Integer
+        Dim jjj As Integer
+        Dim tab_pos As Boolean
+        Dim ikatawaku_pos As Short
+        Dim ikatawaku_no As String
+        Dim oya_no As Short
+        Dim j As Integer
+        iii = 0
+        tab_pos = False
+        ikatawaku_pos = 0
+        ikatawaku_no = ""
+        oya_no = 0
+        j = 0
+        For i = 0 To mas_Koj_syu_n
+
+            If InStr(1, mas_Koj_syu_kbn(i), "RC") Then
+                jjj = 0
+                File_Name = ""
+                If InStr(1, mas_Koj_syu_nam(i), "土工") Then
+                    File_Name = Data_Dir & "\mas_Dokouji.dat"
+
+                ElseIf InStr(1, mas_Koj_syu_nam(i), "地業") Then
+                    File_Name = Data_Dir & "\mas_Chigyou.dat"
+
+                ElseIf InStr(1, mas_Koj_syu_nam(i), "鉄筋") Then
+                    File_Name = Data_Dir & "\mas_SteelBar.dat"
+
+                ElseIf InStr(1, mas_Koj_syu_nam(i), "コンクリート") Then
+                    File_Name = Data_Dir & "\mas_Concrete.dat"
+                ElseIf InStr(1, mas_Koj_syu_nam(i), "型枠") Then
+                    File_Name = Data_Dir & "\mas_Katawaku.dat"
+
+                ElseIf InStr(1, mas_Koj_syu_nam(i), "躯体") Then
+                    ' A frame category reads no file of its own. Only its name, slot and index are
+                    ' recorded here, and its column is filled after this loop from the other RC
+                    ' files.
+                    ikatawaku_no = mas_Koj_syu_nam(i)
+                    ikatawaku_pos = j
+                    oya_no = i
+                    File_Name = ""
+                    tab_pos = True
+                End If
+                If Len(File_Name) > 0 Then
+                    '----データーを読込む
+                    If Len(Dir(File_Name)) > 0 Then
+                        If FileLen(File_Name) > 0 Then
+                            ' The category name is stored only when its file exists and is not
+                            ' empty.
+                            rc_mas_ksy(j) = mas_Koj_syu_nam(i)
+                            FileOpen(1, File_Name, OpenMode.Input)
+
+                            While Not EOF(1)
+
+
+                                Read_Data = LineInput(1)
+
+                                If Len(Trim(Read_Data)) > 0 Then
+
+                                    Dim chg_data_flg As Boolean
+                                    chg_data_flg = False
+
+                                    Dim max_ss As Short = 20
+                                    Dim pos_ss(max_ss) As Object
+                                    If InStr(1, Read_Data, "ｺﾝｸﾘｰﾄ数量") Then
+                                        rc_mas_chk_kom(iii) = Read_Data
+                                        iii = iii + 1
+                                    ElseIf InStr(1, Read_Data, "型枠数量") Then
+                                        rc_mas_chk_kom(iii) = Read_Data
+                                        iii = iii + 1
+                                    ElseIf InStr(1, Read_Data, "鉄筋数量") Then
+                                        rc_mas_chk_kom(iii) = Read_Data
+                                        iii = iii + 1
+                                    End If
+                                    If InStr(1, mas_Koj_syu_nam(i), "鉄筋") Then
+                                        Line_Analysis_IO(Read_Data, pos_ss, max_ss)
+                                        If pos_ss(11) = "鉄筋数量" Then
+                                            chg_data_flg = True
+                                        End If
+                                    End If
+
+                                    If chg_data_flg = False Then
+                                        rc_mas_nam(jjj, j) = Read_Data
+                                        jjj = jjj + 1
+
+                                    Else
+
+                                        For iiii As Integer = 0 To mas_Barzai_n
+                                            ' Field 3 is replaced by each bar size name, so one
+                                            ' rebar quantity line becomes one row per bar size.
+                                            rc_mas_nam(jjj, j) = CStr(pos_ss(0) & Ele_k & pos_ss(1) & Ele_k & pos_ss(2) & Ele_k & mas_Barzai_nam(iiii) & Ele_k & pos_ss(4) & Ele_k & pos_ss(5) & Ele_k & pos_ss(6) & Ele_k & pos_ss(7) & Ele_k & pos_ss(8) & Ele_k & pos_ss(9) & Ele_k & pos_ss(10) & Ele_k & pos_ss(11))
+                                            jjj = jjj + 1
+                                        Next
+                                    End If
+
+                                End If
+                            End While
+
+                            FileClose(1)
+                            ' j advances only when a file was actually read, so columns are packed
+                            ' over categories that have data rather than following mas_Koj_syu_n
+                            ' indices.
+                            j = j + 1
+                        End If
+                    End If
+                End If
+
+            End If
+        Next
+
+        Dim tab_max As Integer
+        tab_max = 0
+        If tab_pos Then
+            ' This is set after the second pass, so the frame category's name is the final value
+            ' at this slot.
+            rc_mas_ksy(ikatawaku_pos) = ikatawaku_no
+            For i = 0 To mas_Koj_syu_n
+                If InStr(1, mas_Koj_syu_kbn(i), "RC") Then
+                    File_Name = ""
+                    ' Skips the frame category itself, since it has no master file.
+                    If i <> oya_no Then
+                        If InStr(1, mas_Koj_syu_nam(i), "土工") Then
+                            File_Name = Data_Dir & "\mas_Dokouji.dat"
+
+                        ElseIf InStr(1, mas_Koj_syu_nam(i), "地業") Then
+                            File_Name = Data_Dir & "\mas_Chigyou.dat"
+
+                        ElseIf InStr(1, mas_Koj_syu_nam(i), "鉄筋") Then
+                            File_Name = Data_Dir & "\mas_SteelBar.dat"
+
+                        ElseIf InStr(1, mas_Koj_syu_nam(i), "コンクリート") Then
+                            File_Name = Data_Dir & "\mas_Concrete.dat"
+                        ElseIf InStr(1, mas_Koj_syu_nam(i), "型枠") Then
+                            File_Name = Data_Dir & "\mas_Katawaku.dat"
+
+
+                        End If
+                        If Len(File_Name) > 0 Then
+                            '----データーを読込む
+                            If Len(Dir(File_Name)) > 0 Then
+                                If FileLen(File_Name) > 0 Then
+
+
+                                    FileOpen(1, File_Name, OpenMode.Input)
+                                    While Not EOF(1)
+                                        Read_Data = LineInput(1)
+                                        If Len(Trim(Read_Data)) > 0 Then
+                                            Dim max_ss As Short = 20
+                                            Dim pos_ss(max_ss) As Object
+                                            Line_Analysis_IO(Read_Data, pos_ss, max_ss)
+
+                                            ' Field 1 is replaced by the frame category name, so
+                                            ' every copied line is attributed to the combined
+                                            ' category. Rebar lines are copied as they stand and
+                                            ' are not expanded per bar size here.
+                                            Read_Data = CType(pos_ss(0) & Ele_k & ikatawaku_no & Ele_k & pos_ss(2) & Ele_k & pos_ss(3) & Ele_k & pos_ss(4) & Ele_k & pos_ss(5) & Ele_k & pos_ss(6) & Ele_k & pos_ss(7) & Ele_k & pos_ss(8) & Ele_k & pos_ss(9) & Ele_k & pos_ss(10) & Ele_k & pos_ss(11), String)
+
+                                            ' Rows are written from 0 upward in the frame column
+                                            ' and overwrite whatever the second pass left at those
+                                            ' rows.
+                                            rc_mas_nam(tab_max, ikatawaku_pos) = Read_Data
+                                            tab_max = tab_max + 1
+                                        End If
+                                    End While
+
+                                    FileClose(1)
+                                End If
+                            End If
+                        End If
+                    End If
+                End If
+            Next
+        End If
+    End Sub
+End Module

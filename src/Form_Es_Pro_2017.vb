@@ -97,7 +97,7 @@ Partial Class Form_Es_Pro_2017
     ''' also treats both as equal.
     ''' </summary>
     Private user_id_check As String
-    Private Current_Dir As String
+    Private Current_Dir As String = "Current_Dir.dat"
     ''' <summary>
     ''' Both coordinates start at 0, which is a valid first row and column index. So 0 cannot mean
     ''' "no cell chosen", and a separate flag or a negative sentinel is needed for that.

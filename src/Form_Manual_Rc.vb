@@ -108,7 +108,6 @@ Partial Public Class Form_Manual_Rc
     ''' no answer until it is assigned.
     ''' </summary>
     Private ans As Microsoft.VisualBasic.MsgBoxResult
-    Private smsg$
     Private kek As Double
     Private smst$
     Private Add_Position As Integer

@@ -3,7 +3,6 @@ Option Strict Off
 Option Explicit On
 
 Imports Microsoft.Win32
-Imports System.String
 #End Region
 
 Partial Public Class Form_Manual_Tekkotu

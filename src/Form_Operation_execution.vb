@@ -10,7 +10,7 @@ Partial Public Class Form_Operation_execution
     ''' inside this class, across all of its partial files. The colon ends the statement before the
     ''' trailing comment.
     ''' </summary>
-    Dim Taitol As String : 'Form_Operation_execution見出しテキスト・Start
+    'Form_Operation_execution見出しテキスト・Start
     'Data='日々取込分Data格納先,Temp='日々取込分Temporory格納先
     'kobetu_data='個別見積時の日々取込分Data格納先,kobetu_Temp='個別見積時の日々取込分Temporory格納先
     Dim input_Data_path() As String

@@ -3,7 +3,7 @@ Imports System.Drawing.Drawing2D
 Partial Public Class Form_Wal_Ele
     Inherits System.Windows.Forms.Form
 
-    Private Taitol As String : Private ans As Microsoft.VisualBasic.MsgBoxResult
+    Private ans As Microsoft.VisualBasic.MsgBoxResult
 
     ''' <summary>
     ''' Paints the wall preview each time Pict1 repaints. It draws nothing when either span is not

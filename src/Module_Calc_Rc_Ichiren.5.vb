@@ -3,7 +3,6 @@ Imports System.IO.Stream
 Imports System.Array
 Imports System.Math
 Imports Microsoft.VisualBasic
-Imports System.String
 Imports System.Runtime.InteropServices.Marshal
 Imports System.Runtime.Serialization.Formatters.Binary
 

@@ -27,7 +27,7 @@ Partial Friend Class Form_Es_Pro_2017
         ext = False : If Len(Dir$(fname1)) > 0 Then If FileLen(fname1) > 0 Then ext = True
         工事種目ToolStripMenuItem.Checked = ext
 
-        fname1 = Data_Dir & "\mas_Bui_Nam.dat"
+        fname1 = Data_Dir & "\mas_Bui_nam.dat"
         ext = False : If Len(Dir$(fname1)) > 0 Then If FileLen(fname1) > 0 Then ext = True
         仕上部位ToolStripMenuItem.Checked = ext
 
@@ -39,8 +39,11 @@ Partial Friend Class Form_Es_Pro_2017
         ext = False : If Len(Dir$(fname1)) > 0 Then If FileLen(fname1) > 0 Then ext = True
         代表単位ToolStripMenuItem.Checked = ext
 
-        fname1 = Data_Dir & "\mas_Kou_Nam.dat"
-        ext = False : If Len(Dir$(fname1)) > 0 Then If FileLen(fname1) > 0 Then ext = True
+        ext = False
+        For i As Integer = 0 To 7
+            fname1 = Data_Dir & "\" & Add_kbn_nam(i) & "_mas_Kou_Nam.dat"
+            If Len(Dir$(fname1)) > 0 Then If FileLen(fname1) > 0 Then ext = True
+        Next
         項目名称ToolStripMenuItem.Checked = ext
 
         '１２．積算項目まとめ順マスター整備 ---------------------------------------------------------------------------------------------------------------

@@ -190,7 +190,7 @@ Partial Class Form_Es_Pro_2017
 
 #Region "Sub Active_Form_Close_all()"
     Private Sub Active_Form_Close_all()
-        Dim File_Path As String = Data_Dir & "\Temp\Menu_Rock_File.Tmp"
+        Dim File_Path As String = Data_Dir & "\Temp\Menu_Rock_File.tmp"
 
         Dim NameOfForm As String = ""
         ' When the lock file is missing or empty, the name stays empty, no case matches and no

@@ -1050,7 +1050,7 @@ Partial Friend Class Form_Gir_Ele
 				
 				Combo_master.Text = ""
 				Call ListBox_mas.Items.Clear()
-				fn_m = Data_Dir & "\" & "mas_Koz_Bolt.dat"
+				fn_m = Data_Dir & "\" & "mas_koz_Bolt.dat"
 				If Len(Dir(fn_m)) > 0 Then
 					If FileLen(fn_m) > 0 Then
 						

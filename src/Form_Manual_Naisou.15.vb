@@ -65,7 +65,7 @@ Partial Public Class Form_Manual_Naisou
             ' The layout is the tab index, then the six cell values, joined by Ele_k. On the third
             ' tab the line begins with "2". This exact text is the duplicate key.
             mas_Line = CStr(TabControl1.SelectedIndex) + Ele_k + k_name + Ele_k + k_s + Ele_k + k_T + Ele_k + k_size + Ele_k + k_Tani1 + Ele_k + k_Tani2
-            mas_Koumoku_path_temp = Data_Dir + "\Temp\mas_temp.tmp"
+            mas_Koumoku_path_temp = Data_Dir + "\Temp\mas_Temp.tmp"
 
             ' The master is rebuilt in a temp file and copied over it only after the whole file is
             ' written.

@@ -308,7 +308,7 @@ Partial Public Class Form_Manual_Naisou
             If (OpenFileDialog301.FileName.Length > 0) Then
                 ' Only files under Common_Dir are accepted, and they are stored relative to it,
                 ' e.g. "C:\c\sub\x.dat" under "C:\c" becomes "sub\x.dat".
-                If InStr(1, OpenFileDialog301.FileName, Common_Dir & "\") Then
+                If InStr(1, Replace(OpenFileDialog301.FileName, "\", "/"), Replace(Common_Dir & "\", "\", "/")) Then
                     DataGridView301.Item(0, DataGrid301_Cell_Y).Value = Mid(OpenFileDialog301.FileName, Len(Common_Dir & "\") + 1)
                     DataGridView301.Item(1, DataGrid301_Cell_Y).Value = "○"
                 End If
@@ -370,7 +370,7 @@ Partial Public Class Form_Manual_Naisou
                 ' This scans back to the last "\" so only the bare file name is stored, e.g.
                 ' "D:\d\abc.dat" gives "abc.dat".
                 For i = OpenFileDialog501.FileName.Length To 1 Step -1
-                    If Mid(OpenFileDialog501.FileName, i, 1) = "\" Then
+                    If Mid(OpenFileDialog501.FileName, i, 1) = "\" Or Mid(OpenFileDialog501.FileName, i, 1) = "/" Then
                         Dim Temp_Insert_Data As String = Trim(Mid(OpenFileDialog501.FileName, i + 1))
                         ' The duplicate test compares trimmed names against every row, including
                         ' the default row.

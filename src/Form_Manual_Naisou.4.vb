@@ -265,7 +265,7 @@ Partial Public Class Form_Manual_Naisou
                     Dim Temp_path_Buido_Tml As String
                     ' This removes five numbered files, _部位集計_0.Tmp through _部位集計_4.Tmp.
                     Do
-                        Temp_path_Buido_Tml = Data_Dir & "\Temp\" & Kuiki_header & Add_kbn_nam(Add_Position) & "_部位集計_" & Trim(Str(J)) & ".Tmp"
+                        Temp_path_Buido_Tml = Data_Dir & "\Temp\" & Kuiki_header & Add_kbn_nam(Add_Position) & "_部位集計_" & Trim(Str(J)) & ".tmp"
                         If Len(Dir(Temp_path_Buido_Tml)) > 0 Then
                             Kill(Temp_path_Buido_Tml)
                         End If
@@ -336,7 +336,7 @@ Partial Public Class Form_Manual_Naisou
                                     End If
                                 End If
                                 Sech_data = Head_data
-                                Dim Temp_path As String = Data_Dir & "\Temp\" & Temp_Path_name_Header & "_" & Set_Ident_Code(Sech_data) & ".Tmp"
+                                Dim Temp_path As String = Data_Dir & "\Temp\" & Temp_Path_name_Header & "_" & Set_Ident_Code(Sech_data) & ".tmp"
                                 ' OpenMode.Output overwrites any temp file left from an earlier
                                 ' split of the same division.
                                 FileOpen(1, Temp_path, OpenMode.Output)

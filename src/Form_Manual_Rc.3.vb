@@ -277,7 +277,7 @@ Partial Public Class Form_Manual_Rc
                     For i = 0 To 4
                         ' Str gives a leading space for non-negative numbers, e.g. Str(3) = " 3".
                         ' Trim makes the suffix "_3". Five files, 0–4, are expected.
-                        Data_buf = Data_Dir + "\Temp\" + Temp_path_buf + Add_kbn_nam(Add_Position) + "_部位集計_" + Trim(Str(i)) + ".Tmp"
+                        Data_buf = Data_Dir + "\Temp\" + Temp_path_buf + Add_kbn_nam(Add_Position) + "_部位集計_" + Trim(Str(i)) + ".tmp"
                         If Len(Dir(Data_buf, vbNormal)) > 0 Then
                             Kill(Data_buf)
                         End If

@@ -181,7 +181,7 @@ Partial Public Class Form_Manual_Rc
         If OpenFileDialog501.ShowDialog() = DialogResult.OK Then
             If OpenFileDialog501.FileName.Length > 0 Then
                 For ii = OpenFileDialog501.FileName.Length To 1 Step -1
-                    If Mid(OpenFileDialog501.FileName, ii, 1) = "\" Then
+                    If Mid(OpenFileDialog501.FileName, ii, 1) = "\" Or Mid(OpenFileDialog501.FileName, ii, 1) = "/" Then
                         ' Only "\" plus the bare file name is stored, so the row always resolves
                         ' against Data_Dir even if the file was picked elsewhere.
                         DataGridView501.Item(0, DataGrid501_Cell_Y).Value = "\" & Trim(Mid(OpenFileDialog501.FileName, ii + 1))
@@ -471,10 +471,9 @@ Partial Public Class Form_Manual_Rc
 
 
                                 Dim In_path2 As String
-                                ' Same path that Manual_Kutai_Put writes. ".Tmp" and ".tmp" name
-                                ' the same file on Windows. Example: Data_Dir "C:\D", header
+                                ' Same path that Manual_Kutai_Put writes. Example: Data_Dir "C:\D", header
                                 ' "\beam" and code "X" give "C:\D\Temp\beam_X.tmp".
-                                In_path2 = Data_Dir & "\Temp" & Temp_Path_name_Header & "_" & Set_Ident_Code(Local_before_num) & ".Tmp"
+                                In_path2 = Data_Dir & "\Temp" & Temp_Path_name_Header & "_" & Set_Ident_Code(Local_before_num) & ".tmp"
 
                                 FileOpen(1, In_path2, OpenMode.Output)
 

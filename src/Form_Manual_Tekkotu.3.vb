@@ -181,7 +181,7 @@ Partial Public Class Form_Manual_Tekkotu
                 Case 3
                     filenam = "mas_koz_[.dat"
                 Case 4
-                    filenam = "mas_koz_c.dat"
+                    filenam = "mas_koz_C.dat"
                 Case 5
                     filenam = "mas_koz_Box.dat"
                 Case 6

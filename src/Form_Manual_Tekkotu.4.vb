@@ -117,8 +117,8 @@ Partial Public Class Form_Manual_Tekkotu
 
                     For jj = 0 To 4 Step 1
                         ' Str puts a leading space before non-negative numbers, which Trim
-                        ' removes. For example, jj = 3 gives "..._部位集計_3.Tmp".
-                        Dim Temp_path As String = Data_Dir & "\Temp\" & add_str & Add_kbn_nam(Add_Position) & "_部位集計_" & Trim(Str(jj)) & ".Tmp"
+                        ' removes. For example, jj = 3 gives "..._部位集計_3.tmp".
+                        Dim Temp_path As String = Data_Dir & "\Temp\" & add_str & Add_kbn_nam(Add_Position) & "_部位集計_" & Trim(Str(jj)) & ".tmp"
                         If (Len(Dir(Temp_path)) > 0) Then Kill(Temp_path)
                     Next
 
@@ -346,7 +346,7 @@ Partial Public Class Form_Manual_Tekkotu
                     ' For example, "C:\d\x.dat" becomes "\x.dat", the same form
                     ' Temp_Path_name_Header uses.
                     For i = OpenFileDialog501.FileName.Length To 1 Step -1
-                        If (Mid$(OpenFileDialog501.FileName, i, 1) = "\") Then
+                        If (Mid$(OpenFileDialog501.FileName, i, 1) = "\" Or Mid$(OpenFileDialog501.FileName, i, 1) = "/") Then
                             DataGridView501.Item(0, DataGrid501_Cell_Y).Value = "\" & Trim(Mid$(OpenFileDialog501.FileName, i + 1))
                             DataGridView501.Item(1, DataGrid501_Cell_Y).Value = "○"
                             Exit For

@@ -178,9 +178,7 @@ Partial Public Class Form_Manual_Tekkotu
                                     FileClose(1)
                                 End If
                                 Srch_Ident = Ident_Bu
-                                ' Windows names are case-insensitive, so ".Tmp" here and ".tmp"
-                                ' elsewhere are the same file.
-                                wk_path = Data_Dir & "\Temp" & Temp_Path_name_Header & "_" & Set_Ident_Code(Srch_Ident) & ".Tmp"
+                                wk_path = Data_Dir & "\Temp" & Temp_Path_name_Header & "_" & Set_Ident_Code(Srch_Ident) & ".tmp"
                                 FileOpen(1, wk_path, OpenMode.Output)
                                 PrintLine(1, Line_Data)
 

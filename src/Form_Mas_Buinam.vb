@@ -25,7 +25,7 @@ Public Class Form_Mas_Buinam
         Me.Text = Taitol + "／" + Data_Dir + "　　≪" & Data_Nam & "≫"          'タイトル
         Me.ImeMode = Windows.Forms.ImeMode.Off                                   '日本語入力オフ
         Call Menu_Rock_On()                                                      'ロック処理開始
-        Data_path = Data_Dir & "\mas_Bui_Nam.dat"                                '対象データファイルパス
+        Data_path = Data_Dir & "\mas_Bui_nam.dat"                                '対象データファイルパス
         Call Set_DataGrid_Format()                                               'フォーマット設定
         Call Data_Development()
         TabControl1.DrawMode = TabDrawMode.OwnerDrawFixed
@@ -154,7 +154,7 @@ Public Class Form_Mas_Buinam
                             End If
                             Wrk_Str_Moji1 = Moji1
                             Dim Wrk_Filename As String
-                            Wrk_Filename = Data_Dir & "\mas_Bui_Nam_" & Moji1 & ".Tmp"                      '対象工程ワークデータファイル名称
+                            Wrk_Filename = Data_Dir & "\mas_Bui_Nam_" & Moji1 & ".tmp"                      '対象工程ワークデータファイル名称
                             FileOpen(11, Wrk_Filename, OpenMode.Output)                                     '対象ワークファイル出力
                             PrintLine(11, Wrk_Str)
                         Else

@@ -900,7 +900,7 @@ Public Class Form_Mas_Koumoku
         ' The local file and the master copy take their name from the same Add_kbn_nam entry; only
         ' the folder differs.
         Dim Data_Pos As String = Data_Dir + "\" + Add_kbn_nam(Add_Position) + "_mas_Kou_Nam.dat"
-        Dim Mast_Pos As String = Master_Dir + "\" + Add_kbn_nam(Add_Position) + "_mas_Kou_nam.dat"
+        Dim Mast_Pos As String = Master_Dir + "\" + Add_kbn_nam(Add_Position) + "_mas_Kou_Nam.dat"
         ' Each grid keeps the editable new row at the bottom, so a RowCount of 1 means no data
         ' rows. The upload is refused only when all five tabs are empty.
         If DataGridView101.RowCount <= 1 And DataGridView102.RowCount <= 1 And DataGridView103.RowCount <= 1 And
@@ -940,7 +940,7 @@ Public Class Form_Mas_Koumoku
             Call Put_Master_Data()
         End If
         Dim Data_Pos As String = Data_Dir + "\" + Add_kbn_nam(Add_Position) + "_mas_Kou_Nam.dat"
-        Dim Mast_Pos As String = Master_Dir + "\" + Add_kbn_nam(Add_Position) + "_mas_Kou_nam.dat"
+        Dim Mast_Pos As String = Master_Dir + "\" + Add_kbn_nam(Add_Position) + "_mas_Kou_Nam.dat"
         ' Dir returns an empty string when the master file is missing, so in that case nothing is
         ' cleared or copied.
         If Len(Dir(Mast_Pos, vbNormal)) <= 0 Then

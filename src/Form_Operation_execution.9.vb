@@ -327,7 +327,7 @@ Partial Public Class Form_Operation_execution
                     ' prefix gives just "B_積算書.txt".
                     fina = fina & Add_kbn_nam(i) '2014/12/10
 
-                    File_Address_path = Data_Dir & "\OutPut\" & fina & "_積算書.txt" '2014/12/10
+                    File_Address_path = Data_Dir & "\Output\" & fina & "_積算書.txt" '2014/12/10
 
                     If VB.Len(Dir(File_Address_path)) > 0 Then
                         If FileLen(File_Address_path) > 0 Then
@@ -602,8 +602,7 @@ fin1:
 
         pflg = False
 
-        ' "OutPut" and "Output" name the same folder because Windows paths ignore case.
-        input_path = Data_Dir & "\OutPut\" & Pref & "建具変数リスト.txt"
+        input_path = Data_Dir & "\Output\" & Pref & "建具変数リスト.txt"
         If VB.Len(Dir(input_path)) > 0 Then
             If FileLen(input_path) > 0 Then
                 CheckBox_p9.Enabled = True

@@ -88,17 +88,17 @@ Partial Public Class Form_RcKobetu_Col
                     ' A blank category name leaves Wstr empty, so the unprefixed file names are
                     ' deleted for that entry as well.
                     If Len(Trim(mas_Koj_kbn_nam(i_n))) > 0 Then Wstr = Trim(mas_Koj_kbn_nam(i_n) + "_")
-                    jj_d = Data_Dir & "\Temp\" + Wstr + ipos_s + "_集計.Tmp"
+                    jj_d = Data_Dir & "\Temp\" + Wstr + ipos_s + "_集計.tmp"
                     If Len(Dir(jj_d)) > 0 Then Kill(jj_d)
                     For j_n = 0 To rc_vol_Z_nam_n
                         If Len(Trim(rc_vol_Z_nam(j_n))) > 0 Then
-                            jj_d = Data_Dir & "\Temp\" + Wstr + ipos_s + "_集計_" & Trim(rc_vol_Z_nam(j_n)) & ".Tmp"
+                            jj_d = Data_Dir & "\Temp\" + Wstr + ipos_s + "_集計_" & Trim(rc_vol_Z_nam(j_n)) & ".tmp"
                             If Len(Dir(jj_d)) > 0 Then Kill(jj_d)
                         End If
                     Next
-                    jj_d = Data_Dir & "\Temp\" + Wstr + Taitol & "_Input.Tmp"
+                    jj_d = Data_Dir & "\Temp\" + Wstr + Taitol & "_Input.tmp"
                     If Len(Dir(jj_d)) > 0 Then Kill(jj_d)
-                    jj_d = Data_Dir & "\Temp\" + Wstr + Taitol & "_Input_err.Dat"
+                    jj_d = Data_Dir & "\Temp\" + Wstr + Taitol & "_Input_err.dat"
                     If Len(Dir(jj_d)) > 0 Then Kill(jj_d)
                 Next
             End If

@@ -179,9 +179,7 @@ Partial Public Class Form_RcKobetu_Col
                                 End If
                                 Temp = mae
                                 ' The copy routine rebuilds this same name as Taitol_<code>.tmp.
-                                ' Windows file names ignore case, so ".Tmp" and ".tmp" refer to
-                                ' the same file; both names must stay in step.
-                                Dim Tmp_path As String = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Temp) & ".Tmp"  'UPされる先
+                                Dim Tmp_path As String = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Temp) & ".tmp"  'UPされる先
                                 FileOpen(1, Tmp_path, OpenMode.Output)
                                 PrintLine(1, buf)
                             Else

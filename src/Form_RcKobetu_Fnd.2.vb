@@ -222,17 +222,17 @@ Partial Public Class Form_RcKobetu_Fnd
                 For j = 0 To mas_Koj_kbn_n
                     map = ""
                     If Len(Trim(mas_Koj_kbn_nam(j))) > 0 Then map = Trim(mas_Koj_kbn_nam(j) & "_")
-                    filstr = Data_Dir & "\" & "Temp" & "\" & map & buf & "_集計.Tmp"
+                    filstr = Data_Dir & "\" & "Temp" & "\" & map & buf & "_集計.tmp"
                     If Len(Dir(filstr)) > 0 Then Kill(filstr)
                     For n = 0 To rc_vol_Z_nam_n
                         If Len(Trim(rc_vol_Z_nam(n))) > 0 Then
-                            filstr = Data_Dir & "\" & "Temp" & "\" & map & buf & "_集計" & "_" & Trim(rc_vol_Z_nam(n)) & ".Tmp"
+                            filstr = Data_Dir & "\" & "Temp" & "\" & map & buf & "_集計" & "_" & Trim(rc_vol_Z_nam(n)) & ".tmp"
                             If Len(Dir(filstr)) > 0 Then Kill(filstr)
                         End If
                     Next
-                    filstr = Data_Dir & "\" & "Temp" & "\" & map & Taitol & "_" & "Input.Tmp"
+                    filstr = Data_Dir & "\" & "Temp" & "\" & map & Taitol & "_" & "Input.tmp"
                     If Len(Dir(filstr)) > 0 Then Kill(filstr)
-                    filstr = Data_Dir & "\" & "Temp" & "\" & map & Taitol & "_" & "Input_err.Dat"
+                    filstr = Data_Dir & "\" & "Temp" & "\" & map & Taitol & "_" & "Input_err.dat"
                     If Len(Dir(filstr)) > 0 Then Kill(filstr)
                 Next
             End If

@@ -142,9 +142,7 @@ Partial Public Class Form_RcKobetu_Fnd
                         ' 区分番号 line or they are dropped.
                         If kno_old.Length > 0 And kno_old <> ekb Then FileClose(1)
                         kno_old = ekb
-                        ' The .Tmp extension here and .tmp in the readers name the same file,
-                        ' since Windows file names ignore case.
-                        Pbuf = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(kno_old) & ".Tmp"
+                        Pbuf = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(kno_old) & ".tmp"
                         FileOpen(1, Pbuf, OpenMode.Output)
                         'pattern(1) 
                         PrintLine(1, Line_Data)

@@ -93,19 +93,19 @@ Partial Public Class Form_RcKobetu_Gir
                 For ii = 0 To mas_Koj_kbn_n
                     mgn_nam = ""
                     If Len(Trim(mas_Koj_kbn_nam(ii))) > 0 Then mgn_nam = Trim(mas_Koj_kbn_nam(ii) + "_")
-                    fnam = Data_Dir + "\Temp\" + mgn_nam + nam + "_集計.Tmp"
+                    fnam = Data_Dir + "\Temp\" + mgn_nam + nam + "_集計.tmp"
                     If Len(Dir(fnam, FileAttribute.Normal)) > 0 Then Kill(fnam)
                     ' A blank layer name is skipped so the unsuffixed summary file is not targeted
                     ' twice.
                     For jj = 0 To rc_vol_Z_nam_n
                         If Len(Trim(rc_vol_Z_nam(jj))) > 0 Then
-                            fnam = Data_Dir + "\Temp\" + mgn_nam + nam + "_集計_" + Trim(rc_vol_Z_nam(jj)) + ".Tmp"
+                            fnam = Data_Dir + "\Temp\" + mgn_nam + nam + "_集計_" + Trim(rc_vol_Z_nam(jj)) + ".tmp"
                             If Len(Dir(fnam, FileAttribute.Normal)) > 0 Then Kill(fnam)     'データパス
                         End If
                     Next
-                    fnam = Data_Dir + "\Temp\" + mgn_nam + Taitol + "_Input.Tmp"
+                    fnam = Data_Dir + "\Temp\" + mgn_nam + Taitol + "_Input.tmp"
                     If Len(Dir(fnam, FileAttribute.Normal)) > 0 Then Kill(fnam)     'データパス
-                    fnam = Data_Dir + "\Temp\" + mgn_nam + Taitol + "_Input_err.Dat"
+                    fnam = Data_Dir + "\Temp\" + mgn_nam + Taitol + "_Input_err.dat"
                     If Len(Dir(fnam, FileAttribute.Normal)) > 0 Then Kill(fnam)     'データパス
                 Next
             End If

@@ -417,9 +417,7 @@ Connection_Data_next:
                                     FileClose(1)
                                 End If
                                 Pre_No = No
-                                ' ".Tmp" names the same file as ".tmp", since Windows file names
-                                ' ignore case.
-                                Dim OutPath As String = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Pre_No) & ".Tmp"
+                                Dim OutPath As String = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Pre_No) & ".tmp"
                                 FileOpen(1, OutPath, OpenMode.Output)
                                 PrintLine(1, Pri_Dat)
                             Else

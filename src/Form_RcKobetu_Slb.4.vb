@@ -52,25 +52,25 @@ Partial Public Class Form_RcKobetu_Slb
                 K_Bubun = "RC個別"
                 m_kojiKubun_n = mas_Koj_kbn_n
                 ' The bound is inclusive, so mas_Koj_kbn_nam must have mas_Koj_kbn_n + 1 entries.
-                ' A blank name gives files with no prefix, e.g. "RC個別_集計.Tmp" instead of
-                ' "A_RC個別_集計.Tmp".
+                ' A blank name gives files with no prefix, e.g. "RC個別_集計.tmp" instead of
+                ' "A_RC個別_集計.tmp".
                 For m_kojiKubun = 0 To m_kojiKubun_n
                     mSetumei = ""
                     If VB.Len(Trim(mas_Koj_kbn_nam(m_kojiKubun))) > 0 Then mSetumei = Trim(mas_Koj_kbn_nam(m_kojiKubun) & "_")
-                    Str_Ad = Data_Dir & "\Temp\" & mSetumei & K_Bubun & "_集計.Tmp"
+                    Str_Ad = Data_Dir & "\Temp\" & mSetumei & K_Bubun & "_集計.tmp"
                     If VB.Len(Dir(Str_Ad, FileAttribute.Normal)) > 0 Then Kill(Str_Ad)
                     m_rc_Vol_n = rc_vol_Z_nam_n
                     For i = 0 To m_rc_Vol_n
                         ' Blank volume names are skipped, which avoids deleting a file named
-                        ' "..._集計_.Tmp".
+                        ' "..._集計_.tmp".
                         If VB.Len(Trim(rc_vol_Z_nam(i))) > 0 Then
-                            Str_Ad = Data_Dir & "\Temp\" & mSetumei & K_Bubun & "_集計_" & Trim(rc_vol_Z_nam(i)) & ".Tmp"
+                            Str_Ad = Data_Dir & "\Temp\" & mSetumei & K_Bubun & "_集計_" & Trim(rc_vol_Z_nam(i)) & ".tmp"
                             If VB.Len(Dir(Str_Ad, FileAttribute.Normal)) > 0 Then Kill(Str_Ad)
                         End If
                     Next
-                    Str_Ad = Data_Dir & "\Temp\" & mSetumei & Taitol & "_Input.Tmp"
+                    Str_Ad = Data_Dir & "\Temp\" & mSetumei & Taitol & "_Input.tmp"
                     If VB.Len(Dir(Str_Ad, FileAttribute.Normal)) > 0 Then Kill(Str_Ad)
-                    Str_Ad = Data_Dir & "\Temp\" & mSetumei & Taitol & "_Input_err.Dat"
+                    Str_Ad = Data_Dir & "\Temp\" & mSetumei & Taitol & "_Input_err.dat"
                     If VB.Len(Dir(Str_Ad, FileAttribute.Normal)) > 0 Then Kill(Str_Ad)
                 Next
             End If

@@ -188,10 +188,8 @@ Partial Public Class Form_RcKobetu_Slb
                             FileClose(1)
                         End If
                         Ele_sv = strKey3
-                        ' Output mode replaces any existing file for the item. The ".Tmp"
-                        ' extension still matches the ".tmp" name the loaders build, since Windows
-                        ' file names ignore case.
-                        Dim Ele_fileN As String = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Ele_sv) & ".Tmp"
+                        ' Output mode replaces any existing file for the item.
+                        Dim Ele_fileN As String = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Ele_sv) & ".tmp"
                         FileOpen(1, Ele_fileN, OpenMode.Output)
                         PrintLine(1, strDat)
                     Else

@@ -170,25 +170,25 @@ Partial Public Class Form_RcKobetu_Wpl
 						' no prefix, so the unprefixed files are removed as well.
 						kname = Trim(mas_Koj_kbn_nam(j) & "_")
 					End If
-					kfile = Data_Dir & "\Temp\" & kname & strr & "_集計.Tmp"
+					kfile = Data_Dir & "\Temp\" & kname & strr & "_集計.tmp"
 					If Len(Dir$(kfile)) > 0 Then
 						Kill(kfile)
 					End If
 					' There is one summary file per non-blank floor name.
 					For k = 0 To rc_vol_Z_nam_n
 						If Len(Trim(rc_vol_Z_nam(k))) > 0 Then
-							kfile = Data_Dir & "\Temp\" & kname & strr & "_集計_" & Trim(rc_vol_Z_nam(k)) & ".Tmp"
+							kfile = Data_Dir & "\Temp\" & kname & strr & "_集計_" & Trim(rc_vol_Z_nam(k)) & ".tmp"
 							If Len(Dir$(kfile)) > 0 Then
 								Kill(kfile)
 							End If
 						End If
 					Next k
 					'-----------------------------------------------
-					kfile = Data_Dir & "\Temp\" & kname & Taitol & "_Input.Tmp"
+					kfile = Data_Dir & "\Temp\" & kname & Taitol & "_Input.tmp"
 					If Len(Dir$(kfile)) > 0 Then
 						Kill(kfile)
 					End If
-					kfile = Data_Dir & "\Temp\" & kname & Taitol & "_Input_err.Dat"
+					kfile = Data_Dir & "\Temp\" & kname & Taitol & "_Input_err.dat"
 					If Len(Dir$(kfile)) > 0 Then
 						Kill(kfile)
 					End If

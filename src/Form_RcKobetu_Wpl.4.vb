@@ -341,7 +341,7 @@ Partial Public Class Form_RcKobetu_Wpl
                         If Dvs_No.Length > 0 And Dvs_No <> Wk_Dvs_No Then FileClose(1)
                         Dvs_No = Wk_Dvs_No
                         '--- 区分毎にファイルを作成 ---
-                        Dim D_Fil As String = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Dvs_No) & ".Tmp"
+                        Dim D_Fil As String = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Dvs_No) & ".tmp"
 
                         FileOpen(1, D_Fil, OpenMode.Output)
                         PrintLine(1, Data_Line)

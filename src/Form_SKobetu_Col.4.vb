@@ -38,20 +38,20 @@ Partial Public Class Form_SKobetu_Col
                         ' Temp\A_S個別_集計.Tmp.
                         dbName = Trim(mas_Koj_kbn_nam(i) & "_")
                     End If
-                    sstr = Data_Dir & "\Temp\" & dbName & sObjName & ("_集計.Tmp")
+                    sstr = Data_Dir & "\Temp\" & dbName & sObjName & ("_集計.tmp")
                     If Len(Dir(sstr)) > 0 Then Kill(sstr)
 
                     For j = 0 To rc_vol_Z_nam_n
                         If Len(Trim(rc_vol_Z_nam(j))) > 0 Then
-                            sstr = Data_Dir & "\Temp\" & dbName & sObjName & ("_集計_" & Trim(rc_vol_Z_nam(j))) & ".Tmp"
+                            sstr = Data_Dir & "\Temp\" & dbName & sObjName & ("_集計_" & Trim(rc_vol_Z_nam(j))) & ".tmp"
                             If Len(Dir(sstr)) > 0 Then Kill(sstr)
                         End If
                     Next
 
                     '断面表示の梁データ削除
-                    sstr = Data_Dir & "\Temp\" & dbName & Taitol & ("_Input.Tmp")
+                    sstr = Data_Dir & "\Temp\" & dbName & Taitol & ("_Input.tmp")
                     If Len(Dir(sstr)) > 0 Then Kill(sstr)
-                    sstr = Data_Dir & "\Temp\" & dbName & Taitol & ("_Input_err.Dat")
+                    sstr = Data_Dir & "\Temp\" & dbName & Taitol & ("_Input_err.dat")
                     If Len(Dir(sstr)) > 0 Then Kill(sstr)
                 Next i
             End If

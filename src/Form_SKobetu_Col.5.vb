@@ -150,7 +150,7 @@ Partial Public Class Form_SKobetu_Col
                                 Save_Ident_Code = Ident_Code
 
                                 Dim Tmp_S As String
-                                Tmp_S = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Save_Ident_Code) & ".Tmp"
+                                Tmp_S = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Save_Ident_Code) & ".tmp"
 
                                 FileOpen(1, Tmp_S, OpenMode.Output)
                                 PrintLine(1, wrt_S)
@@ -343,8 +343,7 @@ Partial Public Class Form_SKobetu_Col
         End If
 
 
-        ' Same name pattern as the temp files written when splitting the data file; the ".tmp" vs
-        ' ".Tmp" case does not matter on Windows paths.
+        ' Same name pattern as the temp files written when splitting the data file.
         Dim File_name As String = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(DataGridview1_Copy_No) & ".tmp"
         Dim Copy_file_name As String = Data_Dir & "\Temp\Top_Copy_" & Set_Ident_Code(DataGridview1_Copy_No) & ".tmp"
 

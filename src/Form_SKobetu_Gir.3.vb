@@ -279,22 +279,22 @@ Partial Public Class Form_SKobetu_Gir
                     If Len(Trim(mas_Koj_kbn_nam(j))) Then
                         wkstr1 = Trim(mas_Koj_kbn_nam(j) & "_")
                     End If
-                    data_file = Data_Dir & "\Temp\" & wkstr1 & wkstr & "_集計.Tmp"
+                    data_file = Data_Dir & "\Temp\" & wkstr1 & wkstr & "_集計.tmp"
                     ' ファイルが存在するかどうか
                     If Len(Dir(data_file)) Then Kill(data_file)
                     '
                     For i = 0 To rc_vol_Z_nam_n
                         If Len(Trim(rc_vol_Z_nam(i))) Then
-                            data_file = Data_Dir & "\Temp\" & wkstr1 & wkstr & "_集計_" & Trim(rc_vol_Z_nam(i)) & ".Tmp"
+                            data_file = Data_Dir & "\Temp\" & wkstr1 & wkstr & "_集計_" & Trim(rc_vol_Z_nam(i)) & ".tmp"
                             ' ファイルが存在するかどうか
                             If Len(Dir(data_file)) Then Kill(data_file)
                         End If
                     Next
                     '
-                    data_file = Data_Dir & "\Temp\" & wkstr1 & Taitol & "_Input.Tmp"
+                    data_file = Data_Dir & "\Temp\" & wkstr1 & Taitol & "_Input.tmp"
                     ' ファイルが存在するかどうか
                     If Len(Dir(data_file)) Then Kill(data_file)
-                    data_file = Data_Dir & "\Temp\" & wkstr1 & Taitol & "_Input_err.Dat"
+                    data_file = Data_Dir & "\Temp\" & wkstr1 & Taitol & "_Input_err.dat"
                     ' ファイルが存在するかどうか
                     If Len(Dir(data_file)) Then Kill(data_file)
                 Next

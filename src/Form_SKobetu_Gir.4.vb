@@ -428,9 +428,7 @@ Partial Public Class Form_SKobetu_Gir
                                     FileClose(1)
                                 End If
                                 Ele_no = Ele_No_w
-                                ' ".Tmp" differs from ".tmp" only in case, which Windows file
-                                ' names ignore, so readers and writers find the same file.
-                                Out_line = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Ele_no) & ".Tmp"
+                                Out_line = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Ele_no) & ".tmp"
                                 FileOpen(1, Out_line, OpenMode.Output)
                                 PrintLine(1, Ele_line)
                             ElseIf Ele_No_w = Ele_no Then

@@ -121,7 +121,7 @@ Public Class Form_user_information
                                 FileClose(11)
                             End If
                             hold = freak
-                            Dim file_nam As String = "userID_Ele_" & Set_Ident_Code(hold) & ".Tmp"
+                            Dim file_nam As String = "userID_Ele_" & Set_Ident_Code(hold) & ".tmp"
                             FileOpen(11, file_nam, OpenMode.Output)
                             '
                             PrintLine(11, Buffa_Data)

@@ -73,7 +73,7 @@ Module Module_Calc_Rc_Add
                 End If
 
                 FileOpen(1, Calc_Data_path(koj_kbn, mo), OpenMode.Input)
-                Dim temp_path As String = Data_Dir & "\Temp\mas_Temp.Tmp"
+                Dim temp_path As String = Data_Dir & "\Temp\mas_Temp.tmp"
                 Dim fut_kakko As String = ""
                 Do While Not EOF(1)
                     j_hairetu = LineInput(1)

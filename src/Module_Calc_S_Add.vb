@@ -107,7 +107,7 @@ next_file_1:
 
             FileOpen(1, Calc_Data_path(koj_kbn, File_No), OpenMode.Input)
 
-            file_buf_5 = Data_Dir & "\Temp\mas_Temp.Tmp"
+            file_buf_5 = Data_Dir & "\Temp\mas_Temp.tmp"
 
             Dim koj_kbn_tyu_nam As String
             koj_kbn_tyu_nam = ""

@@ -1166,7 +1166,7 @@ Module Module_Sharing_Addition
         If Len(Dir(f_path, vbNormal)) > 0 Then
             If FileLen(f_path) > 0 Then
                 FileOpen(11, f_path, OpenMode.Input)
-                Dim F_path_Work As String = Data_Dir & "\Temp\mas_Temp.Tmp"             '一次ﾌｧｲﾙ
+                Dim F_path_Work As String = Data_Dir & "\Temp\mas_Temp.tmp"             '一次ﾌｧｲﾙ
                 FileOpen(12, F_path_Work, OpenMode.Output)
 
                 Dim line As String = ""
@@ -1329,7 +1329,7 @@ Module Module_Sharing_Addition
         If Len(Dir(f_path, vbNormal)) > 0 Then
             If FileLen(f_path) > 0 Then
                 FileOpen(11, f_path, OpenMode.Input)
-                Dim F_path_Work As String = Data_Dir & "\Temp\mas_Temp.Tmp"             '一次ﾌｧｲﾙ
+                Dim F_path_Work As String = Data_Dir & "\Temp\mas_Temp.tmp"             '一次ﾌｧｲﾙ
                 FileOpen(12, F_path_Work, OpenMode.Output)
 
                 Dim line As String = ""

@@ -54,7 +54,7 @@ Module Module_Sharing_Ele_Bpl
                                     FileClose(11)
                                 End If
                                 Fnam = Inam
-                                Dim Temp_file As String = Data_Dir + "\Temp\Bpl_Ele_" + Set_Ident_Code(Fnam) + ".Tmp"
+                                Dim Temp_file As String = Data_Dir + "\Temp\Bpl_Ele_" + Set_Ident_Code(Fnam) + ".tmp"
                                 FileOpen(11, Temp_file, OpenMode.Output)
                                 PrintLine(11, Io_buf)
                             Else
@@ -80,8 +80,6 @@ Module Module_Sharing_Ele_Bpl
     Public Sub Bpl_Ele_Get(ByVal In_Bfu As String)
         Bpl_Ele_Clr()
         If Len(Trim(In_Bfu)) > 0 Then
-            ' Windows file names ignore case, so .tmp here finds the .Tmp written by
-            ' Bpl_Ele_Development.
             Dim Temp_file As String = Data_Dir + "\Temp\Bpl_Ele_" + Set_Ident_Code(In_Bfu) + ".tmp"
             If Len(Dir(Temp_file, FileAttribute.Normal)) > 0 Then
                 If FileLen(Temp_file) > 0 Then

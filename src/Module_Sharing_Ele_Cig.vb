@@ -30,7 +30,7 @@ Module Module_Sharing_Ele_Cig
                                     FileClose(11)
                                 End If
                                 Fnam = Inam
-                                Dim Temp_file As String = Data_Dir + "\Temp\Cig_Ele_" + Set_Ident_Code(Fnam) + ".Tmp"
+                                Dim Temp_file As String = Data_Dir + "\Temp\Cig_Ele_" + Set_Ident_Code(Fnam) + ".tmp"
                                 FileOpen(11, Temp_file, OpenMode.Output)
                                 PrintLine(11, Io_buf)
                             Else

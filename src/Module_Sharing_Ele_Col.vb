@@ -235,7 +235,7 @@ Module Module_Sharing_Ele_Col
                                 Bkai = fug
                                 Dim path As String
 
-                                path = Data_Dir & "\Temp\Col_Ele_" & Set_Ident_Code(Bkai) & ".Tmp"
+                                path = Data_Dir & "\Temp\Col_Ele_" & Set_Ident_Code(Bkai) & ".tmp"
                                 ' Output mode truncates, so an existing temp file for this mark is
                                 ' replaced, not appended to.
                                 FileOpen(201, path, OpenMode.Output)
@@ -280,8 +280,6 @@ Module Module_Sharing_Ele_Col
 
         'ファイルオープン
         ObjNam = ""
-        ' The ".tmp" and ".Tmp" spellings name the same file because Windows paths are
-        ' case-insensitive.
         path = Data_Dir & "\Temp\Col_Ele_" & Set_Ident_Code(In_fug) & ".tmp"
         ' File number 11 is also used by Col_Ele_Development, so this must not run while that
         ' routine is reading.

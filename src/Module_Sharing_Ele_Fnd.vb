@@ -196,7 +196,7 @@ Module Module_Sharing_Ele_Fnd
 
                                 Fug = fug_
 
-                                Dim fn As String = Data_Dir + "\Temp\Fnd_Ele_" + Set_Ident_Code(Fug) + ".Tmp"
+                                Dim fn As String = Data_Dir + "\Temp\Fnd_Ele_" + Set_Ident_Code(Fug) + ".tmp"
                                 ' Output mode truncates, so each header starts a fresh temp file
                                 ' for that member.
                                 FileOpen(201, fn, OpenMode.Output)
@@ -232,8 +232,7 @@ Module Module_Sharing_Ele_Fnd
             Dim ele_n As String = Trim(Fnd_Bfu) + Ele_k
 
             buf = ""
-            ' This gives the same name as the ".Tmp" files from Fnd_Ele_Development, because
-            ' Windows file names ignore case.
+            ' This gives the same name as the files from Fnd_Ele_Development.
             fn = Data_Dir + "\Temp\Fnd_Ele_" + Set_Ident_Code(In_fug) + ".tmp"
             FileOpen(11, fn, OpenMode.Output)
             ' The header line carries no values. On reading, index 0 gives the member code back.

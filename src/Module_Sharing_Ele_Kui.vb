@@ -98,7 +98,7 @@ Module Module_Sharing_Ele_Kui
                                     FileClose(101)
                                 End If
                                 Wk_Bfu1 = In_Code
-                                Out_Path = Data_Dir & "\Temp\Kui_Ele_" & Set_Ident_Code(Wk_Bfu1) & ".Tmp"
+                                Out_Path = Data_Dir & "\Temp\Kui_Ele_" & Set_Ident_Code(Wk_Bfu1) & ".tmp"
                                 ' Output mode truncates any temporary file left from an earlier
                                 ' split of the same code.
                                 FileOpen(101, Out_Path, OpenMode.Output)
@@ -129,8 +129,6 @@ Module Module_Sharing_Ele_Kui
         If Len(In_fug) <= 0 Then Exit Sub
         Wk_Bfu = Trim(Kui_Bfu) & Ele_k
         Wk_Buf = ""
-        ' Windows paths ignore case, so .tmp here and .Tmp in Kui_Ele_Development name the same
-        ' file.
         Out_Path = Data_Dir & "\Temp\Kui_Ele_" & Set_Ident_Code(In_fug) & ".tmp"
         FileOpen(11, Out_Path, OpenMode.Output)
 

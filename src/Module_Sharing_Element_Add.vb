@@ -545,22 +545,22 @@ Module Module_Sharing_Element_Add
         Form_Es_Pro_2017.TabControl1.Enabled = True
         Form_Es_Pro_2017.ToolStripMenuItem13.Enabled = True
         Form_Es_Pro_2017.ToolStripMenuItem5.Enabled = True
-        Form_Es_Pro_2017.ToolStripMenuItem14.Enabled = True
+        Form_Es_Pro_2017.ToolStripMenuItem14.Enabled = (Function_Restriction = "All Ok")
         Form_Es_Pro_2017.ToolStripMenuItem4.Enabled = True
         Form_Es_Pro_2017.ToolStripMenuItem24.Enabled = True
-        Form_Es_Pro_2017.建物DBToolStripMenuItem.Enabled = True
+        Form_Es_Pro_2017.建物DBToolStripMenuItem.Enabled = (Function_Restriction = "All Ok")
         Form_Es_Pro_2017.RC積算ToolStripMenuItem.Enabled = True
         Form_Es_Pro_2017.鉄骨積算ToolStripMenuItem.Enabled = True
         Form_Es_Pro_2017.演算処理ToolStripMenuItem.Enabled = True
         Form_Es_Pro_2017.チェックシートToolStripMenuItem.Enabled = True
         Form_Es_Pro_2017.ユーティリィToolStripMenuItem.Enabled = True
-        Form_Es_Pro_2017.管理者ﾒﾆｭｰToolStripMenuItem.Enabled = True
+        Form_Es_Pro_2017.管理者ﾒﾆｭｰToolStripMenuItem.Enabled = Super_user
     End Sub
     Sub Menu_Rock_File(ByVal Fnam As String)
         Dim path As String
         ' Each call replaces the file with a single line holding Fnam. The Temp folder must
         ' already exist under Data_Dir.
-        path = Data_Dir + "\Temp\Menu_Rock_File.Tmp"
+        path = Data_Dir + "\Temp\Menu_Rock_File.tmp"
         FileOpen(1, path, OpenMode.Output)
         PrintLine(1, Fnam)
         FileClose(1)

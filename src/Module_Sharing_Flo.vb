@@ -134,7 +134,7 @@ Module Module_Sharing_Flo
                             ' call, so the written and read names agree.
                             Dim kek_no As String = Set_Ident_Code(ck_ele)
                             Dim DevTemp_path As String
-                            DevTemp_path = Data_Dir & "\Temp\Flo_Ele_" & kek_no & ".Tmp"
+                            DevTemp_path = Data_Dir & "\Temp\Flo_Ele_" & kek_no & ".tmp"
                             '文字列"部材符号=柱"を含む行を[ Flo_Ele_柱.Tmp ]へ作成
                             FileOpen(11, DevTemp_path, OpenMode.Output)
                             PrintLine(11, tmp_line_data)

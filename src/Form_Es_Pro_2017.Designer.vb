@@ -583,7 +583,6 @@ Partial Class Form_Es_Pro_2017
         '
         '複合仕上参照ToolStripMenuItem
         '
-        Me.複合仕上参照ToolStripMenuItem.Enabled = False
         Me.複合仕上参照ToolStripMenuItem.Name = "複合仕上参照ToolStripMenuItem"
         Me.複合仕上参照ToolStripMenuItem.Size = New System.Drawing.Size(171, 22)
         Me.複合仕上参照ToolStripMenuItem.Text = "複合仕上参照"

@@ -1,4 +1,4 @@
-Option Strict Off
+﻿Option Strict Off
 Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
@@ -13,9 +13,7 @@ Public Class Form_user_id
         Label_pro.Text = "Es_Pro_2022"
         Dim myPath As String
         myPath = System.IO.Directory.GetCurrentDirectory()
-        ' Reads the file's timestamp from the current directory, not the executable's folder; if
-        ' the file is absent there, a 1601 date shows instead of an error.
-        Label_ver.Text = System.IO.File.GetLastWriteTime(myPath & "\Es_Pro_2022.exe")
+        Label_ver.Text = System.IO.File.GetLastWriteTime(Application.ExecutablePath)
         Label_userNam.Text = User_nam
         Label_userCod.Text = User_cod
         Label_mePc.Text = mePc_nam

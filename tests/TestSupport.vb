@@ -24,6 +24,9 @@ Public Class TestFolder
     ''' <summary>Makes the folders, copies the sample masters and writes Kankyou_ca.dat;
     ''' projects are folders made under Work, the first of them selected.</summary>
     Public Sub New(ParamArray projects As String())
+        For Each f In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+            f.Close()
+        Next
         Root = Path.Combine(Path.GetTempPath(), "espro-" & Guid.NewGuid().ToString("N"))
         Work = Path.Combine(Root, "work")
         Master = Path.Combine(Root, "master")
@@ -90,5 +93,18 @@ Public Module Dialogs
 
     Public Function Saw(part As String) As Boolean
         Return Texts.Any(Function(t) t IsNot Nothing AndAlso t.Contains(part))
+    End Function
+End Module
+
+Public Module Ui
+    ''' <summary>Calls a handler of a form by name, as its event would.</summary>
+    Public Function Raise(target As Object, name As String, ParamArray args As Object()) As Object
+        Dim m = target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+        Return m.Invoke(target, args)
+    End Function
+
+    Public Function Cell(g As DataGridView, row As Integer, col As Integer) As DataGridViewCellEventArgs
+        g.CurrentCell = g.Item(col, row)
+        Return New DataGridViewCellEventArgs(col, row)
     End Function
 End Module

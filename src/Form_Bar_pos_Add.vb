@@ -12,7 +12,7 @@ Public Class Form_Bar_pos_Add
 
 
     Dim Kom_n As Integer                                    '項目マスターファイル件数
-    Dim Kom_nam() As String                                 '項目マスターファイル
+    Dim Kom_nam(0) As String                                 '項目マスターファイル
     Dim DataGrid_pos As String
 
     ''' <summary>

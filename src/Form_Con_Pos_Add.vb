@@ -8,7 +8,7 @@ Public Class Form_Con_Pos_Add
 
     Dim Data_path As String
     Dim Kom_n As Integer
-    Dim Kom_nam() As String
+    Dim Kom_nam(0) As String
     Dim DataGrid_pos As String
 
     ''' <summary>

@@ -126,8 +126,8 @@ Partial Public Class Form_Mas_Buinam_kutai
         column2.Items.Add(" ")
         column2.Items.Add("単独集計")
         column2.DataPropertyName = "S_view_syu"
-        S_View.Columns.Insert(S_View.Columns("S_view_syu").Index, column2)
-        S_View.Columns.Remove("S_view_syu")
+        S_View.Columns.Insert(S_View.Columns("S_View_syu").Index, column2)
+        S_View.Columns.Remove("S_View_syu")
         column2.Name = "最終集計方法"
         S_View.Columns(1).Width = 100
 

@@ -85,7 +85,7 @@ Module Module_Sharing_Addition
     Public SougouGrid_Col_n As Short
 
     Public rc_vol_Z_nam_n As Integer
-    Public rc_vol_Z_nam() As String
+    Public rc_vol_Z_nam(0) As String
     Public rc_vol_Z_n As Integer
     Public rc_vol_Z_spn() As Double
     Public rc_vol_Z_snm() As String

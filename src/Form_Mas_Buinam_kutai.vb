@@ -576,6 +576,8 @@ S_FOR_out:
         ans = MessageBox.Show(Mes, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
         If ans = MsgBoxResult.Yes Then
             FileCopy(mas_path, Data_path)
+            Rc_View.Rows.Clear() : S_View.Rows.Clear()
+            Call Get_Bui_master_Kutai()
             Call Set_Data()
             Call Set_Koteichi()
         ElseIf ans = MsgBoxResult.No Then

@@ -1,0 +1,188 @@
+' Building data, calculation conditions and masters (J9-J17, J67-J81), opened on the sample project.
+Imports Es_Pro_2017.My
+
+Public Class MasterScreenTests
+    Friend Shared ReadOnly Errors As New List(Of Exception)
+    Private Shared Hooked As Boolean
+
+    ''' <summary>The sample project chosen in the main window, as a user starts; exceptions that
+    ''' the screens' events throw are kept in Errors.</summary>
+    Friend Shared Function Sample() As TestFolder
+        Dim t As New TestFolder("サンプル")
+        TestFolder.CopyTree(Path.Combine(TestFolder.RepoRoot, "src", "Sample", "Work", "サンプル"), t.InWork("サンプル"))
+        If Not Hooked Then AddHandler System.Windows.Forms.Application.ThreadException, Sub(o, e) Errors.Add(e.Exception)
+        Hooked = True
+        Errors.Clear()
+        Dialogs.Start()
+        MyProject.Forms.Form_Es_Pro_2017.Show()
+        Application.DoEvents()
+        Return t
+    End Function
+
+    Friend Shared Function Open(form As Type) As Form
+        Dim f As Form = Activator.CreateInstance(form)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Friend Shared Sub Close(f As Form)
+        f.Close()
+        Application.DoEvents()
+        Assert.Empty(Errors)
+    End Sub
+
+    Friend Shared Function Grid(f As Form, name As String) As DataGridView
+        Return CType(f.Controls.Find(name, True).Single(), DataGridView)
+    End Function
+
+    Private Shared Function Text(t As TestFolder, file As String) As String
+        Return IO.File.ReadAllText(t.InWork("サンプル", file))
+    End Function
+
+    <Theory>
+    <InlineData(GetType(Form_Buk_Gaiyou), "DataGridView101", 1, 0, "Buk_Gaiyou.dat", "B市")>
+    <InlineData(GetType(Form_Vol_z_Add), "DataGridView301", 1, 2, "rc_vol_z.dat", "3100")>
+    <InlineData(GetType(Form_Vol_xy_Add), "DataGridView_y", 2, 1, "rc_vol_y.dat", "5500")>
+    <InlineData(GetType(Form_Con_Pos_Add), "DataGridView301", 0, 0, "Concrete_pos.dat", "B1F")>
+    <InlineData(GetType(Form_Bar_pos_Add), "DataGridView401", 0, 1, "SteelBar_fuk.dat", "35")>
+    <InlineData(GetType(Form_Ste_pos_Add), "DataGridView2", 0, 1, "Steel_zai.dat", "45")>
+    <InlineData(GetType(Form_Rc_Condition), "DataGridView_Gir", 1, 1, "Rc_Condition.dat", "B市")>
+    <InlineData(GetType(Form_S_Condition), "DataGridView1", 2, 1, "S_Condition.dat", "25")>
+    Public Sub J9_J11_J13_J17_Building_and_condition_edits_survive_reopening(form As Type, gridName As String, row As Integer, col As Integer, file As String, value As String)
+        Dim t = Sample()
+        Dim f = Open(form)
+        Dim g = Grid(f, gridName)
+        If g.Rows(row).IsNewRow Then g.Rows.Add()
+        g.Item(col, row).Value = value
+        Close(f)
+        Assert.Contains("|" & value, "|" & Text(t, file))
+        f = Open(form)
+        Assert.Equal(value, CStr(Grid(f, gridName).Item(col, row).Value))
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub J12_Rounding_and_loss_are_saved_and_read_as_the_output_applies_them()
+        Dim t = Sample()
+        Dim f = New Form_Calc_Add_Conditions
+        f.Show() : Application.DoEvents()
+        f.CheckBox3.Checked = False
+        f.DataGridView11.Item(1, 0).Value = "4"
+        Close(f)
+        Dim out As New Form_Operation_execution
+        Dim r As String = ""
+        Ui.Raise(out, "Get_Calc_Condition")
+        Round_Processing("1.2345", "計算行", "", "t", r)
+        Assert.Equal("1.2", r)
+        Assert.Equal("4", ros_Value(0))
+        f = New Form_Calc_Add_Conditions
+        f.Show() : Application.DoEvents()
+        Assert.False(f.CheckBox3.Checked)
+        f.CheckBox3.Checked = True
+        Close(f)
+        Ui.Raise(out, "Get_Calc_Condition")
+        Round_Processing("1.2345", "計算行", "", "t", r)
+        Assert.Equal("1.23", r)
+    End Sub
+
+    <Theory>
+    <InlineData(GetType(Form_Mas_Kojsyu), "DataGridView101", "mas_Koj_Syu.dat")>
+    <InlineData(GetType(Form_Mas_Buinam_kutai), "Rc_View", "mas_Bui_Nam_Kutai.dat")>
+    <InlineData(GetType(Form_Mas_Tannam), "DataGridView1", "mas_Tan_nam.dat")>
+    <InlineData(GetType(Form_Mas_Dokouji), "DataGridView301", "mas_Dokouji.dat")>
+    <InlineData(GetType(Form_Mas_Chigyou), "DataGridView301", "mas_Chigyou.dat")>
+    <InlineData(GetType(Form_Mas_Bar_Zai), "DataGridView101", "mas_SteelBar_zai.dat")>
+    <InlineData(GetType(Form_Mas_SteelBar), "DataGridView301", "mas_SteelBar.dat")>
+    <InlineData(GetType(Form_Mas_Concrete), "DataGridView301", "mas_Concrete.dat")>
+    <InlineData(GetType(Form_Mas_Katawaku), "DataGridView301", "mas_Katawaku.dat")>
+    <InlineData(GetType(Form_Mas_Steel_Zsyu), "DataGridView101", "mas_Steel_Zsyu.dat")>
+    Public Sub J68_J80_Master_edits_survive_reopening_and_are_stored_to_and_read_from_the_master_folder(form As Type, gridName As String, file As String)
+        Dim t = Sample()
+        Dim f = Open(form)
+        Grid(f, gridName).Item(0, 0).Value = "試験"
+        Close(f)
+        Assert.Contains("試験|", Text(t, file))
+        f = Open(form)
+        Assert.Equal("試験", CStr(Grid(f, gridName).Item(0, 0).Value))
+        Ui.Raise(f, "Button_Master_Put_Click", f, EventArgs.Empty)
+        Assert.Equal(Text(t, file), IO.File.ReadAllText(Path.Combine(t.Master, file)))
+        IO.File.WriteAllText(Path.Combine(t.Master, file), Text(t, file).Replace("試験", "見本"))
+        Ui.Raise(f, "Button_Master_Get_Click", f, EventArgs.Empty)
+        Assert.Equal("見本", CStr(Grid(f, gridName).Item(0, 0).Value))
+        Close(f)
+        Assert.Contains("見本|", Text(t, file))
+    End Sub
+
+    <Fact>
+    Public Sub J67_Row_add_copy_paste_and_delete_in_a_master_grid()
+        Dim t = Sample()
+        Dim f As New Form_Mas_Kojkbn
+        f.Show() : Application.DoEvents()
+        Dim g = f.DataGridView101
+        g.Rows.Add("本体工事") : g.Rows.Add("外構工事")
+        g.CurrentCell = g.Item(0, 0)
+        f.行追加ToolStripMenuItem.PerformClick()
+        Assert.Null(g.Item(0, 0).Value)
+        g.ClearSelection() : g.Rows(1).Selected = True
+        f.行コピーToolStripMenuItem.PerformClick()
+        g.CurrentCell = g.Item(0, 0)
+        f.行貼付けToolStripMenuItem.PerformClick()
+        Assert.Equal("本体工事", CStr(g.Item(0, 0).Value))
+        g.ClearSelection() : g.Rows(3).Selected = True
+        f.行削除ToolStripMenuItem.PerformClick()
+        Close(f)
+        Assert.Equal({"本体工事", "本体工事"}, IO.File.ReadAllLines(t.InWork("サンプル", "mas_Koj_Kbn.dat")).Select(Function(l) l.Split("|"c)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub J69_J72_J81_Masters_kept_per_group_survive_reopening_and_closing_keeps_the_demo_gate()
+        Dim t = Sample()
+        Dim b As New Form_Mas_Buinam
+        b.Show() : Application.DoEvents()
+        Ui.Raise(b, "Button_Master_Get_Click", b, EventArgs.Empty)
+        b.RadioButton4.Checked = True
+        Assert.Equal("事務室", CStr(b.DataGridView101.Item(0, 0).Value))
+        b.DataGridView101.Item(0, 0).Value = "会議室"
+        Close(b)
+        Assert.Contains("4|第１部位|床|会議室", Text(t, "mas_Bui_nam.dat"))
+        Dim k As New Form_Mas_Koumoku
+        k.Show() : Application.DoEvents()
+        k.RadioButton4.Checked = True
+        k.DataGridView101.Rows.Add("内装", "畳敷き", "", "m2", "1")
+        Close(k)
+        Assert.StartsWith("0|内装|畳敷き||m2|1", Text(t, "内装_mas_Kou_Nam.dat"))
+        Dim m = MyProject.Forms.Form_Es_Pro_2017
+        Ui.Raise(m, "ToolStripMenuItem24_DropDownOpened", m, EventArgs.Empty)
+        Assert.True(m.項目名称ToolStripMenuItem.Checked)
+        Assert.False(m.ToolStripMenuItem14.Enabled Or m.建物DBToolStripMenuItem.Enabled Or m.管理者ﾒﾆｭｰToolStripMenuItem.Enabled)
+        k = New Form_Mas_Koumoku
+        k.Show() : Application.DoEvents()
+        k.RadioButton4.Checked = True
+        Assert.Equal("畳敷き", CStr(k.DataGridView101.Item(1, 0).Value))
+        Ui.Raise(k, "Button_Master_Put_Click", k, EventArgs.Empty)
+        Close(k)
+        Assert.StartsWith("0|内装|畳敷き|", IO.File.ReadAllText(Path.Combine(t.Master, "内装_mas_Kou_Nam.dat")))
+        Dim s As New Form_Mas_Steel_Kata
+        s.Show() : Application.DoEvents()
+        s.ComboBox_syu.Text = "H形鋼"
+        Ui.Raise(s, "Button_Get_Click", s, EventArgs.Empty)
+        Assert.Equal("21.3", CStr(s.DataGridView301.Item(7, 0).Value))
+        s.DataGridView301.Item(7, 0).Value = "21.4"
+        Ui.Raise(s, "Button_Put_Click", s, EventArgs.Empty)
+        Close(s)
+        Assert.Contains("|H-200x100x5.5x8||t|21.4|", Text(t, "mas_koz_H.dat"))
+    End Sub
+
+    <Fact>
+    Public Sub J73_Summary_choice_lists_survive_reopening()
+        Dim t = Sample()
+        Dim f = Open(GetType(Form_Mas_Sort))
+        Grid(f, "DataGridView2").Item(0, 0).Value = "床掘り"
+        Close(f)
+        Assert.StartsWith("床掘り|", Text(t, "mas_Sort_koumoku.dat"))
+        f = Open(GetType(Form_Mas_Sort))
+        Assert.Equal("床掘り", CStr(Grid(f, "DataGridView2").Item(0, 0).Value))
+        Close(f)
+    End Sub
+End Class

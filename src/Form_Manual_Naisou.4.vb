@@ -188,6 +188,7 @@ Partial Public Class Form_Manual_Naisou
         field2.DataPropertyName = "Column501_2"
 
         ' Column2の位置へ挿入する
+        DataGridView501.CurrentCell = Nothing
         DataGridView501.Columns.Insert(DataGridView501.Columns("Column501_2").Index, field2)
 
         ' Column2を非表示にする

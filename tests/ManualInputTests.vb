@@ -44,4 +44,60 @@ Public Class ManualInputTests
         Assert.Equal("3.0*4.5", CStr(f.DataGridView101.Item(3, 1).Value))
         MasterScreenTests.Close(f)
     End Sub
+
+    <Fact>
+    Public Sub J51_A_line_crossed_out_is_left_out_until_switched_on_and_a_new_item_goes_to_the_item_master()
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Naisou)(3)
+        Kubun(f.DataGridView1, "1", "事務室", "1F", "1")
+        Lines(f, f.DataGridView101, {"事務室", "内装", "畳敷き", "", "坪"}, {"", "", "", "2*3"})
+        f.DataGridView101.CurrentCell = f.DataGridView101.Item(4, 0)
+        Ui.Raise(f, "DataGridView101_CellEndEdit", f.DataGridView101, New DataGridViewCellEventArgs(4, 0))
+        Assert.Contains("0|内装|畳敷き||坪|", File.ReadAllText(t.InWork("サンプル", "内装_mas_Kou_Nam.dat")))
+        Dim g = f.DataGridView101
+        g.ClearSelection() : g.Rows(1).Selected = True
+        f.Onoff100ToolStripMenuItem.PerformClick()
+        Lines(f, g)
+        Assert.Equal("×2*3", CStr(g.Item(3, 1).Value))
+        Assert.Equal("", CStr(g.Item(5, 1).Value))
+        g.ClearSelection() : g.Rows(1).Selected = True
+        f.Onoff100ToolStripMenuItem.PerformClick()
+        Lines(f, g)
+        Assert.Equal("6.00", CStr(g.Item(5, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub J52_J54_Replace_a_word_then_register_a_second_input_file_and_switch_to_it()
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Naisou)(3)
+        Kubun(f.DataGridView1, "7", "倉庫", "1F", "1")
+        Lines(f, f.DataGridView101, {"倉庫", "内装", "ﾌﾛｰﾘﾝｸﾞ張り", "", "m2"}, {"", "", "", "2*2"})
+        MasterScreenTests.Close(f)
+        File.Copy(t.InWork("サンプル", "内装_Input.dat"), t.InWork("サンプル", "内装_別案.dat"))
+        f = Open(Of Form_Manual_Naisou)(3)
+        f.RadioButton2.Checked = True
+        f.RadioButton22.Checked = True
+        f.RadioButton12.Checked = True
+        f.Check_all.Checked = False
+        f.Check_kou.Checked = True
+        f.DataGridView201.Item(2, 0).Value = "ﾌﾛｰﾘﾝｸﾞ張り"
+        f.DataGridView201.Item(2, 2).Value = "ｶｰﾍﾟｯﾄ敷き"
+        Ui.Raise(f, "Button_Serch_Click", f, EventArgs.Empty)
+        Assert.Equal("ｶｰﾍﾟｯﾄ敷き", CStr(f.DataGridView101.Item(2, 0).Value))
+        Dim g = f.DataGridView501
+        g.Rows.Add("内装_別案.dat", "○", "案2")
+        g.CurrentCell = g.Item(0, 1)
+        f.データ読込みToolStripMenuItem.PerformClick()
+        Assert.Equal("ﾌﾛｰﾘﾝｸﾞ張り", CStr(f.DataGridView101.Item(2, 0).Value))
+        Kubun(f.DataGridView1, "8", "倉庫2", "1F", "1")
+        Lines(f, f.DataGridView101, {"倉庫2", "内装", "ﾋﾞﾆﾙ床ｼｰﾄ張り", "", "m2"}, {"", "", "", "2*2"})
+        MasterScreenTests.Close(f)
+        Assert.Contains("|ｶｰﾍﾟｯﾄ敷き|", File.ReadAllText(t.InWork("サンプル", "内装_Input.dat")))
+        Assert.Contains("内装_別案.dat|○|案2|※", File.ReadAllText(t.InWork("サンプル", "内装_InputList.dat")))
+        f = Open(Of Form_Manual_Naisou)(3)
+        Assert.Equal("内装_別案", f.Current_Data.Text)
+        Assert.Equal("8", CStr(f.DataGridView1.Item(0, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
 End Class

@@ -17,14 +17,18 @@ Public Class ManualInputTests
         g.CurrentCell = g.Item(0, g.RowCount - 2)
     End Sub
 
-    ''' <summary>Types lines into a line grid and ends the edit of the last, which computes the
-    ''' lines and keeps the 区分.</summary>
+    ''' <summary>Types lines into a line grid and ends the edit of the last one's formula
+    ''' (column col), which computes the lines and keeps the 区分.</summary>
     Private Shared Sub Lines(f As Form, g As DataGridView, ParamArray rows As Object()())
+        Lines(f, g, 3, rows)
+    End Sub
+
+    Private Shared Sub Lines(f As Form, g As DataGridView, col As Integer, ParamArray rows As Object()())
         For Each r In rows
             g.Rows.Add(r)
         Next
-        g.CurrentCell = g.Item(3, g.RowCount - 2)
-        Ui.Raise(f, g.Name & "_CellEndEdit", g, New DataGridViewCellEventArgs(3, g.RowCount - 2))
+        g.CurrentCell = g.Item(col, g.RowCount - 2)
+        Ui.Raise(f, g.Name & "_CellEndEdit", g, New DataGridViewCellEventArgs(col, g.RowCount - 2))
     End Sub
 
     <Fact>
@@ -42,6 +46,46 @@ Public Class ManualInputTests
         Assert.Equal("2", CStr(f.DataGridView1.Item(0, 1).Value))
         f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
         Assert.Equal("3.0*4.5", CStr(f.DataGridView101.Item(3, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub J35_J37_RC_lines_survive_reopening_and_the_item_master_is_read_and_stored()
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Rc)(0)
+        Kubun(f.DataGridView1, "1", "柱", "C1", "1F", "1F", "2")
+        Lines(f, f.DataGridView101, 6, {"コンクリート", "普通コンクリート", "", "Fc21", "", "m3"}, {"", "", "", "", "", "", "0.6*0.6*3.5"})
+        Assert.Equal("1.26", CStr(f.DataGridView101.Item(8, 1).Value))
+        f.RadioButton34.Checked = True
+        Ui.Raise(f, "Button_Mas_Get_Click", f, EventArgs.Empty)
+        Assert.Equal("Fc24", CStr(f.DataGridView301.Item(4, 1).Value))
+        f.DataGridView301.Item(4, 1).Value = "Fc27"
+        Ui.Raise(f, "Button_Mas_Put_Click", f, EventArgs.Empty)
+        MasterScreenTests.Close(f)
+        Assert.Contains("|Fc27|", File.ReadAllText(t.InWork("サンプル", "mas_Concrete.dat")))
+        f = Open(Of Form_Manual_Rc)(0)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
+        Assert.Equal("0.6*0.6*3.5", CStr(f.DataGridView101.Item(6, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub J44_J46_Steel_lines_survive_reopening_and_the_item_master_is_read_and_stored()
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Tekkotu)(1)
+        Kubun(f.DataGridView1, "1", "梁", "G1", "2F", "2F", "1")
+        Lines(f, f.DataGridView101, 7, {"材料", "鉄骨", "H形鋼", "SS400", "H-200x100x5.5x8", "", "m"}, {"", "", "", "", "", "", "", "6.0*2"})
+        Assert.Equal("12.00", CStr(f.DataGridView101.Item(9, 1).Value))
+        f.ComboBox_mas.Text = "H形鋼"
+        Ui.Raise(f, "Button_Mas_Get_Click", f, EventArgs.Empty)
+        Assert.Equal("21.3", CStr(f.DataGridView301.Item(7, 0).Value))
+        f.DataGridView301.Item(7, 0).Value = "21.4"
+        Ui.Raise(f, "Button_Mas_Put_Click", f, EventArgs.Empty)
+        MasterScreenTests.Close(f)
+        Assert.Contains("|21.4|", File.ReadAllText(t.InWork("サンプル", "mas_koz_H.dat")))
+        f = Open(Of Form_Manual_Tekkotu)(1)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
+        Assert.Equal("6.0*2", CStr(f.DataGridView101.Item(7, 1).Value))
         MasterScreenTests.Close(f)
     End Sub
 
@@ -64,6 +108,18 @@ Public Class ManualInputTests
         f.Onoff100ToolStripMenuItem.PerformClick()
         Lines(f, g)
         Assert.Equal("6.00", CStr(g.Item(5, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub J53_Composite_sets_of_the_common_folder_are_offered_on_a_composite_line()
+        Dim t = MasterScreenTests.Sample()
+        File.WriteAllText(t.InWork("サンプル", "FukGou_List.dat"), "内装_複合仕上_1.dat|○|" & vbLf)
+        Dim f = Open(Of Form_Manual_Naisou)(3)
+        Kubun(f.DataGridView1, "1", "事務室", "1F", "1")
+        f.DataGridView101.Rows.Add("*複合")
+        f.DataGridView101.CurrentCell = f.DataGridView101.Item(1, 0)
+        Assert.StartsWith("ﾌﾛｰﾘﾝｸﾞ張り|合板t12下地 ﾌﾛｰﾘﾝｸﾞt12|m2|", CStr(f.List_mas.Items(0)))
         MasterScreenTests.Close(f)
     End Sub
 

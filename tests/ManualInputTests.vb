@@ -112,7 +112,7 @@ Public Class ManualInputTests
     End Sub
 
     <Fact>
-    Public Sub J53_Composite_sets_of_the_common_folder_are_offered_on_a_composite_line()
+    Public Sub J53_J56_Composite_sets_of_the_common_folder_are_offered_on_a_composite_line()
         Dim t = MasterScreenTests.Sample()
         File.WriteAllText(t.InWork("サンプル", "FukGou_List.dat"), "内装_複合仕上_1.dat|○|" & vbLf)
         Dim f = Open(Of Form_Manual_Naisou)(3)
@@ -121,6 +121,8 @@ Public Class ManualInputTests
         f.DataGridView101.CurrentCell = f.DataGridView101.Item(1, 0)
         Assert.StartsWith("ﾌﾛｰﾘﾝｸﾞ張り|合板t12下地 ﾌﾛｰﾘﾝｸﾞt12|m2|", CStr(f.List_mas.Items(0)))
         MasterScreenTests.Close(f)
+        MasterScreenTests.Close(MasterScreenTests.Open(GetType(Form_Fukugou_Reference)))
+        Assert.Equal("共通データフォルダー|" & t.Common, File.ReadAllText(t.InWork("サンプル", "Common_Dir_path.dat")).Trim())
     End Sub
 
     <Fact>

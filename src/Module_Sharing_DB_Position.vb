@@ -1369,4 +1369,191 @@ Module Module_Sharing_DB_Position
 
     End Sub
 
+    ''' <summary>
+    ''' 部位番号 0 柱, 1 梁, 2 基礎, 3 床, 4 壁, 5 梁増打ち の名称と部材リストファイル。建物DB配置と建物DB部材編集が使う。
+    ''' </summary>
+    Public Db_Pos_Bui_nam() As String = {"柱", "梁", "基礎", "床", "壁", "梁増打ち"}
+    Public Db_Pos_Lst_path() As String = {Col_Ele_Lst_path, Gir_Ele_Lst_path, Fnd_Ele_Lst_path, Flo_Ele_Lst_path, Wal_Ele_Lst_path, Gmas_Ele_Lst_path}
+
+    ''' <summary>
+    ''' 部位 bui の部材リストから「部材符号」行の符号を順に返す。リストが無ければ空。
+    ''' </summary>
+    Public Function Get_Db_Pos_Lst(ByVal bui As Short) As List(Of String)
+        Dim ret As New List(Of String)
+        Dim c(10) As Object
+        Dim wr As String
+        Dim strm_path As String = Data_Dir & "\" & Db_Pos_Lst_path(bui)
+        If Len(Dir(strm_path)) > 0 Then
+            FileOpen(201, strm_path, OpenMode.Input)
+            Do While Not EOF(201)
+                wr = LineInput(201)
+                If InStr(1, wr, "部材符号") <> 0 Then
+                    ReDim c(10)
+                    Line_Analysis_IO(wr, c, 10)
+                    If Len(Trim(c(0))) > 0 Then ret.Add(Trim(c(0)))
+                End If
+            Loop
+            FileClose(201)
+        End If
+        Return ret
+    End Function
+
+    ''' <summary>
+    ''' 部位 bui の配置データ i の部材符号(リスト上の符号)と、i端・j端(床は対角)の座標を返す。
+    ''' </summary>
+    Public Sub Get_Db_Pos_Item(ByVal bui As Short, ByVal i As Integer, ByRef fug As String, ByRef x As Double, ByRef y As Double, ByRef z As Double, ByRef x2 As Double, ByRef y2 As Double)
+        Select Case bui
+            Case 0
+                With Col_Pos_Db(i) : fug = .kai & .fug : x = .ix : y = .iy : z = .iz : x2 = .jx : y2 = .jy : End With
+            Case 1
+                With Gir_Pos_Db(i) : fug = .kai & .fug : x = .ix : y = .iy : z = .iz : x2 = .jx : y2 = .jy : End With
+            Case 2
+                With Fnd_Pos_Db(i) : fug = .fug : x = .ix : y = .iy : z = .iz : x2 = .ix : y2 = .iy : End With
+            Case 3
+                With Flo_Pos_Db(i) : fug = .fug : x = .x1 : y = .y1 : z = .z1 : x2 = .x3 : y2 = .y3 : End With
+            Case 4
+                With Wal_Pos_Db(i) : fug = .fug : x = .x1 : y = .y1 : z = .z1 : x2 = .x2 : y2 = .y2 : End With
+            Case 5
+                With Gmas_Pos_Db(i) : fug = .fug : x = .ix : y = .iy : z = .iz : x2 = .jx : y2 = .jy : End With
+        End Select
+        fug = Trim(fug)
+    End Sub
+
+    ''' <summary>
+    ''' 最後に使われている配置データの番号 + 1 (部位 bui、配列の上限 n)。ここから後ろに追加する。
+    ''' </summary>
+    Public Function Get_Db_Pos_Cnt(ByVal bui As Short, ByVal n As Integer) As Integer
+        Dim i As Integer
+        Dim fug As String = ""
+        Dim x, y, z, x2, y2 As Double
+        Get_Db_Pos_Cnt = 0
+        For i = 0 To n
+            Get_Db_Pos_Item(bui, i, fug, x, y, z, x2, y2)
+            If Len(fug) > 0 Then Get_Db_Pos_Cnt = i + 1
+        Next
+    End Function
+
+    ''' <summary>
+    ''' 部位 bui の配置データ i に部材符号 code を立てる。柱・梁は計算側が kai &amp; fug で部材を引くので、
+    ''' 符号が階名で始まれば kai=階名・fug=残り、そうでなければ kai を空にする。code が空なら削除。
+    ''' </summary>
+    Public Sub Set_Db_Pos_Fug(ByVal bui As Short, ByVal i As Integer, ByVal kai As String, ByVal code As String)
+        Dim fug As String = code
+        If bui <= 1 Then
+            If Len(kai) > 0 And Len(code) > Len(kai) And Left(code, Len(kai)) = kai Then
+                fug = Mid(code, Len(kai) + 1)
+            Else
+                kai = ""
+            End If
+        End If
+        Select Case bui
+            Case 0
+                Col_Pos_Db(i).kai = kai : Col_Pos_Db(i).fug = fug
+                Col_Ele_Get(code, "", "") : Col_Pos_Db(i).koz = Col_Koz : Col_Pos_Db(i).bui = Col_Bui
+            Case 1
+                Dim zero As Boolean
+                Gir_Pos_Db(i).kai = kai : Gir_Pos_Db(i).fug = fug
+                Gir_Ele_Get(code, "", "", zero) : Gir_Pos_Db(i).koz = Gir_Koz
+            Case 2
+                Fnd_Pos_Db(i).kai = kai : Fnd_Pos_Db(i).fug = fug
+            Case 3
+                Flo_Pos_Db(i).kai = kai : Flo_Pos_Db(i).fug = fug
+            Case 4
+                Wal_Pos_Db(i).kai = kai : Wal_Pos_Db(i).fug = fug
+            Case 5
+                Gmas_Pos_Db(i).kai = kai : Gmas_Pos_Db(i).fug = fug
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' 配置データを Get_Db_Position_Data が読む並びで書き出す。符号の空いた行は書かない。
+    ''' 鉄骨の柱・梁(構造 S)と鉄骨床(Flo_kz S)は *_Pos_sDB.dat にも書く。
+    ''' </summary>
+    Public Sub Put_Db_Position_Data()
+        Dim f As Integer
+        Dim j As Integer
+        Dim wr As String
+
+        FileOpen(201, Data_Dir & "\" & Grd_Pos_DB_path, OpenMode.Output)
+        For f = 0 To Grd_Db_Count
+            With Grd_Pos_Db(f)
+                If Len(Trim(.no)) > 0 Then PrintLine(201, .no & Ele_k & .x & Ele_k & .y & Ele_k & .z)
+            End With
+        Next
+        FileClose(201)
+
+        FileOpen(201, Data_Dir & "\" & Col_Pos_DB_path, OpenMode.Output)
+        FileOpen(202, Data_Dir & "\" & Col_Pos_sDB_path, OpenMode.Output)
+        For f = 0 To Col_Db_Count
+            With Col_Pos_Db(f)
+                If Len(Trim(.fug)) > 0 Then
+                    wr = .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .jx & Ele_k & .jy & Ele_k & .jz & Ele_k & .lx & Ele_k & .ly & Ele_k & .ro & Ele_k & .yox & Ele_k & .yoy & Ele_k & .koz & Ele_k & .bui & Ele_k & .hyo & Ele_k & .hyo_pos & Ele_k & .tai & Ele_k & .tai_pos & Ele_k & .sig_L & Ele_k & .jnt_L & Ele_k & .jnl_L & Ele_k & .sig_R & Ele_k & .bpl_fu & Ele_k & .bpl_lv & Ele_k & .ptp0 & Ele_k & .pat0 & Ele_k & .psy0 & Ele_k & .pdx0 & Ele_k & .pdy0 & Ele_k & .plv0 & Ele_k & .pps0 & Ele_k & .ptp1 & Ele_k & .pat1 & Ele_k & .psy1 & Ele_k & .pdx1 & Ele_k & .pdy1 & Ele_k & .plv1 & Ele_k & .pps1 & Ele_k & .ptp2 & Ele_k & .pat2 & Ele_k & .psy2 & Ele_k & .pdx2 & Ele_k & .pdy2 & Ele_k & .plv2 & Ele_k & .pps2 & Ele_k & .ptp3 & Ele_k & .pat3 & Ele_k & .psy3 & Ele_k & .pdx3 & Ele_k & .pdy3 & Ele_k & .plv3 & Ele_k & .pps3 & Ele_k & .ptp4 & Ele_k & .pat4 & Ele_k & .psy4 & Ele_k & .pdx4 & Ele_k & .pdy4 & Ele_k & .plv4 & Ele_k & .pps4 & Ele_k & .ptp5 & Ele_k & .pat5 & Ele_k & .psy5 & Ele_k & .pdx5 & Ele_k & .pdy5 & Ele_k & .plv5 & Ele_k & .pps5 & Ele_k & .ptp6 & Ele_k & .pat6 & Ele_k & .psy6 & Ele_k & .pdx6 & Ele_k & .pdy6 & Ele_k & .plv6 & Ele_k & .pps6 & Ele_k & .ptp7 & Ele_k & .pat7 & Ele_k & .psy7 & Ele_k & .pdx7 & Ele_k & .pdy7 & Ele_k & .plv7 & Ele_k & .pps7 & Ele_k & .ptp8 & Ele_k & .pat8 & Ele_k & .psy8 & Ele_k & .pdx8 & Ele_k & .pdy8 & Ele_k & .plv8 & Ele_k & .pps8 & Ele_k & .ptp9 & Ele_k & .pat9 & Ele_k & .psy9 & Ele_k & .pdx9 & Ele_k & .pdy9 & Ele_k & .plv9 & Ele_k & .pps9
+                    wr = wr & Ele_k & .wfu0 & Ele_k & .wat0 & Ele_k & .whh0 & Ele_k & .wme0 & Ele_k & .wfu1 & Ele_k & .wat1 & Ele_k & .whh1 & Ele_k & .wme1 & Ele_k & .wfu2 & Ele_k & .wat2 & Ele_k & .whh2 & Ele_k & .wme2 & Ele_k & .wfu3 & Ele_k & .wat3 & Ele_k & .whh3 & Ele_k & .wme3
+                    PrintLine(201, wr)
+                    If .koz = "S" Then PrintLine(202, wr)
+                End If
+            End With
+        Next
+        FileClose(201)
+        FileClose(202)
+
+        FileOpen(201, Data_Dir & "\" & Gir_Pos_DB_path, OpenMode.Output)
+        FileOpen(202, Data_Dir & "\" & Gir_Pos_sDB_path, OpenMode.Output)
+        For f = 0 To Gir_Db_Count
+            With Gir_Pos_Db(f)
+                If Len(Trim(.fug)) > 0 Then
+                    wr = .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .jx & Ele_k & .jy & Ele_k & .jz & Ele_k & .lx & Ele_k & .lv & Ele_k & .ro & Ele_k & .ij & Ele_k & .jj & Ele_k & .yox & Ele_k & .yoz & Ele_k & .koz & Ele_k & .hyo & Ele_k & .hyo_pos & Ele_k & .tai & Ele_k & .tai_pos & Ele_k & .tai_ten & Ele_k & .sig_L & Ele_k & .jnt_L & Ele_k & .jnl_L & Ele_k & .sig_R & Ele_k & .jnt_R & Ele_k & .jnl_R & Ele_k & .Fu_L & Ele_k & .Fd_L & Ele_k & .wb_L & Ele_k & .Fu_R & Ele_k & .Fd_R & Ele_k & .wb_R
+                    wr = wr & Ele_k & .m_bfu0 & Ele_k & .m_pos0 & Ele_k & .m_lvl0 & Ele_k & .m_atu0 & Ele_k & .m_www0 & Ele_k & .m_lll0 & Ele_k & .m_com0 & Ele_k & .m_bfu1 & Ele_k & .m_pos1 & Ele_k & .m_lvl1 & Ele_k & .m_atu1 & Ele_k & .m_www1 & Ele_k & .m_lll1 & Ele_k & .m_com1 & Ele_k & .m_bfu2 & Ele_k & .m_pos2 & Ele_k & .m_lvl2 & Ele_k & .m_atu2 & Ele_k & .m_www2 & Ele_k & .m_lll2 & Ele_k & .m_com2
+                    wr = wr & Ele_k & .s_bfu0 & Ele_k & .s_atu0 & Ele_k & .s_lll0 & Ele_k & .s_lvl0 & Ele_k & .s_men0 & Ele_k & .s_pos0 & Ele_k & .s_com0 & Ele_k & .s_bfu1 & Ele_k & .s_atu1 & Ele_k & .s_lll1 & Ele_k & .s_lvl1 & Ele_k & .s_men1 & Ele_k & .s_pos1 & Ele_k & .s_com1 & Ele_k & .s_bfu2 & Ele_k & .s_atu2 & Ele_k & .s_lll2 & Ele_k & .s_lvl2 & Ele_k & .s_men2 & Ele_k & .s_pos2 & Ele_k & .s_com2
+                    wr = wr & Ele_k & .w_bfu0 & Ele_k & .w_atu0 & Ele_k & .w_lll0 & Ele_k & .w_men0 & Ele_k & .w_com0 & Ele_k & .w_bfu1 & Ele_k & .w_atu1 & Ele_k & .w_lll1 & Ele_k & .w_men1 & Ele_k & .w_com1 & Ele_k & .w_bfu2 & Ele_k & .w_atu2 & Ele_k & .w_lll2 & Ele_k & .w_men2 & Ele_k & .w_com2 & Ele_k & .jnt_C & Ele_k & .jnt_Cn
+                    PrintLine(201, wr)
+                    If .koz = "S" Then PrintLine(202, wr)
+                End If
+            End With
+        Next
+        FileClose(201)
+        FileClose(202)
+
+        FileOpen(201, Data_Dir & "\" & Fnd_Pos_DB_path, OpenMode.Output)
+        For f = 0 To Fnd_Db_Count
+            With Fnd_Pos_Db(f)
+                If Len(Trim(.fug)) > 0 Then PrintLine(201, .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .lx & Ele_k & .ly & Ele_k & .lv & Ele_k & .ro & Ele_k & .yox & Ele_k & .yoy)
+            End With
+        Next
+        FileClose(201)
+
+        Get_Flo_Lst_Count()
+        FileOpen(201, Data_Dir & "\" & Flo_Pos_DB_path, OpenMode.Output)
+        FileOpen(202, Data_Dir & "\" & Flo_Pos_sDB_path, OpenMode.Output)
+        For f = 0 To Flo_Db_Count
+            With Flo_Pos_Db(f)
+                If Len(Trim(.fug)) > 0 Then
+                    wr = .fug & Ele_k & .kai & Ele_k & .z1 & Ele_k & .x1 & Ele_k & .y1 & Ele_k & .z2 & Ele_k & .x2 & Ele_k & .y2 & Ele_k & .z3 & Ele_k & .x3 & Ele_k & .y3 & Ele_k & .z4 & Ele_k & .x4 & Ele_k & .y4 & Ele_k & .sx & Ele_k & .sy & Ele_k & .wx & Ele_k & .wy & Ele_k & .lv
+                    PrintLine(201, wr)
+                    For j = 0 To Flo_n
+                        If Trim(.fug) = Flo_fu(j) And Flo_kz(j) = "S" Then PrintLine(202, wr) : Exit For
+                    Next
+                End If
+            End With
+        Next
+        FileClose(201)
+        FileClose(202)
+
+        FileOpen(201, Data_Dir & "\" & Wal_Pos_DB_path, OpenMode.Output)
+        For f = 0 To Wal_Db_Count
+            With Wal_Pos_Db(f)
+                If Len(Trim(.fug)) > 0 Then PrintLine(201, .fug & Ele_k & .kai & Ele_k & .z1 & Ele_k & .x1 & Ele_k & .y1 & Ele_k & .z2 & Ele_k & .x2 & Ele_k & .y2 & Ele_k & .z3 & Ele_k & .x3 & Ele_k & .y3 & Ele_k & .z4 & Ele_k & .x4 & Ele_k & .y4 & Ele_k & .sx & Ele_k & .sy & Ele_k & .ll & Ele_k & .lh & Ele_k & .lx & Ele_k & .yox)
+            End With
+        Next
+        FileClose(201)
+
+        FileOpen(201, Data_Dir & "\" & Gmas_Pos_DB_path, OpenMode.Output)
+        For f = 0 To Gmas_Db_Count
+            With Gmas_Pos_Db(f)
+                If Len(Trim(.fug)) > 0 Then PrintLine(201, .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .jx & Ele_k & .jy & Ele_k & .jz & Ele_k & .sx & Ele_k & .ll & Ele_k & .lv & Ele_k & .hh & Ele_k & .bb & Ele_k & .chk)
+            End With
+        Next
+        FileClose(201)
+    End Sub
+
 End Module

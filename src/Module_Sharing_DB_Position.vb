@@ -1435,25 +1435,21 @@ Module Module_Sharing_DB_Position
 
     ''' <summary>
     ''' 部位 bui の配置データ i に部材符号 code を立てる。柱・梁は計算側が kai &amp; fug で部材を引くので、
-    ''' 符号が階名で始まれば kai=階名・fug=残り、そうでなければ kai を空にする。code が空なら削除。
+    ''' リストの「部材符号」行の階・符号をとり (つないで code にならなければ kai 空・fug=code)、構造も写す。
+    ''' code が空なら削除。
     ''' </summary>
     Public Sub Set_Db_Pos_Fug(ByVal bui As Short, ByVal i As Integer, ByVal kai As String, ByVal code As String)
         Dim fug As String = code
-        If bui <= 1 Then
-            If Len(kai) > 0 And Len(code) > Len(kai) And Left(code, Len(kai)) = kai Then
-                fug = Mid(code, Len(kai) + 1)
-            Else
-                kai = ""
-            End If
-        End If
+        Dim zero As Boolean
         Select Case bui
             Case 0
-                Col_Pos_Db(i).kai = kai : Col_Pos_Db(i).fug = fug
-                Col_Ele_Get(code, "", "") : Col_Pos_Db(i).koz = Col_Koz : Col_Pos_Db(i).bui = Col_Bui
+                Col_Ele_Get(code, "", "")
+                If Col_Kai & Col_Fug = code Then kai = Col_Kai : fug = Col_Fug Else kai = ""
+                Col_Pos_Db(i).kai = kai : Col_Pos_Db(i).fug = fug : Col_Pos_Db(i).koz = Col_Koz : Col_Pos_Db(i).bui = Col_Bui
             Case 1
-                Dim zero As Boolean
-                Gir_Pos_Db(i).kai = kai : Gir_Pos_Db(i).fug = fug
-                Gir_Ele_Get(code, "", "", zero) : Gir_Pos_Db(i).koz = Gir_Koz
+                Gir_Ele_Get(code, "", "", zero)
+                If Gir_Sou & Gir_Fug = code Then kai = Gir_Sou : fug = Gir_Fug Else kai = ""
+                Gir_Pos_Db(i).kai = kai : Gir_Pos_Db(i).fug = fug : Gir_Pos_Db(i).koz = Gir_Koz
             Case 2
                 Fnd_Pos_Db(i).kai = kai : Fnd_Pos_Db(i).fug = fug
             Case 3

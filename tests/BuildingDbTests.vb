@@ -1,0 +1,119 @@
+Imports Es_Pro_2017.My
+
+' 建物DB (J32-J34): a 2x2 grid of two storeys, a column list and a beam list.
+Public Class BuildingDbTests
+    Private Shared Function Project() As TestFolder
+        Dim t As New TestFolder("物件")
+        Data_Dir = t.InWork("物件")
+        Directory.CreateDirectory(Path.Combine(Data_Dir, "Temp"))
+        File.WriteAllLines(Path.Combine(Data_Dir, "rc_vol_x.dat"), {"X1|6000", "X2|0"})
+        File.WriteAllLines(Path.Combine(Data_Dir, "rc_vol_y.dat"), {"Y1|5000", "Y2|0"})
+        File.WriteAllLines(Path.Combine(Data_Dir, "rc_vol_z.dat"), {"1FL||3500|", "2FL||3500|"})
+        File.WriteAllLines(Path.Combine(Data_Dir, "Col_Ele_Lst.dat"), {"1C1|部材符号|1|C1", "1C1|柱種別||RC|柱", "1C1|RC柱幅|600|600", "1C1|RC柱背|600|600",
+                                                                    "1C2|部材符号|1|C2", "1C2|柱種別||RC|柱", "1C2|RC柱幅|700|700", "1C2|RC柱背|700|700"})
+        File.WriteAllLines(Path.Combine(Data_Dir, "Gir_Ele_Lst.dat"), {"2G1|部材符号|2|G1", "2G1|梁種別||RC|", "2G1|RC梁幅|400|400|400", "2G1|RC梁背|700|700|700"})
+        Return t
+    End Function
+
+    ''' <summary>Places 1C1 at X1/Y1 and X2/Y1 on 1FL and 2G1 between them on 2FL, then saves.</summary>
+    Private Shared Sub Place()
+        Dialogs.Start()
+        Dim f = MyProject.Forms.Form_DB_Position
+        f.Show()
+        Application.DoEvents()
+        f.ComboBox_Kai.SelectedIndex = 0
+        f.ComboBox_Bui.SelectedIndex = 0
+        f.ComboBox_Fug.SelectedItem = "1C1"
+        f.DataGridView1.ClearSelection()
+        f.DataGridView1(0, 0).Selected = True
+        f.DataGridView1(1, 0).Selected = True
+        f.Button1.PerformClick()
+        f.ComboBox_Kai.SelectedIndex = 1
+        f.ComboBox_Bui.SelectedIndex = 1
+        f.DataGridView1.ClearSelection()
+        f.DataGridView1(0, 0).Selected = True
+        f.DataGridView1(1, 0).Selected = True
+        f.Button1.PerformClick()
+        f.Button4.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Reload()
+        Get_rc_vol_XY()
+        Get_rc_vol_Z()
+        Get_Db_Position_Data()
+    End Sub
+
+    <Fact>
+    Public Sub J32_Placed_columns_and_beam_are_saved_on_the_grid()
+        Dim t = Project()
+        Place()
+        Reload()
+        Assert.Equal(8, File.ReadAllLines(Path.Combine(Data_Dir, "Grd_Pos_DB.dat")).Length)
+        Assert.Equal({"1", "C1", "0", "0", "0", "3500"}, {Col_Pos_Db(0).kai, Col_Pos_Db(0).fug, CStr(Col_Pos_Db(0).ix), CStr(Col_Pos_Db(0).iy), CStr(Col_Pos_Db(0).iz), CStr(Col_Pos_Db(0).jz)})
+        Assert.Equal(6000.0, Col_Pos_Db(1).ix)
+        Assert.Equal("RC", Col_Pos_Db(1).koz)
+        Assert.Equal({"2", "G1"}, {Gir_Pos_Db(0).kai, Gir_Pos_Db(0).fug})
+        Assert.Equal({0.0, 6000.0, 3500.0, 3500.0}, {Gir_Pos_Db(0).ix, Gir_Pos_Db(0).jx, Gir_Pos_Db(0).iz, Gir_Pos_Db(0).jz})
+        Assert.True(String.IsNullOrEmpty(Col_Pos_Db(2).fug))
+    End Sub
+
+    <Fact>
+    Public Sub J33_Changing_a_placed_member_keeps_its_position()
+        Dim t = Project()
+        Place()
+        Dim f = MyProject.Forms.Form_DB_Position_Buzai
+        f.Show()
+        Application.DoEvents()
+        f.ComboBox_Kai.SelectedIndex = 0
+        f.ComboBox_Bui.SelectedIndex = 0
+        Assert.Equal(2, f.ListBox1.Items.Count)
+        f.ListBox1.SelectedIndex = 1
+        f.ComboBox_Fug.SelectedItem = "1C2"
+        f.Button1.PerformClick()
+        f.Button4.PerformClick()
+        Reload()
+        Assert.Equal({"C1", "C2"}, {Col_Pos_Db(0).fug, Col_Pos_Db(1).fug})
+        Assert.Equal(6000.0, Col_Pos_Db(1).ix)
+    End Sub
+
+    <Fact>
+    Public Sub J34_Coordinate_conversion_moves_members_and_grid()
+        Dim t = Project()
+        Place()
+        Dim f = MyProject.Forms.Form_DB_Position_Edit
+        f.Show()
+        Application.DoEvents()
+        f.RadioButton_x.Checked = True
+        f.Before.Text = "6000"
+        f.After.Text = "6500"
+        f.Button1.PerformClick()
+        f.Button3.PerformClick()
+        Reload()
+        Assert.Equal({0.0, 6500.0}, {Col_Pos_Db(0).ix, Col_Pos_Db(1).ix})
+        Assert.Equal(6500.0, Gir_Pos_Db(0).jx)
+        Assert.Contains("2|6500|0|0", File.ReadAllLines(Path.Combine(Data_Dir, "Grd_Pos_DB.dat")))
+    End Sub
+
+    <Fact>
+    Public Sub Rc_Ichiren_is_built_from_the_placed_members()
+        Dim t = Project()
+        Place()
+        Get_rc_vol_XY()
+        Get_rc_vol_Z()
+        Get_Fnd_Lst_Count()
+        Get_Gir_Lst_Count()
+        Get_Col_Lst_Count()
+        Get_Flo_Lst_Count()
+        Get_Slb_Lst_Count()
+        Get_Wal_Lst_Count()
+        Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
+        Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
+        input_Rcichiren_Data_path = {"基礎", "柱", "梁", "ｽﾗﾌﾞ", "壁"}.Select(Function(n) Data_Dir & "\RC一連" & n & "_Input.dat").ToArray()
+        input_Rcichiren_Temp_path = input_Rcichiren_Data_path.Select(Function(p) Path.ChangeExtension(p, "tmp")).ToArray()
+        Calc_Rc_Ichiren()
+        Dim col = File.ReadAllLines(input_Rcichiren_Data_path(1))
+        Assert.Equal(2, col.Count(Function(l) l.Contains("|区分番号|") AndAlso l.Contains("|1C1|")))
+        Assert.Contains(File.ReadAllLines(input_Rcichiren_Data_path(2)), Function(l) l.Contains("|区分番号|") AndAlso l.Contains("|2G1|"))
+    End Sub
+End Class

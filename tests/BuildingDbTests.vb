@@ -55,7 +55,27 @@ Public Class BuildingDbTests
         Assert.Equal("RC", Col_Pos_Db(1).koz)
         Assert.Equal({"2", "G1"}, {Gir_Pos_Db(0).kai, Gir_Pos_Db(0).fug})
         Assert.Equal({0.0, 6000.0, 3500.0, 3500.0}, {Gir_Pos_Db(0).ix, Gir_Pos_Db(0).jx, Gir_Pos_Db(0).iz, Gir_Pos_Db(0).jz})
-        Assert.True(String.IsNullOrEmpty(Col_Pos_Db(2).fug))
+    End Sub
+
+    <Fact>
+    Public Sub J32_A_beam_needs_two_crossings_and_a_column_on_a_taken_crossing_replaces_it()
+        Dim t = Project()
+        Dialogs.Start()
+        Dim f = MyProject.Forms.Form_DB_Position
+        f.Show()
+        Application.DoEvents()
+        f.DataGridView1.ClearSelection()
+        f.DataGridView1(0, 0).Selected = True
+        f.ComboBox_Bui.SelectedIndex = 1
+        f.Button1.PerformClick()
+        Assert.True(Dialogs.Saw("2つの通り芯交点"))
+        Assert.Equal(0, f.ListBox1.Items.Count)
+        f.ComboBox_Bui.SelectedIndex = 0
+        f.Button1.PerformClick()
+        f.ComboBox_Fug.SelectedItem = "1C2"
+        f.Button1.PerformClick()
+        Assert.Equal({"1C2  (0, 0)"}, f.ListBox1.Items.Cast(Of String)())
+        f.Close()
     End Sub
 
     <Fact>

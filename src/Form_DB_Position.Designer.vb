@@ -98,7 +98,7 @@ Partial Class Form_DB_Position
         Me.DataGridView1.Location = New System.Drawing.Point(12, 44)
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.ReadOnly = True
-        Me.DataGridView1.RowHeadersWidth = 60
+        Me.DataGridView1.RowHeadersWidth = 80
         Me.DataGridView1.RowTemplate.Height = 21
         Me.DataGridView1.Size = New System.Drawing.Size(560, 500)
         Me.DataGridView1.TabIndex = 6

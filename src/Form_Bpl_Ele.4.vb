@@ -492,5 +492,53 @@ Partial Public Class Form_Bpl_Ele
         Call Put_data(0)
     End Sub
 
+    ' The fields below share one Enter, KeyDown and Leave, which do what the single-field
+    ' handlers above do. Only the fields with a master list set Master_Potision and Bui_Potision.
+    Private Sub Bpl_Fields_Enter(sender As System.Object, e As System.EventArgs) Handles Bpc_kom.Enter, Bpc_te1.Enter, Bpc_te2.Enter, Bpc_atu.Enter, Bpc_wei.Enter, bpl_t.Enter, bpl_bx.Enter, bpl_by.Enter, bpl_zai.Enter, ank_kei.Enter, ank_l.Enter, ank_n.Enter, ank_zai.Enter, ap_t.Enter, ap_bx.Enter, ap_by.Enter, ap_zai.Enter, rib_t0.Enter, rib_b0.Enter, rib_h0.Enter
+        Dim Fld As TextBox = sender
+        If Len(Trim(Fld.Text)) <= 0 Then Fld.Text = "    "
+        Fld.SelectAll()
+        Master_Potision = ""
+        Bui_Potision = ""
+        Select Case Fld.Name
+            Case "Bpc_kom" : Master_Potision = "既製品" : Bui_Potision = "既製品"
+            Case "bpl_zai" : Master_Potision = "材種" : Bui_Potision = "BPL材種"
+            Case "ank_kei" : Master_Potision = "ｱﾝｶｰﾎﾞﾙﾄ" : Bui_Potision = "ｱﾝｶｰﾎﾞﾙﾄ"
+            Case "ank_zai" : Master_Potision = "材種" : Bui_Potision = "ｱﾝｶｰﾎﾞﾙﾄ材種"
+            Case "ap_zai" : Master_Potision = "材種" : Bui_Potision = "ｱﾝｶｰPL材種"
+        End Select
+        Set_ListBox_Master()
+    End Sub
+
+    Private Sub Bpl_Fields_KeyDown(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyEventArgs) Handles Bpc_kom.KeyDown, Bpc_te1.KeyDown, Bpc_te2.KeyDown, Bpc_atu.KeyDown, Bpc_wei.KeyDown, bpl_t.KeyDown, bpl_bx.KeyDown, bpl_by.KeyDown, bpl_zai.KeyDown, ank_kei.KeyDown, ank_l.KeyDown, ank_n.KeyDown, ank_zai.KeyDown, ap_t.KeyDown, ap_bx.KeyDown, ap_by.KeyDown, ap_zai.KeyDown, rib_t0.KeyDown, rib_b0.KeyDown, rib_h0.KeyDown
+        ' Up and Left go to the field before, Down and Return to the one after, in screen order.
+        Dim Fields() As Control = {Combo_bpl_syu, Bpc_kom, Bpc_te1, Bpc_te2, Bpc_atu, Bpc_wei, bpl_t, bpl_bx, bpl_by, bpl_zai, ank_kei, ank_l, ank_n, ank_zai, ap_t, ap_bx, ap_by, ap_zai, rib_t0, rib_b0, rib_h0, rib_zai0}
+        Dim i As Integer = Array.IndexOf(Fields, eventSender)
+        Dim KeyCode As Short = eventArgs.KeyCode
+        If KeyCode = System.Windows.Forms.Keys.End Then Me.Close()
+        If KeyCode = System.Windows.Forms.Keys.Home Then bfu.Focus()
+        If KeyCode = System.Windows.Forms.Keys.Up Then Fields(i - 1).Focus()
+        If KeyCode = System.Windows.Forms.Keys.Down Or KeyCode = System.Windows.Forms.Keys.Return Then Fields(i + 1).Focus()
+        If KeyCode = System.Windows.Forms.Keys.Left Then If CType(eventSender, TextBox).SelectionStart = 0 Then Fields(i - 1).Focus()
+    End Sub
+
+    Private Sub Bpl_Fields_Leave(eventSender As System.Object, eventArgs As System.EventArgs) Handles Bpc_kom.Leave, Bpc_te1.Leave, Bpc_te2.Leave, Bpc_atu.Leave, Bpc_wei.Leave, bpl_t.Leave, bpl_bx.Leave, bpl_by.Leave, bpl_zai.Leave, ank_kei.Leave, ank_l.Leave, ank_n.Leave, ank_zai.Leave, ap_t.Leave, ap_bx.Leave, ap_by.Leave, ap_zai.Leave, rib_t0.Leave, rib_b0.Leave
+        Dim Fld As TextBox = eventSender
+        Fld.Text = Trim(Fld.Text)
+        Call Put_data(0)
+    End Sub
+
+    Private Sub Combo_Bpl_syu_TextChanged(sender As System.Object, e As System.EventArgs) Handles Combo_bpl_syu.TextChanged
+        ' Window colour marks the section the type uses, and Control colour greys out the other.
+        ' Text matching neither type leaves the colours unchanged.
+        If Combo_bpl_syu.Text <> "在来工法" And Combo_bpl_syu.Text <> "既製品" Then Exit Sub
+        Dim Zairai As Boolean = (Combo_bpl_syu.Text = "在来工法")
+        For Each Fld As Control In New Control() {bpl_t, bpl_bx, bpl_by, bpl_zai}
+            Fld.BackColor = If(Zairai, SystemColors.Window, SystemColors.Control)
+        Next
+        For Each Fld As Control In New Control() {Bpc_kom, Bpc_te1, Bpc_te2, Bpc_atu, Bpc_wei}
+            Fld.BackColor = If(Zairai, SystemColors.Control, SystemColors.Window)
+        Next
+    End Sub
 
 End Class

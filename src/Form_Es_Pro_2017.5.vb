@@ -407,6 +407,16 @@ Partial Friend Class Form_Es_Pro_2017
     ''' The editors for the member lists all use the same last-row guard as the building menu before
     ''' opening.
     ''' </summary>
+    Private Sub ToolStripMenuItem22_Click(sender As Object, e As System.EventArgs) Handles ToolStripMenuItem22.Click
+        For Each row As DataGridViewRow In DataGridView1.SelectedRows
+            If DataGridView1.RowCount - 1 = row.Index Then
+                ans = MessageBox.Show("物件が選択されていません。", Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End If
+        Next
+        Form_Kui_Ele.Show()
+    End Sub
+
     Private Sub 基礎リストToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles 基礎リストToolStripMenuItem.Click
         For Each row As DataGridViewRow In DataGridView1.SelectedRows
             If DataGridView1.RowCount - 1 = row.Index Then

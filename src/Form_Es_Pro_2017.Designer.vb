@@ -290,7 +290,6 @@ Partial Class Form_Es_Pro_2017
         '
         'ToolStripMenuItem22
         '
-        Me.ToolStripMenuItem22.Enabled = False
         Me.ToolStripMenuItem22.Name = "ToolStripMenuItem22"
         Me.ToolStripMenuItem22.Size = New System.Drawing.Size(162, 22)
         Me.ToolStripMenuItem22.Text = "杭リスト"

@@ -1,7 +1,7 @@
 Partial Class Form_Fnd_Ele
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form_Fnd_Ele_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Form_Fnd_Ele_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Me.Visible = True
         Me.Text = Taitol & "／" & Data_Dir & "　　≪" & Data_Nam & "≫"
         Me.ImeMode = Windows.Forms.ImeMode.Off
@@ -361,7 +361,7 @@ Partial Class Form_Fnd_Ele
 
     End Sub
 
-    Private Sub Form_Ele_Fnd_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Form_Ele_Fnd_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         Dim Temp As String
         Dim del_w As Object = 0

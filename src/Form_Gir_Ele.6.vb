@@ -657,7 +657,7 @@ Partial Friend Class Form_Gir_Ele
 
     Private Sub Stp_p0_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles stp_p0.Leave
     End Sub
-    Private Sub Stp_p0_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Stp_p0_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles stp_p0.TextChanged
     End Sub
 
     Private Sub Stp_n1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles stp_n1.Enter

@@ -4,7 +4,7 @@ Imports System.Math
 Partial Public Class Form_Gmas_Ele
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form_Ele_Gmas_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Form_Ele_Gmas_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         'フォームの指定
         Me.Visible = True
@@ -189,7 +189,7 @@ Partial Public Class Form_Gmas_Ele
         End If
 
     End Sub
-    Private Sub Form_Ele_Gma_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Form_Ele_Gma_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         '入力データを格納
         Dim action As Object = 0

@@ -20,7 +20,7 @@ Public Class Form_Cig_Ele
     Dim Master_Potision As String = ""
 
     Dim wk_ksy_n As Integer '工種数
-    Dim wk_ksy_nam() As String '工種名称
+    Dim wk_ksy_nam(0) As String '工種名称
 
     Dim Kom_n As Integer '項目数
     Dim Kom_nam() As String '項目名称

@@ -184,6 +184,9 @@ Partial Public Class Form_Flo_Ele
         IO_Column.DataPropertyName = "Column5"
         ' The new column goes in at the old column's index and pushes the old one right. It has no
         ' name yet, so the lookup by "Column5" can only find the original.
+        ' Mono gives the grid a current cell in its new row before Load; without clearing it the
+        ' column swaps below leave that row short of cells.
+        DataGridView_Slb.CurrentCell = Nothing
         DataGridView_Slb.Columns.Insert(DataGridView_Slb.Columns("Column5").Index,
                    IO_Column)
         '差し替えたら元の列は消す

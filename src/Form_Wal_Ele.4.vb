@@ -40,6 +40,9 @@ Partial Public Class Form_Wal_Ele
         ' Inserting at the old column's index and then removing the old column puts the combo in
         ' the same position, and DataPropertyName keeps the binding. The widths set by index below
         ' rely on this.
+        ' Mono gives the grid a current cell in its new row before Load; without clearing it the
+        ' column swaps below leave that row short of cells.
+        DataGridView_Opn.CurrentCell = Nothing
         DataGridView_Opn.Columns.Insert(DataGridView_Opn.Columns("O_Column").Index, Cmb)
         DataGridView_Opn.Columns.Remove("O_Column")
         Cmb.Name = "形状"
@@ -88,6 +91,7 @@ Partial Public Class Form_Wal_Ele
             .Items.Add("水平")
             .DataPropertyName = "S_Column1"
         End With
+        DataGridView_Srt.CurrentCell = Nothing
         DataGridView_Srt.Columns.Insert(DataGridView_Srt.Columns("S_Column1").Index, Cmb)
         DataGridView_Srt.Columns.Remove("S_Column1")
         Cmb.Name = "鉛直･水平"

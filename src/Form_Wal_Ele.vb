@@ -66,10 +66,10 @@ Partial Public Class Form_Wal_Ele
     Dim srt_n As Integer
 
     ''' <summary>
-    ''' These arrays are Nothing until they are sized with ReDim, and indexing one before that
-    ''' throws NullReferenceException. A ReDim without Preserve discards the earlier contents.
+    ''' srt_kom starts with one empty slot, as a grid's CellEnter can list it before Load (Mono).
+    ''' A ReDim without Preserve discards the earlier contents.
     ''' </summary>
-    Dim srt_kom() As String
+    Dim srt_kom(0) As String
 
     Dim srt_wpl() As String
 

@@ -130,7 +130,7 @@ Module Module_Sharing_Addition
     Public Col_ste_x() As String
     Public Col_ste_y() As String
     Public Gir_n As Integer
-    Public Gir_fu() As String
+    Public Gir_fu(0) As String
     Public Gir_bb() As String
     Public Gir_dd() As String
     Public Gir_sy() As String
@@ -147,7 +147,7 @@ Module Module_Sharing_Addition
     Public Flo_fu() As String
     Public Flo_kz() As String
     Public Slb_n As Integer
-    Public Slb_fu() As String
+    Public Slb_fu(0) As String
     Public Slb_at() As String
     Public Cig_n As Integer
     Public Cig_fu() As String

@@ -9,7 +9,7 @@ Module Module_Sharing_Tategu
     Public Tategu_kbn As String
     Public Tategu_kbn_path As String
     Public Tategu_n As Integer
-    Public Tategu_Kig() As String
+    Public Tategu_Kig(0) As String
     Public Tategu_Kig_n() As String
     Public Tategu_Kei() As String
     Public Tategu_w0() As String

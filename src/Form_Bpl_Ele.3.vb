@@ -325,6 +325,7 @@ Partial Public Class Form_Bpl_Ele
             End If
             ' The row is removed and all boxes, including the code, are cleared.
             List_no.Items.RemoveAt(List_no.SelectedIndex)
+            Call Connection_Data()
             Dim sa As Object
             sa = 1
             Call Clr_Text(sa)

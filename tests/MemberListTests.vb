@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports Es_Pro_2017.My
 
 ' 躯体部材リスト (J18-J31): each list opened directly on a project, as the licence gate keeps
@@ -35,6 +36,17 @@ Public Class MemberListTests
         Return CType(Ctl(f, "List_no"), ListBox).Items.Cast(Of Object)().Select(Function(x) Trim(Left(CStr(x), 10))).Where(Function(x) x <> "").ToList()
     End Function
 
+    ''' <summary>Raises a control's Click, as the mouse would, or clicks a menu item of the form.</summary>
+    Private Shared Sub Click(f As Form, name As String)
+        Dim p = f.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+        If p IsNot Nothing AndAlso TypeOf p.GetValue(f) Is ToolStripItem Then
+            CType(p.GetValue(f), ToolStripItem).PerformClick()
+        Else
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ctl(f, name), {EventArgs.Empty})
+        End If
+        Application.DoEvents()
+    End Sub
+
     <Theory>
     <InlineData("Form_Kui_Ele", "Kui_Ele_Lst.dat")>
     <InlineData("Form_Fnd_Ele", "Fnd_Ele_Lst.dat")>
@@ -58,6 +70,87 @@ Public Class MemberListTests
             Assert.Equal({"A1", "A2"}, Codes(f))
         Finally
             If Not f.IsDisposed Then f.Close()
+            main.Close()
+        End Try
+    End Sub
+    <Fact>
+    Public Sub J30_Deleted_member_stays_deleted_after_close()
+        Dim main = Project()
+        Dim f = Open("Form_Bpl_Ele")
+        Try
+            Add(f, "A1", "A2")
+            CType(Ctl(f, "List_no"), ListBox).SelectedIndex = 0
+            Click(f, "List_no")
+            Click(f, "削除ToolStripMenuItem")
+            f.Close()
+            f = Open("Form_Bpl_Ele")
+            Assert.Equal({"A2"}, Codes(f))
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J30_Pasted_member_takes_the_copied_members_data()
+        Dim main = Project()
+        Dim f = Open("Form_Bpl_Ele")
+        Try
+            Add(f, "A1")
+            Ctl(f, "bpl_t").Focus() : Application.DoEvents()
+            Ctl(f, "bpl_t").Text = "9"
+            Add(f, "A2")
+            CType(Ctl(f, "List_no"), ListBox).SelectedIndex = 0
+            Click(f, "コピーToolStripMenuItem")
+            Click(f, "貼付けToolStripMenuItem")
+            f.Close()
+            Assert.Contains("A2|BPLｻｲｽﾞ|9|||", File.ReadAllLines(Path.Combine(Data_Dir, "Bpl_Ele_Lst.dat")))
+        Finally
+            main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J27_Slit_list_saves_its_rows_and_shows_them_again()
+        Dim main = Project()
+        Dim f = MyProject.Forms.Form_Srt_Ele
+        Try
+            f.Show() : Application.DoEvents()
+            f.DataGridView1.Rows.Add("構造ｽﾘｯﾄ", "W1")
+            f.DataGridView1.Rows.Add("構造ｽﾘｯﾄ", "W2")
+            f.Close()
+            f = MyProject.Forms.Form_Srt_Ele
+            f.Show() : Application.DoEvents()
+            Assert.Equal({"W1", "W2"}, Enumerable.Range(0, 2).Select(Function(i) CStr(f.DataGridView1.Item(1, i).Value)))
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            main.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Rows without a code are not written, and the joints saved are offered in the
+    ''' column list's joint field.</summary>
+    <Fact>
+    Public Sub J29_Joint_list_saves_coded_rows_and_the_column_list_offers_them()
+        Dim main = Project()
+        Dim f = MyProject.Forms.Form_Jnt_Ele
+        Dim c As Form = Nothing
+        Try
+            f.Show() : Application.DoEvents()
+            f.DataGridView1.Rows.Add("J1", "H-300")
+            f.DataGridView1.Rows.Add("", "H-350")
+            f.DataGridView1.Rows.Add("J2", "H-400")
+            f.DataGridView2.Rows.Add("P1", "H-300")
+            f.Close()
+            Assert.Equal(2, File.ReadAllLines(Path.Combine(Data_Dir, "Ste_Jnt_Lst.dat")).Length)
+            Assert.StartsWith("仕口|P1|H-300|", File.ReadAllText(Path.Combine(Data_Dir, "Ste_Pin_Lst.dat")))
+            c = Open("Form_Col_Ele")
+            Dim tab = CType(Ctl(c, "jtx").Parent, TabPage)
+            CType(tab.Parent, TabControl).SelectedTab = tab : Application.DoEvents()
+            Ctl(c, "jtx").Focus() : Application.DoEvents()
+            Assert.Equal({"J1___H-300", "J2___H-400"}, CType(Ctl(c, "ListBox_mas"), ListBox).Items.Cast(Of String)())
+        Finally
+            If c IsNot Nothing Then c.Close()
             main.Close()
         End Try
     End Sub

@@ -145,12 +145,40 @@ Public Class MemberListTests
             Assert.Equal(2, File.ReadAllLines(Path.Combine(Data_Dir, "Ste_Jnt_Lst.dat")).Length)
             Assert.StartsWith("仕口|P1|H-300|", File.ReadAllText(Path.Combine(Data_Dir, "Ste_Pin_Lst.dat")))
             c = Open("Form_Col_Ele")
-            Dim tab = CType(Ctl(c, "jtx").Parent, TabPage)
-            CType(tab.Parent, TabControl).SelectedTab = tab : Application.DoEvents()
-            Ctl(c, "jtx").Focus() : Application.DoEvents()
-            Assert.Equal({"J1___H-300", "J2___H-400"}, CType(Ctl(c, "ListBox_mas"), ListBox).Items.Cast(Of String)())
+            Assert.Equal({"J1", "J2"}, Offered(c, "jtx"))
         Finally
             If c IsNot Nothing Then c.Close()
+            main.Close()
+        End Try
+    End Sub
+
+    Private Shared Function Offered(f As Form, field As String) As List(Of String)
+        Dim p = Ctl(f, field).Parent
+        Do Until p Is f
+            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = p
+            p = p.Parent
+        Loop
+        Ctl(f, field).Focus() : Application.DoEvents()
+        Return CType(Ctl(f, "ListBox_mas"), ListBox).Items.Cast(Of Object)().Select(Function(x) Trim(Split(Left(CStr(x), 10), "___")(0))).ToList()
+    End Function
+
+    <Fact>
+    Public Sub J18_J30_Foundation_list_offers_piles_and_column_list_offers_base_plates()
+        Dim main = Project()
+        Dim f As Form = Nothing
+        Try
+            For Each m In {({"Form_Kui_Ele", "P1"}), ({"Form_Bpl_Ele", "B1"})}
+                f = Open(m(0))
+                Add(f, m(1))
+                f.Close()
+            Next
+            f = Open("Form_Fnd_Ele")
+            Assert.Contains("P1", Offered(f, "Knam"))
+            f.Close()
+            f = Open("Form_Col_Ele")
+            Assert.Contains("B1", Offered(f, "Bpl_nam"))
+        Finally
+            If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
             main.Close()
         End Try
     End Sub

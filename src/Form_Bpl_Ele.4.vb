@@ -528,9 +528,10 @@ Partial Public Class Form_Bpl_Ele
         Call Put_data(0)
     End Sub
 
-    Private Sub Combo_Bpl_syu_TextChanged(sender As System.Object, e As System.EventArgs) Handles Combo_bpl_syu.TextChanged
+    Private Sub Combo_Bpl_syu_TextChanged(sender As System.Object, e As System.EventArgs) Handles Combo_bpl_syu.TextChanged, Combo_bpl_syu.SelectedIndexChanged
         ' Window colour marks the section the type uses, and Control colour greys out the other.
         ' Text matching neither type leaves the colours unchanged.
+        ' SelectedIndexChanged too, as Mono raises no TextChanged for a pick in a DropDownList.
         If Combo_bpl_syu.Text <> "在来工法" And Combo_bpl_syu.Text <> "既製品" Then Exit Sub
         Dim Zairai As Boolean = (Combo_bpl_syu.Text = "在来工法")
         For Each Fld As Control In New Control() {bpl_t, bpl_bx, bpl_by, bpl_zai}

@@ -147,7 +147,7 @@ Partial Friend Class Form_Col_Ele
 
     End Sub
 
-    Private Sub Combo_ste_syu_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo_ste_syu.TextChanged
+    Private Sub Combo_ste_syu_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo_ste_syu.TextChanged, Combo_ste_syu.SelectedIndexChanged
         ' This matches the exact combo text only. While the text is partly typed or cleared,
         ' neither case fires and every field stays as it is.
         Select Case Combo_ste_syu.Text

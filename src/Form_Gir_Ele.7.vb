@@ -954,7 +954,7 @@ Partial Friend Class Form_Gir_Ele
 	''' This runs on every text change and again on Leave. Each run overwrites the mirrored fields
 	''' from the position-0 fields.
 	''' </summary>
-	Private Sub Combo_Ste_syu_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo_Ste_syu.TextChanged, Combo_Ste_syu.Leave
+	Private Sub Combo_Ste_syu_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo_Ste_syu.TextChanged, Combo_Ste_syu.Leave, Combo_Ste_syu.SelectedIndexChanged
 		' The match is exact, with no Trim. A value with spaces around it matches no Case and
 		' changes nothing.
 		Select Case Combo_Ste_syu.Text

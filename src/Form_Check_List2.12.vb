@@ -181,8 +181,8 @@ label_row_del:
             moji = "_" & moji
         End If
 
-        ' A blank category gives "Check_List_改修.dat" and category "A" gives "Check_List_改修_A.dat".
-        Check_File_path = Data_Dir & "\Check_List_改修" & moji & ".dat"
+        ' A blank category gives "Check_List_<kind>.dat" and category "A" gives "Check_List_<kind>_A.dat".
+        Check_File_path = Data_Dir & "\Check_List_" & Koj_kind & moji & ".dat"
 
         Call Get_Flo_menseki()
 
@@ -219,9 +219,9 @@ label_row_del:
         If Len(moji) > 0 Then
             moji = moji & "_"
         End If
-        ' Category "A" with name "X" gives "Check_List_改修_A_matchi_X.dat". With no category it
-        ' gives "Check_List_改修_matchi_X.dat".
-        Matchi_File_path = Data_Dir & "\Check_List_改修_" & moji & "matchi_" & Trim(ComboBox_matchi.Text) & ".dat"
+        ' Category "A" with name "X" gives "Check_List_<kind>_A_matchi_X.dat". With no category it
+        ' gives "Check_List_<kind>_matchi_X.dat".
+        Matchi_File_path = Data_Dir & "\Check_List_" & Koj_kind & "_" & moji & "matchi_" & Trim(ComboBox_matchi.Text) & ".dat"
 
         Call Check_Checksheet_Data()
 

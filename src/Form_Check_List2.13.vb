@@ -18,10 +18,10 @@ Partial Public Class Form_Check_List2
         kouji_kbn_str = Koj_Kbn_file
 
         ' The underscore is added only when a value is present. For example, "A" gives
-        ' "Check_List_改修_A_matchi_<tab>.dat".
+        ' "Check_List_<kind>_A_matchi_<tab>.dat".
         If Len(kouji_kbn_str) > 0 Then kouji_kbn_str = kouji_kbn_str & "_"
 
-        date_file = Data_Dir & "\Check_List_改修_" & kouji_kbn_str & "matchi_" & tab_Nam(Tabpage_sentaku) & ".dat"
+        date_file = Data_Dir & "\Check_List_" & Koj_kind & "_" & kouji_kbn_str & "matchi_" & tab_Nam(Tabpage_sentaku) & ".dat"
 
         dataread_flg = True
 
@@ -275,9 +275,9 @@ Partial Public Class Form_Check_List2
 
         ' A blank work-category selection uses the base file name with no suffix.
         If CBool(Len(Trim(ComboBox_koujikubun.Text))) <> True Then
-            Strstr = Data_Dir & "\Check_List_改修.dat"
+            Strstr = Data_Dir & "\Check_List_" & Koj_kind & ".dat"
         Else
-            Strstr = Data_Dir & "\Check_List_改修_" & Trim(ComboBox_koujikubun.Text) & ".dat"
+            Strstr = Data_Dir & "\Check_List_" & Koj_kind & "_" & Trim(ComboBox_koujikubun.Text) & ".dat"
         End If
 
 

@@ -69,25 +69,25 @@ Partial Public Class Form_Check_List2
                         ' gyo is the last row index. An empty grid gives -1, so the scan and print
                         ' loops do nothing and only the header and frame are drawn.
                         gyo = DataGridView1.Rows.Count - 1
-                        kouji = "１.直接仮設 　 " & Option_Text
+                        kouji = Koj_prn_Nam(0) & Option_Text
                     Case 1
                         gyo = DataGridView2.Rows.Count - 1
-                        kouji = "２.防水改修 　 " & Option_Text
+                        kouji = Koj_prn_Nam(1) & Option_Text
                     Case 2
                         gyo = DataGridView3.Rows.Count - 1
-                        kouji = "３.外壁改修 　 " & Option_Text
+                        kouji = Koj_prn_Nam(2) & Option_Text
                     Case 3
                         gyo = DataGridView4.Rows.Count - 1
-                        kouji = "４.建具改修 　 " & Option_Text
+                        kouji = Koj_prn_Nam(3) & Option_Text
                     Case 4
                         gyo = DataGridView5.Rows.Count - 1
-                        kouji = "５-１.内装改修（床） " & Option_Text
+                        kouji = Koj_prn_Nam(4) & Option_Text
                     Case 5
                         gyo = DataGridView6.Rows.Count - 1
-                        kouji = "５-２.内装改修（壁） " & Option_Text
+                        kouji = Koj_prn_Nam(5) & Option_Text
                     Case 6
                         gyo = DataGridView7.Rows.Count - 1
-                        kouji = "５-３.内装改修（天井） " & Option_Text
+                        kouji = Koj_prn_Nam(6) & Option_Text
                 End Select
 
                 '-----------------------------------------------------------

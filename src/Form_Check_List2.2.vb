@@ -20,8 +20,8 @@ Partial Public Class Form_Check_List2
     Dim Taitol As String = "チェックリスト"
     Dim Buk_kenci_org As String = ""
     Dim Buk_nobe_org As String = ""
-    Dim Buk_kenci_kbn As Double = 0
-    Dim Buk_nobe_kbn As Double = 0
+    Protected Buk_kenci_kbn As Double = 0
+    Protected Buk_nobe_kbn As Double = 0
     Dim Check_File_path As String = ""
     Dim tab_n As Integer = 7
     Dim Matchi_File_path As String = ""

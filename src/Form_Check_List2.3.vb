@@ -40,14 +40,12 @@ Partial Public Class Form_Check_List2
         Call Get_rc_vol_Z()
         '見出し羽拍子シートのタブ名称
         ReDim tab_Nam(tab_n)
-        tab_Nam(0) = "直接仮設"
-        tab_Nam(1) = "防水改修"
-        tab_Nam(2) = "外壁改修"
-        tab_Nam(3) = "建具改修"
-        tab_Nam(4) = "内装改修（床）"
-        tab_Nam(5) = "内装改修（壁）"
-        tab_Nam(6) = "内装改修（天井）"
+        For i = 0 To 6
+            tab_Nam(i) = Koj_tab_Nam(i)
+            TabPage.TabPages(i).Text = tab_Nam(i)
+        Next i
         tab_Nam(7) = "マッチング"
+        Label13.Text = "【" & Koj_kind & "】"
         '躯体区分
         Tategu_n = -1
         '建物概要入力
@@ -159,7 +157,7 @@ Partial Public Class Form_Check_List2
         '積み算出・計算工事区分初期化
         Koj_Kbn_file = ""
         ' The path is set before Get_Flo_menseki and Get_Data run.
-        Check_File_path = Data_Dir & "\" & "Check_List_改修.dat"
+        Check_File_path = Data_Dir & "\" & "Check_List_" & Koj_kind & ".dat"
         Call Get_Flo_menseki()
         '計算データの取得
         '以前計算書ができている場合
@@ -169,15 +167,9 @@ Partial Public Class Form_Check_List2
         'チェック項目           増えた場合+1
         Check_List_n = 6
         ReDim Check_List_nam(Check_List_n)
-        Check_List_nam(0) = "直接仮設"
-        Check_List_nam(1) = "防水改修"
-        Check_List_nam(2) = "外壁改修"
-        Check_List_nam(3) = "建具改修"
-        Check_List_nam(4) = "内装改修（床）"
-        Check_List_nam(5) = "内装改修（壁）"
-        Check_List_nam(6) = "内装改修（天井）"
         'チェック項目を「 照会コンボボックス」にセット
         For i = 0 To Check_List_n
+            Check_List_nam(i) = tab_Nam(i)
             ComboBox_matchi.Items.Add(Check_List_nam(i))
         Next i
         '判定

@@ -367,12 +367,12 @@ Partial Public Class Form_Check_List2
 
         machi_file_neme = Koj_Kbn_file
         ' The underscore is added only when there is a prefix. With Koj_Kbn_file = "X" and tab
-        ' name T the path is Data_Dir\Check_List_改修_X_matchi_T.dat; with no prefix it is
-        ' Data_Dir\Check_List_改修_matchi_T.dat.
+        ' name T the path is Data_Dir\Check_List_<kind>_X_matchi_T.dat; with no prefix it is
+        ' Data_Dir\Check_List_<kind>_matchi_T.dat.
         If Len(machi_file_neme) > 0 Then machi_file_neme = machi_file_neme & "_"
 
         machi_file_name_row = Data_Dir _
-                            & "\Check_List_改修_" & machi_file_neme _
+                            & "\Check_List_" & Koj_kind & "_" & machi_file_neme _
                             & "matchi_" & tab_Nam(TabPage.SelectedIndex) & ".dat"
 
         Dim Exist_Check As Boolean
@@ -471,17 +471,17 @@ Partial Public Class Form_Check_List2
 
             Case "直接仮設"
                 Me.DataGridView1.Rows.Clear()
-            Case "防水改修"
+            Case tab_Nam(1)
                 Me.DataGridView2.Rows.Clear()
-            Case "外壁改修"
+            Case tab_Nam(2)
                 Me.DataGridView3.Rows.Clear()
-            Case "建具改修"
+            Case tab_Nam(3)
                 Me.DataGridView4.Rows.Clear()
-            Case "内装改修（床）"
+            Case tab_Nam(4)
                 Me.DataGridView5.Rows.Clear()
-            Case "内装改修（壁）"
+            Case tab_Nam(5)
                 Me.DataGridView6.Rows.Clear()
-            Case "内装改修（天井）"
+            Case tab_Nam(6)
                 Me.DataGridView7.Rows.Clear()
 
             ' The matching and summary grids are always cleared together.

@@ -100,37 +100,37 @@ Partial Public Class Form_Check_List2
                                 DataGridView1(i, ray_count).Value = Sagyo(i + 1)
                             Next
                             ray_count += 1
-                        Case "防水改修"
+                        Case tab_Nam(1)
                             DataGridView2.Rows.Add()
                             For i = 0 To Grid_Col_n
                                 DataGridView2(i, puts_count).Value = Sagyo(i + 1)
                             Next
                             puts_count += 1
-                        Case "外壁改修"
+                        Case tab_Nam(2)
                             DataGridView3.Rows.Add()
                             For i = 0 To Grid_Col_n
                                 DataGridView3(i, kabe_count).Value = Sagyo(i + 1)
                             Next
                             kabe_count += 1
-                        Case "建具改修"
+                        Case tab_Nam(3)
                             DataGridView4.Rows.Add()
                             For i = 0 To Grid_Col_n
                                 DataGridView4(i, tate_count).Value = Sagyo(i + 1)
                             Next
                             tate_count += 1
-                        Case "内装改修（床）"
+                        Case tab_Nam(4)
                             DataGridView5.Rows.Add()
                             For i = 0 To Grid_Col_n
                                 DataGridView5(i, yuka_count).Value = Sagyo(i + 1)
                             Next
                             yuka_count += 1
-                        Case "内装改修（壁）"
+                        Case tab_Nam(5)
                             DataGridView6.Rows.Add()
                             For i = 0 To Grid_Col_n
                                 DataGridView6(i, kabei_count).Value = Sagyo(i + 1)
                             Next
                             kabei_count += 1
-                        Case "内装改修（天井）"
+                        Case tab_Nam(6)
                             DataGridView7.Rows.Add()
                             For i = 0 To Grid_Col_n
                                 DataGridView7(i, tenn_count).Value = Sagyo(i + 1)
@@ -197,7 +197,7 @@ Partial Public Class Form_Check_List2
         Next
 
 
-        str_sagyo = "防水改修"
+        str_sagyo = tab_Nam(1)
         Dim Col_puts As Integer
         Dim b_puts As Boolean
         For j = 0 To DataGridView2.RowCount - 1
@@ -212,7 +212,7 @@ Partial Public Class Form_Check_List2
             If b_puts Then PrintLine(101, str_all)
         Next
 
-        str_sagyo = "外壁改修"
+        str_sagyo = tab_Nam(2)
         Dim Col_kabe As Integer
         Dim b_kabe As Boolean
         For j = 0 To DataGridView3.RowCount - 1
@@ -227,7 +227,7 @@ Partial Public Class Form_Check_List2
             If b_kabe Then PrintLine(101, str_all)
         Next
 
-        str_sagyo = "建具改修"
+        str_sagyo = tab_Nam(3)
         Dim Col_tate As Integer
         Dim b_tate As Boolean
         For j = 0 To DataGridView4.RowCount - 1
@@ -242,7 +242,7 @@ Partial Public Class Form_Check_List2
             If b_tate Then PrintLine(101, str_all)
         Next
 
-        str_sagyo = "内装改修（床）"
+        str_sagyo = tab_Nam(4)
         Dim Col_yuka As Integer
         Dim b_yuka As Boolean
         For j = 0 To DataGridView5.RowCount - 1
@@ -257,7 +257,7 @@ Partial Public Class Form_Check_List2
             If b_yuka Then PrintLine(101, str_all)
         Next
 
-        str_sagyo = "内装改修（壁）"
+        str_sagyo = tab_Nam(5)
         Dim Col_kabei As Integer
         Dim b_kabei As Boolean
         For j = 0 To DataGridView6.RowCount - 1
@@ -272,7 +272,7 @@ Partial Public Class Form_Check_List2
             If b_kabei Then PrintLine(101, str_all)
         Next
 
-        str_sagyo = "内装改修（天井）"
+        str_sagyo = tab_Nam(6)
         For j = 0 To DataGridView7.RowCount - 1
             str_all = str_sagyo
             Dim b_tenn As Boolean = False

@@ -10,7 +10,7 @@ Partial Public Class Form_Check_List2
     ''' sign, 7 the wording of the rule, 8 the formula text, 11 (first grid only) the symbol other
     ''' rows refer to.
     ''' </summary>
-    Private Sub Make_Data()
+    Protected Overridable Sub Make_Data()
         Dim i As Integer
         Dim S1 As String
         Dim S2 As String

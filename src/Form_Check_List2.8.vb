@@ -48,25 +48,25 @@ Partial Public Class Form_Check_List2
                 Case 0
                     ' Rows run from 0 to RowCount - 1, so a grid with no rows skips both passes.
                     wgyou = DataGridView1.RowCount - 1
-                    wtmsg = "直接仮設"
+                    wtmsg = tab_Nam(j)
                 Case 1
                     wgyou = DataGridView2.RowCount - 1
-                    wtmsg = "防水改修"
+                    wtmsg = tab_Nam(j)
                 Case 2
                     wgyou = DataGridView3.RowCount - 1
-                    wtmsg = "外壁改修"
+                    wtmsg = tab_Nam(j)
                 Case 3
                     wgyou = DataGridView4.RowCount - 1
-                    wtmsg = "建具改修"
+                    wtmsg = tab_Nam(j)
                 Case 4
                     wgyou = DataGridView5.RowCount - 1
-                    wtmsg = "内装改修（床）"
+                    wtmsg = tab_Nam(j)
                 Case 5
                     wgyou = DataGridView6.RowCount - 1
-                    wtmsg = "内装改修（壁）"
+                    wtmsg = tab_Nam(j)
                 Case 6
                     wgyou = DataGridView7.RowCount - 1
-                    wtmsg = "内装改修（天井）"
+                    wtmsg = tab_Nam(j)
             End Select
             ' First pass. Column 3 values of rows marked "+" in column 4 are summed, and each 計
             ' row receives the running sum.
@@ -170,7 +170,7 @@ Partial Public Class Form_Check_List2
                 ' first pass.
                 Select Case j
                     Case 0
-                        wtmsg = "直接仮設"
+                        wtmsg = tab_Nam(j)
                         wdetaka = Trim(DataGridView1.Item(1, i).Value)
                         wkeisanhouhou = Trim(DataGridView1.Item(3, i).Value)
                         wk_kasan = Trim(DataGridView1.Item(4, i).Value)
@@ -183,7 +183,7 @@ Partial Public Class Form_Check_List2
                         wk_km_tuika = Trim(DataGridView1.Item(13, i).Value)
                         wk_menseki = Trim(DataGridView1.Item(14, i).Value)
                     Case 1
-                        wtmsg = "防水改修"
+                        wtmsg = tab_Nam(j)
                         wdetaka = Trim(DataGridView2.Item(1, i).Value)
                         wkeisanhouhou = Trim(DataGridView2.Item(3, i).Value)
                         wk_kasan = Trim(DataGridView2.Item(4, i).Value)
@@ -196,7 +196,7 @@ Partial Public Class Form_Check_List2
                         wk_km_tuika = Trim(DataGridView2.Item(13, i).Value)
                         wk_menseki = Trim(DataGridView2.Item(14, i).Value)
                     Case 2
-                        wtmsg = "外壁改修"
+                        wtmsg = tab_Nam(j)
                         wdetaka = Trim(DataGridView3.Item(1, i).Value)
                         wkeisanhouhou = Trim(DataGridView3.Item(3, i).Value)
                         wk_kasan = Trim(DataGridView3.Item(4, i).Value)
@@ -209,7 +209,7 @@ Partial Public Class Form_Check_List2
                         wk_km_tuika = Trim(DataGridView3.Item(13, i).Value)
                         wk_menseki = Trim(DataGridView3.Item(14, i).Value)
                     Case 3
-                        wtmsg = "建具改修"
+                        wtmsg = tab_Nam(j)
                         wdetaka = Trim(DataGridView4.Item(1, i).Value)
                         wkeisanhouhou = Trim(DataGridView4.Item(3, i).Value)
                         wk_kasan = Trim(DataGridView4.Item(4, i).Value)
@@ -222,7 +222,7 @@ Partial Public Class Form_Check_List2
                         wk_km_tuika = Trim(DataGridView4.Item(13, i).Value)
                         wk_menseki = Trim(DataGridView4.Item(14, i).Value)
                     Case 4
-                        wtmsg = "内装改修（床）"
+                        wtmsg = tab_Nam(j)
                         wdetaka = Trim(DataGridView5.Item(1, i).Value)
                         wkeisanhouhou = Trim(DataGridView5.Item(3, i).Value)
                         wk_kasan = Trim(DataGridView5.Item(4, i).Value)
@@ -235,7 +235,7 @@ Partial Public Class Form_Check_List2
                         wk_km_tuika = Trim(DataGridView5.Item(13, i).Value)
                         wk_menseki = Trim(DataGridView5.Item(14, i).Value)
                     Case 5
-                        wtmsg = "内装改修（壁）"
+                        wtmsg = tab_Nam(j)
                         wdetaka = Trim(DataGridView6.Item(1, i).Value)
                         wkeisanhouhou = Trim(DataGridView6.Item(3, i).Value)
                         wk_kasan = Trim(DataGridView6.Item(4, i).Value)
@@ -248,7 +248,7 @@ Partial Public Class Form_Check_List2
                         wk_km_tuika = Trim(DataGridView6.Item(13, i).Value)
                         wk_menseki = Trim(DataGridView6.Item(14, i).Value)
                     Case 6
-                        wtmsg = "内装改修（天井）"
+                        wtmsg = tab_Nam(j)
                         wdetaka = Trim(DataGridView7.Item(1, i).Value)
                         wkeisanhouhou = Trim(DataGridView7.Item(3, i).Value)
                         wk_kasan = Trim(DataGridView7.Item(4, i).Value)

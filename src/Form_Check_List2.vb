@@ -87,6 +87,15 @@ Partial Public Class Form_Check_List2
 
 
     Dim tab_Nam() As String
+    ''' <summary>
+    ''' The kind of sheet: 改修 here, 新営 in Form_Check_List, which inherits this form. It names the
+    ''' files Check_List_<kind>[_区分].dat and Check_List_<kind>_[区分_]matchi_<tab>.dat. Koj_tab_Nam
+    ''' holds the names of tabs 0 to 6, which are also the section labels in the file, and
+    ''' Koj_prn_Nam their printed headings.
+    ''' </summary>
+    Protected Koj_kind As String = "改修"
+    Protected Koj_tab_Nam() As String = {"直接仮設", "防水改修", "外壁改修", "建具改修", "内装改修（床）", "内装改修（壁）", "内装改修（天井）"}
+    Protected Koj_prn_Nam() As String = {"１.直接仮設 　 ", "２.防水改修 　 ", "３.外壁改修 　 ", "４.建具改修 　 ", "５-１.内装改修（床） ", "５-２.内装改修（壁） ", "５-３.内装改修（天井） "}
 
     Dim GridCol_max As Integer
 

@@ -10,6 +10,10 @@ Partial Public Class Form_Check_List2
 
         ''まとめ
         Dim i As Integer
+        ' Under Mono a grid already on screen has its current cell in the new-entry row, and that
+        ' row then keeps the cells it had before the column swap below, one short of Grid_Col_n +
+        ' 1, so Put_Data fails on it. With no current cell the row is built anew after the swap.
+        DataGridView1.CurrentCell = Nothing
         ' The loop is inclusive, so Grid_Col_n is the last column index, not the column count.
         ' Every category grid must have at least Grid_Col_n + 1 columns, and Grid_Col_n must be
         ' set before this runs.

@@ -38,6 +38,7 @@ Partial Class Form_Fnd_Ele
     Friend WithEvents 貼付けToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents 削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 基礎リスト図ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Combo_Ftyp As System.Windows.Forms.ComboBox
     Public WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents Label31 As System.Windows.Forms.Label

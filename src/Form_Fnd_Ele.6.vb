@@ -251,5 +251,47 @@ Partial Class Form_Fnd_Ele
 
     End Sub
 
+    '============================ 基礎リスト図 =============================
+    Private Sub 基礎リスト図ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 基礎リスト図ToolStripMenuItem.Click
+        '表示中の基礎を保存し、一覧ファイルから作図する
+        If Len(Trim(bfu.Text)) > 0 Then Call Put_data(0)
+
+        'レイアウト（A3・1/100・一段3基礎、見出しは作図符号、文字間隔は環境設定のDXF文字間隔）
+        Layout_Tmp_path = Data_Dir & "\Temp\Fnd_Lst_Layout.tmp"
+        FileOpen(1, Layout_Tmp_path, OpenMode.Output)
+        PrintLine(1, "基礎リスト|用紙ｻｲｽﾞ|A3|")
+        PrintLine(1, "基礎リスト|枠書式|基礎|")
+        PrintLine(1, "基礎リスト|図面ﾀｲﾄﾙ|基礎リスト|")
+        PrintLine(1, "基礎リスト|出力ﾌｧｲﾙ名|基礎リスト|")
+        PrintLine(1, "基礎リスト|作図ｽｹｰﾙ|1/100|")
+        PrintLine(1, "基礎リスト|作図列数|3|")
+        PrintLine(1, "基礎リスト|作図段数|" & (List_no.Items.Count + 2) \ 3 & "|")
+        PrintLine(1, "基礎リスト|枠ﾀｲﾄﾙ|100|10|")
+        PrintLine(1, "基礎リスト|寸法|4|4|3|20|")
+        PrintLine(1, "基礎リスト|文字0|4|3.5|" & Dxf_moj_kankaku & "|")
+        PrintLine(1, "基礎リスト|文字1|2.5|2|" & Dxf_moj_kankaku & "|")
+        Dim i As Integer
+        Dim f_u As String = ""
+        Dim b_z As String = ""
+        For i = 0 To List_no.Items.Count - 1
+            Fnd_Ele_Get(Trim(Strings.Left(List_no.Items(i), 10)))
+            f_u = f_u & Fnd_Sfu & "|"
+            b_z = b_z & Fnd_Bfu & "|"
+            If i Mod 3 = 2 Or i = List_no.Items.Count - 1 Then
+                PrintLine(1, "基礎リスト|レイアウト|" & (i \ 3) * 2 & "|" & f_u)
+                PrintLine(1, "基礎リスト|レイアウト|" & (i \ 3) * 2 + 1 & "|" & b_z)
+                f_u = ""
+                b_z = ""
+            End If
+        Next i
+        FileClose(1)
+
+        '作図要素ファイル(#51)に作図し、作図結果表示でDXF出力・A3印刷
+        Drawing_Element_path = Data_Dir & "\Temp\Drawing_Element.tmp"
+        FileOpen(51, Drawing_Element_path, OpenMode.Output)
+        Call Drawing_Fnd_Lst()
+        FileClose(51)
+        Form_Drawing_Form.Show()
+    End Sub
 
 End Class

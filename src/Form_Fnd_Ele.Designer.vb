@@ -170,6 +170,7 @@ Partial Class Form_Fnd_Ele
         Me.貼付けToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator
         Me.削除ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.基礎リスト図ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.Label16 = New System.Windows.Forms.Label
         Me.Label17 = New System.Windows.Forms.Label
         Me.Label18 = New System.Windows.Forms.Label
@@ -1904,7 +1905,7 @@ Partial Class Form_Fnd_Ele
         '
         'ContextMenuStrip3
         '
-        Me.ContextMenuStrip3.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.コピーToolStripMenuItem, Me.貼付けToolStripMenuItem, Me.ToolStripMenuItem1, Me.削除ToolStripMenuItem})
+        Me.ContextMenuStrip3.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.コピーToolStripMenuItem, Me.貼付けToolStripMenuItem, Me.ToolStripMenuItem1, Me.削除ToolStripMenuItem, Me.基礎リスト図ToolStripMenuItem})
         Me.ContextMenuStrip3.Name = "ContextMenuStrip3"
         Me.ContextMenuStrip3.Size = New System.Drawing.Size(108, 76)
         '
@@ -1930,6 +1931,12 @@ Partial Class Form_Fnd_Ele
         Me.削除ToolStripMenuItem.Name = "削除ToolStripMenuItem"
         Me.削除ToolStripMenuItem.Size = New System.Drawing.Size(107, 22)
         Me.削除ToolStripMenuItem.Text = "削除"
+        '
+        '基礎リスト図ToolStripMenuItem
+        '
+        Me.基礎リスト図ToolStripMenuItem.Name = "基礎リスト図ToolStripMenuItem"
+        Me.基礎リスト図ToolStripMenuItem.Size = New System.Drawing.Size(107, 22)
+        Me.基礎リスト図ToolStripMenuItem.Text = "基礎リスト図"
         '
         'Label16
         '

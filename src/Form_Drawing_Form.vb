@@ -256,7 +256,7 @@ Public Class Form_Drawing_Form
             PrintDocument1.PrinterSettings.PaperSizes
             ' If the printer offers no A3 size, its default paper is kept. If several sizes are
             ' A3, the last one is used.
-            If ps.Kind = System.Drawing.Printing.PaperKind.A3 Then
+            If ps.Kind = System.Drawing.Printing.PaperKind.A3 Or ps.PaperName = "A3" Then
                 'A3を印刷できるようにする
                 PrintDocument1.DefaultPageSettings.PaperSize = ps
                 a3ok = True

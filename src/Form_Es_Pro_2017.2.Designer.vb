@@ -34,6 +34,7 @@ Partial Class Form_Es_Pro_2017
     Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents 鉄骨ﾏｽﾀｰToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 鉄骨材種ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 鋼種ﾏｽﾀｰToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents 鋼材ﾏｽﾀｰToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 数値まるめロスToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -318,6 +318,19 @@ Partial Friend Class Form_Es_Pro_2017
         Form_Mas_Steel_Zsyu.Show()
     End Sub
 
+    Private Sub 鋼種ﾏｽﾀｰToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 鋼種ﾏｽﾀｰToolStripMenuItem.Click
+
+        Dim Row As System.Windows.Forms.DataGridViewRow
+        For Each Row In DataGridView1.SelectedRows
+            If DataGridView1.RowCount - 1 = Row.Index Then ' 現在の行が選択されたか調べる
+                ans = MessageBox.Show("物件が選択されていません。", Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End If
+        Next
+
+        Form_Mas_Ste_Zai.Show()
+    End Sub
+
     Private Sub 鋼材ﾏｽﾀｰToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 鋼材ﾏｽﾀｰToolStripMenuItem.Click
 
         Dim Row As System.Windows.Forms.DataGridViewRow

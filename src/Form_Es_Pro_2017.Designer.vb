@@ -100,6 +100,7 @@ Partial Class Form_Es_Pro_2017
         Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripSeparator()
         Me.鉄骨ﾏｽﾀｰToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.鉄骨材種ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.鋼種ﾏｽﾀｰToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem10 = New System.Windows.Forms.ToolStripSeparator()
         Me.鋼材ﾏｽﾀｰToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.チェックシートToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -715,7 +716,7 @@ Partial Class Form_Es_Pro_2017
         '
         '鉄骨ﾏｽﾀｰToolStripMenuItem
         '
-        Me.鉄骨ﾏｽﾀｰToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.鉄骨材種ToolStripMenuItem, Me.ToolStripMenuItem10, Me.鋼材ﾏｽﾀｰToolStripMenuItem})
+        Me.鉄骨ﾏｽﾀｰToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.鉄骨材種ToolStripMenuItem, Me.鋼種ﾏｽﾀｰToolStripMenuItem, Me.ToolStripMenuItem10, Me.鋼材ﾏｽﾀｰToolStripMenuItem})
         Me.鉄骨ﾏｽﾀｰToolStripMenuItem.Name = "鉄骨ﾏｽﾀｰToolStripMenuItem"
         Me.鉄骨ﾏｽﾀｰToolStripMenuItem.Size = New System.Drawing.Size(170, 22)
         Me.鉄骨ﾏｽﾀｰToolStripMenuItem.Text = "鉄骨ﾏｽﾀｰ"
@@ -725,6 +726,12 @@ Partial Class Form_Es_Pro_2017
         Me.鉄骨材種ToolStripMenuItem.Name = "鉄骨材種ToolStripMenuItem"
         Me.鉄骨材種ToolStripMenuItem.Size = New System.Drawing.Size(122, 22)
         Me.鉄骨材種ToolStripMenuItem.Text = "鉄骨材種"
+        '
+        '鋼種ﾏｽﾀｰToolStripMenuItem
+        '
+        Me.鋼種ﾏｽﾀｰToolStripMenuItem.Name = "鋼種ﾏｽﾀｰToolStripMenuItem"
+        Me.鋼種ﾏｽﾀｰToolStripMenuItem.Size = New System.Drawing.Size(122, 22)
+        Me.鋼種ﾏｽﾀｰToolStripMenuItem.Text = "鋼種ﾏｽﾀｰ"
         '
         'ToolStripMenuItem10
         '

@@ -46,6 +46,76 @@ Partial Public Class Form_Manual_Link
     End Sub
 
     '*************************************************************************************************
+    '       データー名称        : サブルーチン　Button1_Click
+    '       関数内容            : リンク実行　リンクファイル（部位記号:ﾘﾝｸ区分:値…）の部位記号を Bui.cfg
+    '                             （部位記号:部位名称）、ﾘﾝｸ区分を工種ﾏｽﾀｰ（mas_Koj_Syu.dat）の工種名称に
+    '                             置換え、部位名称|工種名称|値… を出力ファイルに書く
+    '*************************************************************************************************
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs)
+        Dim Cfg_path As String = Label_BuiCFG_Dir.Text & "\Bui.cfg"
+        Dim Kou_path As String = Label_KouMas_Dir.Text & "\mas_Koj_Syu.dat"
+        Dim fn As String
+        For Each fn In New String() {inp_TextBox.Text, Cfg_path, Kou_path}
+            If Len(Dir(fn, FileAttribute.Normal)) <= 0 Then
+                Call Msg_Box("<" & fn & ">が見当たりません。処理中止します。", Taitol)
+                Exit Sub
+            End If
+        Next
+
+        Dim Ele_n As Short = 30
+        Dim Ele(Ele_n) As Object
+        Dim Bui_kig(0) As String, Bui_nam(0) As String
+        Dim Kou_kig(0) As String, Kou_nam(0) As String
+        Dim n As Integer = 0
+        FileOpen(1, Cfg_path, OpenMode.Input)
+        While Not EOF(1)
+            Call Line_Analysis_Link(LineInput(1), Ele, Ele_n)
+            n = n + 1
+            ReDim Preserve Bui_kig(n), Bui_nam(n)
+            Bui_kig(n) = Ele(0)
+            Bui_nam(n) = Ele(1)
+        End While
+        FileClose(1)
+        n = 0
+        FileOpen(1, Kou_path, OpenMode.Input)
+        While Not EOF(1)
+            Call Line_Analysis_IO(LineInput(1), Ele, Ele_n)
+            n = n + 1
+            ReDim Preserve Kou_kig(n), Kou_nam(n)
+            Kou_kig(n) = Ele(2)
+            Kou_nam(n) = Ele(0)
+        End While
+        FileClose(1)
+
+        Dim buf As String
+        Dim Bui As Integer, Kou As Integer, Out_n As Integer = 0, Err_n As Integer = 0
+        ListBox1.Items.Clear()
+        FileOpen(1, inp_TextBox.Text, OpenMode.Input)
+        FileOpen(2, out_TextBox.Text, OpenMode.Output)
+        While Not EOF(1)
+            buf = Trim(LineInput(1))
+            If Len(buf) > 0 Then
+                Call Line_Analysis_Link(buf, Ele, Ele_n)
+                Bui = Array.IndexOf(Bui_kig, Ele(0), 1)
+                Kou = Array.IndexOf(Kou_kig, Ele(1), 1)
+                If Bui > 0 And Kou > 0 Then
+                    buf = Bui_nam(Bui) & Ele_k & Kou_nam(Kou) & Ele_k & Replace(Mid(buf, Len(Ele(0)) + Len(Ele(1)) + 3), ":", Ele_k)
+                    PrintLine(2, buf)
+                    Out_n = Out_n + 1
+                Else
+                    buf = "×" & buf
+                    Err_n = Err_n + 1
+                End If
+                ListBox1.Items.Add(buf)
+            End If
+        End While
+        FileClose(2)
+        FileClose(1)
+        Call Msg_Box("リンクしました。出力 " & Out_n & " 行、対象外（×） " & Err_n & " 行", Taitol)
+    End Sub
+
+    '*************************************************************************************************
     '       データー名称        : サブルーチン　Msg_Box
     '       関数内容            : メツセージボックスを表示
     '       作成日の日付        : 2018/10/16

@@ -517,4 +517,8 @@ Partial Public Class Form_Manual_Tekkotu
 
 #End Region
 
+    Private Sub データリンクToolStripMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles データリンクToolStripMenuItem2.Click
+        Form_Manual_Link.Show()
+    End Sub
+
 End Class

@@ -56,9 +56,9 @@ Public Class Form_Mas_Ste_Zai
                 Do Until sr.EndOfStream
 
                     ln = sr.ReadLine
-                    ' The writer appends "|" after every field, including the last one, so each
-                    ' split line ends with one empty element.
-                    DataGridView1.Rows.Add(ln.Split("|"))
+                    ' The writer appends "|" after every field, including the last one; it is
+                    ' trimmed so the split gives no more values than the grid has columns.
+                    DataGridView1.Rows.Add(ln.TrimEnd("|"c).Split("|"))
 
                 Loop
 

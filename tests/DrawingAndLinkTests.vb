@@ -1,7 +1,7 @@
 Imports Es_Pro_2017.My
 
 Public Class DrawingAndLinkTests
-    ' Two footings, 2000 and 3000 wide, in the form Fnd_Ele_Put writes them.
+    ' A footing in the form Fnd_Ele_Put writes it.
     Private Shared Function Footing(fu As String, w As Integer) As String()
         Return {fu & "|部材符号", fu & "|作図符号|" & fu, fu & "|タイプ|直接基礎|四角|X", fu & "|杭形状|0||||",
                 fu & "|基礎形状|" & w & "|" & w & "|100|300|0|800|0", fu & "|ﾍﾞｰｽ筋X|D13|10|200|||",
@@ -9,34 +9,127 @@ Public Class DrawingAndLinkTests
                 fu & "|地業|一般地業|60|50|100|0|"}
     End Function
 
-    Private Shared Function OpenFndList(t As TestFolder) As Form_Fnd_Ele
+    ' The foundation list (its menu is licence-gated, so it is opened directly) with F1 2000 and
+    ' F2 3000 wide, drawn from its list menu into 作図結果表示.
+    Private Shared Function DrawFndList(t As TestFolder) As Form_Drawing_Form
         File.WriteAllLines(t.InWork("物件", "Fnd_Ele_Lst.dat"), Footing("F1", 2000).Concat(Footing("F2", 3000)))
-        File.WriteAllText(t.InWork("物件", "mas_SteelBar_zai.dat"), "SD295A||" & vbLf)
         Dialogs.Start()
         MyProject.Forms.Form_Es_Pro_2017.Show()
+        MyProject.Forms.Form_Fnd_Ele.Show()
         Application.DoEvents()
-        Dim f = MyProject.Forms.Form_Fnd_Ele
+        MyProject.Forms.Form_Fnd_Ele.基礎リスト図ToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Return MyProject.Forms.Form_Drawing_Form
+    End Function
+
+    Private Shared Sub CloseAll()
+        MyProject.Forms.Form_Drawing_Form.Close()
+        MyProject.Forms.Form_Fnd_Ele.Close()
+        MyProject.Forms.Form_Es_Pro_2017.Close()
+    End Sub
+
+    <Fact>
+    Public Sub J88_Foundation_list_is_drawn_shown_written_as_DXF_and_printed_on_A3()
+        Dim t As New TestFolder("物件")
+        Dim d = DrawFndList(t)
+        Try
+            Assert.True(d.Visible)
+            Dim ele = File.ReadAllLines(t.InWork("物件", "Temp", "Drawing_Element.tmp"))
+            Assert.Contains(ele, Function(l) l.StartsWith("ﾘｽﾄ枠|文字|黒|F2|"))
+            ' DXF (JWW): the concrete outlines of the two footings, 2000 and 3000 wide; in the
+            ' demo mode every text reads ﾃﾞﾓﾊﾞﾝﾃﾞｽ!.
+            Dim dxf = File.ReadAllLines(Path.Combine(t.Root, "基礎リスト.DXF")).Select(Function(l) l.Trim()).ToArray()
+            Dim widths As New List(Of Double)
+            For i = 1 To dxf.Length - 12
+                If dxf(i) = "LINE" AndAlso dxf(i + 2) = "_0-1_" AndAlso dxf(i + 10) = dxf(i + 14) Then widths.Add(Val(dxf(i + 12)) - Val(dxf(i + 8)))
+            Next
+            Assert.Contains(2000.0, widths)
+            Assert.Contains(3000.0, widths)
+            Assert.DoesNotContain("F2", dxf)
+            Assert.Contains("ﾃﾞﾓﾊﾞﾝﾃﾞｽ!", dxf)
+            Assert.Equal("EOF", dxf.Last())
+            ' プリンター出力(A3), answered はい: printed landscape on A3.
+            d.Button_Prn.PerformClick()
+            Assert.Equal("A3", d.PrintDocument1.DefaultPageSettings.PaperSize.PaperName)
+            Assert.True(d.PrintDocument1.DefaultPageSettings.Landscape)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J88_Print_not_confirmed_prints_nothing()
+        Dim t As New TestFolder("物件")
+        Dim d = DrawFndList(t)
+        Try
+            Dim printed = False
+            AddHandler d.PrintDocument1.PrintPage, Sub() printed = True
+            Dialogs.Start(DialogResult.Cancel)
+            d.Button_Prn.PerformClick()
+            Assert.True(Dialogs.Saw("A3ﾌﾟﾘﾝﾀｰに出力します"))
+            Assert.False(printed)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    Private Shared Function Link(t As TestFolder) As Form_Manual_Link
+        File.WriteAllLines(Path.Combine(t.Common, "mas_Koj_Syu.dat"), {"コンクリート|RC|C|", "型枠|RC|K|"})
+        File.WriteAllLines(Path.Combine(t.Root, "link.txt"), {"B1:C:Fc21:12.5:m3", "B2:K::40:m2", "B9:C:Fc21:1:m3"})
+        Dialogs.Start()
+        Dim f = MyProject.Forms.Form_Manual_Link
         f.Show()
-        Application.DoEvents()
+        f.inp_TextBox.Text = Path.Combine(t.Root, "link.txt")
+        f.Label_BuiCFG_Dir.Text = t.Root
+        f.Label_KouMas_Dir.Text = t.Common
+        f.out_TextBox.Text = Path.Combine(t.Root, "link.dat")
         Return f
     End Function
 
     <Fact>
-    Public Sub J88_Foundation_list_drawing_is_shown_and_written_as_DXF()
+    Public Sub Link_run_names_parts_from_Bui_cfg_and_trades_from_the_trade_master()
         Dim t As New TestFolder("物件")
-        Dim f = OpenFndList(t)
+        File.WriteAllLines(Path.Combine(t.Root, "Bui.cfg"), {"B1:基礎", "B2:柱"})
+        Dim f = Link(t)
         Try
-            f.基礎リスト図ToolStripMenuItem.PerformClick()
-            Application.DoEvents()
-            Dim ele = File.ReadAllLines(t.InWork("物件", "Temp", "Drawing_Element.tmp"))
-            Assert.Contains(ele, Function(l) l.StartsWith("ﾘｽﾄ枠|文字|黒|F2|"))
-            Assert.True(MyProject.Forms.Form_Drawing_Form.Visible)
-            Dim dxf = File.ReadAllLines(Path.Combine(t.Root, "基礎リスト.DXF"))
-            Assert.Equal("EOF", dxf.Last())
+            f.Button1.PerformClick()
+            Assert.Equal({"基礎|コンクリート|Fc21|12.5|m3", "柱|型枠||40|m2"}, File.ReadAllLines(Path.Combine(t.Root, "link.dat")))
+            Assert.Contains("×B9:C:Fc21:1:m3", f.ListBox1.Items.Cast(Of String)())
+            Assert.True(Dialogs.Saw("出力 2 行、対象外（×） 1 行"))
         Finally
-            MyProject.Forms.Form_Drawing_Form.Close()
             f.Close()
-            MyProject.Forms.Form_Es_Pro_2017.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Link_without_Bui_cfg_stops_and_writes_nothing()
+        Dim t As New TestFolder("物件")
+        Dim f = Link(t)
+        Try
+            f.Button1.PerformClick()
+            Assert.True(Dialogs.Saw("Bui.cfg>が見当たりません。処理中止します。"))
+            Assert.False(File.Exists(Path.Combine(t.Root, "link.dat")))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Steel_grade_master_opens_from_the_master_menu_and_saves_to_the_master_folder()
+        Dim t As New TestFolder("物件")
+        Dialogs.Start()
+        Dim m = MyProject.Forms.Form_Es_Pro_2017
+        m.Show()
+        Application.DoEvents()
+        Try
+            m.鋼種ﾏｽﾀｰToolStripMenuItem.PerformClick()
+            Dim f = MyProject.Forms.Form_Mas_Ste_Zai
+            Assert.Equal("SS400", f.DataGridView1(0, 0).Value)
+            f.DataGridView1(1, 0).Value = "240"
+            f.Close()
+            Assert.StartsWith("SS400|240|", File.ReadAllLines(Path.Combine(t.Master, "mas_Ste_Zai.dat"))(0))
+        Finally
+            m.Close()
         End Try
     End Sub
 End Class

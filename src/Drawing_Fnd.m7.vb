@@ -81,7 +81,7 @@ Module Module_Drawing_Fnd_Lst
 
         Call Draw_List_Waku()
 
-        FileName = Data_Dir & "\Kui_Ele_*.tmp"
+        FileName = Data_Dir & "\Temp\Kui_Ele_*.tmp"
         ' Kill raises an error when no file matches, so it runs only after Dir has found at least
         ' one Kui_Ele_*.tmp file. The wildcard removes all of them.
         If Len(Dir(FileName, FileAttribute.Normal)) > 0 Then

@@ -268,8 +268,8 @@ Partial Class Form_Fnd_Ele
         PrintLine(1, "基礎リスト|作図段数|" & (List_no.Items.Count + 2) \ 3 & "|")
         PrintLine(1, "基礎リスト|枠ﾀｲﾄﾙ|100|10|")
         PrintLine(1, "基礎リスト|寸法|4|4|3|20|")
-        PrintLine(1, "基礎リスト|文字0|4|3.5|" & Dxf_moj_kankaku & "|")
-        PrintLine(1, "基礎リスト|文字1|2.5|2|" & Dxf_moj_kankaku & "|")
+        PrintLine(1, "基礎リスト|文字0|4|3.5|" & Val(Form_Es_Pro_2017.Dxf_mk.Text) & "|")
+        PrintLine(1, "基礎リスト|文字1|2.5|2|" & Val(Form_Es_Pro_2017.Dxf_mk.Text) & "|")
         Dim i As Integer
         Dim f_u As String = ""
         Dim b_z As String = ""

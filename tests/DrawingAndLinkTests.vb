@@ -15,6 +15,7 @@ Public Class DrawingAndLinkTests
         File.WriteAllLines(t.InWork("物件", "Fnd_Ele_Lst.dat"), Footing("F1", 2000).Concat(Footing("F2", 3000)))
         Dialogs.Start()
         MyProject.Forms.Form_Es_Pro_2017.Show()
+        MyProject.Forms.Form_Es_Pro_2017.Dxf_mk.Text = "1"
         MyProject.Forms.Form_Fnd_Ele.Show()
         Application.DoEvents()
         MyProject.Forms.Form_Fnd_Ele.基礎リスト図ToolStripMenuItem.PerformClick()
@@ -35,7 +36,8 @@ Public Class DrawingAndLinkTests
         Try
             Assert.True(d.Visible)
             Dim ele = File.ReadAllLines(t.InWork("物件", "Temp", "Drawing_Element.tmp"))
-            Assert.Contains(ele, Function(l) l.StartsWith("ﾘｽﾄ枠|文字|黒|F2|"))
+            ' The F2 label, spaced by the DXF文字間隔 of 環境設定 (1 mm on the sheet, 100 at 1/100).
+            Assert.Contains(ele, Function(l) l.StartsWith("ﾘｽﾄ枠|文字|黒|F2|") AndAlso l.EndsWith("|100"))
             ' DXF (JWW): the concrete outlines of the two footings, 2000 and 3000 wide; in the
             ' demo mode every text reads ﾃﾞﾓﾊﾞﾝﾃﾞｽ!.
             Dim dxf = File.ReadAllLines(Path.Combine(t.Root, "基礎リスト.DXF")).Select(Function(l) l.Trim()).ToArray()

@@ -42,7 +42,7 @@ Public Class DrawingAndLinkTests
             ' demo mode every text reads ﾃﾞﾓﾊﾞﾝﾃﾞｽ!.
             Dim dxf = File.ReadAllLines(Path.Combine(t.Root, "基礎リスト.DXF")).Select(Function(l) l.Trim()).ToArray()
             Dim widths As New List(Of Double)
-            For i = 1 To dxf.Length - 12
+            For i = 1 To dxf.Length - 15
                 If dxf(i) = "LINE" AndAlso dxf(i + 2) = "_0-1_" AndAlso dxf(i + 10) = dxf(i + 14) Then widths.Add(Val(dxf(i + 12)) - Val(dxf(i + 8)))
             Next
             Assert.Contains(2000.0, widths)

@@ -132,16 +132,16 @@ Partial Module Module_Calc_Rc_Fnd
 
             ElseIf Not (koujo) And InStr(buf, "梁配置") <> 0 Then
 
-                ' Each beam takes five fields, its code at 2, 7, 12, 17 and its level in the next
-                ' field.
+                ' Each beam takes four fields (code, level, width, depth), its code at 2, 6, 10, 14
+                ' and its level in the next field.
                 gnm(0) = item(2)
                 glv(0) = Val(item(3)) * 0.001
-                gnm(1) = item(7)
-                glv(1) = Val(item(8)) * 0.001
-                gnm(2) = item(12)
-                glv(2) = Val(item(13)) * 0.001
-                gnm(3) = item(17)
-                glv(3) = Val(item(18)) * 0.001
+                gnm(1) = item(6)
+                glv(1) = Val(item(7)) * 0.001
+                gnm(2) = item(10)
+                glv(2) = Val(item(11)) * 0.001
+                gnm(3) = item(14)
+                glv(3) = Val(item(15)) * 0.001
 
                 ' The calculation runs on the 梁配置 line, so the footing and column lines must come
                 ' before it.

@@ -142,12 +142,12 @@ Partial Module Module_Calc_Rc_Ichiren
                     PrintLine(12, temp_line)
 
                     temp_line = data_line & "梁配置"
-                    ' Four beam entries in the order L, R, U, D, each written as sign, level and
-                    ' "|||".
-                    temp_line = temp_line & ele_k & .gfu_L & ele_k & CStr(.glv_L) & "|||"
-                    temp_line = temp_line & ele_k & .gfu_R & ele_k & CStr(.glv_R) & "|||"
-                    temp_line = temp_line & ele_k & .gfu_U & ele_k & CStr(.glv_U) & "|||"
-                    temp_line = temp_line & ele_k & .gfu_D & ele_k & CStr(.glv_D) & "|||"
+                    ' Four beam entries in the order L, R, U, D, each written as sign, level and two
+                    ' empty fields (width, depth), the layout the 個別基礎 screen writes.
+                    temp_line = temp_line & ele_k & .gfu_L & ele_k & CStr(.glv_L) & "||"
+                    temp_line = temp_line & ele_k & .gfu_R & ele_k & CStr(.glv_R) & "||"
+                    temp_line = temp_line & ele_k & .gfu_U & ele_k & CStr(.glv_U) & "||"
+                    temp_line = temp_line & ele_k & .gfu_D & ele_k & CStr(.glv_D) & "||"
                     PrintLine(12, temp_line)
 
                 End With

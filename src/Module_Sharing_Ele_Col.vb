@@ -235,7 +235,7 @@ Module Module_Sharing_Ele_Col
                                 Bkai = fug
                                 Dim path As String
 
-                                path = Data_Dir & "\Temp\Col_Ele_" & Set_Ident_Code(Bkai) & ".Tmp"
+                                path = Data_Dir & "\Temp\Col_Ele_" & Set_Ident_Code(Bkai) & ".tmp"
                                 ' Output mode truncates, so an existing temp file for this mark is
                                 ' replaced, not appended to.
                                 FileOpen(201, path, OpenMode.Output)

@@ -196,7 +196,7 @@ Module Module_Sharing_Ele_Fnd
 
                                 Fug = fug_
 
-                                Dim fn As String = Data_Dir + "\Temp\Fnd_Ele_" + Set_Ident_Code(Fug) + ".Tmp"
+                                Dim fn As String = Data_Dir + "\Temp\Fnd_Ele_" + Set_Ident_Code(Fug) + ".tmp"
                                 ' Output mode truncates, so each header starts a fresh temp file
                                 ' for that member.
                                 FileOpen(201, fn, OpenMode.Output)

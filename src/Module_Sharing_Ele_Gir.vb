@@ -187,9 +187,7 @@ Module Module_Sharing_Ele_Gir
                                     FileClose(201)
                                 End If
                                 Tmp_token = Tmp_sub
-                                ' Gir_Ele_Put and Gir_Ele_Get build this name with ".tmp". Windows
-                                ' file names ignore case, so both names refer to the same file.
-                                Dim Tmp_File As String = Data_Dir & "\Temp\Gir_Ele_" & Set_Ident_Code(Tmp_token) & ".Tmp"
+                                Dim Tmp_File As String = Data_Dir & "\Temp\Gir_Ele_" & Set_Ident_Code(Tmp_token) & ".tmp"
                                 ' Output mode truncates any file already there, so each run
                                 ' rebuilds the member's file from the list.
                                 FileOpen(201, Tmp_File, OpenMode.Output)

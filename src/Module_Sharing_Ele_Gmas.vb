@@ -146,9 +146,7 @@ Module Module_Sharing_Ele_Gmas
                     FileClose(11)
                 End If
                 temp = temp_bfu
-                ' This name differs from ".tmp" in Put and Get only by case, which Windows
-                ' ignores, so all three use the same file.
-                Dim ta As String = Data_Dir & "\Temp\Gmas_Ele_" & Set_Ident_Code(temp) & ".Tmp"
+                Dim ta As String = Data_Dir & "\Temp\Gmas_Ele_" & Set_Ident_Code(temp) & ".tmp"
                 ' Output mode overwrites any earlier temp file for this member.
                 FileOpen(11, ta, OpenMode.Output)
                 PrintLine(11, test)

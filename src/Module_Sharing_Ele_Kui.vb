@@ -98,7 +98,7 @@ Module Module_Sharing_Ele_Kui
                                     FileClose(101)
                                 End If
                                 Wk_Bfu1 = In_Code
-                                Out_Path = Data_Dir & "\Temp\Kui_Ele_" & Set_Ident_Code(Wk_Bfu1) & ".Tmp"
+                                Out_Path = Data_Dir & "\Temp\Kui_Ele_" & Set_Ident_Code(Wk_Bfu1) & ".tmp"
                                 ' Output mode truncates any temporary file left from an earlier
                                 ' split of the same code.
                                 FileOpen(101, Out_Path, OpenMode.Output)

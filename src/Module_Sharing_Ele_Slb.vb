@@ -149,9 +149,7 @@ Module Module_Sharing_Ele_Slb
                                     FileClose(201)
                                 End If
                                 idn = dbl
-                                ' Windows file names ignore case, so ".Tmp" here and ".tmp" in Put
-                                ' and Get name the same file.
-                                new_file_path = Data_Dir & "\Temp\Slb_Ele_" & Set_Ident_Code(idn) & ".Tmp"
+                                new_file_path = Data_Dir & "\Temp\Slb_Ele_" & Set_Ident_Code(idn) & ".tmp"
                                 FileOpen(201, new_file_path, OpenMode.Output)
                                 PrintLine(201, stn)
                             Else

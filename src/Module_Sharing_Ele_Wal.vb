@@ -147,9 +147,7 @@ Module Module_Sharing_Ele_Wal
                                     FileClose(11)
                                 End If
                                 nm = strTmp
-                                ' Wal_Ele_Get builds the same name with .tmp; the two match
-                                ' because Windows file names ignore case.
-                                Out_path = Data_Dir & "\" & "Temp" & "\" & "Wal_Ele_" & Set_Ident_Code(nm) & ".Tmp"
+                                Out_path = Data_Dir & "\" & "Temp" & "\" & "Wal_Ele_" & Set_Ident_Code(nm) & ".tmp"
                                 FileOpen(11, Out_path, OpenMode.Output)
                                 PrintLine(11, str)
 

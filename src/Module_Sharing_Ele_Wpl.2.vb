@@ -157,9 +157,7 @@ Module Module_Sharing_Ele_Wpl
                                 End If
                                 '新規
                                 Ffn = gname
-                                ' Windows file names ignore case, so ".Tmp" here and ".tmp" in
-                                ' Wpl_Ele_Put and Wpl_Ele_Get name the same file.
-                                gfname = Data_Dir & "\Temp" + "\" + "Wpl_Ele_" + Set_Ident_Code(Ffn) & ".Tmp"
+                                gfname = Data_Dir & "\Temp" + "\" + "Wpl_Ele_" + Set_Ident_Code(Ffn) & ".tmp"
                                 FileOpen(201, gfname, OpenMode.Output)
                                 PrintLine(201, buf)
                             Else

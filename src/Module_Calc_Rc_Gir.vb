@@ -20,6 +20,7 @@ Module Module_Calc_Rc_Gir
     Private s_t() As Double = {}  'スラブ厚
     Private s_l() As Double = {}  'スラブ長さ
     Private s_p() As String = {}  'スラブ位置(両側/片側)
+    Private bui As String = ""    '集計部位(大梁・小梁・片持梁・基礎梁)
 
     ''' <summary>
     ''' Reads the pick-up file (RC個別梁_Input.dat or RC一連梁_Input.dat) record by record and computes
@@ -191,6 +192,9 @@ Module Module_Calc_Rc_Gir
         Dim zero As Boolean
         Call Gir_Ele_Get(fug, "", fug, zero)
         Src_Flg = (Gir_Koz = "SRC")
+        bui = Gir_G_b
+        If Gir_Kis = "基礎梁" Then bui = "基礎梁"
+        If Len(Trim(bui)) <= 0 Then bui = "大梁"
         Dim b As Double = Val(Gir_Rc_Bb(0)) / 1000
         Dim d As Double = Val(Gir_Rc_Dd(0)) / 1000
         If b <= 0 Or d <= 0 Then
@@ -241,7 +245,7 @@ Module Module_Calc_Rc_Gir
             prf_Flg = "  " & FixStr("躯体", 6) & " " & zaimei & ": " & RSet(Format(b, "0.000"), 7) & " *" & RSet(Format(d, "0.000"), 7) & " *" & RSet(Format(uch, "0.00"), 6)
             prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(SumConcre_bai, 8) & " m3"
             Call Output_Line(prf_Flg)
-            Call Out_Bui_Syuukei(zeKcv, "梁", "コンクリート", Kgrade, "", Cslump, Caggr, "m3", SumConcre_bai, "2", "")
+            Call Out_Bui_Syuukei(zeKcv, bui, "コンクリート", Kgrade, "", Cslump, Caggr, "m3", SumConcre_bai, "2", "")
 
             '---  型枠
             If InStr(1, Rc_Calc_wak, "拾わない") = 0 Then
@@ -249,7 +253,7 @@ Module Module_Calc_Rc_Gir
                 Dim Wak_zai As String = "普通型枠"
                 Dim pos As String = "上部"
                 Dim Warlv1 As String = ""
-                If Gir_Kis = "基礎梁" Then pos = "基礎部"
+                If bui = "基礎梁" Then pos = "基礎部"
                 If Len(Trim(Gir_Zwak)) > 0 Then
                     ReDim Input_Ele(CL_No)
                     Line_Analysis_IO_anderBar(Gir_Zwak, Input_Ele, CL_No)
@@ -274,13 +278,13 @@ Module Module_Calc_Rc_Gir
                 prf_Flg = "  " & FixStr("側面", 6) & " " & zaimeiPos & ": " & RSet(Format(d, "0.000"), 7) & " * 2 *" & RSet(Format(uch, "0.00"), 6) & ded
                 prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Wak_bai, 8) & " m2"
                 Call Output_Line(prf_Flg)
-                Call Out_Bui_Syuukei(zeKcv, "梁", "型枠", Wak_zai, "", pos, Warlv1, "m2", Wak_bai, "2", "")
-                If Gir_Kis <> "基礎梁" Then
+                Call Out_Bui_Syuukei(zeKcv, bui, "型枠", Wak_zai, "", pos, Warlv1, "m2", Wak_bai, "2", "")
+                If bui <> "基礎梁" Then
                     Wak_bai = Format(Val(Format(b * uch, "0.00")) * Val(bai), "0.00")
                     prf_Flg = "  " & FixStr("底面", 6) & " " & zaimeiPos & ": " & RSet(Format(b, "0.000"), 7) & " *" & RSet(Format(uch, "0.00"), 6)
                     prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Wak_bai, 8) & " m2"
                     Call Output_Line(prf_Flg)
-                    Call Out_Bui_Syuukei(zeKcv, "梁", "型枠", Wak_zai, "", pos, Warlv1, "m2", Wak_bai, "2", "")
+                    Call Out_Bui_Syuukei(zeKcv, bui, "型枠", Wak_zai, "", pos, Warlv1, "m2", Wak_bai, "2", "")
                 End If
             End If
 
@@ -346,15 +350,15 @@ Module Module_Calc_Rc_Gir
                 jnt_len = CStr(Trim_Keta(neremas * Val(J_mas), 2))
                 neremas = 0
             End If
-            Call Bar_Output_Gir("梁", zeKcv, kom & "筋", k, z, te, CStr(uch), te, jnt_len, n_t, Jnt_kei, k, neremas, bai)
+            Call Bar_Output_Gir(bui, zeKcv, kom & "筋", k, z, te, CStr(uch), te, jnt_len, n_t, Jnt_kei, k, neremas, bai)
             For p As Integer = 0 To 2
                 Dim ex As Integer = CInt(Val(raw(p))) - n_t
                 If ex > 0 Then
                     If p = 1 Then
-                        Call Bar_Output_Gir("梁", zeKcv, kom & "中央", k, z, "", CStr(uch / 2), "", "", ex, "", k, 0, bai)
+                        Call Bar_Output_Gir(bui, zeKcv, kom & "中央", k, z, "", CStr(uch / 2), "", "", ex, "", k, 0, bai)
                     Else
                         If Gir_Rc_Ps(0) = "両端" Then ex *= 2
-                        Call Bar_Output_Gir("梁", zeKcv, kom & "端部", k, z, te, CStr(uch / 4), "", "", ex, "", k, 0, bai)
+                        Call Bar_Output_Gir(bui, zeKcv, kom & "端部", k, z, te, CStr(uch / 4), "", "", ex, "", k, 0, bai)
                     End If
                 End If
             Next p
@@ -382,7 +386,7 @@ Module Module_Calc_Rc_Gir
                     If steelBar_za_kyo(4, i) = k Then z = steelBar_za_kyo(3, i) : Exit For
                 Next
             End If
-            Call Bar_Output_stp("梁", zeKcv, "STP", k, z, Gir_Stp_typ, 2, ny, n, b, d, Gj_stp_nak_gir, Gir_Stp_jnt, bai)
+            Call Bar_Output_stp(bui, zeKcv, "STP", k, z, Gir_Stp_typ, 2, ny, n, b, d, Gj_stp_nak_gir, Gir_Stp_jnt, bai)
         Next c
     End Sub
 End Module

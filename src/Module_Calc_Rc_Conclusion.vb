@@ -19,136 +19,98 @@ Module Module_Calc_Rc_Conclusion
     Dim rc_mas_chk_nnn As Integer
 
     ''' <summary>
-    ''' Builds the RC summary of the current work division (Koj_Kbn_file, set by the caller): the
+    ''' Builds the RC 部位集計表 of the current work division (Koj_Kbn_file, set by the caller): the
     ''' summary records of the RC一連 and RC個別 runs and of the RC hand take-off
-    ''' (Temp\&lt;kbn&gt;RC一連_集計.tmp, RC個別_集計.tmp, ＲＣ_手拾_集計.tmp) are totalled per master row
-    ''' and part, and each RC trade gets Temp\&lt;kbn&gt;&lt;trade&gt;_Sort.dat with one 集計行 per row that
-    ''' holds a quantity. Bars summed in m go to t through the master's kg/m. A record no master
-    ''' row matches gets a row of its own; a part missing from the part list goes to the error list.
-    ''' koj_kbn is not used.
+    ''' (Temp\&lt;kbn&gt;RC一連_集計.tmp, RC個別_集計.tmp, ＲＣ_手拾_集計.tmp) are totalled on the RC master
+    ''' rows per part, and Temp\&lt;kbn&gt;ＲＣ_部位集計表.txt lists per part each row with a quantity: the
+    ''' 一連, 個別 and 手拾 columns, their total and, for bars, the weight from the master's kg/m. A
+    ''' record with a part or a row not in the masters goes to the error list. koj_kbn is not used.
     ''' </summary>
     Public Sub Calc_Rc_Conclusion(ByVal koj_kbn As Integer)
         Dim max_ss As Short = 20
         Dim rec(max_ss) As Object
         Dim mas(max_ss) As Object
-        Dim src(2) As String
-        src(0) = Data_Dir & "\Temp\" & Koj_Kbn_file & "RC一連_集計.tmp"
-        src(1) = Data_Dir & "\Temp\" & Koj_Kbn_file & "RC個別_集計.tmp"
-        src(2) = Data_Dir & "\Temp\" & Koj_Kbn_file & Add_kbn_nam(0) & "_手拾_集計.tmp"
-        Dim src_nam() As String = {"一連", "個別", "手拾"}
 
         Call Get_rc_Bui_Syuukei_master()
 
-        For j As Integer = 0 To rc_mas_ksy_n
-            If Len(Trim(rc_mas_ksy(j))) <= 0 Then Continue For
-            Dim ext_n As Integer = -1
-            Dim ext_key(0) As String
-            Dim ext_kek(2, mas_rcBui_n, 0) As Double
-            For s As Integer = 0 To 2
-                If Len(Dir(src(s))) <= 0 Then Continue For
-                FileOpen(1, src(s), OpenMode.Input)
-                Do While Not EOF(1)
-                    Dim line As String = LineInput(1)
-                    If Len(Trim(line)) <= 0 Then Continue Do
-                    ReDim rec(max_ss)
-                    Line_Analysis_IO(line, rec, max_ss)
-                    Dim b As Integer = -1
-                    For i As Integer = 0 To mas_rcBui_n
-                        If Trim(mas_rcBui_nam(i, 0)) = Trim(rec(1)) Then b = i : Exit For
-                    Next i
-                    If b < 0 Then
-                        ' Reported once, on the first trade's pass.
-                        If j = 0 Then
-                            Dim err_mes As String = "err: 部位<" & rec(1) & ">が躯体部位名称にありません。◆RC集計:" & line
-                            PrintLine(111, err_mes)
-                            Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_mes)
-                        End If
-                        Continue Do
-                    End If
-                    Dim r As Integer = -1
-                    Dim kek As Double = Val(rec(8))
+        For s As Integer = 0 To 2
+            Dim sWork As String = Data_Dir & "\Temp\" & Koj_Kbn_file & "RC一連_集計.tmp"
+            If s = 1 Then sWork = Data_Dir & "\Temp\" & Koj_Kbn_file & "RC個別_集計.tmp"
+            If s = 2 Then sWork = Data_Dir & "\Temp\" & Koj_Kbn_file & Add_kbn_nam(0) & "_手拾_集計.tmp"
+            If Len(Dir(sWork)) <= 0 Then Continue For
+            FileOpen(1, sWork, OpenMode.Input)
+            Do While Not EOF(1)
+                Dim line As String = LineInput(1)
+                ReDim rec(max_ss)
+                Line_Analysis_IO(line, rec, max_ss)
+                ' Summary fields: 層|部位|工種|項目|材料|摘要1|摘要2|単位|数量|桁|備考.
+                Dim b As Integer = -1
+                For i As Integer = 0 To mas_rcBui_n
+                    If Trim(mas_rcBui_nam(i, 0)) = Trim(rec(1)) Then b = i : Exit For
+                Next i
+                Dim c As Integer = -1
+                Dim r As Integer = -1
+                For j As Integer = 0 To rc_mas_ksy_n
                     For i As Integer = 0 To rc_mas_kom_n
                         If Len(rc_mas_nam(i, j)) <= 0 Then Continue For
                         ReDim mas(max_ss)
                         Line_Analysis_IO(rc_mas_nam(i, j), mas, max_ss)
-                        ' A 躯体 trade holds the rows of every RC master, under its own name.
+                        ' A 躯体 trade holds the rows of every RC master under its own name.
                         If (mas(1) = rec(2) Or InStr(1, rc_mas_ksy(j), "躯体") > 0) And mas(2) = rec(3) And mas(3) = rec(4) And mas(4) = rec(5) And mas(5) = rec(6) Then
-                            r = i
-                            If Trim(mas(6)) = "t" And Trim(rec(7)) = "m" Then kek = kek * Val(mas(8)) / 1000
-                            Exit For
+                            c = j : r = i : Exit For
                         End If
                     Next i
-                    If r >= 0 Then
-                        Select Case s
-                            Case 0 : rc_mas_ich_kek(r, j, b) += kek
-                            Case 1 : rc_mas_kob_kek(r, j, b) += kek
-                            Case 2 : rc_mas_tek_kek(r, j, b) += kek
-                        End Select
-                    ElseIf rec(2) = rc_mas_ksy(j) Then
-                        Dim key As String = rec(3) & Ele_k & rec(4) & Ele_k & rec(5) & Ele_k & rec(6) & Ele_k & rec(7)
-                        Dim e As Integer = Array.IndexOf(ext_key, key)
-                        If e < 0 Or e > ext_n Then
-                            ext_n += 1
-                            e = ext_n
-                            ReDim Preserve ext_key(ext_n)
-                            ReDim Preserve ext_kek(2, mas_rcBui_n, ext_n)
-                            ext_key(e) = key
-                        End If
-                        ext_kek(s, b, e) += kek
-                    End If
-                Loop
-                FileClose(1)
-            Next s
-
-            '工種毎の集計行
-            Dim sort_path As String = Data_Dir & "\Temp\" & Koj_Kbn_file & rc_mas_ksy(j) & "_Sort.dat"
-            FileOpen(2, sort_path, OpenMode.Output)
-            For i As Integer = 0 To rc_mas_kom_n + ext_n + 1
-                Dim kou As String, tek As String, tan As String
-                Dim tot As Double = 0
-                Dim bui_siki As String = ""
-                Dim src_kek(2) As Double
-                ReDim mas(max_ss)
-                If i <= rc_mas_kom_n Then
-                    If Len(rc_mas_nam(i, j)) <= 0 Then Continue For
-                    Line_Analysis_IO(rc_mas_nam(i, j), mas, max_ss)
-                    kou = Trim(mas(2) & " " & mas(3))
-                    tek = Trim(mas(4) & " " & mas(5))
-                    tan = mas(6)
-                Else
-                    Line_Analysis_IO(ext_key(i - rc_mas_kom_n - 1), mas, max_ss)
-                    kou = Trim(mas(0) & " " & mas(1))
-                    tek = Trim(mas(2) & " " & mas(3))
-                    tan = mas(4)
+                    If c >= 0 Then Exit For
+                Next j
+                If b < 0 Or c < 0 Then
+                    Dim msg As String = "war: ＲＣ集計ﾏｽﾀｰに無い項目です。集計しません。 ◆" & line
+                    PrintLine(111, msg)
+                    Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(msg)
+                    Continue Do
                 End If
-                For b As Integer = 0 To mas_rcBui_n
-                    Dim bk(2) As Double
-                    If i <= rc_mas_kom_n Then
-                        bk(0) = rc_mas_ich_kek(i, j, b) : bk(1) = rc_mas_kob_kek(i, j, b) : bk(2) = rc_mas_tek_kek(i, j, b)
-                    Else
-                        For s As Integer = 0 To 2 : bk(s) = ext_kek(s, b, i - rc_mas_kom_n - 1) : Next s
+                Select Case s
+                    Case 0 : rc_mas_ich_kek(r, c, b) += Val(rec(8))
+                    Case 1 : rc_mas_kob_kek(r, c, b) += Val(rec(8))
+                    Case 2 : rc_mas_tek_kek(r, c, b) += Val(rec(8))
+                End Select
+            Loop
+            FileClose(1)
+        Next s
+
+        Output_Titl = "部位集計表"
+        hiroi_Kbn_nam = Add_kbn_nam(0)
+        Line_Count = 0
+        Page_Count = 0
+        FileOpen(101, Data_Dir & "\Temp\" & Koj_Kbn_file & Add_kbn_nam(0) & "_部位集計表.txt", OpenMode.Output)
+        For b As Integer = 0 To mas_rcBui_n
+            Dim first As Boolean = True
+            For c As Integer = 0 To rc_mas_ksy_n
+                For r As Integer = 0 To rc_mas_kom_n
+                    Dim gk As Double = rc_mas_ich_kek(r, c, b) + rc_mas_kob_kek(r, c, b) + rc_mas_tek_kek(r, c, b)
+                    If gk = 0 Then Continue For
+                    If first Then
+                        Call Output_Line(Dbl_Line)
+                        Call Output_Line(" ■" & mas_rcBui_nam(b, 0))
+                        Call Output_Line(Top_Line)
+                        first = False
                     End If
-                    Dim bt As Double = bk(0) + bk(1) + bk(2)
-                    If bt <> 0 Then bui_siki &= " " & Trim(mas_rcBui_nam(b, 0)) & ":" & Format(bt, "0.000")
-                    For s As Integer = 0 To 2 : src_kek(s) += bk(s) : Next s
-                    tot += bt
-                Next b
-                If tot = 0 Then Continue For
-                Dim memo As String = ""
-                For s As Integer = 0 To 2
-                    If src_kek(s) <> 0 Then memo &= " " & src_nam(s) & ":" & Format(src_kek(s), "0.000")
-                Next s
-                Dim keta As String = "0.00"
-                If Trim(tan) = "t" Then keta = "0.000"
-                ' まとめ|項目|摘要|内訳数量|単位|合計|区分|部位(式)|数量|変数|内訳桁|ﾒﾓ|項目・摘要・単位・桁ｵﾘｼﾞﾅﾙ
-                Dim out_mes As String = "" & Ele_k & kou & Ele_k & tek & Ele_k & Format(tot, keta) & Ele_k & tan
-                out_mes &= Ele_k & "" & Ele_k & "集計行" & Ele_k & Trim(bui_siki) & Ele_k & Format(tot, keta) & Ele_k & ""
-                out_mes &= Ele_k & "" & Ele_k & Trim(memo) & Ele_k & kou & Ele_k & tek & Ele_k & tan & Ele_k & ""
-                PrintLine(2, out_mes)
-            Next i
-            FileClose(2)
-            If FileLen(sort_path) <= 0 Then Kill(sort_path)
-        Next j
+                    ReDim mas(max_ss)
+                    Line_Analysis_IO(rc_mas_nam(r, c), mas, max_ss)
+                    Dim tan As String = mas(6)
+                    Dim wei As String = ""
+                    ' Bars are taken off in m; the master row's unit t gives their weight.
+                    If Trim(mas(6)) = "t" Then
+                        tan = "m"
+                        wei = RSet(Format(gk * Val(mas(8)) / 1000, "0.000"), 10) & " t"
+                    End If
+                    Call Output_Line("  " & FixStr(mas(1), 12) & FixStr(mas(2), 14) & FixStr(mas(3), 8) & FixStr(mas(4), 10) & FixStr(mas(5), 8) &
+                                     " 一連" & RSet(Format(rc_mas_ich_kek(r, c, b), "0.00"), 10) & " 個別" & RSet(Format(rc_mas_kob_kek(r, c, b), "0.00"), 10) &
+                                     " 手拾" & RSet(Format(rc_mas_tek_kek(r, c, b), "0.00"), 10) & " 計" & RSet(Format(gk, "0.00"), 11) & " " & FixStr(tan, 4) & wei)
+                Next r
+            Next c
+        Next b
+        Call Output_Line(Dbl_Line)
+        FileClose(101)
     End Sub
     '----------------------------------------------------------------------------------------------------
     '----------------------------------------------------------------------------------------------------
@@ -172,6 +134,7 @@ Module Module_Calc_Rc_Conclusion
 
         ReDim rc_mas_ksy(rc_mas_ksy_n)
         ReDim rc_mas_nam(rc_mas_kom_n, rc_mas_ksy_n)
+        ReDim rc_mas_ich_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
         ReDim rc_mas_kob_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
         ReDim rc_mas_tek_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
 
@@ -254,6 +217,7 @@ Module Module_Calc_Rc_Conclusion
         ' each column, so this bound covers any single column, including the combined frame
         ' column.
         ReDim rc_mas_nam(rc_mas_kom_n, rc_mas_ksy_n)
+        ReDim rc_mas_ich_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
         ReDim rc_mas_kob_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
         ReDim rc_mas_tek_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
         ReDim rc_mas_chk_kom(rc_mas_chk_nnn)

@@ -7,9 +7,9 @@ Public Class RcCalcTests
     ' masters, and one member of each kind in the member lists.
     Private Shared ReadOnly Sample As New Dictionary(Of String, String()) From {
         {"rc_vol_z.dat", {"1F|1F(基礎)|3000|", "2F||3000|", "RF|||"}},
-        {"Concrete_pos.dat", {"1F(基礎)|||普通||Fc21||", "1F|||普通||Fc21||", "2F|||普通||Fc21||", "RF|||普通||Fc21||"}},
-        {"mas_Concrete.dat", {"材料|コンクリート|普通||Fc21||m3|21||||ｺﾝｸﾘｰﾄ数量"}},
-        {"mas_Katawaku.dat", {"材料|型枠|普通型枠||上部||m2|||||型枠数量"}},
+        {"Concrete_pos.dat", {"1F(基礎)|||普通||Fc21||", "1F|||普通||Fc21||", "2F|||普通||Fc21||", "RF|||普通||Fc21||", "捨ｺﾝｸﾘｰﾄ|||普通||Fc18||"}},
+        {"mas_Concrete.dat", {"材料|コンクリート|普通||Fc21||m3|21||||ｺﾝｸﾘｰﾄ数量", "材料|コンクリート|普通||Fc18||m3|18||||ｺﾝｸﾘｰﾄ数量"}},
+        {"mas_Katawaku.dat", {"材料|型枠|普通型枠||上部||m2|||||型枠数量", "材料|型枠|普通型枠||基礎部||m2|||||型枠数量"}},
         {"mas_SteelBar.dat", {"材料|鉄筋|異形鉄筋||D10||t|10|0.56|||鉄筋数量", "材料|鉄筋|異形鉄筋||D13||t|13|0.995|||鉄筋数量", "材料|鉄筋|異形鉄筋||D22||t|22|3.04|||鉄筋数量"}},
         {"SteelBar_zai.dat", {"鉄筋|||SD295A|D10||", "鉄筋|||SD295A|D13||", "鉄筋|||SD345|D22||"}},
         {"mas_SteelBar_zai.dat", {"SD295A||", "SD345||"}},
@@ -21,10 +21,16 @@ Public Class RcCalcTests
         {"Col_Ele_Lst.dat", {"C1|部材符号||C1", "C1|柱種別|柱|RC|", "C1|RC柱幅|600|", "C1|RC柱背|600|",
             "C1|RC主筋径|D22|||", "C1|RC主筋X本数|3|3", "C1|RC主筋Y本数|3|3",
             "C1|RCHOOP径|D10|D10||", "C1|RCHOOP本数|2|2|2|2", "C1|RCHOOPﾋﾟｯﾁ|100|100",
-            "C1|RCﾊﾟﾈﾙ径|D10|D10||", "C1|RCﾊﾟﾈﾙ本数|2|2|2|2", "C1|RCﾊﾟﾈﾙﾋﾟｯﾁ|150|150"}}}
+            "C1|RCﾊﾟﾈﾙ径|D10|D10||", "C1|RCﾊﾟﾈﾙ本数|2|2|2|2", "C1|RCﾊﾟﾈﾙﾋﾟｯﾁ|150|150"}},
+        {"Fnd_Ele_Lst.dat", {"F1|部材符号||F1", "F1|タイプ|直接基礎|四角|", "F1|基礎形状|2000|2000|500|500|0|1500|",
+            "F1|ﾍﾞｰｽ筋X|D13|10|200|||", "F1|ﾍﾞｰｽ筋Y|D13|10|200|||"}},
+        {"Slb_Ele_Lst.dat", {"S1|部材符号||S1", "S1|構造タイプ|床", "S1|配筋タイプ|ダブル", "S1|厚|150|", "S1|短辺（上端）|D13||200",
+            "S1|短辺（下端）|D13||200", "S1|長辺（上端）|D13||200", "S1|長辺（下端）|D13||200"}},
+        {"Wpl_Ele_Lst.dat", {"W1|部材符号||W1", "W1|壁種別|耐震壁", "W1|壁厚|150", "W1|配筋タイプ|シングル|",
+            "W1|縦筋|D10||200|||", "W1|横筋|D10||200|||"}}}
 
-    ''' <summary>A project with the sample and the given input files, masters loaded by the
-    ''' 演算処理 screen; returns the Temp folder.</summary>
+    ''' <summary>A project with the sample and the given input files, the masters and member
+    ''' lists loaded as the 演算処理 screen and its batch run load them; returns the Temp folder.</summary>
     Private Shared Function Project(inputs As Dictionary(Of String, String())) As String
         Dim t As New TestFolder("P")
         Dim dir = t.InWork("P")
@@ -34,10 +40,12 @@ Public Class RcCalcTests
         Next
         File.Copy(Path.Combine(dir, "mas_Koj_Syu.dat"), Path.Combine(t.Master, "mas_Koj_Syu.dat"), True)
         Data_Dir = t.Work & "\P"
-        Dialogs.Start()
-        MyProject.Forms.Form_Operation_execution.Show()
-        Application.DoEvents()
-        Get_Rc_Condition()
+        ' What the 演算処理 screen loads and the batch run prepares before the RC calculations.
+        Rckobetu_nam = {"RC個別基礎", "RC個別柱", "RC個別梁", "RC個別ｽﾗﾌﾞ", "RC個別壁"}
+        Add_kbn_nam = {"ＲＣ", "鉄骨", "外装", "内装", "建具", "外構", "解体", "その他"}
+        Get_Koj_Syu_master("") : Get_Bui_master_Kutai() : Get_Barzai_master("")
+        Get_rc_vol_Z() : Get_rc_vol_XY() : Get_Genkyou_Gl_Lvl() : Get_Con_zai_Z() : Get_Bar_pos_Add() : Get_Rc_Condition()
+        Get_Fnd_Lst_Count() : Get_Gir_Lst_Count() : Get_Col_Lst_Count() : Get_Slb_Lst_Count() : Get_Wpl_Lst_Count()
         For Each lst In {"Gir", "Col", "Fnd", "Slb", "Wpl"}
             Dim p = Data_Dir & "\" & lst & "_Ele_Lst.dat"
             Select Case lst
@@ -51,8 +59,6 @@ Public Class RcCalcTests
         Return Path.Combine(dir, "Temp")
     End Function
 
-    ''' <summary>Runs one calculation with the report, summary and error files open, as the batch
-    ''' run does, and returns the summary records.</summary>
     ''' <summary>Opens (or, with no path, closes) file number n for the program, as the batch
     ''' run does before a calculation: VB keeps file numbers per assembly, so the file opened here
     ''' is handed to the program's table.</summary>
@@ -62,39 +68,121 @@ Public Class RcCalcTests
         Dim getData = pd.GetType().GetMethod("GetAssemblyData", flags)
         Dim mine = getData.Invoke(pd, {GetType(RcCalcTests).Assembly})
         Dim prog = getData.Invoke(pd, {GetType(Module_Calc_Rc_Gir).Assembly})
-        If p IsNot Nothing Then FileOpen(n, p, OpenMode.Output)
+        If p Is Nothing Then FileClose(n) Else FileOpen(n, p, OpenMode.Output)
         prog.GetType().GetMethod("SetChannelObj", flags).Invoke(prog, {n, mine.GetType().GetMethod("GetChannelObj", flags).Invoke(mine, {n})})
-        If p Is Nothing Then FileClose(n)
     End Sub
 
-    Private Shared Function Calc(temp As String, run As Action) As String()
+    ''' <summary>Runs calculations with the report, summary and error files open, as the batch
+    ''' run does, and returns the summary records and the error list.</summary>
+    Private Shared Function Calc(temp As String, ParamArray runs As Action()) As (Rec As String(), Err As String)
         ProgramFile(101, temp & "\RC個別_明細.txt")
         ProgramFile(102, temp & "\RC個別_集計.tmp")
         ProgramFile(111, temp & "\RC個別_err.dat")
         Try
-            run()
+            For Each r In runs : r() : Next
         Finally
             For Each n In {101, 102, 111} : ProgramFile(n, Nothing) : Next
+            MyProject.Forms.Form_Operation_execution = Nothing
         End Try
-        Return File.ReadAllLines(temp & "\RC個別_集計.tmp")
+        Return (File.ReadAllLines(temp & "\RC個別_集計.tmp"), File.ReadAllText(temp & "\RC個別_err.dat"))
+    End Function
+
+    ''' <summary>Total of the summary records of a kind (工種|項目|材料|径), e.g. "鉄筋|異形鉄筋|SD345|D22".</summary>
+    Private Shared Function Sum(rec As String(), key As String) As Double
+        Return rec.Where(Function(l) l.Split("|"c).Skip(2).Take(4).SequenceEqual(key.Split("|"c))).Sum(Function(l) Val(l.Split("|"c)(8)))
+    End Function
+
+    ' One member of each kind as its 個別 screen saves it.
+    Private Shared ReadOnly Fnd As String() = {"F1|区分番号|F1|F1|基礎|1F(基礎)|1F(基礎)|1|", "F1|基礎配置|F1|", "F1|柱配置|C1||", "F1|梁配置||||||||||||||||"}
+    Private Shared ReadOnly Col As String() = {"C1|区分番号|C1|C1|1F柱|1F|1F|1|", "C1|柱配置|C1|3000|内法長さ直接入力",
+        "C1|直接入力値|2300|700|0|0|0|0", "C1|柱頭接続部材|G1|0", "C1|柱脚接続部材||"}
+    Private Shared ReadOnly Gir As String() = {"G1|区分番号|G1|G1|2F大梁|2F|2F|1|", "G1|梁配置|基本ｽﾊﾟﾝ直接入力|X|G1|0|X1|6000|X2",
+        "G1|節点配置|||||||C1|C1|||||600|5400|600||||||||", "G1|スラブ配置|S1|150|||0.81|片側|"}
+    Private Shared ReadOnly Slb As String() = {"S1|区分番号|S1|S1|2F床|2F|2F|1|", "S1|ｽﾗﾌﾞ配置|内法長さ直接入力|0||X1|X2|Y1|Y2|6000|5000|5400|4400",
+        "S1|ｽﾗﾌﾞ絶対座標値|||3000", "S1|梁配置|G1|400||||G1|400||||G1|400||||G1|400|||", "S1|補強筋", "S1|小口型枠", "S1|受筋"}
+    Private Shared ReadOnly Wal As String() = {"W1|区分番号|W1|W1|1F壁|1F|1F|1|", "W1|壁配置|内法長さ直接入力|X|X1|6000|X2|0|5400|2300|0|0",
+        "W1|ｉ端柱配置|C1||0|600|", "W1|ｊ端柱配置|C1||0|600|", "W1|上部梁配置|G1|0|700|", "W1|下部梁配置|||",
+        "W1|梁増打配置||", "W1|袖垂腰壁配置|||||||||", "W1|開口配置|AW1|窓|||1800|1200|900|||||||||"}
+
+    Private Shared Function Kobetu(kind As String, lines As String(), run As Action(Of String)) As (Rec As String(), Err As String)
+        Dim temp = Project(New Dictionary(Of String, String()) From {{"RC個別" & kind & "_Input.dat", lines}})
+        Return Calc(temp, Sub() run(Data_Dir & "\RC個別" & kind & "_Input.dat"))
     End Function
 
     <Fact>
-    Public Sub Dump()
-        Dim temp = Project(New Dictionary(Of String, String()) From {
-            {"RC個別梁_Input.dat", {"G1|区分番号|G1|G1|2F大梁|2F|2F|1|", "G1|梁配置|基本ｽﾊﾟﾝ直接入力|X|G1|0|X1|6000|X2",
-                "G1|節点配置|||||||C1|C1|||||600|5400|600||||||||", "G1|スラブ配置|S1|150|||0.81|片側|"}},
-            {"RC個別柱_Input.dat", {"C1|区分番号|C1|C1|1F柱|1F|1F|1|", "C1|柱配置|C1|3000|内法長さ直接入力",
-                "C1|直接入力値|2300|700|0|0|0|0", "C1|柱頭接続部材|G1|0", "C1|柱脚接続部材||"}}})
-        Dim r1 = Calc(temp, Sub() Calc_Rc_Gir("個別", "", Data_Dir & "\RC個別梁_Input.dat", temp & "\g_err.dat"))
-        Dim m1 = File.ReadAllText(temp & "\RC個別_明細.txt")
-        Dim e1 = File.ReadAllText(temp & "\RC個別_err.dat")
-        Dim r2 = Calc(temp, Sub() Calc_Rc_Col("個別", "", Data_Dir & "\RC個別柱_Input.dat", temp & "\c_err.dat"))
-        Dim m2 = File.ReadAllText(temp & "\RC個別_明細.txt")
-        Dim e2 = File.ReadAllText(temp & "\RC個別_err.dat")
-        MyProject.Forms.Form_Operation_execution.Close()
-        MyProject.Forms.Form_Operation_execution = Nothing
-        MyProject.Forms.Form_Es_Pro_2017 = Nothing
-        File.WriteAllText("/tmp/rc-work/dump.txt", String.Join(vbLf, r1) & vbLf & m1 & vbLf & e1 & vbLf & "-----" & vbLf & String.Join(vbLf, r2) & vbLf & m2 & vbLf & e2)
+    Public Sub J39_Foundation_2m_square_500_thick()
+        Dim r = Kobetu("基礎", Fnd, Sub(p) Calc_Rc_Fnd("個別", "", p, p & ".err")).Rec
+        Assert.Equal(2.0, Sum(r, "コンクリート|普通||Fc21"))              ' 2.0*2.0*0.5
+        Assert.Equal(4.0, Sum(r, "型枠|普通型枠||基礎部"))                 ' (2.0+2.0)*2*0.5
+        Assert.Equal(45.6, Sum(r, "鉄筋|異形鉄筋|SD295A|D13"), 2)         ' 10 bars each way * (2.0 + 0.14 at each end)
+    End Sub
+
+    <Fact>
+    Public Sub J40_Column_600_square_clear_height_2300_under_a_beam()
+        Dim r = Kobetu("柱", Col, Sub(p) Calc_Rc_Col("個別", "", p, p & ".err")).Rec
+        Assert.Equal(0.83, Sum(r, "コンクリート|普通||Fc21"))             ' 0.6*0.6*2.3
+        Assert.Equal(5.52, Sum(r, "型枠|普通型枠||上部"))                 ' 2.4*2.3
+        Assert.Equal(67.2, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)         ' hoops 23*2.4 @100, panel hoops 5*2.4 @150
+        Assert.Equal(48.4, Sum(r, "鉄筋|異形鉄筋|SD345|D22"), 2)          ' 8 main bars, cage bars at the top
+    End Sub
+
+    <Fact>
+    Public Sub J41_Beam_400x700_clear_span_5400_with_a_slab_on_one_side()
+        Dim r = Kobetu("梁", Gir, Sub(p) Calc_Rc_Gir("個別", "", p, p & ".err")).Rec
+        Assert.Equal(1.51, Sum(r, "コンクリート|普通||Fc21"))             ' 0.4*0.7*5.4
+        Assert.Equal(8.91, Sum(r, "型枠|普通型枠||上部"), 2)              ' sides 0.7*2*5.4 - slab 0.15*5.4, soffit 0.4*5.4
+        Assert.Equal(55.52, Sum(r, "鉄筋|異形鉄筋|SD345|D22"), 2)         ' 4+4 bars * (5.4 + L2 35d 0.77*2)
+        Assert.Equal(61.6, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)         ' 28 stirrups @200 * (0.4*2+0.7*2)
+    End Sub
+
+    <Fact>
+    Public Sub J42_Slab_150_thick_5400x4400_clear()
+        Dim r = Kobetu("ｽﾗﾌﾞ", Slb, Sub(p) Calc_Rc_Slb("個別", "", p, p & ".err")).Rec
+        Assert.Equal(3.56, Sum(r, "コンクリート|普通||Fc21"))             ' 0.15*4.4*5.4
+        Assert.Equal(23.76, Sum(r, "型枠|普通型枠||上部"))                ' 4.4*5.4
+        Assert.Contains("2F|床|鉄筋|異形鉄筋|SD295A|D13||m|131.60|2|鉄筋数量", r)   ' short bottom: 28 @200 * (4.4+0.15*2)
+    End Sub
+
+    <Fact>
+    Public Sub J43_Wall_150_thick_with_an_opening_deducted()
+        Dim r = Kobetu("壁", Wal, Sub(p) Calc_Rc_Wal("個別", "", p, p & ".err")).Rec
+        Assert.Equal(1.54, Sum(r, "コンクリート|普通||Fc21"), 2)          ' 0.15*5.4*2.3 - 0.15*1.8*1.2
+        Assert.Equal(20.52, Sum(r, "型枠|普通型枠||上部"), 2)             ' 2*5.4*2.3 - 2*1.8*1.2
+        Assert.Equal(155.1, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)        ' 95.2 + 84.5 less 12.0 + 12.6 through the opening
+    End Sub
+
+    <Fact>
+    Public Sub A_storey_or_mark_not_in_the_lists_goes_to_the_error_list()
+        Dim bad = Gir.Select(Function(l) l.Replace("G1|区分番号|G1|G1|2F大梁|2F|", "G1|区分番号|G1|G1|2F大梁|9F|")).Concat(
+            Gir.Select(Function(l) l.Replace("G1", "G2").Replace("G2|梁配置|基本ｽﾊﾟﾝ直接入力|X|G2", "G2|梁配置|基本ｽﾊﾟﾝ直接入力|X|G9"))).ToArray()
+        Dim c = Kobetu("梁", bad, Sub(p) Calc_Rc_Gir("個別", "", p, p & ".err"))
+        Assert.Empty(c.Rec)
+        Assert.Contains("算入層1が未定義です。◆区分:G1  符号:G1  層名:9F", c.Err)
+        Assert.Contains("当該梁部材符号が未定義です。◆区分:G2  符号:G9", c.Err)
+    End Sub
+
+    <Fact>
+    Public Sub J57_RC_part_summary_totals_the_records_on_the_masters_and_weighs_the_bars()
+        Dim temp = Project(New Dictionary(Of String, String()) From {{"RC個別基礎_Input.dat", Fnd}, {"RC個別柱_Input.dat", Col},
+            {"RC個別梁_Input.dat", Gir}, {"RC個別ｽﾗﾌﾞ_Input.dat", Slb}, {"RC個別壁_Input.dat", Wal}})
+        Dim p = Data_Dir & "\RC個別"
+        Koj_Kbn_file = ""
+        Calc(temp, Sub() Calc_Rc_Fnd("個別", "", p & "基礎_Input.dat", p & "基礎.err"), Sub() Calc_Rc_Col("個別", "", p & "柱_Input.dat", p & "柱.err"),
+             Sub() Calc_Rc_Gir("個別", "", p & "梁_Input.dat", p & "梁.err"), Sub() Calc_Rc_Slb("個別", "", p & "ｽﾗﾌﾞ_Input.dat", p & "ｽﾗﾌﾞ.err"),
+             Sub() Calc_Rc_Wal("個別", "", p & "壁_Input.dat", p & "壁.err"))
+        ProgramFile(111, temp & "\RC_err.dat")
+        Try
+            Calc_Rc_Conclusion(0)
+        Finally
+            ProgramFile(111, Nothing)
+        End Try
+        ' Per part, the 個別 column and the total, bars also weighed: 55.52 m * 3.04 kg/m.
+        Dim t = File.ReadAllText(temp & "\ＲＣ_部位集計表.txt").Replace(" ", "")
+        Assert.Contains("■大梁", t)
+        Assert.Contains("鉄筋異形鉄筋SD345D22一連0.00個別55.52手拾0.00計55.52m0.169t", t)
+        Assert.Contains("コンクリート普通Fc21一連0.00個別1.51手拾0.00計1.51m3", t)
+        Assert.Contains("型枠普通型枠基礎部一連0.00個別4.00手拾0.00計4.00m2", t)
+        ' 土工 is not an RC trade of this project: reported, not summed.
+        Assert.Contains("ＲＣ集計ﾏｽﾀｰに無い項目です。集計しません。 ◆2F|床|土工|GL下数量", File.ReadAllText(temp & "\RC_err.dat"))
     End Sub
 End Class

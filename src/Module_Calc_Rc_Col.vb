@@ -234,6 +234,7 @@ Module Module_Calc_Rc_Col
                     '---------------------------------
                     Call RC_Col(In_case)
                 End If
+                fl_Title = False
                 Data_Clr()
 
                 no = data(2)
@@ -260,8 +261,8 @@ Module Module_Calc_Rc_Col
                 sou2 = data(6)
                 bai = data(7)
                 kbn = data(8)
-                ' A record from another work division is skipped in the same way. fl_Title records
-                ' that at least one record matched.
+                ' A record from another work division is skipped in the same way. fl_Title marks
+                ' the record now held as one to compute.
                 If Trim(koj_kbn) <> Trim(kbn) Then
                     fl_Ketugou_st = True  '内部結合開始フラグ '2013-07-21
                     Continue While

@@ -51,7 +51,7 @@ Module Module_Calc_Rc_Gir
         FileOpen(1, inp_path, OpenMode.Input)
         Dim ash As Integer = 40
         Dim fl_Ketugou_st As Boolean = False        '対象外の区分
-        Dim fl_Title As Boolean = False             '処理対象あり
+        Dim fl_Title As Boolean = False             '保持中の区分は処理対象
         While Not EOF(1)
             buf = LineInput(1)
             ReDim data(ash)
@@ -59,6 +59,7 @@ Module Module_Calc_Rc_Gir
             If InStr(1, buf, "区分番号") Then
                 ' The record held in the fields is computed when the next header arrives.
                 If fl_Title Then Call RC_Gir(In_case)
+                fl_Title = False
                 Data_Clr()
                 no = data(2)
                 fl_Ketugou_st = False

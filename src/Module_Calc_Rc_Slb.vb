@@ -188,9 +188,9 @@ Module Module_Calc_Rc_Slb
             ' first, so a line holding "区分番号" is always a header, even if it holds another key
             ' too.
             If InStr(1, strLine, "区分番号") <> 0 Then
-                ' sepa_kbn turns True at the first record whose division matches and is never
-                ' reset. From then on, every header flushes the record before it.
+                ' sepa_kbn marks the record now held as one whose division matched.
                 If sepa_kbn Then Call Rc_Slb(In_case)
+                sepa_kbn = False
 
                 Call Data_Clr()
                 no = wk_Item(2)

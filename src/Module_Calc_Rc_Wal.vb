@@ -261,6 +261,7 @@ Partial Module Module_Calc_Rc_Wal
                 ' A new 区分番号 line closes the previous section, so its collected values go to
                 ' Rc_Wal before Data_Clr wipes them.
                 If flg_put = True Then Rc_Wal(In_case)
+                flg_put = False
                 Data_Clr()
 
                 no = c(2) '区分番号

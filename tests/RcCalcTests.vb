@@ -162,6 +162,14 @@ Public Class RcCalcTests
     End Sub
 
     <Fact>
+    Public Sub A_record_of_another_work_division_is_not_computed()
+        Dim two = Gir.Concat(Gir.Select(Function(l) ("G2" & l.Substring(2)).Replace("|2F|2F|1|", "|2F|2F|1|別途"))).ToArray()
+        Dim c = Kobetu("梁", two, Sub(p) Calc_Rc_Gir("個別", "", p, p & ".err"))
+        Assert.Equal(1.51, Sum(c.Rec, "コンクリート|普通||Fc21"))         ' G1 only
+        Assert.DoesNotContain("err:", c.Err)
+    End Sub
+
+    <Fact>
     Public Sub J57_RC_part_summary_totals_the_records_on_the_masters_and_weighs_the_bars()
         Dim temp = Project(New Dictionary(Of String, String()) From {{"RC個別基礎_Input.dat", Fnd}, {"RC個別柱_Input.dat", Col},
             {"RC個別梁_Input.dat", Gir}, {"RC個別ｽﾗﾌﾞ_Input.dat", Slb}, {"RC個別壁_Input.dat", Wal}})

@@ -187,7 +187,6 @@ Module Module_Sharing_Ele_Gir
                                     FileClose(201)
                                 End If
                                 Tmp_token = Tmp_sub
-                                ' Gir_Ele_Put and Gir_Ele_Get build this name with ".tmp".
                                 Dim Tmp_File As String = Data_Dir & "\Temp\Gir_Ele_" & Set_Ident_Code(Tmp_token) & ".tmp"
                                 ' Output mode truncates any file already there, so each run
                                 ' rebuilds the member's file from the list.

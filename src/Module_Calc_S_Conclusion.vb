@@ -490,4 +490,118 @@ Module Module_Calc_S_Conclusion
 
 #End Region
 
+#Region "S集計"
+    ''' <summary>
+    ''' Builds the steel 部位集計表 of the current 工事区分 (Koj_Kbn_file): the 一連, 個別 and 手拾
+    ''' tally files are summed by part, master row and grade, and each row is printed with its
+    ''' total and its weight (quantity × the master's unit weight, column 7) into
+    ''' Temp\&lt;Koj_Kbn_file&gt;&lt;Add_kbn_nam(1)&gt;_部位集計表.txt. The tallies must be written
+    ''' first (Calc_S_Col, Calc_S_Gir, Calc_Steel_Add). koj_kbn is the caller's 工事区分 index.
+    ''' </summary>
+    Public Sub Calc_S_Conclusion(ByVal koj_kbn As Integer)
+        Dim ITEM_MAX As Short = 20
+        Dim arr(ITEM_MAX) As Object
+        Dim sWork As String
+        ' The master rows first; the bolt and その他 rows are then built from the tallies.
+        Call Get_s_Bui_Syuukei_master()
+        Call ReBuild_Bolt_master()
+        Call ReBuild_Else_master()
+
+        For j As Integer = 0 To 2
+            Select Case j
+                Case 0 : sWork = Data_Dir & "\Temp\" & Koj_Kbn_file & "S一連_集計.tmp"
+                Case 1 : sWork = Data_Dir & "\Temp\" & Koj_Kbn_file & "S個別_集計.tmp"
+                Case Else : sWork = Data_Dir & "\Temp\" & Koj_Kbn_file & Add_kbn_nam(1) & "_手拾_集計.tmp"
+            End Select
+            If Len(Dir(sWork, FileAttribute.Normal)) <= 0 Then Continue For
+            FileOpen(201, sWork, OpenMode.Input)
+            Do Until EOF(201)
+                Dim wLine As String = LineInput(201)
+                ReDim arr(ITEM_MAX)
+                Call Line_Analysis_IO(wLine, arr, ITEM_MAX)
+                ' Tally fields: 層|部位|ﾏｽ|記号|項目|材質|摘要1|摘要2|単位|数量|桁|備考.
+                Dim b As Integer = -1
+                For k As Integer = 0 To mas_sBui_n
+                    If Trim(mas_sBui_nam(k, 0)) = Trim(arr(1)) Then b = k : Exit For
+                Next k
+                Dim z As Integer = koz_zai_n
+                For k As Integer = 0 To koz_zai_n - 1
+                    If koz_zai_nam(k) = Trim(arr(5)) Then z = k : Exit For
+                Next k
+                ' Master rows are found by 摘要1 (section, PL-t); bolt and その他 rows by 項目 and
+                ' both 摘要.
+                Dim c As Integer = -1 : Dim r As Integer = -1
+                For i As Integer = 0 To mas_koz_n
+                    If mas_koz_name(i) <> Trim(arr(2)) Then Continue For
+                    For k As Integer = 0 To koz_max
+                        If Len(Trim(koz_nam(i, k))) <= 0 Then Continue For
+                        Dim mArr(ITEM_MAX) As Object
+                        Call Line_Analysis_IO(koz_nam(i, k), mArr, ITEM_MAX)
+                        If i < mas_koz_n - 1 Then
+                            If mArr(4) <> Trim(arr(6)) Then Continue For
+                        ElseIf mArr(2) <> Trim(arr(4)) Or mArr(4) <> Trim(arr(6)) Or mArr(5) <> Trim(arr(7)) Then
+                            Continue For
+                        End If
+                        c = i : r = k : Exit For
+                    Next k
+                    Exit For
+                Next i
+                If b < 0 Or c < 0 Then
+                    Dim msg As String = "war: 鉄骨集計ﾏｽﾀｰに無い項目です。集計しません。 ◆" & wLine
+                    PrintLine(111, msg)
+                    Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(msg)
+                    Continue Do
+                End If
+                Dim v As Double = Val(Del_Kanma(CStr(arr(9))))
+                Select Case j
+                    Case 0 : koz_ich_kek(c, z, b, r) += v
+                    Case 1 : koz_kob_kek(c, z, b, r) += v
+                    Case Else : koz_tke_kek(c, z, b, r) += v
+                End Select
+            Loop
+            FileClose(201)
+        Next j
+
+        ' Output: per part, the rows with a quantity, one column per source, the total and, for
+        ' sections and plates, the weight.
+        Output_Titl = "部位集計表"
+        hiroi_Kbn_nam = Add_kbn_nam(1)
+        Line_Count = 0
+        Page_Count = 0
+        FileOpen(101, Data_Dir & "\Temp\" & Koj_Kbn_file & Add_kbn_nam(1) & "_部位集計表.txt", OpenMode.Output)
+        For b As Integer = 0 To mas_sBui_n
+            Dim first As Boolean = True
+            For c As Integer = 0 To mas_koz_n
+                For r As Integer = 0 To koz_max
+                    For z As Integer = 0 To koz_zai_n
+                        Dim gk As Double = koz_ich_kek(c, z, b, r) + koz_kob_kek(c, z, b, r) + koz_tke_kek(c, z, b, r)
+                        If gk = 0 Then Continue For
+                        If first Then
+                            Call Output_Line(Dbl_Line)
+                            Call Output_Line(" ■" & mas_sBui_nam(b, 0))
+                            Call Output_Line(Top_Line)
+                            first = False
+                        End If
+                        Dim mArr(ITEM_MAX) As Object
+                        Call Line_Analysis_IO(koz_nam(c, r), mArr, ITEM_MAX)
+                        Dim tan As String = CStr(mArr(6))
+                        Dim wei As String = ""
+                        If c < mas_koz_n - 1 Then
+                            Dim t As Double = 0
+                            Call Get_Kouzai_ton(mas_koz_name(c), CStr(mArr(4)), koz_zai_nam(z), t)
+                            tan = IIf(c = mas_koz_n - 2, "m2", "m")
+                            wei = RSet(Format(gk * t, "0.000"), 10) & IIf(Sels_wei_tan = "kg", " kg", " t")
+                        End If
+                        Call Output_Line("  " & FixStr(mArr(2), 14) & FixStr(mArr(4), 22) & FixStr(mArr(5), 12) & "[" & FixStr(koz_zai_nam(z), 8) & "]" &
+                                         " 一連" & RSet(Format(koz_ich_kek(c, z, b, r), "0.000"), 10) & " 個別" & RSet(Format(koz_kob_kek(c, z, b, r), "0.000"), 10) &
+                                         " 手拾" & RSet(Format(koz_tke_kek(c, z, b, r), "0.000"), 10) & " 計" & RSet(Format(gk, "0.000"), 11) & " " & FixStr(tan, 4) & wei)
+                    Next z
+                Next r
+            Next c
+        Next b
+        Call Output_Line(Dbl_Line)
+        FileClose(101)
+    End Sub
+#End Region
+
 End Module

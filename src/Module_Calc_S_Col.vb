@@ -257,6 +257,7 @@ Partial Module Module_Calc_S_Col
                 ' following header, so it is handled after the loop.
                 If in_match Then Call S_Col(In_case)
                 Call Data_Clr()
+                in_match = False
                 no = wrd(2)
                 koj_kbn_chk = False
                 If Len(Trim(wrd(4))) > 0 Then

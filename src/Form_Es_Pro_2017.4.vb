@@ -1,4 +1,4 @@
-Partial Friend Class Form_Es_Pro_2017
+﻿Partial Friend Class Form_Es_Pro_2017
 	Inherits System.Windows.Forms.Form
 	
 	''' <summary>
@@ -265,13 +265,12 @@ Err_:
 		Dim wMsg As String
 		Dim wAns As MsgBoxResult
 		
-		' Reads the row from CurrentCellAddress rather than from e.RowIndex.
-		Sr_nam = Trim(CStr(DataGridView1.Item(0, DataGridView1.CurrentCellAddress.Y).Value))
-		wData_Nam = Trim(CStr(DataGridView1.Item(2, DataGridView1.CurrentCellAddress.Y).Value))
+		Sr_nam = Trim(CStr(DataGridView1.Item(0, e.RowIndex).Value))
+		wData_Nam = Trim(CStr(DataGridView1.Item(2, e.RowIndex).Value))
 		wData_Dir = Label_Work_Dir.Text & "\" & Sr_nam
 		
-		If DataGridView1.CurrentCellAddress.X = 0 Then
-			If Not Len(Trim(CStr(DataGridView1.Item(DataGridView1.CurrentCellAddress.X, DataGridView1.CurrentCellAddress.Y).Value))) < 0 Then
+		If e.ColumnIndex = 0 Then
+			If Not Len(Trim(CStr(DataGridView1.Item(e.ColumnIndex, e.RowIndex).Value))) < 0 Then
 				
 				' Editing the name of an existing folder changes nothing on disk.
 				If System.IO.Directory.Exists(wData_Dir) Then
@@ -300,19 +299,19 @@ Err_:
 				End Select
 			End If
 			
-		ElseIf DataGridView1.CurrentCellAddress.X >= 2 Then
+		ElseIf e.ColumnIndex >= 2 Then
 			
 			Dim wPath As String
 			wPath = wData_Dir & "\" & Data_nam_path
 			' Output mode replaces the whole data file with this single line.
 			FileOpen(1, wPath, OpenMode.Output, OpenAccess.Default)
 			Dim wPrint_Msg As String
-			wPrint_Msg = "物件名称" & Ele_k & wData_Nam & Ele_k & DataGridView1.Item(3, DataGridView1.CurrentCellAddress.Y).Value & Ele_k & DataGridView1.Item(4, DataGridView1.CurrentCellAddress.Y).Value & Ele_k & DataGridView1.Item(5, DataGridView1.CurrentCellAddress.Y).Value
+			wPrint_Msg = "物件名称" & Ele_k & wData_Nam & Ele_k & DataGridView1.Item(3, e.RowIndex).Value & Ele_k & DataGridView1.Item(4, e.RowIndex).Value & Ele_k & DataGridView1.Item(5, e.RowIndex).Value
 			PrintLine(1, wPrint_Msg)
 			FileClose(1)
 			Data_Nam = wData_Nam
-			Data_Presentation = CStr(DataGridView1.Item(3, DataGridView1.CurrentCellAddress.Y).Value)
-			Data_Customer = CStr(DataGridView1.Item(4, DataGridView1.CurrentCellAddress.Y).Value)
+			Data_Presentation = CStr(DataGridView1.Item(3, e.RowIndex).Value)
+			Data_Customer = CStr(DataGridView1.Item(4, e.RowIndex).Value)
 		End If
 	End Sub
 	

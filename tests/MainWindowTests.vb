@@ -80,4 +80,32 @@ Public Class MainWindowTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub J5_Typing_a_new_folder_name_creates_the_project_with_its_masters()
+        Dim t As New TestFolder("P1")
+        Dim f = Open()
+        Dim r = f.DataGridView1.RowCount - 1
+        ' Mono keeps a name typed into the blank last row out of the row until that edit has
+        ' ended, so the name is taken when the cell is edited again.
+        Ui.Type(f.DataGridView1, r, 0, "新規")
+        Ui.Type(f.DataGridView1, r, 0, "新規")
+        Assert.True(Dialogs.Saw("[新規]を新規作成しますか"))
+        Assert.True(Directory.Exists(t.InWork("新規", "Output")))
+        Assert.True(File.Exists(t.InWork("新規", "mas_Dokouji.dat")))
+        Assert.True(File.Exists(t.InWork("新規", "mas_koz_H.dat")))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub J8_Exit_closes_the_open_sub_form_and_saves_the_settings()
+        Dim t As New TestFolder("P1")
+        Dim f = Open()
+        Dim s = MyProject.Forms.Form_Slb_Ele
+        s.Show()
+        Application.DoEvents()
+        File.Delete(Path.Combine(t.Root, "Kankyou_ca.dat"))
+        f.Close()
+        Assert.False(s.Visible)
+        Assert.True(File.Exists(Path.Combine(t.Root, "Kankyou_ca.dat")))
+    End Sub
 End Class

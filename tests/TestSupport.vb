@@ -103,6 +103,15 @@ Public Module Ui
         Return m.Invoke(target, args)
     End Function
 
+    ''' <summary>Types text into a grid cell and ends the edit, as a user does.</summary>
+    Public Sub Type(g As DataGridView, row As Integer, col As Integer, text As String)
+        g.CurrentCell = g.Item(col, row)
+        g.BeginEdit(True)
+        g.EditingControl.Text = text
+        g.NotifyCurrentCellDirty(True)
+        g.EndEdit()
+    End Sub
+
     Public Function Cell(g As DataGridView, row As Integer, col As Integer) As DataGridViewCellEventArgs
         g.CurrentCell = g.Item(col, row)
         Return New DataGridViewCellEventArgs(col, row)

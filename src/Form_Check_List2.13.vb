@@ -331,10 +331,11 @@ Partial Public Class Form_Check_List2
 
 
         ans = False
-        ' Every A4 entry the printer reports is assigned, so the last one listed wins.
+        ' Every A4 entry the printer reports is assigned, so the last one listed wins. Mono reports
+        ' the sizes of a CUPS printer as Custom, so A4 is also matched by its name.
         For Each ps In PrintDocument1.PrinterSettings.PaperSizes
 
-            If ps.Kind = pkA4 Then
+            If ps.Kind = pkA4 Or ps.PaperName = "A4" Then
                 ' A4サイズをプリンタがサポートする場合
                 PrintDocument1.DefaultPageSettings.PaperSize = ps
                 ' A4サイズを、デフォルト設定に設定する

@@ -1,0 +1,110 @@
+Imports Es_Pro_2017.My
+
+Public Class CheckSheetAndUserTests
+    ''' <summary>The sample building サンプル as the selected project, with the 改修 sheet open.</summary>
+    Private Shared Function OpenSheet(ByRef t As TestFolder) As Form_Check_List2
+        t = New TestFolder("サンプル")
+        TestFolder.CopyTree(Path.Combine(TestFolder.RepoRoot, "src", "Sample", "Work", "サンプル"), t.InWork("サンプル"))
+        Dialogs.Start()
+        Dim m = MyProject.Forms.Form_Es_Pro_2017
+        m.Show()
+        Application.DoEvents()
+        m.改修工事ToolStripMenuItem.PerformClick()
+        Return MyProject.Forms.Form_Check_List2
+    End Function
+
+    Private Shared Sub CloseAll()
+        MyProject.Forms.Form_Check_List2.Close()
+        MyProject.Forms.Form_Es_Pro_2017.Close()
+    End Sub
+
+    <Fact>
+    Public Sub J83_Sheet_is_made_from_the_building_edited_moved_saved_and_reopened()
+        Dim t As TestFolder = Nothing
+        Dim f = OpenSheet(t)
+        Try
+            f.TabPage.SelectedIndex = 0
+            f.Button_MakeSheet.PerformClick()
+            Dim saved = File.ReadAllText(t.InWork("サンプル", "Check_List_改修.dat"))
+            Assert.Contains("直接仮設|基本項目|建築面積|m2|", saved)
+            Assert.Contains("|延床面積|m2|", saved)
+            Dim g = f.DataGridView1
+            Dim second = g.Item(1, 1).Value
+            g.ClearSelection()
+            g.Rows(1).Selected = True
+            f.Button_up.PerformClick()
+            Assert.Equal(second, g.Item(1, 0).Value)
+            Ui.Type(g, 0, 4, "備考X")
+            f.Close()
+            Assert.Contains("備考X", File.ReadAllText(t.InWork("サンプル", "Check_List_改修.dat")))
+            MyProject.Forms.Form_Es_Pro_2017.改修工事ToolStripMenuItem.PerformClick()
+            f = MyProject.Forms.Form_Check_List2
+            Assert.Equal(second, f.DataGridView1.Item(1, 0).Value)
+            Assert.Equal("備考X", f.DataGridView1.Item(4, 0).Value)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J84_Sheet_quantity_is_read_from_the_summary_through_the_matching()
+        Dim t As TestFolder = Nothing
+        Dim f = OpenSheet(t)
+        Try
+            f.TabPage.SelectedIndex = 0
+            f.Button_MakeSheet.PerformClick()
+            ' 総合まとめ of a batch run: part|item|spec|quantity|unit.
+            File.WriteAllLines(t.InWork("サンプル", "Temp", "防水_Sort.dat"), {"屋上|ｱｽﾌｧﾙﾄ防水||1,250.5|m2|||"})
+            f.TabPage.SelectedIndex = 7
+            f.ComboBox_matchi.Text = "直接仮設"
+            f.Button_MakeSheet.PerformClick()
+            f.ComboBox_sougou.Text = "防水"
+            f.DataGridView_matching.CurrentCell = f.DataGridView_matching.Item(0, 0)
+            f.DataGridView_sougou.CurrentCell = f.DataGridView_sougou.Item(0, 0)
+            f.Button_sougou.PerformClick()
+            Assert.Contains("マッチング|基本項目|建築面積|m2|防水|屋上|ｱｽﾌｧﾙﾄ防水||m2|1,250.5|",
+                            File.ReadAllText(t.InWork("サンプル", "Check_List_改修_matchi_直接仮設.dat")))
+            f.TabPage.SelectedIndex = 0
+            Application.DoEvents()
+            f.Button_matchi.PerformClick()
+            Assert.Equal("1250.5", f.DataGridView1.Item(3, 0).Value)
+            Assert.Contains("直接仮設|基本項目|建築面積|m2|1250.5|", File.ReadAllText(t.InWork("サンプル", "Check_List_改修.dat")))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J85_Sheet_prints_on_A4_to_the_PDF_printer()
+        Dim t As TestFolder = Nothing
+        Dim f = OpenSheet(t)
+        Try
+            f.TabPage.SelectedIndex = 0
+            f.Button_MakeSheet.PerformClick()
+            Dim pdfs = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+            Dim before = If(Directory.Exists(pdfs), Directory.GetFiles(pdfs).Length, 0)
+            Dim pages = 0
+            AddHandler f.PrintDocument1.PrintPage, Sub() pages += 1
+            ' The print dialog (Mono's CommonDialog form) is confirmed with OK, as a user does.
+            Dim ok As New Timer With {.Interval = 50}
+            AddHandler ok.Tick, Sub()
+                                    For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                                        CType(d.AcceptButton, Button).PerformClick()
+                                    Next
+                                End Sub
+            ok.Start()
+            f.Button_prn.PerformClick()
+            ok.Stop()
+            Assert.True(Dialogs.Saw("チェックシートを出力します"))
+            Assert.Equal("A4", f.PrintDocument1.DefaultPageSettings.PaperSize.PaperName)
+            Assert.True(pages > 0)
+            Dim waited = 0
+            Do While waited < 100 AndAlso If(Directory.Exists(pdfs), Directory.GetFiles(pdfs).Length, 0) = before
+                Threading.Thread.Sleep(100) : waited += 1
+            Loop
+            Assert.True(Directory.GetFiles(pdfs).Length > before)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+End Class

@@ -1022,13 +1022,13 @@ Partial Public Class Form_Check_List2
 
 
                 If ComboBox_matchi.Text = Check_List_nam(4) Then
-                    For i = 0 To DataGridView7.RowCount - 1
-                        If Len(Trim(DataGridView7.Item(2, i).Value)) > 0 Then
-                            If Not InStr(1, DataGridView7.Item(0, i).Value, "5－") Then
+                    For i = 0 To DataGridView5.RowCount - 1
+                        If Len(Trim(DataGridView5.Item(2, i).Value)) > 0 Then
+                            If Not InStr(1, DataGridView5.Item(0, i).Value, "5－") Then
                                 DataGridView_matching.Rows.Add()
-                                DataGridView_matching.Item(0, NO).Value = DataGridView7.Item(0, i).Value
-                                DataGridView_matching.Item(1, NO).Value = DataGridView7.Item(1, i).Value
-                                DataGridView_matching.Item(2, NO).Value = DataGridView7.Item(2, i).Value
+                                DataGridView_matching.Item(0, NO).Value = DataGridView5.Item(0, i).Value
+                                DataGridView_matching.Item(1, NO).Value = DataGridView5.Item(1, i).Value
+                                DataGridView_matching.Item(2, NO).Value = DataGridView5.Item(2, i).Value
                                 NO = NO + 1
                             End If
                         End If

@@ -69,6 +69,19 @@ Public Class CheckSheetAndUserTests
             f.Button_matchi.PerformClick()
             Assert.Equal("1250.5", f.DataGridView1.Item(3, 0).Value)
             Assert.Contains("直接仮設|基本項目|建築面積|m2|1250.5|", File.ReadAllText(t.InWork("サンプル", "Check_List_改修.dat")))
+            f.TabPage.SelectedIndex = 7
+            ' A part the summary no longer holds shows ****.
+            File.WriteAllLines(t.InWork("サンプル", "Temp", "防水_Sort.dat"), {"庇|ｱｽﾌｧﾙﾄ防水||10.0|m2|||"})
+            f.ComboBox_matchi.Text = "防水改修"
+            f.ComboBox_matchi.Text = "直接仮設"
+            Assert.Equal("****", f.DataGridView_matching.Item(8, 0).Value)
+            ' The matching sheet of 内装改修（床） lists the floor rows.
+            f.TabPage.SelectedIndex = 4
+            f.Button_MakeSheet.PerformClick()
+            f.TabPage.SelectedIndex = 7
+            f.ComboBox_matchi.Text = "内装改修（床）"
+            f.Button_MakeSheet.PerformClick()
+            Assert.Equal("床張物撤去", f.DataGridView_matching.Item(1, 0).Value)
         Finally
             CloseAll()
         End Try
@@ -103,6 +116,91 @@ Public Class CheckSheetAndUserTests
                 Threading.Thread.Sleep(100) : waited += 1
             Loop
             Assert.True(Directory.GetFiles(pdfs).Length > before)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J86_User_information_shows_the_program_date_machine_and_demo_mode()
+        Dim t As New TestFolder("P")
+        Dialogs.Start()
+        Dim m = MyProject.Forms.Form_Es_Pro_2017
+        m.Show()
+        Application.DoEvents()
+        Try
+            m.ユーザー情報ToolStripMenuItem.PerformClick()
+            Dim f = MyProject.Forms.Form_user_id
+            Assert.Equal(CStr(File.GetLastWriteTime(Windows.Forms.Application.ExecutablePath)), f.Label_ver.Text)
+            Assert.Equal(My.Computer.Name, f.Label_mePc.Text)
+            Assert.Equal("非正規ﾕｰｻﾞｰ", f.Label_userNam.Text)
+            Assert.Equal("躯体(RC/S)専用メニューは使用できません", f.Label_userMode.Text)
+            Assert.False(m.管理者ﾒﾆｭｰToolStripMenuItem.Enabled)
+        Finally
+            MyProject.Forms.Form_user_id.Close()
+            m.Close()
+        End Try
+    End Sub
+
+    Private Shared Sub AddUser(f As Form_user_information, id As String)
+        f.userID.Text = id
+        Ui.Raise(f, "userID_Leave", f.userID, EventArgs.Empty)
+        f.userNam.Text = "試験" & id
+        Ui.Raise(f, "userNam_Leave", f.userNam, EventArgs.Empty)
+        Ui.Type(f.DataGridView1, 0, 0, "OTHER-PC")
+        Ui.Raise(f, "expirationDate_Leave", f.expirationDate, EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub J87_Admin_screen_adds_lists_and_deletes_users_in_their_stored_form()
+        Dim t As New TestFolder()
+        Dialogs.Start()
+        Dim f = MyProject.Forms.Form_user_information
+        f.Show()
+        AddUser(f, "T01")
+        AddUser(f, "T02")
+        f.List_no.SelectedIndex = 1
+        f.削除ToolStripMenuItem.PerformClick()
+        Assert.True(Dialogs.Saw("< T02 >を削除します"))
+        f.Close()
+        Dim saved = File.ReadAllText(Path.Combine(t.Root, "user_information.dat"))
+        Assert.DoesNotContain("T01", saved)
+        Assert.DoesNotContain("OTHER-PC", saved)
+        Assert.Empty(Directory.GetFiles(t.Root, "userID_Ele_*.tmp"))
+        f = MyProject.Forms.Form_user_information
+        f.Show()
+        Try
+            Assert.Equal({"T01        試験T01"}, f.List_no.Items.Cast(Of String)())
+            f.List_no.SelectedIndex = 0
+            Ui.Raise(f, "List_no_Click", f.List_no, EventArgs.Empty)
+            Assert.Equal("試験T01", f.userNam.Text)
+            Assert.Equal("OTHER-PC", f.DataGridView1.Item(0, 0).Value)
+            f.userID.Text = "ABCDEFGHIJK"
+            Ui.Raise(f, "userID_Leave", f.userID, EventArgs.Empty)
+            Assert.True(Dialogs.Saw("半角10文字を超えています"))
+            Assert.Equal(1, f.List_no.Items.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J83_J85_Moving_without_a_selection_and_a_declined_print_do_nothing()
+        Dim t As TestFolder = Nothing
+        Dim f = OpenSheet(t)
+        Try
+            f.Button_MakeSheet.PerformClick()
+            Dim first = f.DataGridView1.Item(1, 0).Value
+            f.DataGridView1.ClearSelection()
+            f.Button_up.PerformClick()
+            Assert.True(Dialogs.Saw("<選択行がありません>"))
+            Assert.Equal(first, f.DataGridView1.Item(1, 0).Value)
+            Dim pages = 0
+            AddHandler f.PrintDocument1.PrintPage, Sub() pages += 1
+            Dialogs.Start(DialogResult.Cancel)
+            f.Button_prn.PerformClick()
+            Assert.True(Dialogs.Saw("出力を中止します"))
+            Assert.Equal(0, pages)
         Finally
             CloseAll()
         End Try

@@ -9,9 +9,20 @@ Partial Public Class Form_Operation_execution
         Dim i As Short
         Dim Flg_select As Boolean   '処理する　フラグ
         Flg_select = False
+        ReDim Check_box_c(7)
+        Check_box_c(0) = CheckBox_c1.Checked
+        Check_box_c(1) = CheckBox_c2.Checked
+        Check_box_c(2) = CheckBox_c3.Checked
+        Check_box_c(3) = CheckBox_c4.Checked
+        Check_box_c(4) = CheckBox_c5.Checked
+        Check_box_c(5) = CheckBox_c6.Checked
+        Check_box_c(6) = CheckBox_c7.Checked
+        Check_box_c(7) = CheckBox_c8.Checked
         For i = 0 To Check_box_n(0)
-            Flg_select = True
-            Exit For
+            If Check_box_c(i) Then
+                Flg_select = True
+                Exit For
+            End If
         Next
         If Flg_select = False Then
             smsg = "演算☑指定されたものがありません。処理中止"

@@ -42,9 +42,8 @@ Partial Public Class Form_Operation_execution
         For i = 0 To Check_box_n(1)
             If Check_box_p(i) = False Then Continue For
             Select Case i
-                Case 0
-                Case 9
-                Case 10
+                Case 0, 9, 10
+                    Continue For
                 Case Else
                     ' Add_kbn_nam is indexed one lower than the checkbox, so box 1 reads
                     ' Add_kbn_nam(0).

@@ -33,7 +33,7 @@ Partial Public Class Form_Operation_execution
             DataGridView_kei.Item(0, 0).Value = "TopNo"
             DataGridView_kei.Item(1, 0).Value = "Top名称"
             DataGridView_kei.Item(2, 0).Value = "Top階"
-            DataGridView_kei.Item(3, 0).Value = "Top倍"
+            DataGridView_kei.Item(3, 0).Value = "Top倍数"
 
             DataGridView_kei.Item(1, 1).Value = "固定変数名"
             DataGridView_kei.Item(2, 1).Value = "固定変数式"

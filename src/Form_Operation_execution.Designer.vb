@@ -1677,6 +1677,7 @@ Partial Class Form_Operation_execution
         '
         'DataGridView_kei
         '
+        Me.DataGridView_kei.AllowUserToAddRows = False
         Me.DataGridView_kei.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView_kei.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView_kei.Location = New System.Drawing.Point(0, 0)

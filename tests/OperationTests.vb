@@ -1,0 +1,130 @@
+Imports Es_Pro_2017.My
+
+' 演算/出力処理 (J57-J66): a project with one RC hand take-off line (a column) and one 内装 line,
+' in two 工事区分, run through the form's own buttons.
+Public Class OperationTests
+    Private Shared Function Project() As TestFolder
+        Dim t As New TestFolder("P")
+        File.WriteAllLines(Path.Combine(t.Master, "mas_Koj_Syu.dat"), {"コンクリート|RC||", "床仕上|内装||"})
+        File.WriteAllLines(Path.Combine(t.Master, "mas_Tan_nam.dat"), {"m2|㎡|", "m3|㎥|"})
+        File.WriteAllLines(Path.Combine(t.Master, "mas_Steel_Zsyu.dat"), {"SS400|形鋼|"})
+        For Each k In {"H", "CT", "L", "[", "I", "FB", "M", "C", "SH", "ST", "BH", "BT", "Box", "Pip", "PL", "Bolt", "Else"}
+            File.WriteAllText(Path.Combine(t.Master, "mas_koz_" & k & ".dat"), "材料|鉄骨|x|SS400|" & k & "|||t|1||||" & vbLf)
+        Next
+        Dim p = t.InWork("P")
+        File.WriteAllLines(Path.Combine(p, "mas_Koj_Kbn.dat"), {"|||", "別途|||"})
+        File.WriteAllLines(Path.Combine(p, "ＲＣ_InputList.dat"), {"ＲＣ_Input.dat|○||※"})
+        File.WriteAllLines(Path.Combine(p, "ＲＣ_Input.dat"), {
+            "1|区分番号|1|柱|C1|||1||", "1|拾い|コンクリート|普通|Fc21|||㎥|0.6*0.6*3.5||1.26|1.26|2|||",
+            "2|区分番号|2|柱|C2|||1|別途|", "2|拾い|コンクリート|普通|Fc21|||m3|1||1|1|2|||"})
+        File.WriteAllLines(Path.Combine(p, "内装_InputList.dat"), {"内装_Input.dat|○||※"})
+        File.WriteAllLines(Path.Combine(p, "内装_Input.dat"), {
+            "1|区分番号|1|事務室|1F|2||", "1|固定変数|W|3.5|||幅|",
+            "1|部位|0|床|床仕上|ﾀｲﾙｶｰﾍﾟｯﾄ|500角|㎡|||||", "1|部位|0|||長辺|W*4|A|||", "1|部位|0|||短辺|2*2||||",
+            "2|区分番号|2|×倉庫|1F|1||", "2|部位|0|床|床仕上|ﾀｲﾙｶｰﾍﾟｯﾄ|500角|m2|||||", "2|部位|0||||100||||"})
+        Return t
+    End Function
+
+    Private Shared Function Open(Optional reply As DialogResult = DialogResult.Yes) As Form_Operation_execution
+        Dialogs.Start(reply)
+        MyProject.Forms.Form_Es_Pro_2017.Show()
+        Dim f = MyProject.Forms.Form_Operation_execution
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ' Mono leaves the form disabled after the demo notice its Load shows, and ignores Close then.
+    Private Shared Sub Shut(f As Form)
+        f.Enabled = True
+        f.Close()
+    End Sub
+
+    Private Shared Function Run(f As Form_Operation_execution) As Form_Operation_execution
+        f.CheckBox_c1.Checked = True
+        f.CheckBox_c4.Checked = True
+        Ui.Raise(f, "Button_OperationGo_Click", f.Button_OperationGo, EventArgs.Empty)
+        Return f
+    End Function
+
+    Private Shared Function Temp(t As TestFolder, name As String) As String
+        Return File.ReadAllText(t.InWork("P", "Temp", name))
+    End Function
+
+    <Fact>
+    Public Sub J57_Run_splits_by_工事区分_evaluates_hand_lines_and_sums_per_工種()
+        Dim t = Project()
+        Dim f = Run(Open())
+        Try
+            ' 内装: (3.5*4 + 2*2) * 倍数 2 = 36, ㎡ taken to m2; the ×倉庫 区分 is left out.
+            Assert.Contains("床|ﾀｲﾙｶｰﾍﾟｯﾄ|500角|36.0|m2|36|内装", Temp(t, "床仕上_Sort.dat"))
+            Assert.Contains("計＝", Temp(t, "内装_明細.txt"))
+            ' RC column of the blank 工事区分 only; C2 goes to 別途, with its own files.
+            Assert.Contains("柱|普通|Fc21|1.3|m3|1.26|ＲＣ", Temp(t, "コンクリート_Sort.dat"))
+            Assert.Contains("柱|普通|Fc21|1.0|m3|1|ＲＣ", Temp(t, "別途_コンクリート_Sort.dat"))
+            Assert.False(File.Exists(t.InWork("P", "Temp", "別途_内装_床仕上_Sort.dat")))
+            Dim sekisan = File.ReadAllText(t.InWork("P", "Output", "内装_積算書.txt"))
+            Assert.Contains("内装 数量算出書", sekisan)
+            Assert.Contains("● 床仕上", sekisan)
+        Finally
+            Shut(f)
+            Application.DoEvents()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J57_No_tick_refuses_the_run()
+        Dim t = Project()
+        Dim f = Open()
+        Try
+            Ui.Raise(f, "Button_OperationGo_Click", f.Button_OperationGo, EventArgs.Empty)
+            Assert.True(Dialogs.Saw("演算☑指定されたものがありません"))
+            Assert.False(File.Exists(t.InWork("P", "Temp", "内装_床仕上_Sort.dat")))
+        Finally
+            Shut(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J58_Output_総合まとめ_screen_and_csv()
+        Dim t = Project()
+        Dim f = Run(Open())
+        Try
+            f.CheckBox_p0.Checked = True
+            f.CheckBox_p4.Checked = True
+            f.RadioButton_OutCsv.Checked = True
+            Ui.Raise(f, "Button_OutputGo_Click", f.Button_OutputGo, EventArgs.Empty)
+            Dim matome = File.ReadAllText(t.InWork("P", "Output", "総合まとめ.txt"))
+            Assert.Contains("● 床仕上", matome)
+            Assert.Contains("ﾀｲﾙｶｰﾍﾟｯﾄ", matome)
+            Assert.Contains("36.0", File.ReadAllText(t.InWork("P", "Output", "内装_積算書.csv")))
+        Finally
+            Shut(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J59_J62_Edit_tab_moves_rows_and_Sort更新_writes_the_order()
+        Dim t = Project()
+        Dim f = Run(Open())
+        Try
+            f.TabControl1.SelectedIndex = 1
+            Ui.Raise(f, "TabControl1_Click", f.TabControl1, EventArgs.Empty)
+            f.ListBox1.SelectedIndex = f.ListBox1.Items.IndexOf("コンクリート")
+            Ui.Raise(f, "ListBox1_Click", f.ListBox1, EventArgs.Empty)
+            Dim g = f.DataGridView11
+            g.Rows.Insert(0, 1)
+            g(0, 0).Value = "計算行" : g(6, 0).Value = "計算行" : g(7, 0).Value = "2*3"
+            g.CurrentCell = g(0, 0)
+            Ui.Raise(f, "Button_dn_Click", f.Button_dn, EventArgs.Empty)
+            Assert.Equal("計算行", CStr(g(6, 1).Value))
+            Ui.Raise(f, "DataGridView11_CellEndEdit", g, Ui.Cell(g, 1, 7))
+            Ui.Raise(f, "Button_Sort_Click", f.Button_Sort, EventArgs.Empty)
+            Dim rows = File.ReadAllLines(t.InWork("P", "Temp", "コンクリート_Sort.dat"))
+            Assert.StartsWith("柱|", rows(0))
+            Assert.StartsWith("計算行|||6.0||6.00|計算行|2*3|6.00", rows(1))
+        Finally
+            Shut(f)
+        End Try
+    End Sub
+End Class

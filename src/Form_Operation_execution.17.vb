@@ -13,7 +13,7 @@ Partial Public Class Form_Operation_execution
         '印刷する用紙サイズ (ここではA4)
         For Each ps As System.Drawing.Printing.PaperSize In Me.PrintDocument1.PrinterSettings.PaperSizes
             ' If several entries report A4, the last one wins.
-            If ps.Kind = kind Then
+            If ps.Kind = kind Or ps.PaperName = kind.ToString() Then
                 Me.PrintDocument1.DefaultPageSettings.PaperSize = ps
                 landscapeFlag = True
             End If

@@ -89,16 +89,58 @@ Public Class OperationTests
     Public Sub J58_Output_総合まとめ_screen_and_csv()
         Dim t = Project()
         Dim f = Run(Open())
+        Dim viewers = Function() Process.GetProcesses().Where(Function(x) x.ProcessName.EndsWith("xmessage")).ToList()
+        Dim before = viewers().Select(Function(x) x.Id).ToList()
         Try
+            ' 画面: the text editor of the settings (stubs/text-editor) shows the files.
             f.CheckBox_p0.Checked = True
             f.CheckBox_p4.Checked = True
-            f.RadioButton_OutCsv.Checked = True
             Ui.Raise(f, "Button_OutputGo_Click", f.Button_OutputGo, EventArgs.Empty)
             Dim matome = File.ReadAllText(t.InWork("P", "Output", "総合まとめ.txt"))
             Assert.Contains("● 床仕上", matome)
             Assert.Contains("ﾀｲﾙｶｰﾍﾟｯﾄ", matome)
+            Threading.Thread.Sleep(1000)
+            Dim shown = viewers().Where(Function(x) Not before.Contains(x.Id)).ToList()
+            Assert.Equal(2, shown.Count)
+            shown.ForEach(Sub(x) x.Kill())
+            f.CheckBox_p4.Checked = True
+            f.RadioButton_OutCsv.Checked = True
+            Ui.Raise(f, "Button_OutputGo_Click", f.Button_OutputGo, EventArgs.Empty)
             Assert.Contains("36.0", File.ReadAllText(t.InWork("P", "Output", "内装_積算書.csv")))
         Finally
+            Shut(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J58_Output_to_the_printer_lands_as_a_PDF()
+        Dim t = Project()
+        Dim f = Run(Open())
+        Dim pdf = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim start = Date.Now.AddSeconds(-1)
+        ' The print dialog's OK, as a user presses it.
+        Dim ok As New Timer With {.Interval = 50}
+        AddHandler ok.Tick, Sub()
+                                For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                                    d.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                Next
+                            End Sub
+        ok.Start()
+        Try
+            f.CheckBox_p4.Checked = True
+            f.RadioButton_OutPrinter.Checked = True
+            Ui.Raise(f, "Button_OutputGo_Click", f.Button_OutputGo, EventArgs.Empty)
+            ' cups-pdf writes the job a moment later: the 積算書 of 内装 is a cover page and one page.
+            Dim printed As String = ""
+            For n = 1 To 100
+                Threading.Thread.Sleep(200)
+                Dim jobs = If(Directory.Exists(pdf), Directory.GetFiles(pdf, "*.pdf").Where(Function(x) File.GetLastWriteTime(x) >= start), {})
+                printed = String.Join("", jobs.Select(Function(x) File.ReadAllText(x, Text.Encoding.ASCII)))
+                If printed.Contains("/Count 2") Then Exit For
+            Next
+            Assert.Contains("/Count 2", printed)
+        Finally
+            ok.Stop()
             Shut(f)
         End Try
     End Sub

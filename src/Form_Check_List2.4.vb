@@ -10,6 +10,10 @@ Partial Public Class Form_Check_List2
 
         ''まとめ
         Dim i As Integer
+        ' Under Mono a grid already on screen has its current cell in the new-entry row, and that
+        ' row then keeps the cells it had before the column swap below, one short of Grid_Col_n +
+        ' 1, so Put_Data fails on it. With no current cell the row is built anew after the swap.
+        DataGridView1.CurrentCell = Nothing
         ' The loop is inclusive, so Grid_Col_n is the last column index, not the column count.
         ' Every category grid must have at least Grid_Col_n + 1 columns, and Grid_Col_n must be
         ' set before this runs.
@@ -367,12 +371,12 @@ Partial Public Class Form_Check_List2
 
         machi_file_neme = Koj_Kbn_file
         ' The underscore is added only when there is a prefix. With Koj_Kbn_file = "X" and tab
-        ' name T the path is Data_Dir\Check_List_改修_X_matchi_T.dat; with no prefix it is
-        ' Data_Dir\Check_List_改修_matchi_T.dat.
+        ' name T the path is Data_Dir\Check_List_<kind>_X_matchi_T.dat; with no prefix it is
+        ' Data_Dir\Check_List_<kind>_matchi_T.dat.
         If Len(machi_file_neme) > 0 Then machi_file_neme = machi_file_neme & "_"
 
         machi_file_name_row = Data_Dir _
-                            & "\Check_List_改修_" & machi_file_neme _
+                            & "\Check_List_" & Koj_kind & "_" & machi_file_neme _
                             & "matchi_" & tab_Nam(TabPage.SelectedIndex) & ".dat"
 
         Dim Exist_Check As Boolean
@@ -471,17 +475,17 @@ Partial Public Class Form_Check_List2
 
             Case "直接仮設"
                 Me.DataGridView1.Rows.Clear()
-            Case "防水改修"
+            Case tab_Nam(1)
                 Me.DataGridView2.Rows.Clear()
-            Case "外壁改修"
+            Case tab_Nam(2)
                 Me.DataGridView3.Rows.Clear()
-            Case "建具改修"
+            Case tab_Nam(3)
                 Me.DataGridView4.Rows.Clear()
-            Case "内装改修（床）"
+            Case tab_Nam(4)
                 Me.DataGridView5.Rows.Clear()
-            Case "内装改修（壁）"
+            Case tab_Nam(5)
                 Me.DataGridView6.Rows.Clear()
-            Case "内装改修（天井）"
+            Case tab_Nam(6)
                 Me.DataGridView7.Rows.Clear()
 
             ' The matching and summary grids are always cleared together.

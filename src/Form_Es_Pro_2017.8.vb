@@ -27,7 +27,7 @@ Partial Friend Class Form_Es_Pro_2017
         ext = False : If Len(Dir$(fname1)) > 0 Then If FileLen(fname1) > 0 Then ext = True
         工事種目ToolStripMenuItem.Checked = ext
 
-        fname1 = Data_Dir & "\mas_Bui_Nam.dat"
+        fname1 = Data_Dir & "\mas_Bui_nam.dat"
         ext = False : If Len(Dir$(fname1)) > 0 Then If FileLen(fname1) > 0 Then ext = True
         仕上部位ToolStripMenuItem.Checked = ext
 
@@ -39,8 +39,11 @@ Partial Friend Class Form_Es_Pro_2017
         ext = False : If Len(Dir$(fname1)) > 0 Then If FileLen(fname1) > 0 Then ext = True
         代表単位ToolStripMenuItem.Checked = ext
 
-        fname1 = Data_Dir & "\mas_Kou_Nam.dat"
-        ext = False : If Len(Dir$(fname1)) > 0 Then If FileLen(fname1) > 0 Then ext = True
+        ext = False
+        For i As Integer = 0 To 7
+            fname1 = Data_Dir & "\" & Add_kbn_nam(i) & "_mas_Kou_Nam.dat"
+            If Len(Dir$(fname1)) > 0 Then If FileLen(fname1) > 0 Then ext = True
+        Next
         項目名称ToolStripMenuItem.Checked = ext
 
         '１２．積算項目まとめ順マスター整備 ---------------------------------------------------------------------------------------------------------------
@@ -313,6 +316,19 @@ Partial Friend Class Form_Es_Pro_2017
         Next
 
         Form_Mas_Steel_Zsyu.Show()
+    End Sub
+
+    Private Sub 鋼種ﾏｽﾀｰToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 鋼種ﾏｽﾀｰToolStripMenuItem.Click
+
+        Dim Row As System.Windows.Forms.DataGridViewRow
+        For Each Row In DataGridView1.SelectedRows
+            If DataGridView1.RowCount - 1 = Row.Index Then ' 現在の行が選択されたか調べる
+                ans = MessageBox.Show("物件が選択されていません。", Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End If
+        Next
+
+        Form_Mas_Ste_Zai.Show()
     End Sub
 
     Private Sub 鋼材ﾏｽﾀｰToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 鋼材ﾏｽﾀｰToolStripMenuItem.Click

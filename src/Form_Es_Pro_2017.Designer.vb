@@ -100,6 +100,7 @@ Partial Class Form_Es_Pro_2017
         Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripSeparator()
         Me.鉄骨ﾏｽﾀｰToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.鉄骨材種ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.鋼種ﾏｽﾀｰToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem10 = New System.Windows.Forms.ToolStripSeparator()
         Me.鋼材ﾏｽﾀｰToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.チェックシートToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -290,7 +291,6 @@ Partial Class Form_Es_Pro_2017
         '
         'ToolStripMenuItem22
         '
-        Me.ToolStripMenuItem22.Enabled = False
         Me.ToolStripMenuItem22.Name = "ToolStripMenuItem22"
         Me.ToolStripMenuItem22.Size = New System.Drawing.Size(162, 22)
         Me.ToolStripMenuItem22.Text = "杭リスト"
@@ -583,7 +583,6 @@ Partial Class Form_Es_Pro_2017
         '
         '複合仕上参照ToolStripMenuItem
         '
-        Me.複合仕上参照ToolStripMenuItem.Enabled = False
         Me.複合仕上参照ToolStripMenuItem.Name = "複合仕上参照ToolStripMenuItem"
         Me.複合仕上参照ToolStripMenuItem.Size = New System.Drawing.Size(171, 22)
         Me.複合仕上参照ToolStripMenuItem.Text = "複合仕上参照"
@@ -717,7 +716,7 @@ Partial Class Form_Es_Pro_2017
         '
         '鉄骨ﾏｽﾀｰToolStripMenuItem
         '
-        Me.鉄骨ﾏｽﾀｰToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.鉄骨材種ToolStripMenuItem, Me.ToolStripMenuItem10, Me.鋼材ﾏｽﾀｰToolStripMenuItem})
+        Me.鉄骨ﾏｽﾀｰToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.鉄骨材種ToolStripMenuItem, Me.鋼種ﾏｽﾀｰToolStripMenuItem, Me.ToolStripMenuItem10, Me.鋼材ﾏｽﾀｰToolStripMenuItem})
         Me.鉄骨ﾏｽﾀｰToolStripMenuItem.Name = "鉄骨ﾏｽﾀｰToolStripMenuItem"
         Me.鉄骨ﾏｽﾀｰToolStripMenuItem.Size = New System.Drawing.Size(170, 22)
         Me.鉄骨ﾏｽﾀｰToolStripMenuItem.Text = "鉄骨ﾏｽﾀｰ"
@@ -727,6 +726,12 @@ Partial Class Form_Es_Pro_2017
         Me.鉄骨材種ToolStripMenuItem.Name = "鉄骨材種ToolStripMenuItem"
         Me.鉄骨材種ToolStripMenuItem.Size = New System.Drawing.Size(122, 22)
         Me.鉄骨材種ToolStripMenuItem.Text = "鉄骨材種"
+        '
+        '鋼種ﾏｽﾀｰToolStripMenuItem
+        '
+        Me.鋼種ﾏｽﾀｰToolStripMenuItem.Name = "鋼種ﾏｽﾀｰToolStripMenuItem"
+        Me.鋼種ﾏｽﾀｰToolStripMenuItem.Size = New System.Drawing.Size(122, 22)
+        Me.鋼種ﾏｽﾀｰToolStripMenuItem.Text = "鋼種ﾏｽﾀｰ"
         '
         'ToolStripMenuItem10
         '

@@ -126,8 +126,8 @@ Partial Public Class Form_Mas_Buinam_kutai
         column2.Items.Add(" ")
         column2.Items.Add("単独集計")
         column2.DataPropertyName = "S_view_syu"
-        S_View.Columns.Insert(S_View.Columns("S_view_syu").Index, column2)
-        S_View.Columns.Remove("S_view_syu")
+        S_View.Columns.Insert(S_View.Columns("S_View_syu").Index, column2)
+        S_View.Columns.Remove("S_View_syu")
         column2.Name = "最終集計方法"
         S_View.Columns(1).Width = 100
 
@@ -576,6 +576,8 @@ S_FOR_out:
         ans = MessageBox.Show(Mes, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
         If ans = MsgBoxResult.Yes Then
             FileCopy(mas_path, Data_path)
+            Rc_View.Rows.Clear() : S_View.Rows.Clear()
+            Call Get_Bui_master_Kutai()
             Call Set_Data()
             Call Set_Koteichi()
         ElseIf ans = MsgBoxResult.No Then

@@ -17,6 +17,101 @@ Module Module_Calc_Rc_Conclusion
     ''' rc_mas_chk_kom, leaving one spare slot.
     ''' </summary>
     Dim rc_mas_chk_nnn As Integer
+
+    ''' <summary>
+    ''' Builds the RC 部位集計表 of the current work division (Koj_Kbn_file, set by the caller): the
+    ''' summary records of the RC一連 and RC個別 runs and of the RC hand take-off
+    ''' (Temp\&lt;kbn&gt;RC一連_集計.tmp, RC個別_集計.tmp, ＲＣ_手拾_集計.tmp) are totalled on the RC master
+    ''' rows per part, and Temp\&lt;kbn&gt;ＲＣ_部位集計表.txt lists per part each row with a quantity: the
+    ''' 一連, 個別 and 手拾 columns, their total and, for bars, the weight from the master's kg/m. A
+    ''' record with a part or a row not in the masters goes to the error list. koj_kbn is not used.
+    ''' </summary>
+    Public Sub Calc_Rc_Conclusion(ByVal koj_kbn As Integer)
+        Dim max_ss As Short = 20
+        Dim rec(max_ss) As Object
+        Dim mas(max_ss) As Object
+
+        Call Get_rc_Bui_Syuukei_master()
+
+        For s As Integer = 0 To 2
+            Dim sWork As String = Data_Dir & "\Temp\" & Koj_Kbn_file & "RC一連_集計.tmp"
+            If s = 1 Then sWork = Data_Dir & "\Temp\" & Koj_Kbn_file & "RC個別_集計.tmp"
+            If s = 2 Then sWork = Data_Dir & "\Temp\" & Koj_Kbn_file & Add_kbn_nam(0) & "_手拾_集計.tmp"
+            If Len(Dir(sWork)) <= 0 Then Continue For
+            FileOpen(1, sWork, OpenMode.Input)
+            Do While Not EOF(1)
+                Dim line As String = LineInput(1)
+                ReDim rec(max_ss)
+                Line_Analysis_IO(line, rec, max_ss)
+                ' Summary fields: 層|部位|工種|項目|材料|摘要1|摘要2|単位|数量|桁|備考.
+                Dim b As Integer = -1
+                For i As Integer = 0 To mas_rcBui_n
+                    If Trim(mas_rcBui_nam(i, 0)) = Trim(rec(1)) Then b = i : Exit For
+                Next i
+                Dim c As Integer = -1
+                Dim r As Integer = -1
+                For j As Integer = 0 To rc_mas_ksy_n
+                    For i As Integer = 0 To rc_mas_kom_n
+                        If Len(rc_mas_nam(i, j)) <= 0 Then Continue For
+                        ReDim mas(max_ss)
+                        Line_Analysis_IO(rc_mas_nam(i, j), mas, max_ss)
+                        ' A 躯体 trade holds the rows of every RC master under its own name.
+                        If (mas(1) = rec(2) Or InStr(1, rc_mas_ksy(j), "躯体") > 0) And mas(2) = rec(3) And mas(3) = rec(4) And mas(4) = rec(5) And mas(5) = rec(6) Then
+                            c = j : r = i : Exit For
+                        End If
+                    Next i
+                    If c >= 0 Then Exit For
+                Next j
+                If b < 0 Or c < 0 Then
+                    Dim msg As String = "war: ＲＣ集計ﾏｽﾀｰに無い項目です。集計しません。 ◆" & line
+                    PrintLine(111, msg)
+                    Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(msg)
+                    Continue Do
+                End If
+                Select Case s
+                    Case 0 : rc_mas_ich_kek(r, c, b) += Val(rec(8))
+                    Case 1 : rc_mas_kob_kek(r, c, b) += Val(rec(8))
+                    Case 2 : rc_mas_tek_kek(r, c, b) += Val(rec(8))
+                End Select
+            Loop
+            FileClose(1)
+        Next s
+
+        Output_Titl = "部位集計表"
+        hiroi_Kbn_nam = Add_kbn_nam(0)
+        Line_Count = 0
+        Page_Count = 0
+        FileOpen(101, Data_Dir & "\Temp\" & Koj_Kbn_file & Add_kbn_nam(0) & "_部位集計表.txt", OpenMode.Output)
+        For b As Integer = 0 To mas_rcBui_n
+            Dim first As Boolean = True
+            For c As Integer = 0 To rc_mas_ksy_n
+                For r As Integer = 0 To rc_mas_kom_n
+                    Dim gk As Double = rc_mas_ich_kek(r, c, b) + rc_mas_kob_kek(r, c, b) + rc_mas_tek_kek(r, c, b)
+                    If gk = 0 Then Continue For
+                    If first Then
+                        Call Output_Line(Dbl_Line)
+                        Call Output_Line(" ■" & mas_rcBui_nam(b, 0))
+                        Call Output_Line(Top_Line)
+                        first = False
+                    End If
+                    ReDim mas(max_ss)
+                    Line_Analysis_IO(rc_mas_nam(r, c), mas, max_ss)
+                    Dim tan As String = mas(6)
+                    Dim wei As String = ""
+                    ' Bars are taken off in m; the master row's unit t gives their weight.
+                    If Trim(mas(6)) = "t" Then
+                        tan = "m"
+                        wei = RSet(Format(gk * Val(mas(8)) / 1000, "0.000"), 10) & " t"
+                    End If
+                    Call Output_Line("  " & FixStr(mas(1), 12) & FixStr(mas(2), 14) & FixStr(mas(3), 8) & FixStr(mas(4), 10) & FixStr(mas(5), 8) &
+                                     " 一連" & RSet(Format(rc_mas_ich_kek(r, c, b), "0.00"), 10) & " 個別" & RSet(Format(rc_mas_kob_kek(r, c, b), "0.00"), 10) &
+                                     " 手拾" & RSet(Format(rc_mas_tek_kek(r, c, b), "0.00"), 10) & " 計" & RSet(Format(gk, "0.00"), 11) & " " & FixStr(tan, 4) & wei)
+                Next r
+            Next c
+        Next b
+        Call Output_Line(Dbl_Line)
+        FileClose(101)
+    End Sub
     '----------------------------------------------------------------------------------------------------
     '----------------------------------------------------------------------------------------------------
     '
@@ -39,6 +134,7 @@ Module Module_Calc_Rc_Conclusion
 
         ReDim rc_mas_ksy(rc_mas_ksy_n)
         ReDim rc_mas_nam(rc_mas_kom_n, rc_mas_ksy_n)
+        ReDim rc_mas_ich_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
         ReDim rc_mas_kob_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
         ReDim rc_mas_tek_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
 
@@ -121,6 +217,7 @@ Module Module_Calc_Rc_Conclusion
         ' each column, so this bound covers any single column, including the combined frame
         ' column.
         ReDim rc_mas_nam(rc_mas_kom_n, rc_mas_ksy_n)
+        ReDim rc_mas_ich_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
         ReDim rc_mas_kob_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
         ReDim rc_mas_tek_kek(rc_mas_kom_n, rc_mas_ksy_n, mas_rcBui_n)
         ReDim rc_mas_chk_kom(rc_mas_chk_nnn)

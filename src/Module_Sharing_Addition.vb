@@ -85,7 +85,7 @@ Module Module_Sharing_Addition
     Public SougouGrid_Col_n As Short
 
     Public rc_vol_Z_nam_n As Integer
-    Public rc_vol_Z_nam() As String
+    Public rc_vol_Z_nam(0) As String
     Public rc_vol_Z_n As Integer
     Public rc_vol_Z_spn() As Double
     Public rc_vol_Z_snm() As String
@@ -130,7 +130,7 @@ Module Module_Sharing_Addition
     Public Col_ste_x() As String
     Public Col_ste_y() As String
     Public Gir_n As Integer
-    Public Gir_fu() As String
+    Public Gir_fu(0) As String
     Public Gir_bb() As String
     Public Gir_dd() As String
     Public Gir_sy() As String
@@ -147,7 +147,7 @@ Module Module_Sharing_Addition
     Public Flo_fu() As String
     Public Flo_kz() As String
     Public Slb_n As Integer
-    Public Slb_fu() As String
+    Public Slb_fu(0) As String
     Public Slb_at() As String
     Public Cig_n As Integer
     Public Cig_fu() As String
@@ -1166,7 +1166,7 @@ Module Module_Sharing_Addition
         If Len(Dir(f_path, vbNormal)) > 0 Then
             If FileLen(f_path) > 0 Then
                 FileOpen(11, f_path, OpenMode.Input)
-                Dim F_path_Work As String = Data_Dir & "\Temp\mas_Temp.Tmp"             '一次ﾌｧｲﾙ
+                Dim F_path_Work As String = Data_Dir & "\Temp\mas_Temp.tmp"             '一次ﾌｧｲﾙ
                 FileOpen(12, F_path_Work, OpenMode.Output)
 
                 Dim line As String = ""
@@ -1329,7 +1329,7 @@ Module Module_Sharing_Addition
         If Len(Dir(f_path, vbNormal)) > 0 Then
             If FileLen(f_path) > 0 Then
                 FileOpen(11, f_path, OpenMode.Input)
-                Dim F_path_Work As String = Data_Dir & "\Temp\mas_Temp.Tmp"             '一次ﾌｧｲﾙ
+                Dim F_path_Work As String = Data_Dir & "\Temp\mas_Temp.tmp"             '一次ﾌｧｲﾙ
                 FileOpen(12, F_path_Work, OpenMode.Output)
 
                 Dim line As String = ""

@@ -1,0 +1,161 @@
+' Hand take-off screens (J35-J38, J44-J47, J51-J56), opened on the sample project.
+Imports Es_Pro_2017.My
+
+Public Class ManualInputTests
+    ''' <summary>The screen of trade kbn (0 ＲＣ, 1 鉄骨, 2-7 外装…その他), as its menu item opens it.</summary>
+    Private Shared Function Open(Of T As {Form, New})(kbn As Short) As T
+        Add_Manual_StartingArgument = kbn
+        Dim f As New T
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Types a 区分 row and selects it, as a click on it does.</summary>
+    Private Shared Sub Kubun(g As DataGridView, ParamArray cells As Object())
+        g.Rows.Add(cells)
+        g.CurrentCell = g.Item(0, g.RowCount - 2)
+    End Sub
+
+    ''' <summary>Types lines into a line grid and ends the edit of the last one's formula
+    ''' (column col), which computes the lines and keeps the 区分.</summary>
+    Private Shared Sub Lines(f As Form, g As DataGridView, ParamArray rows As Object()())
+        Lines(f, g, 3, rows)
+    End Sub
+
+    Private Shared Sub Lines(f As Form, g As DataGridView, col As Integer, ParamArray rows As Object()())
+        For Each r In rows
+            g.Rows.Add(r)
+        Next
+        g.CurrentCell = g.Item(col, g.RowCount - 2)
+        Ui.Raise(f, g.Name & "_CellEndEdit", g, New DataGridViewCellEventArgs(col, g.RowCount - 2))
+    End Sub
+
+    <Fact>
+    Public Sub J51_Two_kubun_with_lines_survive_reopening_and_each_line_is_computed()
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Naisou)(3)
+        Kubun(f.DataGridView1, "1", "事務室", "1F", "1")
+        Lines(f, f.DataGridView101, {"事務室", "内装", "ﾌﾛｰﾘﾝｸﾞ張り", "t12", "m2"}, {"", "", "", "3.0*4.5"})
+        Assert.Equal("13.50", CStr(f.DataGridView101.Item(5, 1).Value))
+        Kubun(f.DataGridView1, "2", "廊下", "1F", "2")
+        Lines(f, f.DataGridView101, {"廊下", "内装", "ﾋﾞﾆﾙ床ｼｰﾄ張り", "", "m2"}, {"", "", "", "1.8*10"})
+        MasterScreenTests.Close(f)
+        Assert.Contains("ﾋﾞﾆﾙ床ｼｰﾄ張り", File.ReadAllText(t.InWork("サンプル", "内装_Input.dat")))
+        f = Open(Of Form_Manual_Naisou)(3)
+        Assert.Equal("2", CStr(f.DataGridView1.Item(0, 1).Value))
+        f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
+        Assert.Equal("3.0*4.5", CStr(f.DataGridView101.Item(3, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub J35_J37_RC_lines_survive_reopening_and_the_item_master_is_read_and_stored()
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Rc)(0)
+        Kubun(f.DataGridView1, "1", "柱", "C1", "1F", "1F", "2")
+        Lines(f, f.DataGridView101, 6, {"コンクリート", "普通コンクリート", "", "Fc21", "", "m3"}, {"", "", "", "", "", "", "0.6*0.6*3.5"})
+        Assert.Equal("1.26", CStr(f.DataGridView101.Item(8, 1).Value))
+        f.RadioButton34.Checked = True
+        Ui.Raise(f, "Button_Mas_Get_Click", f, EventArgs.Empty)
+        Assert.Equal("Fc24", CStr(f.DataGridView301.Item(4, 1).Value))
+        f.DataGridView301.Item(4, 1).Value = "Fc27"
+        Ui.Raise(f, "Button_Mas_Put_Click", f, EventArgs.Empty)
+        MasterScreenTests.Close(f)
+        Assert.Contains("|Fc27|", File.ReadAllText(t.InWork("サンプル", "mas_Concrete.dat")))
+        f = Open(Of Form_Manual_Rc)(0)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
+        Assert.Equal("0.6*0.6*3.5", CStr(f.DataGridView101.Item(6, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub J44_J46_Steel_lines_survive_reopening_and_the_item_master_is_read_and_stored()
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Tekkotu)(1)
+        Kubun(f.DataGridView1, "1", "梁", "G1", "2F", "2F", "1")
+        Lines(f, f.DataGridView101, 7, {"材料", "鉄骨", "H形鋼", "SS400", "H-200x100x5.5x8", "", "m"}, {"", "", "", "", "", "", "", "6.0*2"})
+        Assert.Equal("12.00", CStr(f.DataGridView101.Item(9, 1).Value))
+        f.ComboBox_mas.Text = "H形鋼"
+        Ui.Raise(f, "Button_Mas_Get_Click", f, EventArgs.Empty)
+        Assert.Equal("21.3", CStr(f.DataGridView301.Item(7, 0).Value))
+        f.DataGridView301.Item(7, 0).Value = "21.4"
+        Ui.Raise(f, "Button_Mas_Put_Click", f, EventArgs.Empty)
+        MasterScreenTests.Close(f)
+        Assert.Contains("|21.4|", File.ReadAllText(t.InWork("サンプル", "mas_koz_H.dat")))
+        f = Open(Of Form_Manual_Tekkotu)(1)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
+        Assert.Equal("6.0*2", CStr(f.DataGridView101.Item(7, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub J51_A_line_crossed_out_is_left_out_until_switched_on_and_a_new_item_goes_to_the_item_master()
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Naisou)(3)
+        Kubun(f.DataGridView1, "1", "事務室", "1F", "1")
+        Lines(f, f.DataGridView101, {"事務室", "内装", "畳敷き", "", "坪"}, {"", "", "", "2*3"})
+        f.DataGridView101.CurrentCell = f.DataGridView101.Item(4, 0)
+        Ui.Raise(f, "DataGridView101_CellEndEdit", f.DataGridView101, New DataGridViewCellEventArgs(4, 0))
+        Assert.Contains("0|内装|畳敷き||坪|", File.ReadAllText(t.InWork("サンプル", "内装_mas_Kou_Nam.dat")))
+        Dim g = f.DataGridView101
+        g.ClearSelection() : g.Rows(1).Selected = True
+        f.Onoff100ToolStripMenuItem.PerformClick()
+        Lines(f, g)
+        Assert.Equal("×2*3", CStr(g.Item(3, 1).Value))
+        Assert.Equal("", CStr(g.Item(5, 1).Value))
+        g.ClearSelection() : g.Rows(1).Selected = True
+        f.Onoff100ToolStripMenuItem.PerformClick()
+        Lines(f, g)
+        Assert.Equal("6.00", CStr(g.Item(5, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub J53_J56_Composite_sets_of_the_common_folder_are_offered_on_a_composite_line()
+        Dim t = MasterScreenTests.Sample()
+        File.WriteAllText(t.InWork("サンプル", "FukGou_List.dat"), "内装_複合仕上_1.dat|○|" & vbLf)
+        Dim f = Open(Of Form_Manual_Naisou)(3)
+        Kubun(f.DataGridView1, "1", "事務室", "1F", "1")
+        f.DataGridView101.Rows.Add("*複合")
+        f.DataGridView101.CurrentCell = f.DataGridView101.Item(1, 0)
+        Assert.StartsWith("ﾌﾛｰﾘﾝｸﾞ張り|合板t12下地 ﾌﾛｰﾘﾝｸﾞt12|m2|", CStr(f.List_mas.Items(0)))
+        MasterScreenTests.Close(f)
+        MasterScreenTests.Close(MasterScreenTests.Open(GetType(Form_Fukugou_Reference)))
+        Assert.Equal("共通データフォルダー|" & t.Common, File.ReadAllText(t.InWork("サンプル", "Common_Dir_path.dat")).Trim())
+    End Sub
+
+    <Fact>
+    Public Sub J52_J54_Replace_a_word_then_register_a_second_input_file_and_switch_to_it()
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Naisou)(3)
+        Kubun(f.DataGridView1, "7", "倉庫", "1F", "1")
+        Lines(f, f.DataGridView101, {"倉庫", "内装", "ﾌﾛｰﾘﾝｸﾞ張り", "", "m2"}, {"", "", "", "2*2"})
+        MasterScreenTests.Close(f)
+        File.Copy(t.InWork("サンプル", "内装_Input.dat"), t.InWork("サンプル", "内装_別案.dat"))
+        f = Open(Of Form_Manual_Naisou)(3)
+        f.RadioButton2.Checked = True
+        f.RadioButton22.Checked = True
+        f.RadioButton12.Checked = True
+        f.Check_all.Checked = False
+        f.Check_kou.Checked = True
+        f.DataGridView201.Item(2, 0).Value = "ﾌﾛｰﾘﾝｸﾞ張り"
+        f.DataGridView201.Item(2, 2).Value = "ｶｰﾍﾟｯﾄ敷き"
+        Ui.Raise(f, "Button_Serch_Click", f, EventArgs.Empty)
+        Assert.Equal("ｶｰﾍﾟｯﾄ敷き", CStr(f.DataGridView101.Item(2, 0).Value))
+        Dim g = f.DataGridView501
+        g.Rows.Add("内装_別案.dat", "○", "案2")
+        g.CurrentCell = g.Item(0, 1)
+        f.データ読込みToolStripMenuItem.PerformClick()
+        Assert.Equal("ﾌﾛｰﾘﾝｸﾞ張り", CStr(f.DataGridView101.Item(2, 0).Value))
+        Kubun(f.DataGridView1, "8", "倉庫2", "1F", "1")
+        Lines(f, f.DataGridView101, {"倉庫2", "内装", "ﾋﾞﾆﾙ床ｼｰﾄ張り", "", "m2"}, {"", "", "", "2*2"})
+        MasterScreenTests.Close(f)
+        Assert.Contains("|ｶｰﾍﾟｯﾄ敷き|", File.ReadAllText(t.InWork("サンプル", "内装_Input.dat")))
+        Assert.Contains("内装_別案.dat|○|案2|※", File.ReadAllText(t.InWork("サンプル", "内装_InputList.dat")))
+        f = Open(Of Form_Manual_Naisou)(3)
+        Assert.Equal("内装_別案", f.Current_Data.Text)
+        Assert.Equal("8", CStr(f.DataGridView1.Item(0, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+End Class

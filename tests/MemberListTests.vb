@@ -1,0 +1,185 @@
+Imports System.Reflection
+Imports Es_Pro_2017.My
+
+' 躯体部材リスト (J18-J31): each list opened directly on a project, as the licence gate keeps
+' its menu closed in the demo mode the tests run in.
+Public Class MemberListTests
+    ''' <summary>Starts the program on a new project, which seeds the project's masters from
+    ''' the sample master folder.</summary>
+    Private Shared Function Project() As Form
+        Dim t As New TestFolder("物件A")
+        Dialogs.Start()
+        Return Open("Form_Es_Pro_2017")
+    End Function
+
+    Private Shared Function Open(name As String) As Form
+        Dim f As Form = CallByName(MyProject.Forms, name, CallType.Get)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Function Ctl(f As Form, name As String) As Control
+        Return f.Controls.Find(name, True)(0)
+    End Function
+
+    ''' <summary>Types each code into bfu and leaves it, as a user adding members does.</summary>
+    Private Shared Sub Add(f As Form, ParamArray codes As String())
+        For Each c In codes
+            Ctl(f, "bfu").Focus() : Application.DoEvents()
+            Ctl(f, "bfu").Text = c
+            Ctl(f, "Copy_fu").Focus() : Application.DoEvents()
+        Next
+    End Sub
+
+    Private Shared Function Codes(f As Form) As List(Of String)
+        Return CType(Ctl(f, "List_no"), ListBox).Items.Cast(Of Object)().Select(Function(x) Trim(Left(CStr(x), 10))).Where(Function(x) x <> "").ToList()
+    End Function
+
+    ''' <summary>Raises a control's Click, as the mouse would, or clicks a menu item of the form.</summary>
+    Private Shared Sub Click(f As Form, name As String)
+        Dim p = f.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+        If p IsNot Nothing AndAlso TypeOf p.GetValue(f) Is ToolStripItem Then
+            CType(p.GetValue(f), ToolStripItem).PerformClick()
+        Else
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ctl(f, name), {EventArgs.Empty})
+        End If
+        Application.DoEvents()
+    End Sub
+
+    <Theory>
+    <InlineData("Form_Kui_Ele", "Kui_Ele_Lst.dat")>
+    <InlineData("Form_Fnd_Ele", "Fnd_Ele_Lst.dat")>
+    <InlineData("Form_Col_Ele", "Col_Ele_Lst.dat")>
+    <InlineData("Form_Gir_Ele", "Gir_Ele_Lst.dat")>
+    <InlineData("Form_Gmas_Ele", "Gmas_Ele_Lst.dat")>
+    <InlineData("Form_Slb_Ele", "Slb_Ele_Lst.dat")>
+    <InlineData("Form_Cig_Ele", "Cig_Ele_Lst.dat")>
+    <InlineData("Form_Flo_Ele", "Flo_Ele_Lst.dat")>
+    <InlineData("Form_Wpl_Ele", "Wpl_Ele_Lst.dat")>
+    <InlineData("Form_Wal_Ele", "Wal_Ele_Lst.dat")>
+    <InlineData("Form_Bpl_Ele", "Bpl_Ele_Lst.dat")>
+    Public Sub J18_J30_List_saves_two_members_on_close_and_shows_them_again(form As String, list As String)
+        Dim main = Project()
+        Dim f = Open(form)
+        Try
+            Add(f, "A1", "A2")
+            f.Close()
+            Assert.True(File.Exists(Path.Combine(Data_Dir, list)))
+            f = Open(form)
+            Assert.Equal({"A1", "A2"}, Codes(f))
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            main.Close()
+        End Try
+    End Sub
+    <Fact>
+    Public Sub J30_Deleted_member_stays_deleted_after_close()
+        Dim main = Project()
+        Dim f = Open("Form_Bpl_Ele")
+        Try
+            Add(f, "A1", "A2")
+            CType(Ctl(f, "List_no"), ListBox).SelectedIndex = 0
+            Click(f, "List_no")
+            Click(f, "削除ToolStripMenuItem")
+            f.Close()
+            f = Open("Form_Bpl_Ele")
+            Assert.Equal({"A2"}, Codes(f))
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J30_Pasted_member_takes_the_copied_members_data()
+        Dim main = Project()
+        Dim f = Open("Form_Bpl_Ele")
+        Try
+            Add(f, "A1")
+            Ctl(f, "bpl_t").Focus() : Application.DoEvents()
+            Ctl(f, "bpl_t").Text = "9"
+            Add(f, "A2")
+            CType(Ctl(f, "List_no"), ListBox).SelectedIndex = 0
+            Click(f, "コピーToolStripMenuItem")
+            Click(f, "貼付けToolStripMenuItem")
+            f.Close()
+            Assert.Contains("A2|BPLｻｲｽﾞ|9|||", File.ReadAllLines(Path.Combine(Data_Dir, "Bpl_Ele_Lst.dat")))
+        Finally
+            main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J27_Slit_list_saves_its_rows_and_shows_them_again()
+        Dim main = Project()
+        Dim f = MyProject.Forms.Form_Srt_Ele
+        Try
+            f.Show() : Application.DoEvents()
+            f.DataGridView1.Rows.Add("構造ｽﾘｯﾄ", "W1")
+            f.DataGridView1.Rows.Add("構造ｽﾘｯﾄ", "W2")
+            f.Close()
+            f = MyProject.Forms.Form_Srt_Ele
+            f.Show() : Application.DoEvents()
+            Assert.Equal({"W1", "W2"}, Enumerable.Range(0, 2).Select(Function(i) CStr(f.DataGridView1.Item(1, i).Value)))
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            main.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Rows without a code are not written, and the joints saved are offered in the
+    ''' column list's joint field.</summary>
+    <Fact>
+    Public Sub J29_Joint_list_saves_coded_rows_and_the_column_list_offers_them()
+        Dim main = Project()
+        Dim f = MyProject.Forms.Form_Jnt_Ele
+        Dim c As Form = Nothing
+        Try
+            f.Show() : Application.DoEvents()
+            f.DataGridView1.Rows.Add("J1", "H-300")
+            f.DataGridView1.Rows.Add("", "H-350")
+            f.DataGridView1.Rows.Add("J2", "H-400")
+            f.DataGridView2.Rows.Add("P1", "H-300")
+            f.Close()
+            Assert.Equal(2, File.ReadAllLines(Path.Combine(Data_Dir, "Ste_Jnt_Lst.dat")).Length)
+            Assert.StartsWith("仕口|P1|H-300|", File.ReadAllText(Path.Combine(Data_Dir, "Ste_Pin_Lst.dat")))
+            c = Open("Form_Col_Ele")
+            Assert.Equal({"J1", "J2"}, Offered(c, "jtx"))
+        Finally
+            If c IsNot Nothing Then c.Close()
+            main.Close()
+        End Try
+    End Sub
+
+    Private Shared Function Offered(f As Form, field As String) As List(Of String)
+        Dim p = Ctl(f, field).Parent
+        Do Until p Is f
+            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = p
+            p = p.Parent
+        Loop
+        Ctl(f, field).Focus() : Application.DoEvents()
+        Return CType(Ctl(f, "ListBox_mas"), ListBox).Items.Cast(Of Object)().Select(Function(x) Trim(Split(Left(CStr(x), 10), "___")(0))).ToList()
+    End Function
+
+    <Fact>
+    Public Sub J18_J30_Foundation_list_offers_piles_and_column_list_offers_base_plates()
+        Dim main = Project()
+        Dim f As Form = Nothing
+        Try
+            For Each m In {({"Form_Kui_Ele", "P1"}), ({"Form_Bpl_Ele", "B1"})}
+                f = Open(m(0))
+                Add(f, m(1))
+                f.Close()
+            Next
+            f = Open("Form_Fnd_Ele")
+            Assert.Contains("P1", Offered(f, "Knam"))
+            f.Close()
+            f = Open("Form_Col_Ele")
+            Assert.Contains("B1", Offered(f, "Bpl_nam"))
+        Finally
+            If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
+            main.Close()
+        End Try
+    End Sub
+End Class

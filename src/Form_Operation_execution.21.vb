@@ -423,6 +423,7 @@ Partial Public Class Form_Operation_execution
         Else
             Call Copy_Sekisan(Add_kbn_nam(i), tmp & Add_kbn_nam(i) & "_明細.txt", j)
         End If
+        Call Copy_Sekisan("", tmp & Add_kbn_nam(i) & "_部位集計表.txt", j)
 
         '工種集計表
         hiroi_Kbn_nam = Add_kbn_nam(i)

@@ -135,6 +135,7 @@ Partial Class Form_Operation_execution
         Me.SplitContainer15 = New System.Windows.Forms.SplitContainer
         Me.Label_kei_mes = New System.Windows.Forms.Label
         Me.DataGridView_kei = New System.Windows.Forms.DataGridView
+        Me.DataGridView_kei.AllowUserToAddRows = False
         Me.TabPage4 = New System.Windows.Forms.TabPage
         Me.Label9 = New System.Windows.Forms.Label
         Me.GroupBox10 = New System.Windows.Forms.GroupBox
@@ -1677,7 +1678,6 @@ Partial Class Form_Operation_execution
         '
         'DataGridView_kei
         '
-        Me.DataGridView_kei.AllowUserToAddRows = False
         Me.DataGridView_kei.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView_kei.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView_kei.Location = New System.Drawing.Point(0, 0)

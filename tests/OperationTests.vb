@@ -5,7 +5,7 @@ Imports Es_Pro_2017.My
 Public Class OperationTests
     Private Shared Function Project() As TestFolder
         Dim t As New TestFolder("P")
-        File.WriteAllLines(Path.Combine(t.Master, "mas_Koj_Syu.dat"), {"コンクリート|RC||", "床仕上|内装||"})
+        File.WriteAllLines(Path.Combine(t.Master, "mas_Koj_Syu.dat"), {"コンクリート|RC||", "床仕上|内装||", "外壁|外装||"})
         File.WriteAllLines(Path.Combine(t.Master, "mas_Tan_nam.dat"), {"m2|㎡|", "m3|㎥|"})
         File.WriteAllLines(Path.Combine(t.Master, "mas_Steel_Zsyu.dat"), {"SS400|形鋼|"})
         For Each k In {"H", "CT", "L", "[", "I", "FB", "M", "C", "SH", "ST", "BH", "BT", "Box", "Pip", "PL", "Bolt", "Else"}
@@ -38,6 +38,7 @@ Public Class OperationTests
     Private Shared Sub Shut(f As Form)
         f.Enabled = True
         f.Close()
+        Application.DoEvents()
     End Sub
 
     Private Shared Function Run(f As Form_Operation_execution) As Form_Operation_execution
@@ -146,6 +147,29 @@ Public Class OperationTests
     End Sub
 
     <Fact>
+    Public Sub J63_Breakdown_text_output_of_the_Sort_files()
+        Dim t = Project()
+        Dim f = Run(Open())
+        Dim saved = Path.Combine(t.Root, "uchiwake.txt")
+        ' The save dialog: the file name typed in, then 保存 (Save).
+        Dim ok As New Timer With {.Interval = 100}
+        AddHandler ok.Tick, Sub()
+                                For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                                    d.Controls.OfType(Of ComboBox)().First(Function(c) Not c.Text.Contains("*")).Text = saved
+                                    d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                                Next
+                            End Sub
+        ok.Start()
+        Try
+            Ui.Raise(f, "Button_Output_csv_Click", f.Button_Output_csv, EventArgs.Empty)
+            Assert.Contains("ﾀｲﾙｶｰﾍﾟｯﾄ", File.ReadAllText(saved))
+        Finally
+            ok.Stop()
+            Shut(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J59_J62_Edit_tab_moves_rows_and_Sort更新_writes_the_order()
         Dim t = Project()
         Dim f = Run(Open())
@@ -165,6 +189,76 @@ Public Class OperationTests
             Dim rows = File.ReadAllLines(t.InWork("P", "Temp", "コンクリート_Sort.dat"))
             Assert.StartsWith("柱|", rows(0))
             Assert.StartsWith("計算行|||6.0||6.00|計算行|2*3|6.00", rows(1))
+        Finally
+            Shut(f)
+        End Try
+    End Sub
+    Private Shared Function EditTab(f As Form_Operation_execution, ksy As String) As DataGridView
+        f.TabControl1.SelectedIndex = 1
+        Ui.Raise(f, "TabControl1_Click", f.TabControl1, EventArgs.Empty)
+        f.ListBox1.SelectedIndex = f.ListBox1.Items.IndexOf(ksy)
+        Ui.Raise(f, "ListBox1_Click", f.ListBox1, EventArgs.Empty)
+        Return f.DataGridView11
+    End Function
+
+    <Fact>
+    Public Sub J60_処分費_rows_from_発生材_rows()
+        Project()
+        Dim f = Run(Open())
+        Try
+            Dim g = EditTab(f, "コンクリート")
+            g.Rows.Add()
+            g(1, 1).Value = "発生材" : g(2, 1).Value = "ｺﾝｸﾘｰﾄ殻" : g(6, 1).Value = "計算行"
+            Ui.Raise(f, "Button_syobun_Click", f.Button_syobun, EventArgs.Empty)
+            Assert.Equal({"処分費", "ｺﾝｸﾘｰﾄ殻", "計算行"}, {g(1, 2).Value, g(2, 2).Value, g(6, 2).Value})
+        Finally
+            Shut(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J61_Adding_a_工種_makes_its_star_Sort_file()
+        Dim t = Project()
+        Dim f = Run(Open())
+        Try
+            EditTab(f, "コンクリート")
+            f.ComboBox_kousyu.Text = "外壁"
+            Ui.Raise(f, "Button_kousyu_Click", f.Button_kousyu, EventArgs.Empty)
+            Assert.Contains("★外壁", f.ListBox1.Items.Cast(Of String)())
+            Assert.StartsWith("新規追加|", Temp(t, "★外壁_Sort.dat"))
+        Finally
+            Shut(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J65_Page_numbering_and_date_settings_are_kept()
+        Dim t = Project()
+        Dim f = Open()
+        f.CheckBox_Numbering.Checked = True
+        f.Numbering_topNo.Text = "5"
+        f.RadioButton02.Checked = True
+        Shut(f)
+        Assert.Contains("印刷条件|True|", File.ReadAllText(t.InWork("P", "Kai_Page.dat")))
+        f = Open()
+        Try
+            Assert.True(f.CheckBox_Numbering.Checked And f.RadioButton02.Checked)
+            Assert.Equal("5", f.Numbering_topNo.Text)
+        Finally
+            Shut(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J66_Delete_the_results_of_one_工事区分()
+        Dim t = Project()
+        Dim f = Run(Open())
+        Try
+            f.ComboBox_Del_kek.SelectedIndex = f.ComboBox_Del_kek.Items.IndexOf("別途")
+            Ui.Raise(f, "Button_Del_kek_Click", f.Button_Del_kek, EventArgs.Empty)
+            Assert.False(File.Exists(t.InWork("P", "Output", "別途_ＲＣ_積算書.txt")))
+            Assert.False(File.Exists(t.InWork("P", "Temp", "別途_コンクリート_Sort.dat")))
+            Assert.True(File.Exists(t.InWork("P", "Output", "ＲＣ_積算書.txt")))
         Finally
             Shut(f)
         End Try

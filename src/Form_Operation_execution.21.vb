@@ -140,7 +140,9 @@ Partial Public Class Form_Operation_execution
     '****************************************************
     Private Sub Calc_Hiroi(ByVal i As Integer, ByVal inp As String)
         Dim fld(20) As Object
-        Dim buf, siki, s_kek, tan, kai, bai, out_mes As String
+        Dim buf, tan, kai, bai, out_mes As String
+        Dim siki As String = ""
+        Dim s_kek As String = ""
         Dim skip_flg As Boolean = True
         Dim item_on As Boolean = False
         Dim sub_n As Integer = 0

@@ -17,6 +17,8 @@ Public Class OperationTests
         File.WriteAllLines(Path.Combine(p, "ＲＣ_Input.dat"), {
             "1|区分番号|1|柱|C1|||1||", "1|拾い|コンクリート|普通|Fc21|||㎥|0.6*0.6*3.5||1.26|1.26|2|||",
             "2|区分番号|2|柱|C2|||1|別途|", "2|拾い|コンクリート|普通|Fc21|||m3|1||1|1|2|||"})
+        File.WriteAllLines(Path.Combine(p, "FukGou_List.dat"), {"床複合_1.dat|○|"})
+        File.WriteAllLines(Path.Combine(t.Common, "床複合_1.dat"), {"*複合|OA床|H100|m2", "|ﾀｲﾙｶｰﾍﾟｯﾄ|500角|m2"})
         File.WriteAllLines(Path.Combine(p, "内装_InputList.dat"), {"内装_Input.dat|○||※"})
         File.WriteAllLines(Path.Combine(p, "内装_Input.dat"), {
             "1|区分番号|1|事務室|1F|2||", "1|固定変数|W|3.5|||幅|",
@@ -67,6 +69,7 @@ Public Class OperationTests
             Dim sekisan = File.ReadAllText(t.InWork("P", "Output", "内装_積算書.txt"))
             Assert.Contains("内装 数量算出書", sekisan)
             Assert.Contains("● 床仕上", sekisan)
+            Assert.Contains("OA床", File.ReadAllText(t.InWork("P", "Output", "複合リスト.txt")))
         Finally
             Shut(f)
             Application.DoEvents()

@@ -384,6 +384,8 @@ Partial Public Class Form_Operation_execution
 
     Private Sub DataGridView11_CellEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView11.CellEnter
 
+        ' Mono enters the first cell while it creates the window, before Load has read the lists.
+        If Sort_mas_nam0 Is Nothing Then Exit Sub
         ' The list is always cleared, so columns without a branch below show an empty list.
         ListBox2.Items.Clear()
 

@@ -5,12 +5,6 @@ Imports Es_Pro_2017.My
 Public Class OperationTests
     Private Shared Function Project() As TestFolder
         Dim t As New TestFolder("P")
-        File.WriteAllLines(Path.Combine(t.Master, "mas_Koj_Syu.dat"), {"コンクリート|RC||", "床仕上|内装||", "外壁|外装||"})
-        File.WriteAllLines(Path.Combine(t.Master, "mas_Tan_nam.dat"), {"m2|㎡|", "m3|㎥|"})
-        File.WriteAllLines(Path.Combine(t.Master, "mas_Steel_Zsyu.dat"), {"SS400|形鋼|"})
-        For Each k In {"H", "CT", "L", "[", "I", "FB", "M", "C", "SH", "ST", "BH", "BT", "Box", "Pip", "PL", "Bolt", "Else"}
-            File.WriteAllText(Path.Combine(t.Master, "mas_koz_" & k & ".dat"), "材料|鉄骨|x|SS400|" & k & "|||t|1||||" & vbLf)
-        Next
         Dim p = t.InWork("P")
         File.WriteAllLines(Path.Combine(p, "mas_Koj_Kbn.dat"), {"|||", "別途|||"})
         File.WriteAllLines(Path.Combine(p, "ＲＣ_InputList.dat"), {"ＲＣ_Input.dat|○||※"})
@@ -22,8 +16,8 @@ Public Class OperationTests
         File.WriteAllLines(Path.Combine(p, "内装_InputList.dat"), {"内装_Input.dat|○||※"})
         File.WriteAllLines(Path.Combine(p, "内装_Input.dat"), {
             "1|区分番号|1|事務室|1F|2||", "1|固定変数|W|3.5|||幅|",
-            "1|部位|0|床|床仕上|ﾀｲﾙｶｰﾍﾟｯﾄ|500角|㎡|||||", "1|部位|0|||長辺|W*4|A|||", "1|部位|0|||短辺|2*2||||",
-            "2|区分番号|2|×倉庫|1F|1||", "2|部位|0|床|床仕上|ﾀｲﾙｶｰﾍﾟｯﾄ|500角|m2|||||", "2|部位|0||||100||||"})
+            "1|部位|0|床|内装|ﾀｲﾙｶｰﾍﾟｯﾄ|500角|㎡|||||", "1|部位|0|||長辺|W*4|A|||", "1|部位|0|||短辺|2*2||||",
+            "2|区分番号|2|×倉庫|1F|1||", "2|部位|0|床|内装|ﾀｲﾙｶｰﾍﾟｯﾄ|500角|m2|||||", "2|部位|0||||100||||"})
         Return t
     End Function
 
@@ -60,15 +54,15 @@ Public Class OperationTests
         Dim f = Run(Open())
         Try
             ' 内装: (3.5*4 + 2*2) * 倍数 2 = 36, ㎡ taken to m2; the ×倉庫 区分 is left out.
-            Assert.Contains("床|ﾀｲﾙｶｰﾍﾟｯﾄ|500角|36.0|m2|36|内装", Temp(t, "床仕上_Sort.dat"))
+            Assert.Contains("床|ﾀｲﾙｶｰﾍﾟｯﾄ|500角|36.0|m2|36|内装", Temp(t, "内装_Sort.dat"))
             Assert.Contains("計＝", Temp(t, "内装_明細.txt"))
             ' RC column of the blank 工事区分 only; C2 goes to 別途, with its own files.
             Assert.Contains("柱|普通|Fc21|1.3|m3|1.26|ＲＣ", Temp(t, "コンクリート_Sort.dat"))
             Assert.Contains("柱|普通|Fc21|1.0|m3|1|ＲＣ", Temp(t, "別途_コンクリート_Sort.dat"))
-            Assert.False(File.Exists(t.InWork("P", "Temp", "別途_内装_床仕上_Sort.dat")))
+            Assert.False(File.Exists(t.InWork("P", "Temp", "別途_内装_内装_Sort.dat")))
             Dim sekisan = File.ReadAllText(t.InWork("P", "Output", "内装_積算書.txt"))
             Assert.Contains("内装 数量算出書", sekisan)
-            Assert.Contains("● 床仕上", sekisan)
+            Assert.Contains("● 内装", sekisan)
             Assert.Contains("OA床", File.ReadAllText(t.InWork("P", "Output", "複合リスト.txt")))
         Finally
             Shut(f)
@@ -83,7 +77,7 @@ Public Class OperationTests
         Try
             Ui.Raise(f, "Button_OperationGo_Click", f.Button_OperationGo, EventArgs.Empty)
             Assert.True(Dialogs.Saw("演算☑指定されたものがありません"))
-            Assert.False(File.Exists(t.InWork("P", "Temp", "内装_床仕上_Sort.dat")))
+            Assert.False(File.Exists(t.InWork("P", "Temp", "内装_内装_Sort.dat")))
         Finally
             Shut(f)
         End Try
@@ -101,7 +95,7 @@ Public Class OperationTests
             f.CheckBox_p4.Checked = True
             Ui.Raise(f, "Button_OutputGo_Click", f.Button_OutputGo, EventArgs.Empty)
             Dim matome = File.ReadAllText(t.InWork("P", "Output", "総合まとめ.txt"))
-            Assert.Contains("● 床仕上", matome)
+            Assert.Contains("● 内装", matome)
             Assert.Contains("ﾀｲﾙｶｰﾍﾟｯﾄ", matome)
             Threading.Thread.Sleep(1000)
             Dim shown = viewers().Where(Function(x) Not before.Contains(x.Id)).ToList()
@@ -225,10 +219,10 @@ Public Class OperationTests
         Dim f = Run(Open())
         Try
             EditTab(f, "コンクリート")
-            f.ComboBox_kousyu.Text = "外壁"
+            f.ComboBox_kousyu.Text = "防水"
             Ui.Raise(f, "Button_kousyu_Click", f.Button_kousyu, EventArgs.Empty)
-            Assert.Contains("★外壁", f.ListBox1.Items.Cast(Of String)())
-            Assert.StartsWith("新規追加|", Temp(t, "★外壁_Sort.dat"))
+            Assert.Contains("★防水", f.ListBox1.Items.Cast(Of String)())
+            Assert.StartsWith("新規追加|", Temp(t, "★防水_Sort.dat"))
         Finally
             Shut(f)
         End Try

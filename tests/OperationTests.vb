@@ -21,8 +21,8 @@ Public Class OperationTests
         Return t
     End Function
 
-    Private Shared Function Open(Optional reply As DialogResult = DialogResult.Yes) As Form_Operation_execution
-        Dialogs.Start(reply)
+    Private Shared Function Open() As Form_Operation_execution
+        Dialogs.Start()
         MyProject.Forms.Form_Es_Pro_2017.Show()
         Dim f = MyProject.Forms.Form_Operation_execution
         f.Show()
@@ -30,7 +30,7 @@ Public Class OperationTests
         Return f
     End Function
 
-    ' Mono leaves the form disabled after the demo notice its Load shows, and ignores Close then.
+    ' With the demo notice of Load answered by the timer, Mono leaves the form disabled and ignores Close.
     Private Shared Sub Shut(f As Form)
         f.Enabled = True
         f.Close()

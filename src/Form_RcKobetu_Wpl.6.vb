@@ -164,7 +164,9 @@ Partial Public Class Form_RcKobetu_Wpl
             Dim tate2 As String ' 
             Dim tate3 As String ' 
             ' The Tategu arrays are loaded here, before the loop below reads them.
-            Call Get_Tategu_Data(DataGridView1.Item(6, DataGridView1.CurrentCellAddress.Y).Value) ' 現在の建具記号のPageから始める
+            ' The row DataGridView1 last entered: under Mono this grid's CellEnter also comes before Load,
+            ' when DataGridView1 has no current cell yet.
+            Call Get_Tategu_Data(DataGridView1.Item(6, DataGrid1_Cell_Y).Value) ' 現在の建具記号のPageから始める
             For i = 0 To Tategu_n
                 If Len(Trim(Tategu_Kig(i))) > 0 Then
                     bf = FixStr(Trim(Tategu_Kig(i)), 10) '建具記号

@@ -43,10 +43,11 @@ Partial Public Class Form_RcKobetu_Wpl
     Dim Grid_Srt_Cell_Y As Integer
     Dim srt_n As Integer
     ''' <summary>
-    ''' These arrays are Nothing until ReDim sizes them, and reading an element or Length before
-    ''' that throws NullReferenceException. ReDim without Preserve clears any values already stored.
+    ''' These arrays are Nothing until ReDim sizes them, except srt_kom, which starts with one empty
+    ''' slot, as a grid's CellEnter can list it before Load (Mono). ReDim without Preserve clears any
+    ''' values already stored.
     ''' </summary>
-    Dim srt_kom() As String
+    Dim srt_kom(0) As String
     Dim srt_wpl() As String
     Dim srt_ich() As String
     Dim srt_www() As String

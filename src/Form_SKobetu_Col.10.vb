@@ -436,7 +436,9 @@ Partial Public Class Form_SKobetu_Col
         Call Set_List_master()
 
         'マスター参照ﾎﾟｯﾌﾟ用-----------------------------------------
-        Call Get_Tategu_Data(DataGridView1(6, DataGridView1.CurrentCellAddress.Y).Value)
+        ' The row DataGridView1 last entered: under Mono this grid's CellEnter also comes before Load,
+        ' when DataGridView1 has no current cell yet.
+        Call Get_Tategu_Data(DataGridView1(6, DataGrid1_Cell_Y).Value)
 
     End Sub
 

@@ -22,7 +22,9 @@ Partial Public Class Form_SKobetu_Gir
         master_nam = "手計算"
         Set_List_master()    'ComboBox_101-106　に ﾏｽﾀｰ部分「手計算」に登録してある数式定型をｾｯﾄする
         ' Column 6 of the current DataGridView1 row is the argument for the formula templates.
-        Get_Tategu_Data(DataGridView1.Item(6, DataGridView1.CurrentCellAddress.Y).Value) '数式定型を入力するための引数
+        ' The row DataGridView1 last entered: under Mono this grid's CellEnter also comes before Load,
+        ' when DataGridView1 has no current cell yet.
+        Get_Tategu_Data(DataGridView1.Item(6, DataGrid1_Cell_Y).Value) '数式定型を入力するための引数
 
     End Sub
     Private Sub DataGridView101_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit

@@ -138,7 +138,7 @@ Module Module_Sharing_Addition
     Public Gir_fg() As String
     Public Gir_ste() As String
     Public Gmas_n As Integer
-    Public Gmas_fu() As String
+    Public Gmas_fu(0) As String
     Public Gmas_bb() As String
     Public Gmas_dd() As String
     Public Gmas_ll() As String

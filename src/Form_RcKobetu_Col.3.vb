@@ -56,6 +56,11 @@ Partial Public Class Form_RcKobetu_Col
         Combo_calc.Items.Add("自動")
 
 
+        ' Under Mono the grid's CellEnter ran before Load or as Load added the rows, before their temp
+        ' files existed; the first cell is entered afresh so the input area shows its 区分 and closing
+        ' saves it.
+        DataGridView1.CurrentCell = Nothing
+        DataGridView1.CurrentCell = DataGridView1(0, 0)
     End Sub
 
     Private Sub Form_Rckobetu_Col_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed

@@ -34,6 +34,11 @@ Partial Public Class Form_RcKobetu_Fnd
 
         Set_DataGrid_Format()
         Start_DataGridview1()
+        ' Under Mono the grid's CellEnter ran before Load or as Load added the rows, before their temp
+        ' files existed; the first cell is entered afresh so the input area shows its 区分 and closing
+        ' saves it.
+        DataGridView1.CurrentCell = Nothing
+        DataGridView1.CurrentCell = DataGridView1(0, 0)
     End Sub
     Private Sub Start_DataGridview1()
         Dim i, co_n As Short

@@ -56,6 +56,11 @@ Partial Public Class Form_RcKobetu_Gir
         DataGrid_Col_max_n = Math.Max(Math.Max(Grid1_Col_n, Grid_Gmas_Col_n),
                                       Math.Max(Grid_Slb_Col_n, Grid_Wal_Col_n))
 
+        ' Under Mono the grid's CellEnter ran before Load or as Load added the rows, before their temp
+        ' files existed; the first cell is entered afresh so the input area shows its 区分 and closing
+        ' saves it.
+        DataGridView1.CurrentCell = Nothing
+        DataGridView1.CurrentCell = DataGridView1(0, 0)
     End Sub
 
     Private Sub Form_Rckobetu_Gir_FormClosed(sender As Object, e As FormClosedEventArgs) _

@@ -85,6 +85,11 @@ Partial Public Class Form_RcKobetu_Slb
         Combo_calc.Items.Add("内法長さ直接入力")
         Combo_calc.Items.Add("自動")
 
+        ' Under Mono the grid's CellEnter ran before Load or as Load added the rows, before their temp
+        ' files existed; the first cell is entered afresh so the input area shows its 区分 and closing
+        ' saves it.
+        DataGridView1.CurrentCell = Nothing
+        DataGridView1.CurrentCell = DataGridView1(0, 0)
     End Sub
 
 #End Region

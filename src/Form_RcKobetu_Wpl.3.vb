@@ -125,6 +125,11 @@ Partial Public Class Form_RcKobetu_Wpl
 			End If
 		End If
 		'--------------------------
+		' Under Mono the grid's CellEnter ran before Load or as Load added the rows, before their temp
+		' files existed; the first cell is entered afresh so the input area shows its 区分 and closing
+		' saves it.
+		DataGridView1.CurrentCell = Nothing
+		DataGridView1.CurrentCell = DataGridView1(0, 0)
 	End Sub
 
 	Private Sub Form_Rckobetu_Wpl_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

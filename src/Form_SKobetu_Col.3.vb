@@ -353,6 +353,11 @@ Partial Public Class Form_SKobetu_Col
         Combo_Pan_Calc.Text = Scj_dai_jyo
         ' The larger of the two grids' column counts is kept as the column maximum.
         DataGrid_Col_max_n = Math.Max(Grid1_Col_n, Grid101_Col_n)
+        ' Under Mono the grid's CellEnter ran before Load or as Load added the rows, before their temp
+        ' files existed; the first cell is entered afresh so the input area shows its 区分 and closing
+        ' saves it.
+        DataGridView1.CurrentCell = Nothing
+        DataGridView1.CurrentCell = DataGridView1(0, 0)
     End Sub
 
 End Class

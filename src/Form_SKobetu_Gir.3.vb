@@ -246,6 +246,11 @@ Partial Public Class Form_SKobetu_Gir
         Combo_yoko.Items.Add("横使い")
         '
         DataGrid_Col_max_n = Math.Max(Grid1_Col_n, Grid101_Col_n)
+        ' Under Mono the grid's CellEnter ran before Load or as Load added the rows, before their temp
+        ' files existed; the first cell is entered afresh so the input area shows its 区分 and closing
+        ' saves it.
+        DataGridView1.CurrentCell = Nothing
+        DataGridView1.CurrentCell = DataGridView1(0, 0)
     End Sub
 
     Private Sub Form_Skobetu_Gir_FormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

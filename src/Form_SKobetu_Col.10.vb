@@ -10,6 +10,11 @@ Partial Public Class Form_SKobetu_Col
         'パネル周長（寸法１，幅厚取り込み)---------------------------------------
         Dim IC As Boolean
         Dim Fig_bw As Double
+        ' Mono raises CellValueChanged again when a cell below is given the value it already holds
+        ' (.NET does not), which would call this without end; the nested calls are skipped.
+        Static Changing As Boolean
+        If Changing Then Exit Sub
+        Changing = True
 
         ' The row is always DataGrid2_Cell_Y, set in CellEnter, not e.RowIndex, so every value
         ' read and written here belongs to the row of the last entered cell.
@@ -28,7 +33,7 @@ Partial Public Class Form_SKobetu_Col
             End Select
         End If
         'パネル幅計算(自動)
-        If InStr(1, Combo_Pan_Auto.Text, "手動") <> 0 Then Exit Sub
+        If InStr(1, Combo_Pan_Auto.Text, "手動") <> 0 Then Changing = False : Exit Sub
         Call Set_Col_data()
         Fig_bw = Panel_dew_ww0          'パネル幅   S16.11.24
         ' The width switches to Panel_dew_ww1 when the flange thickness is equal to or above
@@ -73,6 +78,7 @@ Partial Public Class Form_SKobetu_Col
                 End If
                 DataGridView2(15, DataGrid2_Cell_Y).Value = Scj_dai_uch_zai     'S13.04.23
         End Select
+        Changing = False
     End Sub
 #End Region
 

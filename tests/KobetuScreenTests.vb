@@ -111,4 +111,32 @@ Public Class KobetuScreenTests
         Dim rows = Function(k As String) d.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.StartsWith(k) AndAlso Not l.Contains("区分番号")).Select(Function(l) l.Substring(2)).ToList()
         Assert.Equal(rows("1|"), rows("2|"))
     End Sub
+    ' One 400-deep bracket at 3000 with 13 flanges: each flange is 13 thick, which is first
+    ' met by PL-16 in the standard plates 6…25 and goes up two sizes (condition 2ｻｲｽﾞｱｯﾌﾟ) to 22,
+    ' above the 19 minimum; the upper plate hangs from 3000, the lower one stands on 2600 and
+    ' reaches 2622. Clearing the panels leaves the bracket alone.
+    <Fact>
+    Public Sub J48_Panel_plates_are_sized_from_the_bracket_and_cleared_again()
+        Dim t = MasterScreenTests.Sample()
+        IO.File.AppendAllLines(t.InWork("サンプル", "mas_koz_PL.dat"), {16, 19, 22, 25}.Select(Function(n) "材料|鉄骨|鋼板|SS400|PL-" & n & "||t|0|||標準鋼板|"))
+        Dim f = CType(Open(GetType(Form_SKobetu_Col)), Form_SKobetu_Col)
+        Ui.Type(f.DataGridView1, 0, 0, "1")
+        f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
+        Dim p = f.DataGridView2
+        Ui.Type(p, 0, 2, "H-400*200*8*13")
+        Ui.Type(p, 0, 5, "3000")
+        Ui.Raise(f, "Button1_Click", f.Button1, EventArgs.Empty)
+        Assert.Equal({"通しﾀﾞｲﾔ", "22", "SN490C", "3000", "top"}, {13, 14, 15, 18, 19}.Select(Function(c) CStr(p.Item(c, 0).Value)))
+        Assert.Equal({"通しﾀﾞｲﾔ", "22", "SN490C", "2622", "down"}, {13, 14, 15, 18, 19}.Select(Function(c) CStr(p.Item(c, 1).Value)))
+        MasterScreenTests.Close(f)
+        Assert.Contains("|通しﾀﾞｲﾔ|22|SN490C|", Input(t, "S個別柱_Input.dat"))
+        f = CType(Open(GetType(Form_SKobetu_Col)), Form_SKobetu_Col)
+        p = f.DataGridView2
+        Ui.Raise(f, "Button_Panel_Clr_Click", f.Button_Panel_Clr, EventArgs.Empty)
+        Assert.Equal("H-400*200*8*13", CStr(p.Item(2, 0).Value))
+        Assert.Null(p.Item(13, 0).Value)
+        Assert.Equal(2, p.RowCount)
+        MasterScreenTests.Close(f)
+        Assert.DoesNotContain("通しﾀﾞｲﾔ|22", Input(t, "S個別柱_Input.dat"))
+    End Sub
 End Class

@@ -60,6 +60,8 @@ Public Class KobetuScreenTests
         l.SelectedIndex = l.Items.Cast(Of Object).ToList().FindIndex(Function(i) Trim(i) = "2F")
         Ui.Raise(f, "List_mas_Click", l, EventArgs.Empty)
         Ui.Type(g, 0, 5, "1")
+        Dim calc = CType(f.Controls.Find("Combo_calc", True).SingleOrDefault(), ComboBox)
+        If calc IsNot Nothing Then calc.SelectedIndex = 2 : Ui.Raise(f, "Combo_calc_Leave", calc, EventArgs.Empty)
         Enter(f, value, "5400")
         MasterScreenTests.Close(f)
         Assert.StartsWith("1|区分番号|1||名前|2F|", Input(t, file))
@@ -67,6 +69,7 @@ Public Class KobetuScreenTests
         g = Grid(f)
         Assert.Equal("2F", CStr(g.Item(3, 0).Value))
         Assert.Equal("5400", Box(f, value).Text)
+        If calc IsNot Nothing Then Assert.Equal("内法長さ直接入力", Box(f, "Combo_calc").Text)
         MasterScreenTests.Close(f)
     End Sub
     ' A 区分 copied onto a second row takes its values and input, a row inserted above and then

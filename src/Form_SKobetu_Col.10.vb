@@ -10,8 +10,8 @@ Partial Public Class Form_SKobetu_Col
         'パネル周長（寸法１，幅厚取り込み)---------------------------------------
         Dim IC As Boolean
         Dim Fig_bw As Double
-        ' Mono raises CellValueChanged again when a cell below is given the value it already holds
-        ' (.NET does not), which would call this without end; the nested calls are skipped.
+        ' Mono raises CellValueChanged again when a cell written below is given the value it already
+        ' holds (.NET does not), which would call this without end; the nested calls are skipped.
         Static Changing As Boolean
         If Changing Then Exit Sub
         Changing = True

@@ -4,6 +4,13 @@ Imports System.Drawing
 ''' <summary>個別 input screens (J39–J43 RC, J48–J49 S), opened directly as their licence-gated
 ''' menu items would open them, on the sample project.</summary>
 Public Class KobetuScreenTests
+    ' Each screen, the file it saves and a box of its input area that keeps what is typed.
+    Public Shared ReadOnly Screens As New TheoryData(Of Type, String, String) From {
+        {GetType(Form_RcKobetu_Fnd), "RC個別基礎_Input.dat", "flv"}, {GetType(Form_RcKobetu_Col), "RC個別柱_Input.dat", "kaidaka"},
+        {GetType(Form_RcKobetu_Gir), "RC個別梁_Input.dat", "spn"}, {GetType(Form_RcKobetu_Slb), "RC個別ｽﾗﾌﾞ_Input.dat", "slv"},
+        {GetType(Form_RcKobetu_Wpl), "RC個別壁_Input.dat", "spn"}, {GetType(Form_SKobetu_Col), "S個別柱_Input.dat", "spnl"},
+        {GetType(Form_SKobetu_Gir), "S個別梁_Input.dat", "spnl"}}
+
     Private Shared Function Open(form As Type) As Form
         Return MasterScreenTests.Open(form)
     End Function
@@ -42,13 +49,7 @@ Public Class KobetuScreenTests
     ' One 区分 with its floor picked from the list and a value in the input area, closed,
     ' reopened and read back.
     <Theory>
-    <InlineData(GetType(Form_RcKobetu_Fnd), "RC個別基礎_Input.dat", "flv")>
-    <InlineData(GetType(Form_RcKobetu_Col), "RC個別柱_Input.dat", "kaidaka")>
-    <InlineData(GetType(Form_RcKobetu_Gir), "RC個別梁_Input.dat", "spn")>
-    <InlineData(GetType(Form_RcKobetu_Slb), "RC個別ｽﾗﾌﾞ_Input.dat", "slv")>
-    <InlineData(GetType(Form_RcKobetu_Wpl), "RC個別壁_Input.dat", "spn")>
-    <InlineData(GetType(Form_SKobetu_Col), "S個別柱_Input.dat", "spnl")>
-    <InlineData(GetType(Form_SKobetu_Gir), "S個別梁_Input.dat", "spnl")>
+    <MemberData(NameOf(Screens))>
     Public Sub J39_J43_J48_J49_A_kubun_is_saved_on_close_and_shown_again(form As Type, file As String, value As String)
         Dim t = MasterScreenTests.Sample()
         Dim f = Open(form)
@@ -72,16 +73,11 @@ Public Class KobetuScreenTests
         If calc IsNot Nothing Then Assert.Equal("内法長さ直接入力", Box(f, "Combo_calc").Text)
         MasterScreenTests.Close(f)
     End Sub
+
     ' A 区分 copied onto a second row takes its values and input, a row inserted above and then
     ' cut is gone, and × on/off greys a row out and back.
     <Theory>
-    <InlineData(GetType(Form_RcKobetu_Fnd), "RC個別基礎_Input.dat", "flv")>
-    <InlineData(GetType(Form_RcKobetu_Col), "RC個別柱_Input.dat", "kaidaka")>
-    <InlineData(GetType(Form_RcKobetu_Gir), "RC個別梁_Input.dat", "spn")>
-    <InlineData(GetType(Form_RcKobetu_Slb), "RC個別ｽﾗﾌﾞ_Input.dat", "slv")>
-    <InlineData(GetType(Form_RcKobetu_Wpl), "RC個別壁_Input.dat", "spn")>
-    <InlineData(GetType(Form_SKobetu_Col), "S個別柱_Input.dat", "spnl")>
-    <InlineData(GetType(Form_SKobetu_Gir), "S個別梁_Input.dat", "spnl")>
+    <MemberData(NameOf(Screens))>
     Public Sub Kubun_rows_are_copied_pasted_cut_and_crossed_out(form As Type, file As String, value As String)
         Dim t = MasterScreenTests.Sample()
         Dim f = Open(form)
@@ -114,7 +110,8 @@ Public Class KobetuScreenTests
         Dim rows = Function(k As String) d.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.StartsWith(k) AndAlso Not l.Contains("区分番号")).Select(Function(l) l.Substring(2)).ToList()
         Assert.Equal(rows("1|"), rows("2|"))
     End Sub
-    ' One 400-deep bracket at 3000 with 13 flanges: each flange is 13 thick, which is first
+
+    ' One 400-deep bracket at 3000 with 13 mm flanges: each flange is 13 thick, which is first
     ' met by PL-16 in the standard plates 6…25 and goes up two sizes (condition 2ｻｲｽﾞｱｯﾌﾟ) to 22,
     ' above the 19 minimum; the upper plate hangs from 3000, the lower one stands on 2600 and
     ' reaches 2622. Clearing the panels leaves the bracket alone.

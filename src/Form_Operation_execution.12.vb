@@ -183,9 +183,7 @@ Partial Public Class Form_Operation_execution
 
         If version_Date_Print_Flg = True Then
             Dim fileName As String
-            ' Looks in the current working directory, not necessarily the folder the program runs
-            ' from. A missing file yields the 1601 placeholder date, not an error.
-            fileName = System.IO.Directory.GetCurrentDirectory & "\Es_Pro_2022.exe"
+            fileName = Application.ExecutablePath
             Dim lastModified As Date
             lastModified = System.IO.File.GetLastWriteTime(fileName)
             ' Footer lines are right-aligned to 130 characters.
@@ -434,7 +432,7 @@ Partial Public Class Form_Operation_execution
 
         If version_Date_Print_Flg = True Then
             Dim fileName As String
-            fileName = System.IO.Directory.GetCurrentDirectory & "\Es_Pro_2022.exe"
+            fileName = Application.ExecutablePath
             Dim lastModified As Date
             lastModified = System.IO.File.GetLastWriteTime(fileName)
             mss = RSet("System Es_Pro_2022 [" & lastModified & "]", 130)

@@ -624,10 +624,7 @@ Module Module_Calc_Rc_Add
         End If
 
         If version_Date_Print_Flg = True Then
-            ' The path comes from the current working directory, which need not be the folder of
-            ' the running program.
-            Dim path As String = System.IO.Directory.GetCurrentDirectory()
-            path = path & "\Es_Pro_2022.exe"
+            Dim path As String = Application.ExecutablePath
             Dim updatetime As Date = System.IO.File.GetLastWriteTime(path)
             out_mes = RSet("System Es_Pro_2022 [" & updatetime & "]", 130)
         Else

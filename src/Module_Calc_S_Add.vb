@@ -715,11 +715,7 @@ loopEnd_2:
 
 
         If version_Date_Print_Flg = True Then
-            ' The path is built from the current working directory, so the stamp depends on where
-            ' the process was started. For a missing file, GetLastWriteTime returns a fixed
-            ' placeholder time instead of throwing.
-            Dim str_crnt As String = IO.Directory.GetCurrentDirectory()
-            Dim fileName = str_crnt & "\Es_Pro_2022.exe"
+            Dim fileName = Application.ExecutablePath
             Dim dt As Date = IO.File.GetLastWriteTime(fileName)
 
             str_buff = RSet("System Es_Pro_2022 [" & dt & "]", 130)

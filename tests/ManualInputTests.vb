@@ -74,7 +74,7 @@ Public Class ManualInputTests
         Dim t = MasterScreenTests.Sample()
         Dim f = Open(Of Form_Manual_Tekkotu)(1)
         Kubun(f.DataGridView1, "1", "梁", "G1", "2F", "2F", "1")
-        Lines(f, f.DataGridView101, 7, {"材料", "鉄骨", "H形鋼", "SS400", "H-200x100x5.5x8", "", "m"}, {"", "", "", "", "", "", "", "6.0*2"})
+        Lines(f, f.DataGridView101, 7, {"材料", "鉄骨", "H形鋼", "SS400", "H-200*100*5.5*8", "", "m"}, {"", "", "", "", "", "", "", "6.0*2"})
         Assert.Equal("12.00", CStr(f.DataGridView101.Item(9, 1).Value))
         f.ComboBox_mas.Text = "H形鋼"
         Ui.Raise(f, "Button_Mas_Get_Click", f, EventArgs.Empty)

@@ -171,7 +171,7 @@ Public Class MasterScreenTests
         s.DataGridView301.Item(7, 0).Value = "21.4"
         Ui.Raise(s, "Button_Put_Click", s, EventArgs.Empty)
         Close(s)
-        Assert.Contains("|H-200x100x5.5x8||t|21.4|", Text(t, "mas_koz_H.dat"))
+        Assert.Contains("|H-200*100*5.5*8||t|21.4|", Text(t, "mas_koz_H.dat"))
     End Sub
 
     <Fact>

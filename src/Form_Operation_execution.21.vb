@@ -54,6 +54,13 @@ Partial Public Class Form_Operation_execution
                             Calc_Rcichiren_Data_path(j, k) = input_Rcichiren_Data_path(k)
                             Calc_Rckobetu_Data_path(j, k) = input_Rckobetu_Data_path(k)
                         Next
+                        'RC条件と、部材リストのTempへの展開（*_Ele_Getが読む）
+                        Call Get_Rc_Condition()
+                        Call Fnd_Ele_Development(Data_Dir & "\" & Fnd_Ele_Lst_path)
+                        Call Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
+                        Call Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
+                        Call Slb_Ele_Development(Data_Dir & "\" & Slb_Ele_Lst_path)
+                        Call Wpl_Ele_Development(Data_Dir & "\" & Wpl_Ele_Lst_path)
                         Call Open_Meisai(tmp & Koj_Kbn_file & "RC一連")
                         Call Calc_Rc_Fnd("一連", kbn, Calc_Rcichiren_Data_path(j, 0), err_mes_Rcichiren_path(j, 0))
                         Call Calc_Rc_Col("一連", kbn, Calc_Rcichiren_Data_path(j, 1), err_mes_Rcichiren_path(j, 1))

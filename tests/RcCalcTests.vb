@@ -1,7 +1,7 @@
 Imports Es_Pro_2017.My
 
-''' <summary>RC take-off (J39–J43): one member of each kind, written as its 個別 screen saves it,
-''' computed by the batch run's calculation on a sample project; quantities checked by hand.</summary>
+''' <summary>RC take-off (J39–J43, J57): one member of each kind, written as its 個別 screen saves
+''' it, computed by a ＲＣ run of 演算処理 on a sample project; quantities checked by hand.</summary>
 Public Class RcCalcTests
     ' Storeys 1F(基礎), 1F, 2F, RF (3000 each), Fc21 everywhere, bars D10/D13/D22 and their
     ' masters, and one member of each kind in the member lists.
@@ -29,62 +29,30 @@ Public Class RcCalcTests
         {"Wpl_Ele_Lst.dat", {"W1|部材符号||W1", "W1|壁種別|耐震壁", "W1|壁厚|150", "W1|配筋タイプ|シングル|",
             "W1|縦筋|D10||200|||", "W1|横筋|D10||200|||"}}}
 
-    ''' <summary>A project with the sample and the given input files, the masters and member
-    ''' lists loaded as the 演算処理 screen and its batch run load them; returns the Temp folder.</summary>
-    Private Shared Function Project(inputs As Dictionary(Of String, String())) As String
-        Dim t As New TestFolder("P")
-        Dim dir = t.InWork("P")
-        Directory.CreateDirectory(Path.Combine(dir, "Temp"))
+    ''' <summary>Writes the sample and the given 個別 input files (as the 個別 screens save them)
+    ''' into a project, ticks ＲＣ in 演算処理 and runs it; returns the 個別 summary records,
+    ''' the error list and the Temp folder.</summary>
+    Private Shared Function Run(inputs As Dictionary(Of String, String())) As (Rec As String(), Err As String, Temp As String)
+        Dim dir = New TestFolder("P").InWork("P")
         For Each kv In Sample.Concat(inputs)
             File.WriteAllLines(Path.Combine(dir, kv.Key), kv.Value)
         Next
-        File.Copy(Path.Combine(dir, "mas_Koj_Syu.dat"), Path.Combine(t.Master, "mas_Koj_Syu.dat"), True)
-        Data_Dir = t.Work & "\P"
-        ' What the 演算処理 screen loads and the batch run prepares before the RC calculations.
-        Rckobetu_nam = {"RC個別基礎", "RC個別柱", "RC個別梁", "RC個別ｽﾗﾌﾞ", "RC個別壁"}
-        Add_kbn_nam = {"ＲＣ", "鉄骨", "外装", "内装", "建具", "外構", "解体", "その他"}
-        Get_Koj_Syu_master("") : Get_Bui_master_Kutai() : Get_Barzai_master("")
-        Get_rc_vol_Z() : Get_rc_vol_XY() : Get_Genkyou_Gl_Lvl() : Get_Con_zai_Z() : Get_Bar_pos_Add() : Get_Rc_Condition()
-        Get_Fnd_Lst_Count() : Get_Gir_Lst_Count() : Get_Col_Lst_Count() : Get_Slb_Lst_Count() : Get_Wpl_Lst_Count()
-        For Each lst In {"Gir", "Col", "Fnd", "Slb", "Wpl"}
-            Dim p = Data_Dir & "\" & lst & "_Ele_Lst.dat"
-            Select Case lst
-                Case "Gir" : Gir_Ele_Development(p)
-                Case "Col" : Col_Ele_Development(p)
-                Case "Fnd" : Fnd_Ele_Development(p)
-                Case "Slb" : Slb_Ele_Development(p)
-                Case "Wpl" : Wpl_Ele_Development(p)
-            End Select
-        Next
-        Return Path.Combine(dir, "Temp")
-    End Function
-
-    ''' <summary>Opens (or, with no path, closes) file number n for the program, as the batch
-    ''' run does before a calculation: VB keeps file numbers per assembly, so the file opened here
-    ''' is handed to the program's table.</summary>
-    Private Shared Sub ProgramFile(n As Integer, p As String)
-        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static
-        Dim pd = GetType(CompilerServices.ProjectData).GetMethod("GetProjectData", flags).Invoke(Nothing, Nothing)
-        Dim getData = pd.GetType().GetMethod("GetAssemblyData", flags)
-        Dim mine = getData.Invoke(pd, {GetType(RcCalcTests).Assembly})
-        Dim prog = getData.Invoke(pd, {GetType(Module_Calc_Rc_Gir).Assembly})
-        If p Is Nothing Then FileClose(n) Else FileOpen(n, p, OpenMode.Output)
-        prog.GetType().GetMethod("SetChannelObj", flags).Invoke(prog, {n, mine.GetType().GetMethod("GetChannelObj", flags).Invoke(mine, {n})})
-    End Sub
-
-    ''' <summary>Runs calculations with the report, summary and error files open, as the batch
-    ''' run does, and returns the summary records and the error list.</summary>
-    Private Shared Function Calc(temp As String, ParamArray runs As Action()) As (Rec As String(), Err As String)
-        ProgramFile(101, temp & "\RC個別_明細.txt")
-        ProgramFile(102, temp & "\RC個別_集計.tmp")
-        ProgramFile(111, temp & "\RC個別_err.dat")
+        Dialogs.Start()
+        MyProject.Forms.Form_Es_Pro_2017.Show()
+        Dim f = MyProject.Forms.Form_Operation_execution
+        f.Show()
+        Application.DoEvents()
         Try
-            For Each r In runs : r() : Next
+            f.CheckBox_c1.Checked = True
+            Ui.Raise(f, "Button_OperationGo_Click", f.Button_OperationGo, EventArgs.Empty)
+            Dim temp = Path.Combine(dir, "Temp")
+            Return (File.ReadAllLines(Path.Combine(temp, "RC個別_集計.tmp")), String.Join(vbLf, f.List_err.Items.Cast(Of Object)), temp)
         Finally
-            For Each n In {101, 102, 111} : ProgramFile(n, Nothing) : Next
-            MyProject.Forms.Form_Operation_execution = Nothing
+            ' Mono leaves the form disabled after the demo notice of its Load.
+            f.Enabled = True
+            f.Close()
+            Application.DoEvents()
         End Try
-        Return (File.ReadAllLines(temp & "\RC個別_集計.tmp"), File.ReadAllText(temp & "\RC個別_err.dat"))
     End Function
 
     ''' <summary>Total of the summary records of a kind (工種|項目|材料|径), e.g. "鉄筋|異形鉄筋|SD345|D22".</summary>
@@ -104,14 +72,13 @@ Public Class RcCalcTests
         "W1|ｉ端柱配置|C1||0|600|", "W1|ｊ端柱配置|C1||0|600|", "W1|上部梁配置|G1|0|700|", "W1|下部梁配置|||",
         "W1|梁増打配置||", "W1|袖垂腰壁配置|||||||||", "W1|開口配置|AW1|窓|||1800|1200|900|||||||||"}
 
-    Private Shared Function Kobetu(kind As String, lines As String(), run As Action(Of String)) As (Rec As String(), Err As String)
-        Dim temp = Project(New Dictionary(Of String, String()) From {{"RC個別" & kind & "_Input.dat", lines}})
-        Return Calc(temp, Sub() run(Data_Dir & "\RC個別" & kind & "_Input.dat"))
+    Private Shared Function Kobetu(kind As String, lines As String()) As (Rec As String(), Err As String, Temp As String)
+        Return Run(New Dictionary(Of String, String()) From {{"RC個別" & kind & "_Input.dat", lines}})
     End Function
 
     <Fact>
     Public Sub J39_Foundation_2m_square_500_thick()
-        Dim r = Kobetu("基礎", Fnd, Sub(p) Calc_Rc_Fnd("個別", "", p, p & ".err")).Rec
+        Dim r = Kobetu("基礎", Fnd).Rec
         Assert.Equal(2.0, Sum(r, "コンクリート|普通||Fc21"))              ' 2.0*2.0*0.5
         Assert.Equal(4.0, Sum(r, "型枠|普通型枠||基礎部"))                 ' (2.0+2.0)*2*0.5
         Assert.Equal(45.6, Sum(r, "鉄筋|異形鉄筋|SD295A|D13"), 2)         ' 10 bars each way * (2.0 + 0.14 at each end)
@@ -119,7 +86,7 @@ Public Class RcCalcTests
 
     <Fact>
     Public Sub J40_Column_600_square_clear_height_2300_under_a_beam()
-        Dim r = Kobetu("柱", Col, Sub(p) Calc_Rc_Col("個別", "", p, p & ".err")).Rec
+        Dim r = Kobetu("柱", Col).Rec
         Assert.Equal(0.83, Sum(r, "コンクリート|普通||Fc21"))             ' 0.6*0.6*2.3
         Assert.Equal(5.52, Sum(r, "型枠|普通型枠||上部"))                 ' 2.4*2.3
         Assert.Equal(67.2, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)         ' hoops 23*2.4 @100, panel hoops 5*2.4 @150
@@ -128,7 +95,7 @@ Public Class RcCalcTests
 
     <Fact>
     Public Sub J41_Beam_400x700_clear_span_5400_with_a_slab_on_one_side()
-        Dim r = Kobetu("梁", Gir, Sub(p) Calc_Rc_Gir("個別", "", p, p & ".err")).Rec
+        Dim r = Kobetu("梁", Gir).Rec
         Assert.Equal(1.51, Sum(r, "コンクリート|普通||Fc21"))             ' 0.4*0.7*5.4
         Assert.Equal(8.91, Sum(r, "型枠|普通型枠||上部"), 2)              ' sides 0.7*2*5.4 - slab 0.15*5.4, soffit 0.4*5.4
         Assert.Equal(55.52, Sum(r, "鉄筋|異形鉄筋|SD345|D22"), 2)         ' 4+4 bars * (5.4 + L2 35d 0.77*2)
@@ -137,7 +104,7 @@ Public Class RcCalcTests
 
     <Fact>
     Public Sub J42_Slab_150_thick_5400x4400_clear()
-        Dim r = Kobetu("ｽﾗﾌﾞ", Slb, Sub(p) Calc_Rc_Slb("個別", "", p, p & ".err")).Rec
+        Dim r = Kobetu("ｽﾗﾌﾞ", Slb).Rec
         Assert.Equal(3.56, Sum(r, "コンクリート|普通||Fc21"))             ' 0.15*4.4*5.4
         Assert.Equal(23.76, Sum(r, "型枠|普通型枠||上部"))                ' 4.4*5.4
         Assert.Contains("2F|床|鉄筋|異形鉄筋|SD295A|D13||m|131.60|2|鉄筋数量", r)   ' short bottom: 28 @200 * (4.4+0.15*2)
@@ -145,7 +112,7 @@ Public Class RcCalcTests
 
     <Fact>
     Public Sub J43_Wall_150_thick_with_an_opening_deducted()
-        Dim r = Kobetu("壁", Wal, Sub(p) Calc_Rc_Wal("個別", "", p, p & ".err")).Rec
+        Dim r = Kobetu("壁", Wal).Rec
         Assert.Equal(1.54, Sum(r, "コンクリート|普通||Fc21"), 2)          ' 0.15*5.4*2.3 - 0.15*1.8*1.2
         Assert.Equal(20.52, Sum(r, "型枠|普通型枠||上部"), 2)             ' 2*5.4*2.3 - 2*1.8*1.2
         Assert.Equal(155.1, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)        ' 95.2 + 84.5 less 12.0 + 12.6 through the opening
@@ -155,7 +122,7 @@ Public Class RcCalcTests
     Public Sub A_storey_or_mark_not_in_the_lists_goes_to_the_error_list()
         Dim bad = Gir.Select(Function(l) l.Replace("G1|区分番号|G1|G1|2F大梁|2F|", "G1|区分番号|G1|G1|2F大梁|9F|")).Concat(
             Gir.Select(Function(l) l.Replace("G1", "G2").Replace("G2|梁配置|基本ｽﾊﾟﾝ直接入力|X|G2", "G2|梁配置|基本ｽﾊﾟﾝ直接入力|X|G9"))).ToArray()
-        Dim c = Kobetu("梁", bad, Sub(p) Calc_Rc_Gir("個別", "", p, p & ".err"))
+        Dim c = Kobetu("梁", bad)
         Assert.Empty(c.Rec)
         Assert.Contains("算入層1が未定義です。◆区分:G1  符号:G1  層名:9F", c.Err)
         Assert.Contains("当該梁部材符号が未定義です。◆区分:G2  符号:G9", c.Err)
@@ -164,33 +131,22 @@ Public Class RcCalcTests
     <Fact>
     Public Sub A_record_of_another_work_division_is_not_computed()
         Dim two = Gir.Concat(Gir.Select(Function(l) ("G2" & l.Substring(2)).Replace("|2F|2F|1|", "|2F|2F|1|別途"))).ToArray()
-        Dim c = Kobetu("梁", two, Sub(p) Calc_Rc_Gir("個別", "", p, p & ".err"))
+        Dim c = Kobetu("梁", two)
         Assert.Equal(1.51, Sum(c.Rec, "コンクリート|普通||Fc21"))         ' G1 only
         Assert.DoesNotContain("err:", c.Err)
     End Sub
 
     <Fact>
     Public Sub J57_RC_part_summary_totals_the_records_on_the_masters_and_weighs_the_bars()
-        Dim temp = Project(New Dictionary(Of String, String()) From {{"RC個別基礎_Input.dat", Fnd}, {"RC個別柱_Input.dat", Col},
+        Dim c = Run(New Dictionary(Of String, String()) From {{"RC個別基礎_Input.dat", Fnd}, {"RC個別柱_Input.dat", Col},
             {"RC個別梁_Input.dat", Gir}, {"RC個別ｽﾗﾌﾞ_Input.dat", Slb}, {"RC個別壁_Input.dat", Wal}})
-        Dim p = Data_Dir & "\RC個別"
-        Koj_Kbn_file = ""
-        Calc(temp, Sub() Calc_Rc_Fnd("個別", "", p & "基礎_Input.dat", p & "基礎.err"), Sub() Calc_Rc_Col("個別", "", p & "柱_Input.dat", p & "柱.err"),
-             Sub() Calc_Rc_Gir("個別", "", p & "梁_Input.dat", p & "梁.err"), Sub() Calc_Rc_Slb("個別", "", p & "ｽﾗﾌﾞ_Input.dat", p & "ｽﾗﾌﾞ.err"),
-             Sub() Calc_Rc_Wal("個別", "", p & "壁_Input.dat", p & "壁.err"))
-        ProgramFile(111, temp & "\RC_err.dat")
-        Try
-            Calc_Rc_Conclusion(0)
-        Finally
-            ProgramFile(111, Nothing)
-        End Try
         ' Per part, the 個別 column and the total, bars also weighed: 55.52 m * 3.04 kg/m.
-        Dim t = File.ReadAllText(temp & "\ＲＣ_部位集計表.txt").Replace(" ", "")
+        Dim t = File.ReadAllText(Path.Combine(c.Temp, "ＲＣ_部位集計表.txt")).Replace(" ", "")
         Assert.Contains("■大梁", t)
         Assert.Contains("鉄筋異形鉄筋SD345D22一連0.00個別55.52手拾0.00計55.52m0.169t", t)
         Assert.Contains("コンクリート普通Fc21一連0.00個別1.51手拾0.00計1.51m3", t)
         Assert.Contains("型枠普通型枠基礎部一連0.00個別4.00手拾0.00計4.00m2", t)
         ' 土工 is not an RC trade of this project: reported, not summed.
-        Assert.Contains("ＲＣ集計ﾏｽﾀｰに無い項目です。集計しません。 ◆2F|床|土工|GL下数量", File.ReadAllText(temp & "\RC_err.dat"))
+        Assert.Contains("ＲＣ集計ﾏｽﾀｰに無い項目です。集計しません。 ◆2F|床|土工|GL下数量", c.Err)
     End Sub
 End Class

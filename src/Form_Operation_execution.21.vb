@@ -20,6 +20,18 @@ Partial Public Class Form_Operation_execution
         ReDim Calc_Skobetu_Data_path(Calc_Koj_Kbn_n, Skobetu_n)
 
         List_err.Items.Clear()
+        '部材リストのTempへの展開（一連の生成と各計算の*_Ele_Getが読む）とRC条件
+        If Check_box_c(0) Or Check_box_c(1) Then
+            Call Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
+            Call Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
+        End If
+        If Check_box_c(0) Then
+            Call Get_Rc_Condition()
+            Call Fnd_Ele_Development(Data_Dir & "\" & Fnd_Ele_Lst_path)
+            Call Slb_Ele_Development(Data_Dir & "\" & Slb_Ele_Lst_path)
+            Call Wpl_Ele_Development(Data_Dir & "\" & Wpl_Ele_Lst_path)
+        End If
+        If Check_box_c(1) Then Call Bpl_Ele_Development(Data_Dir & "\" & Bpl_Ele_Lst_path)
         '一連入力データの生成（配置DBより）
         If Check_box_c(0) Then Call Calc_Rc_Ichiren()
         If Check_box_c(1) Then Call Calc_S_Ichiren()
@@ -54,13 +66,6 @@ Partial Public Class Form_Operation_execution
                             Calc_Rcichiren_Data_path(j, k) = input_Rcichiren_Data_path(k)
                             Calc_Rckobetu_Data_path(j, k) = input_Rckobetu_Data_path(k)
                         Next
-                        'RC条件と、部材リストのTempへの展開（*_Ele_Getが読む）
-                        Call Get_Rc_Condition()
-                        Call Fnd_Ele_Development(Data_Dir & "\" & Fnd_Ele_Lst_path)
-                        Call Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
-                        Call Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
-                        Call Slb_Ele_Development(Data_Dir & "\" & Slb_Ele_Lst_path)
-                        Call Wpl_Ele_Development(Data_Dir & "\" & Wpl_Ele_Lst_path)
                         Call Open_Meisai(tmp & Koj_Kbn_file & "RC一連")
                         Call Calc_Rc_Fnd("一連", kbn, Calc_Rcichiren_Data_path(j, 0), err_mes_Rcichiren_path(j, 0))
                         Call Calc_Rc_Col("一連", kbn, Calc_Rcichiren_Data_path(j, 1), err_mes_Rcichiren_path(j, 1))

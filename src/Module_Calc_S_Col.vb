@@ -116,11 +116,6 @@ Partial Module Module_Calc_S_Col
         End If
 
 
-        ' The member lists are split into the Temp files that Col_Ele_Get, Gir_Ele_Get and
-        ' Bpl_Ele_Get read (before file 1 is opened: the splitters use it).
-        Call Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
-        Call Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
-        Call Bpl_Ele_Development(Data_Dir & "\" & Bpl_Ele_Lst_path)
         FileOpen(1, inp_path, OpenMode.Input)
         Dim i_max As Integer = 40                                               'データの最大入力数
         Dim wrd(i_max) As Object                                                'データの入力文字列配列

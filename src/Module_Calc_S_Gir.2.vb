@@ -69,10 +69,6 @@ Partial Module Module_Calc_S_Gir
         ' plates.
         blt_hosyuu_Flg = (InStr(1, Sels_blt_flg, "拾う") <> 0)
 
-        ' The member lists are split into the Temp files that Col_Ele_Get, Gir_Ele_Get and
-        ' Bpl_Ele_Get read (before file 1 is opened: the splitters use it).
-        Call Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
-        Call Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
         FileOpen(1, inp_path, OpenMode.Input)
         Dim i_max As Integer = 40
         Dim wrd(i_max) As Object

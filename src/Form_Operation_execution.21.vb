@@ -275,8 +275,8 @@ Partial Public Class Form_Operation_execution
         Dim fld(20) As Object
         Dim buf As String
         Dim k, f As Integer
-        Dim rows(,) As String
-        Dim n As Integer
+        Dim rows(mas_Koj_syu_n)(,) As String
+        Dim n(mas_Koj_syu_n) As Integer
 
         Select Case i
             Case 0
@@ -289,24 +289,26 @@ Partial Public Class Form_Operation_execution
         End Select
 
         For k = 0 To mas_Koj_syu_n
-            If Len(Trim(mas_Koj_syu_nam(k))) <= 0 Then Continue For
-            n = 0
-            ReDim rows(15, 0)
-            For f = 0 To UBound(fil)
-                If Len(Dir(fil(f))) <= 0 Then Continue For
-                FileOpen(1, fil(f), OpenMode.Input)
-                Do Until EOF(1)
-                    buf = LineInput(1)
-                    ReDim fld(20)
-                    Call Line_Analysis_IO(buf, fld, 20)
-                    '層|部位|工種|項目|材質|摘要1|摘要2|単位|数量 (鉄骨は部位の後にﾏｽ)
-                    If Trim(fld(2 + off)) = Trim(mas_Koj_syu_nam(k)) Then
-                        Call Add_Sort_Row(rows, n, fld(1), fld(3 + off), Trim(Trim(fld(4 + off)) & " " & Trim(fld(5 + off)) & " " & Trim(fld(6 + off))), fld(7 + off), Val(Del_Kanma(fld(8 + off))), Add_kbn_nam(i))
+            ReDim rows(k)(15, 0)
+        Next
+        For f = 0 To UBound(fil)
+            If Len(Dir(fil(f))) <= 0 Then Continue For
+            FileOpen(1, fil(f), OpenMode.Input)
+            Do Until EOF(1)
+                buf = LineInput(1)
+                ReDim fld(20)
+                Call Line_Analysis_IO(buf, fld, 20)
+                '層|部位|工種|項目|材質|摘要1|摘要2|単位|数量 (鉄骨は部位の後にﾏｽ)
+                For k = 0 To mas_Koj_syu_n
+                    If Len(Trim(mas_Koj_syu_nam(k))) > 0 And Trim(fld(2 + off)) = Trim(mas_Koj_syu_nam(k)) Then
+                        Call Add_Sort_Row(rows(k), n(k), fld(1), fld(3 + off), Trim(Trim(fld(4 + off)) & " " & Trim(fld(5 + off)) & " " & Trim(fld(6 + off))), fld(7 + off), Val(Del_Kanma(fld(8 + off))), Add_kbn_nam(i))
                     End If
-                Loop
-                FileClose(1)
-            Next
-            Call Put_Sort_File(tmp & Add_kbn_nam(i) & "_" & Trim(mas_Koj_syu_nam(k)) & "_Sort.dat", rows, n)
+                Next
+            Loop
+            FileClose(1)
+        Next
+        For k = 0 To mas_Koj_syu_n
+            If Len(Trim(mas_Koj_syu_nam(k))) > 0 Then Call Put_Sort_File(tmp & Add_kbn_nam(i) & "_" & Trim(mas_Koj_syu_nam(k)) & "_Sort.dat", rows(k), n(k))
         Next
     End Sub
 

@@ -22,12 +22,7 @@ Public Class Form_DB_Position
         Menu_Rock_On()
         Me.Text = Taitol & "／" & Data_Dir & "　　≪" & Data_Nam & "≫"
 
-        Get_rc_vol_XY()
-        Get_rc_vol_Z()
-        Get_Db_Position_Data()
-        ' 柱・梁の構造 (S) と部位は部材リストから引くので、一時ファイルに展開しておく。
-        Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
-        Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
+        Get_Db_Pos_Start()
 
         ' 通り芯交点は 層→Y通り→X通り の順に番号を振る。数が通り芯と合わなければ作り直す。
         k = 0
@@ -50,13 +45,6 @@ Public Class Form_DB_Position
                 z += rc_vol_Z_spn(m)
             Next
         End If
-
-        Col_Pos_Cnt = Get_Db_Pos_Cnt(0, Col_Db_Count)
-        Gir_Pos_Cnt = Get_Db_Pos_Cnt(1, Gir_Db_Count)
-        Fnd_Pos_Cnt = Get_Db_Pos_Cnt(2, Fnd_Db_Count)
-        Flo_Pos_Cnt = Get_Db_Pos_Cnt(3, Flo_Db_Count)
-        Wal_Pos_Cnt = Get_Db_Pos_Cnt(4, Wal_Db_Count)
-        Gmas_Pos_Cnt = Get_Db_Pos_Cnt(5, Gmas_Db_Count)
 
         For k = 0 To rc_vol_X_n
             DataGridView1.Columns.Add("X" & k, rc_vol_X_nam(k) & "")

@@ -19,18 +19,7 @@ Public Class Form_DB_Position_Buzai
         Menu_Rock_On()
         Me.Text = Taitol & "／" & Data_Dir & "　　≪" & Data_Nam & "≫"
 
-        Get_rc_vol_XY()
-        Get_rc_vol_Z()
-        Get_Db_Position_Data()
-        Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
-        Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
-
-        Col_Pos_Cnt = Get_Db_Pos_Cnt(0, Col_Db_Count)
-        Gir_Pos_Cnt = Get_Db_Pos_Cnt(1, Gir_Db_Count)
-        Fnd_Pos_Cnt = Get_Db_Pos_Cnt(2, Fnd_Db_Count)
-        Flo_Pos_Cnt = Get_Db_Pos_Cnt(3, Flo_Db_Count)
-        Wal_Pos_Cnt = Get_Db_Pos_Cnt(4, Wal_Db_Count)
-        Gmas_Pos_Cnt = Get_Db_Pos_Cnt(5, Gmas_Db_Count)
+        Get_Db_Pos_Start()
 
         For m = 0 To rc_vol_Z_n
             ComboBox_Kai.Items.Add(rc_vol_Z_snm(m) & "")

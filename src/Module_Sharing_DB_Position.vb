@@ -1376,6 +1376,24 @@ Module Module_Sharing_DB_Position
     Public Db_Pos_Lst_path() As String = {Col_Ele_Lst_path, Gir_Ele_Lst_path, Fnd_Ele_Lst_path, Flo_Ele_Lst_path, Wal_Ele_Lst_path, Gmas_Ele_Lst_path}
 
     ''' <summary>
+    ''' 建物DB配置・建物DB部材編集の始め: 通り芯・層と配置データを読み、柱・梁の構造 (S) と部位を部材リストから
+    ''' 引けるよう一時ファイルに展開し、部位ごとの配置件数を数える。
+    ''' </summary>
+    Public Sub Get_Db_Pos_Start()
+        Get_rc_vol_XY()
+        Get_rc_vol_Z()
+        Get_Db_Position_Data()
+        Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
+        Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
+        Col_Pos_Cnt = Get_Db_Pos_Cnt(0, Col_Db_Count)
+        Gir_Pos_Cnt = Get_Db_Pos_Cnt(1, Gir_Db_Count)
+        Fnd_Pos_Cnt = Get_Db_Pos_Cnt(2, Fnd_Db_Count)
+        Flo_Pos_Cnt = Get_Db_Pos_Cnt(3, Flo_Db_Count)
+        Wal_Pos_Cnt = Get_Db_Pos_Cnt(4, Wal_Db_Count)
+        Gmas_Pos_Cnt = Get_Db_Pos_Cnt(5, Gmas_Db_Count)
+    End Sub
+
+    ''' <summary>
     ''' 部位 bui の部材リストから「部材符号」行の符号を順に返す。リストが無ければ空。
     ''' </summary>
     Public Function Get_Db_Pos_Lst(ByVal bui As Short) As List(Of String)

@@ -39,14 +39,12 @@ Module Module_Calc_Rc_Gir
         Dim koj_kbn_title As String = ""
         If Len(Trim(koj_kbn)) > 0 Then koj_kbn_title = "≪ " & Trim(FixStr(koj_kbn, 20)) & " ≫"
         If In_case = "一連" Then
-            err_string = "■■■" & koj_kbn_title & Rcichiren_nam(2) & "ｴﾗｰﾒｯｾｰｼﾞ"
+            Err_Out("■■■" & koj_kbn_title & Rcichiren_nam(2) & "ｴﾗｰﾒｯｾｰｼﾞ")
         ElseIf In_case = "個別" Then
-            err_string = "■■■" & koj_kbn_title & Rckobetu_nam(2) & "ｴﾗｰﾒｯｾｰｼﾞ"
+            Err_Out("■■■" & koj_kbn_title & Rckobetu_nam(2) & "ｴﾗｰﾒｯｾｰｼﾞ")
         Else
             Exit Sub
         End If
-        PrintLine(111, err_string)
-        Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)
 
         FileOpen(1, inp_path, OpenMode.Input)
         Dim ash As Integer = 40
@@ -68,9 +66,7 @@ Module Module_Calc_Rc_Gir
                     Continue While
                 End If
                 If Len(Trim(data(3))) <= 0 Then
-                    err_string = "war: 部材符号が空白です。◆" & "" & no
-                    PrintLine(111, err_string)
-                    Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)
+                    Err_Out("war: 部材符号が空白です。◆" & no)
                     fl_Ketugou_st = True
                     Continue While
                 End If

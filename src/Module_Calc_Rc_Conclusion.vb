@@ -32,6 +32,16 @@ Module Module_Calc_Rc_Conclusion
         Dim mas(max_ss) As Object
 
         Call Get_rc_Bui_Syuukei_master()
+        ' The master rows, split once into their fields.
+        Dim mas_f(rc_mas_kom_n, rc_mas_ksy_n) As Object
+        For j As Integer = 0 To rc_mas_ksy_n
+            For i As Integer = 0 To rc_mas_kom_n
+                If Len(rc_mas_nam(i, j)) <= 0 Then Continue For
+                ReDim mas(max_ss)
+                Line_Analysis_IO(rc_mas_nam(i, j), mas, max_ss)
+                mas_f(i, j) = mas
+            Next i
+        Next j
 
         For s As Integer = 0 To 2
             Dim sWork As String = Data_Dir & "\Temp\" & Koj_Kbn_file & "RC一連_集計.tmp"
@@ -52,9 +62,8 @@ Module Module_Calc_Rc_Conclusion
                 Dim r As Integer = -1
                 For j As Integer = 0 To rc_mas_ksy_n
                     For i As Integer = 0 To rc_mas_kom_n
-                        If Len(rc_mas_nam(i, j)) <= 0 Then Continue For
-                        ReDim mas(max_ss)
-                        Line_Analysis_IO(rc_mas_nam(i, j), mas, max_ss)
+                        If mas_f(i, j) Is Nothing Then Continue For
+                        mas = mas_f(i, j)
                         ' A 躯体 trade holds the rows of every RC master under its own name.
                         If (mas(1) = rec(2) Or InStr(1, rc_mas_ksy(j), "躯体") > 0) And mas(2) = rec(3) And mas(3) = rec(4) And mas(4) = rec(5) And mas(5) = rec(6) Then
                             c = j : r = i : Exit For
@@ -94,8 +103,7 @@ Module Module_Calc_Rc_Conclusion
                         Call Output_Line(Top_Line)
                         first = False
                     End If
-                    ReDim mas(max_ss)
-                    Line_Analysis_IO(rc_mas_nam(r, c), mas, max_ss)
+                    mas = mas_f(r, c)
                     Dim tan As String = mas(6)
                     Dim wei As String = ""
                     ' Bars are taken off in m; the master row's unit t gives their weight.

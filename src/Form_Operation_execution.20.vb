@@ -322,8 +322,8 @@ Partial Public Class Form_Operation_execution
         ListBox1.Items.Add("★" & kousyu1)
 
         Dim fa_name As String
-        ' Name layout is Temp\★ + Koj_Kbn_file + work type + "_Sort.dat".
-        fa_name = Es_Pro_2017.Module_Sharing_Element_Add.Data_Dir & "\Temp\" & "★" & Es_Pro_2017.Module_Calc_Output_Add.Koj_Kbn_file & kousyu1 & "_Sort.dat"   'sort後Temp.dat  RC鉄骨対応
+        ' Name layout is Temp\ + Koj_Kbn_file + ★ + work type + "_Sort.dat", as the readers build it.
+        fa_name = Es_Pro_2017.Module_Sharing_Element_Add.Data_Dir & "\Temp\" & Es_Pro_2017.Module_Calc_Output_Add.Koj_Kbn_file & "★" & kousyu1 & "_Sort.dat"   'sort後Temp.dat  RC鉄骨対応
         ' OpenMode.Output creates the file or overwrites an existing one. File number 101 must not
         ' be open elsewhere at this point.
         FileOpen(101, fa_name, OpenMode.Output)

@@ -20,18 +20,11 @@ Partial Public Class Form_Operation_execution
         ReDim Calc_Skobetu_Data_path(Calc_Koj_Kbn_n, Skobetu_n)
 
         List_err.Items.Clear()
-        '部材リストのTempへの展開（一連の生成と各計算の*_Ele_Getが読む）とRC条件
-        If Check_box_c(0) Or Check_box_c(1) Then
-            Call Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
-            Call Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
-        End If
-        If Check_box_c(0) Then
-            Call Get_Rc_Condition()
-            Call Fnd_Ele_Development(Data_Dir & "\" & Fnd_Ele_Lst_path)
-            Call Slb_Ele_Development(Data_Dir & "\" & Slb_Ele_Lst_path)
-            Call Wpl_Ele_Development(Data_Dir & "\" & Wpl_Ele_Lst_path)
-        End If
-        If Check_box_c(1) Then Call Bpl_Ele_Development(Data_Dir & "\" & Bpl_Ele_Lst_path)
+        '部材リストのTempへの展開（一連の生成が読む）とRC条件
+        If Check_box_c(0) Then Call Get_Rc_Condition()
+        For i = 0 To 1
+            If Check_box_c(i) Then Call Ele_Lst_Development(i)
+        Next
         '一連入力データの生成（配置DBより）
         If Check_box_c(0) Then Call Calc_Rc_Ichiren()
         If Check_box_c(1) Then Call Calc_S_Ichiren()
@@ -58,6 +51,8 @@ Partial Public Class Form_Operation_execution
                 '手拾い入力を工事区分で振り分け(RC,鉄骨=区分番号の9項目目, 他=7項目目)
                 Calc_Data_path(j, i) = tmp & Koj_Kbn_file & tek_Data_nam(i) & ".tmp"
                 Call Split_Koj_Kbn(input_Data_path(i), Calc_Data_path(j, i), IIf(i <= 1, 8, 6), kbn)
+                '部材リストの展開はパス毎（前のパスの積算書の部材定義がTempの展開を消す）
+                If i <= 1 Then Call Ele_Lst_Development(i)
 
                 FileOpen(111, err_mes_path(j, i), OpenMode.Output)
                 Select Case i
@@ -114,6 +109,21 @@ Partial Public Class Form_Operation_execution
         Next
 
         Label_Operation.Text = "演算終了"
+    End Sub
+
+    ''' <summary>
+    ''' Splits the member lists that trade i (0 ＲＣ, 1 鉄骨) reads into Temp\<X>_Ele_<符号>.tmp for *_Ele_Get.
+    ''' </summary>
+    Private Sub Ele_Lst_Development(ByVal i As Integer)
+        Call Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
+        Call Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
+        If i = 0 Then
+            Call Fnd_Ele_Development(Data_Dir & "\" & Fnd_Ele_Lst_path)
+            Call Slb_Ele_Development(Data_Dir & "\" & Slb_Ele_Lst_path)
+            Call Wpl_Ele_Development(Data_Dir & "\" & Wpl_Ele_Lst_path)
+        Else
+            Call Bpl_Ele_Development(Data_Dir & "\" & Bpl_Ele_Lst_path)
+        End If
     End Sub
 
     ''' <summary>
@@ -460,6 +470,8 @@ Partial Public Class Form_Operation_execution
                 Call Line_Analysis_IO(buf, fld, 20)
                 Dim s As String = ""
                 Round_Processing(fld(5), fld(7), fld(1), fld(14), s)
+                'デモ版対応
+                If Run_mode = "ﾃﾞﾓ版" Then s = "***.*"
                 Output_Line("　" & FixStr(fld(0), 10) & FixStr(fld(1), 30) & FixStr(fld(2), 32) & RSet(s, 11) & " " & fld(4))
             Loop
             FileClose(1)

@@ -304,11 +304,11 @@ Partial Public Class Form_Operation_execution
             ' into a new comment row inserted above, and the current row is left untouched.
             If InStr(1, wrk_moji1, "(") > 0 And InStr(1, wrk_moji1, ")") > 0 Then
                 '//項目名に”()"があれば前行にコメント行を追加する
-                Me.DataGridView11.Rows.Insert(Me.DataGridView11.CurrentCell.RowIndex)
-                ' After the insert the current cell moves down with its row, so Y - 1 addresses
-                ' the new row.
-                Me.DataGridView11(6, Me.DataGridView11.CurrentCellAddress.Y - 1).Value = "ｺﾒﾝﾄ行"
-                Me.DataGridView11(0, Me.DataGridView11.CurrentCellAddress.Y - 1).Value = wrk_moji1
+                ' The new row is addressed by the insert index (Mono does not move the current cell).
+                Dim r As Integer = Me.DataGridView11.CurrentCell.RowIndex
+                Me.DataGridView11.Rows.Insert(r)
+                Me.DataGridView11(6, r).Value = "ｺﾒﾝﾄ行"
+                Me.DataGridView11(0, r).Value = wrk_moji1
             Else
                 Me.DataGridView11(0, Me.DataGridView11.CurrentCellAddress.Y).Value = Trim(ListBox2.Items(p_sysu))
             End If
@@ -524,11 +524,12 @@ Partial Public Class Form_Operation_execution
 
     Private Sub 計算行追加11ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 計算行追加11ToolStripMenuItem.Click
 
-        Me.DataGridView11.Rows.Insert(Me.DataGridView11.CurrentCell.RowIndex)
-        ' After the insert the current row moves down, so Y - 1 is the new row. Column 0 is set as
-        ' well so that entering column 6 offers the row type list.
-        Me.DataGridView11(0, Me.DataGridView11.CurrentCellAddress.Y - 1).Value = "計算行"
-        Me.DataGridView11(6, Me.DataGridView11.CurrentCellAddress.Y - 1).Value = "計算行"
+        Dim r As Integer = Me.DataGridView11.CurrentCell.RowIndex
+        Me.DataGridView11.Rows.Insert(r)
+        ' The new row is addressed by the insert index (Mono does not move the current cell).
+        ' Column 0 is set as well so that entering column 6 offers the row type list.
+        Me.DataGridView11(0, r).Value = "計算行"
+        Me.DataGridView11(6, r).Value = "計算行"
 
     End Sub
 

@@ -223,6 +223,63 @@ Public Class OperationTests
             Ui.Raise(f, "Button_kousyu_Click", f.Button_kousyu, EventArgs.Empty)
             Assert.Contains("★防水", f.ListBox1.Items.Cast(Of String)())
             Assert.StartsWith("新規追加|", Temp(t, "★防水_Sort.dat"))
+            ' With a 工事区分 chosen, the name the list and 総合まとめ read: 別途_★防水.
+            f.ComboBox_sougou.Text = "別途"
+            f.ComboBox_kousyu.Text = "防水"
+            Ui.Raise(f, "Button_kousyu_Click", f.Button_kousyu, EventArgs.Empty)
+            Assert.StartsWith("新規追加|", Temp(t, "別途_★防水_Sort.dat"))
+        Finally
+            Shut(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J59_Rows_added_above_the_current_row_are_the_ones_filled()
+        Project()
+        Dim f = Run(Open())
+        Try
+            ' Mono keeps the current cell on the inserted row: 計算行, then a comment row above it.
+            Dim g = EditTab(f, "コンクリート")
+            g.CurrentCell = g(0, 0)
+            Ui.Raise(f, "計算行追加11ToolStripMenuItem_Click", f.計算行追加11ToolStripMenuItem, EventArgs.Empty)
+            g.CurrentCell = g(0, 0)
+            f.ListBox2.SelectedIndex = f.ListBox2.Items.IndexOf("(外部)")
+            Ui.Raise(f, "ListBox2_Click", f.ListBox2, EventArgs.Empty)
+            Assert.Equal({"(外部)", "ｺﾒﾝﾄ行", "計算行", "計算行", "柱", "ＲＣ"},
+                         {g(0, 0).Value, g(6, 0).Value, g(0, 1).Value, g(6, 1).Value, g(0, 2).Value, g(6, 2).Value})
+        Finally
+            Shut(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J57_RC_and_steel_together_give_the_steel_of_every_工事区分()
+        Dim t = Project()
+        Dim p = t.InWork("P")
+        File.WriteAllLines(Path.Combine(p, "rc_vol_z.dat"), {"2F||3500|120|", "1F||3500|120|"})
+        File.WriteAllLines(Path.Combine(p, "Col_Ele_Lst.dat"), {"C1|部材符号|1F|C1|", "C1|柱種別|柱|S||",
+            "C1|S母材|H-300*150*6.5*9||||", "C1|Sﾌﾗﾝｼﾞ工種|SS400||||", "C1|Sｳｴｯﾌﾞ工種|SS400||||"})
+        File.WriteAllLines(Path.Combine(p, "S個別柱_Input.dat"), {"1|区分番号|1|C1|柱1|1F|1F|1||", "1|柱部材長|0|3500|",
+            "2|区分番号|2|C1|柱2|1F|1F|1|別途|", "2|柱部材長|0|2000|"})
+        Dim f = Open()
+        f.CheckBox_c2.Checked = True
+        Run(f)
+        Try
+            ' The RC pass of the blank 区分 runs first; the steel column of 別途 still finds its member.
+            Assert.Contains("1F|柱|H形鋼|鉄骨|H形鋼|SS400|H-300*150*6.5*9||m|2.000|3|", Temp(t, "別途_S個別_集計.tmp"))
+        Finally
+            Shut(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J57_Demo_mode_masks_the_quantities_of_the_工種集計表()
+        Dim t = Project()
+        Dim f = Run(Open())
+        Try
+            ' Tests run in ﾃﾞﾓ版: the 工種集計表 row prints ***.* as 総合まとめ does.
+            Dim sekisan = File.ReadAllText(t.InWork("P", "Output", "内装_積算書.txt"))
+            Assert.Matches("ﾀｲﾙｶｰﾍﾟｯﾄ +500角 +\*\*\*\.\* m2", sekisan)
         Finally
             Shut(f)
         End Try

@@ -21,6 +21,11 @@ Module Module_Calc_Rc_Gir
     Private s_l() As Double = {}  'スラブ長さ
     Private s_p() As String = {}  'スラブ位置(両側/片側)
     Private bui As String = ""    '集計部位(大梁・小梁・片持梁・基礎梁)
+    Private glv As Double         '梁天端ﾚﾍﾞﾙ(mm)
+    Private m_r() As String = {}  '増打ち配置行
+    Private w_t() As Double = {}  '壁厚
+    Private w_l() As Double = {}  '壁長さ
+    Private zl(2), sb(2), sd(2) As Double   '位置毎の区間長さ・梁幅・梁背
 
     ''' <summary>
     ''' Reads the pick-up file (RC個別梁_Input.dat or RC一連梁_Input.dat) record by record and computes
@@ -86,6 +91,7 @@ Module Module_Calc_Rc_Gir
                 ' The symbol here overrides the one on the header line.
                 calc = data(2)
                 If Len(Trim(data(4))) > 0 Then fug = data(4)
+                glv = Val(data(5))
                 spn = Val(data(7)) / 1000
             ElseIf InStr(buf, "節点配置") Then
                 ' Fields 8 and 9 hold the supporting members below the beam ends, 14 and 16 their
@@ -101,6 +107,19 @@ Module Module_Calc_Rc_Gir
                 s_t(n) = Val(data(3)) / 1000
                 s_l(n) = Val(data(4)) / 1000
                 s_p(n) = data(7)
+            ElseIf InStr(buf, "増打ち配置") Then
+                ' 符号, 位置, 天端ﾚﾍﾞﾙ, 厚, 幅(背), 長さ (mm) as the 個別 screen and 一連 write them.
+                ReDim Preserve m_r(m_r.Length)
+                m_r(m_r.Length - 1) = buf
+            ElseIf InStr(buf, "壁配置") Then
+                ' 符号, 厚, 長さ (mm): a blank thickness is the wall list's, a blank length the clear length.
+                Dim n As Integer = w_t.Length
+                ReDim Preserve w_t(n), w_l(n)
+                w_t(n) = Val(data(3)) / 1000
+                w_l(n) = Val(data(4)) / 1000
+                For i As Integer = 0 To Wpl_n
+                    If w_t(n) <= 0 And Len(Trim(data(2))) > 0 And data(2) = Wpl_fu(i) Then w_t(n) = Val(Wpl_at(i)) / 1000
+                Next i
             End If
         End While
         If fl_Title Then Call RC_Gir(In_case)
@@ -110,7 +129,8 @@ Module Module_Calc_Rc_Gir
 
     Private Sub Data_Clr()
         no = "" : sou1 = "" : sou2 = "" : com = "" : bai = "" : kbn = "" : fug = "" : calc = ""
-        spn = 0 : uch = 0
+        spn = 0 : uch = 0 : glv = 0
+        m_r = New String() {} : w_t = New Double() {} : w_l = New Double() {}
         ReDim c_fu(1), c_w(1)
         s_t = New Double() {} : s_l = New Double() {} : s_p = New String() {}
     End Sub
@@ -199,6 +219,72 @@ Module Module_Calc_Rc_Gir
             Exit Sub
         End If
 
+        ' Sections by position: 全断面 over the clear length L; two positions (両端･中央, 基端･先端)
+        ' half of L each; three positions L/4 at each end and L/2 at the centre. A blank width or
+        ' depth is that of the first position. Example: L 5.4 with 両端･中央 gives 2.70 + 2.70.
+        Dim np As Integer = 0
+        If Len(Trim(Gir_Rc_Ps(1))) > 0 And Trim(Gir_Rc_Ps(0)) <> "全断面" Then np = 1
+        If np = 1 And Len(Trim(Gir_Rc_Ps(2))) > 0 Then np = 2
+        For p As Integer = 0 To 2
+            sb(p) = Val(Gir_Rc_Bb(p)) / 1000 : sd(p) = Val(Gir_Rc_Dd(p)) / 1000
+            If sb(p) <= 0 Then sb(p) = b
+            If sd(p) <= 0 Then sd(p) = d
+            zl(p) = 0
+        Next p
+        zl(0) = uch
+        If np >= 1 Then zl(0) = uch / 2 : zl(1) = uch / 2
+        If np = 2 Then zl(0) = uch / 4 : zl(2) = uch / 4
+        ' Haunch (ﾊﾝﾁ長 at the i and j ends; 両端 takes the i value at both): the end section is the
+        ' face of a haunch that tapers to the centre section over its length. As Calc_Rc_Fnd adds
+        ' its haunch to the body, the end zone takes the centre section and the haunch adds
+        ' b*(De-Dc)*l/2. Example: 0.4*(0.9-0.7)*1.0/2 = 0.04 m3. None without a deeper end.
+        Dim hl(1), hh(1) As Double
+        Dim pe() As Integer = {0, 0}
+        If np = 2 Then pe(1) = 2
+        For e As Integer = 0 To 1
+            If np > 0 Then hl(e) = Val(Gir_Rc_Hl(e)) / 1000
+            If e = 1 And np = 1 Then hl(1) = 0
+            If e = 1 And np = 1 And Trim(Gir_Rc_Ps(0)) = "両端" Then hl(1) = hl(0)
+            hh(e) = sd(pe(e)) - sd(1)
+            If hl(e) <= 0 Or hh(e) <= 0 Then hl(e) = 0 : hh(e) = 0
+        Next e
+        For e As Integer = 0 To 1
+            If hl(e) > 0 Then sb(pe(e)) = sb(1) : sd(pe(e)) = sd(1)
+        Next e
+
+        ' 増打ち配置: the 梁増打ち member (list) gives its position and, where the row is blank, its
+        ' thickness D, width B and length; a blank row thickness on top is its 天端ﾚﾍﾞﾙ less the
+        ' beam's, then D; a blank width is the beam width (its depth for 横), a blank length L.
+        Dim m_n As Integer = -1
+        Dim m_t(m_r.Length), m_w(m_r.Length), m_l(m_r.Length) As Double
+        Dim m_p(m_r.Length) As String
+        For i = 0 To m_r.Length - 1
+            Dim md(40) As Object
+            Line_Analysis_IO(m_r(i), md, 40)
+            Dim g As Integer = -1
+            For j As Integer = 0 To Gmas_n
+                If Len(Trim(md(2))) > 0 And md(2) = Gmas_fu(j) Then g = j : Exit For
+            Next j
+            If g < 0 Then
+                Err_Out("err: 増打ち部材符号が未定義です。◆区分:" & no & "  符号:" & fug & "  増打符号:" & md(2))
+                Continue For
+            End If
+            m_n += 1
+            m_p(m_n) = Gmas_ps(g)
+            If Len(Trim(m_p(m_n))) <= 0 Then m_p(m_n) = md(3)
+            If Len(Trim(m_p(m_n))) <= 0 Then m_p(m_n) = "上端"
+            m_t(m_n) = Val(md(5)) / 1000
+            If m_t(m_n) <= 0 And m_p(m_n) = "上端" And Len(Trim(md(4))) > 0 Then m_t(m_n) = (Val(md(4)) - glv) / 1000
+            If m_t(m_n) <= 0 Then m_t(m_n) = Val(Gmas_dd(g)) / 1000
+            m_w(m_n) = Val(md(6)) / 1000
+            If m_w(m_n) <= 0 Then m_w(m_n) = Val(Gmas_bb(g)) / 1000
+            If m_w(m_n) <= 0 Then m_w(m_n) = IIf(m_p(m_n) = "横", d, b)
+            m_l(m_n) = Val(md(7)) / 1000
+            If m_l(m_n) <= 0 Then m_l(m_n) = Val(Gmas_ll(g)) / 1000
+            If m_l(m_n) <= 0 Then m_l(m_n) = uch
+            If m_t(m_n) <= 0 Then m_n -= 1
+        Next i
+
         Dim CL_No As Integer = 40
         Dim Input_Ele(CL_No) As Object
         Dim prf_Flg As String
@@ -238,11 +324,30 @@ Module Module_Calc_Rc_Gir
                 Exit Sub
             End If
             Dim zaimei As String = FixStr(Kgrade, 8) & " " & FixStr(Cslump, 4) & " " & FixStr(Caggr, 3)
-            Dim SumConcre_bai As String = Format(Val(Format(b * d * uch, "0.00")) * Val(bai), "0.00")
-            prf_Flg = "  " & FixStr("躯体", 6) & " " & zaimei & ": " & RSet(Format(b, "0.000"), 7) & " *" & RSet(Format(d, "0.000"), 7) & " *" & RSet(Format(uch, "0.00"), 6)
-            prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(SumConcre_bai, 8) & " m3"
-            Call Output_Line(prf_Flg)
-            Call Out_Bui_Syuukei(zeKcv, bui, "コンクリート", Kgrade, "", Cslump, Caggr, "m3", SumConcre_bai, "2", "")
+            For p As Integer = 0 To 2
+                If zl(p) <= 0 Then Continue For
+                Dim SumConcre_bai As String = Format(Val(Format(sb(p) * sd(p) * zl(p), "0.00")) * Val(bai), "0.00")
+                prf_Flg = "  " & FixStr("躯体", 6) & " " & zaimei & ": " & RSet(Format(sb(p), "0.000"), 7) & " *" & RSet(Format(sd(p), "0.000"), 7) & " *" & RSet(Format(zl(p), "0.00"), 6)
+                prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(SumConcre_bai, 8) & " m3"
+                Call Output_Line(prf_Flg)
+                Call Out_Bui_Syuukei(zeKcv, bui, "コンクリート", Kgrade, "", Cslump, Caggr, "m3", SumConcre_bai, "2", "")
+            Next p
+            For e As Integer = 0 To 1
+                If hl(e) <= 0 Then Continue For
+                Dim Hun_bai As String = Format(Val(Format(sb(1) * hh(e) * hl(e) / 2, "0.00")) * Val(bai), "0.00")
+                prf_Flg = "  " & FixStr("ﾊﾝﾁ", 6) & " " & zaimei & ": " & RSet(Format(sb(1), "0.000"), 7) & " *" & RSet(Format(hh(e), "0.000"), 7) & " *" & RSet(Format(hl(e), "0.00"), 6) & " /2"
+                prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Hun_bai, 8) & " m3"
+                Call Output_Line(prf_Flg)
+                Call Out_Bui_Syuukei(zeKcv, bui, "コンクリート", Kgrade, "", Cslump, Caggr, "m3", Hun_bai, "2", "")
+            Next e
+            For i = 0 To m_n
+                Dim Mas_bai As String = Format(Val(Format(m_t(i) * m_w(i) * m_l(i), "0.00")) * Val(bai), "0.00")
+                prf_Flg = "  " & FixStr("増打", 6) & " " & zaimei & ": " & RSet(Format(m_t(i), "0.000"), 7) & " *" & RSet(Format(m_w(i), "0.000"), 7) & " *" & RSet(Format(m_l(i), "0.00"), 6)
+                prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Mas_bai, 8) & " m3"
+                Call Output_Line(prf_Flg)
+                Call Out_Bui_Syuukei(zeKcv, bui, "コンクリート", Kgrade, "", Cslump, Caggr, "m3", Mas_bai, "2", "")
+            Next i
+            If bui = "基礎梁" Then Call Gir_Cig(zeKcv, b)
 
             '---  型枠
             If InStr(1, Rc_Calc_wak, "拾わない") = 0 Then
@@ -261,7 +366,7 @@ Module Module_Calc_Rc_Gir
                 Dim zaimeiPos As String = FixStr(Wak_zai, 8) & " " & FixStr(pos, 8)
                 ' Sides: both faces over the full depth, less each slab's thickness over its length
                 ' (the clear length when blank) on one face, or on both for 両側.
-                Dim sok As Double = d * 2 * uch
+                Dim sok As Double = sd(0) * 2 * zl(0)
                 Dim ded As String = ""
                 For i = 0 To s_t.Length - 1
                     Dim sl As Double = s_l(i)
@@ -271,119 +376,324 @@ Module Module_Calc_Rc_Gir
                     sok -= s_t(i) * sl * nf
                     ded &= " -" & Format(s_t(i), "0.000") & "*" & Format(sl, "0.00") & "*" & nf
                 Next i
-                Dim Wak_bai As String = Format(Val(Format(sok, "0.00")) * Val(bai), "0.00")
-                prf_Flg = "  " & FixStr("側面", 6) & " " & zaimeiPos & ": " & RSet(Format(d, "0.000"), 7) & " * 2 *" & RSet(Format(uch, "0.00"), 6) & ded
-                prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Wak_bai, 8) & " m2"
-                Call Output_Line(prf_Flg)
-                Call Out_Bui_Syuukei(zeKcv, bui, "型枠", Wak_zai, "", pos, Warlv1, "m2", Wak_bai, "2", "")
-                If bui <> "基礎梁" Then
-                    Wak_bai = Format(Val(Format(b * uch, "0.00")) * Val(bai), "0.00")
-                    prf_Flg = "  " & FixStr("底面", 6) & " " & zaimeiPos & ": " & RSet(Format(b, "0.000"), 7) & " *" & RSet(Format(uch, "0.00"), 6)
+                ' The other positions' sides follow on lines of their own.
+                For p As Integer = 0 To 2
+                    If zl(p) <= 0 Then Continue For
+                    If p > 0 Then sok = sd(p) * 2 * zl(p) : ded = ""
+                    Dim Wak_bai As String = Format(Val(Format(sok, "0.00")) * Val(bai), "0.00")
+                    prf_Flg = "  " & FixStr("側面", 6) & " " & zaimeiPos & ": " & RSet(Format(sd(p), "0.000"), 7) & " * 2 *" & RSet(Format(zl(p), "0.00"), 6) & ded
                     prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Wak_bai, 8) & " m2"
                     Call Output_Line(prf_Flg)
                     Call Out_Bui_Syuukei(zeKcv, bui, "型枠", Wak_zai, "", pos, Warlv1, "m2", Wak_bai, "2", "")
+                Next p
+                ' Haunch sides: two triangles (De-Dc)*l/2; its sloped soffit, as Calc_Rc_Fnd's
+                ' sloped top, is left to the user with a note.
+                For e As Integer = 0 To 1
+                    If hl(e) <= 0 Then Continue For
+                    Dim Hun_bai As String = Format(Val(Format(hh(e) * hl(e), "0.00")) * Val(bai), "0.00")
+                    prf_Flg = "  " & FixStr("ﾊﾝﾁ", 6) & " " & zaimeiPos & ": " & RSet(Format(hh(e), "0.000"), 7) & " *" & RSet(Format(hl(e), "0.00"), 6) & " /2 * 2"
+                    prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Hun_bai, 8) & " m2"
+                    Call Output_Line(prf_Flg)
+                    Call Out_Bui_Syuukei(zeKcv, bui, "型枠", Wak_zai, "", pos, Warlv1, "m2", Hun_bai, "2", "")
+                Next e
+                If hl(0) + hl(1) > 0 Then Call Output_Line("  " & FixStr("ﾊﾝﾁ", 6) & " " & FixStr(" ", 69) & "※ﾊﾝﾁ下面勾配型枠は計算されません。別途判定の上考慮の事。")
+                ' Walls framing in, as Calc_Rc_Col takes its 壁小口: thickness * length off the
+                ' sides when above 1.0 m2. Example: 0.2*5.4 = 1.08 is deducted, 0.15*5.4 is not.
+                For i = 0 To w_t.Length - 1
+                    Dim wl As Double = w_l(i)
+                    If wl <= 0 Then wl = uch
+                    If w_t(i) * wl <= 1.0 Then Continue For
+                    Dim Kab_bai As String = Format(Val(Format(w_t(i) * -1 * wl, "0.00")) * Val(bai), "0.00")
+                    prf_Flg = "  " & FixStr("壁小口", 6) & " " & zaimeiPos & ": " & RSet(Format(w_t(i) * -1, "0.000"), 7) & " *" & RSet(Format(wl, "0.00"), 6)
+                    prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Kab_bai, 8) & " m2"
+                    Call Output_Line(prf_Flg)
+                    Call Out_Bui_Syuukei(zeKcv, bui, "型枠", Wak_zai, "", pos, Warlv1, "m2", Kab_bai, "2", "")
+                Next i
+                If bui <> "基礎梁" Then
+                    For p As Integer = 0 To 2
+                        If zl(p) <= 0 Then Continue For
+                        Dim Wak_bai As String = Format(Val(Format(sb(p) * zl(p), "0.00")) * Val(bai), "0.00")
+                        prf_Flg = "  " & FixStr("底面", 6) & " " & zaimeiPos & ": " & RSet(Format(sb(p), "0.000"), 7) & " *" & RSet(Format(zl(p), "0.00"), 6)
+                        prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Wak_bai, 8) & " m2"
+                        Call Output_Line(prf_Flg)
+                        Call Out_Bui_Syuukei(zeKcv, bui, "型枠", Wak_zai, "", pos, Warlv1, "m2", Wak_bai, "2", "")
+                    Next p
                 End If
+                ' 増打ち: both faces of its thickness over its length (one, its underside, for 横).
+                For i = 0 To m_n
+                    Dim nf As Integer = 2
+                    If m_p(i) = "横" Then nf = 1
+                    Dim Mas_bai As String = Format(Val(Format(m_t(i) * nf * m_l(i), "0.00")) * Val(bai), "0.00")
+                    prf_Flg = "  " & FixStr("増打", 6) & " " & zaimeiPos & ": " & RSet(Format(m_t(i), "0.000"), 7) & " *" & RSet(nf, 2) & " *" & RSet(Format(m_l(i), "0.00"), 6)
+                    prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Mas_bai, 8) & " m2"
+                    Call Output_Line(prf_Flg)
+                    Call Out_Bui_Syuukei(zeKcv, bui, "型枠", Wak_zai, "", pos, Warlv1, "m2", Mas_bai, "2", "")
+                Next i
             End If
 
             '---  鉄筋
             If InStr(1, Rc_Calc_bar, "拾わない") Then Continue For
             If keisen_Flg Then Call Output_Line(Fuk_Line)
             Call Gir_Bar(zeKcv, Con_Fc)
-            Call Gir_Stp(zeKcv, b, d)
+            Call Gir_Stp(zeKcv)
+            Call Gir_Har(zeKcv, Con_Fc)
+            Call Gir_Hab(zeKcv)
+            Call Gir_Hoj(zeKcv, Con_Fc)
         Next kk
     End Sub
 
     ''' <summary>
-    ''' Main bars. The smallest count over the section positions runs the clear length plus the
-    ''' anchorage into both supports; what a position has above that is a cut-off bar: a quarter of
-    ''' the clear length plus one anchorage at an end (twice for 両端), half of it at the centre.
+    ''' Main bars (the bottom ones in their own diameter and grade when the list gives them). The
+    ''' smallest count over the section positions runs the clear length plus the anchorage at each
+    ''' end: the list's 定着長指定 of that end, else the condition's code. What a position has above
+    ''' that is a cut-off bar: at an end its anchorage plus L/4 and the 端部 extra length (twice for
+    ''' 両端), at the centre L/2 plus the 中央 extra length at both ends. The list's 余長 (xxd, Lx)
+    ''' replaces the condition's カットオフ筋余長; a plain mm there, or the end's ｶｯﾄｵﾌ全長,
+    ''' replaces L/4 + 余長 (L/2 + 2*余長). Example: D22, L 5.4, 15d: 0.77 + 1.35 + 0.33 = 2.45.
     ''' </summary>
     Private Sub Gir_Bar(ByVal zeKcv As String, ByVal Con_Fc As Double)
-        Dim k As String = Gir_Bar_k
-        If Len(Trim(k)) <= 1 Then
-            Err_Out("err: 梁主筋径<" & k & ">不適当です。◆区分:" & no & "  符号:" & fug & "  層名:" & zeKcv)
-            Exit Sub
-        End If
-        Dim z As String = Gir_Bar_z
-        Dim J_pit As String = ""
-        For i As Integer = 0 To steelBar_za_gn
-            If steelBar_za_kyo(4, i) = k Then
-                If Len(Trim(z)) <= 0 Then z = steelBar_za_kyo(3, i)
-                J_pit = steelBar_za_kyo(6, i)
-                Exit For
-            End If
-        Next
-        If Len(Trim(J_pit)) <= 0 Then J_pit = Gj_jnt_kei_gir
-        If Len(Trim(J_pit)) <= 0 Then J_pit = "重ね継手"
-        If Len(Trim(Gir_Bar_jnt)) > 0 Then J_pit = Gir_Bar_jnt
-        Dim syu_kei As Double = 0
-        Call Get_Mas_Bar_kei(k, syu_kei, err_string)
-        Dim J_mas As String = ""
-        If InStr(1, J_pit, "重ね") Then Call Calc_Bar_Length(k, z, syu_kei, "L1", "梁", Con_Fc, J_mas, err_string)
-        If Len(Trim(err_string)) > 0 Then
-            Err_Out(err_string)
-            Exit Sub
-        End If
         For ud As Integer = 0 To 1
-            Dim raw() As String = Gir_Bar_up_n
-            Dim tei As String = Gj_tei_up_gir
-            Dim kom As String = "上端"
-            If ud = 1 Then raw = Gir_Bar_dn_n : tei = Gj_tei_dn_gir : kom = "下端"
-            Dim te As String = ""
-            ' A blank anchorage code means none.
-            If Len(Trim(tei)) > 0 Then
-                Call Calc_Bar_Length(k, z, syu_kei, tei, "梁", Con_Fc, te, err_string)
-                If Len(Trim(err_string)) > 0 Then Err_Out(err_string)
+            Dim k As String = Gir_Bar_k
+            Dim z As String = Gir_Bar_z
+            If ud = 1 And Len(Trim(Gir_Bar_dn_k)) > 1 Then k = Gir_Bar_dn_k : z = ""
+            If ud = 1 And Len(Trim(Gir_Bar_dn_z)) > 0 Then z = Gir_Bar_dn_z
+            If Len(Trim(k)) <= 1 Then
+                Err_Out("err: 梁主筋径<" & k & ">不適当です。◆区分:" & no & "  符号:" & fug & "  層名:" & zeKcv)
+                Exit Sub
             End If
+            Dim J_pit As String = ""
+            For i As Integer = 0 To steelBar_za_gn
+                If steelBar_za_kyo(4, i) = k Then
+                    If Len(Trim(z)) <= 0 Then z = steelBar_za_kyo(3, i)
+                    J_pit = steelBar_za_kyo(6, i)
+                    Exit For
+                End If
+            Next
+            If Len(Trim(J_pit)) <= 0 Then J_pit = Gj(Gj_jnt_kei_gir, Gj_jnt_kei_can, Gj_jnt_kei_cbe)
+            If Len(Trim(J_pit)) <= 0 Then J_pit = "重ね継手"
+            If Len(Trim(Gir_Bar_jnt)) > 0 Then J_pit = Gir_Bar_jnt
+            Dim syu_kei As Double = 0
+            Call Get_Mas_Bar_kei(k, syu_kei, err_string)
+            Dim J_mas As String = ""
+            If InStr(1, J_pit, "重ね") Then Call Calc_Bar_Length(k, z, syu_kei, "L1", "梁", Con_Fc, J_mas, err_string)
+            If Len(Trim(err_string)) > 0 Then
+                Err_Out(err_string)
+                Exit Sub
+            End If
+            Dim raw() As String = Gir_Bar_up_n
+            Dim tei As String = Gj(Gj_tei_up_gir, Gj_tei_up_can, Gj_tei_up_cbe)
+            Dim kom As String = "上端"
+            Dim t_ij() As String = {Gir_Bar_tei_i_up, Gir_Bar_tei_j_up}
+            Dim c_ij() As String = {Gir_Bar_cut_i_up, Gir_Bar_cut_j_up}
+            Dim yol() As String = {Gir_Bar_yol_i_up, Gir_Bar_yol_c_up, Gir_Bar_yol_j_up}
+            If ud = 1 Then
+                raw = Gir_Bar_dn_n : tei = Gj(Gj_tei_dn_gir, Gj_tei_dn_can, Gj_tei_dn_cbe) : kom = "下端"
+                t_ij = {Gir_Bar_tei_i_dn, Gir_Bar_tei_j_dn}
+                c_ij = {Gir_Bar_cut_i_dn, Gir_Bar_cut_j_dn}
+                yol = {Gir_Bar_yol_i_dn, Gir_Bar_yol_c_dn, Gir_Bar_yol_j_dn}
+            End If
+            ' A blank anchorage code means none.
+            Dim te(1) As String
+            For e As Integer = 0 To 1
+                If Len(Trim(t_ij(e))) <= 0 Then t_ij(e) = tei
+                te(e) = Bar_Len(k, z, syu_kei, t_ij(e), Con_Fc)
+            Next e
             Dim n_t As Integer = CInt(Val(raw(0)))
             For p As Integer = 1 To 2
                 If Len(Trim(raw(p))) > 0 Then n_t = Math.Min(n_t, CInt(Val(raw(p))))
             Next p
             Dim neremas As Double = 0
             Dim jnt_len As String = ""
-            Call Calc_Bar_Joint_kasyo("梁", syu_kei, uch + Val(te) * 2, neremas)
+            Call Calc_Bar_Joint_kasyo("梁", syu_kei, uch + Val(te(0)) + Val(te(1)), neremas)
             Dim Jnt_kei As String = J_pit
             If InStr(1, Jnt_kei, "重ね") Then
                 jnt_len = CStr(Trim_Keta(neremas * Val(J_mas), 2))
                 neremas = 0
             End If
-            Call Bar_Output_Gir(bui, zeKcv, kom & "筋", k, z, te, CStr(uch), te, jnt_len, n_t, Jnt_kei, k, neremas, bai)
+            Call Bar_Output_Gir(bui, zeKcv, kom & "筋", k, z, te(0), CStr(uch), te(1), jnt_len, n_t, Jnt_kei, k, neremas, bai)
             For p As Integer = 0 To 2
                 Dim ex As Integer = CInt(Val(raw(p))) - n_t
-                If ex > 0 Then
-                    If p = 1 Then
-                        Call Bar_Output_Gir(bui, zeKcv, kom & "中央", k, z, "", CStr(uch / 2), "", "", ex, "", k, 0, bai)
-                    Else
-                        If Gir_Rc_Ps(0) = "両端" Then ex *= 2
-                        Call Bar_Output_Gir(bui, zeKcv, kom & "端部", k, z, te, CStr(uch / 4), "", "", ex, "", k, 0, bai)
-                    End If
+                If ex <= 0 Then Continue For
+                Dim e As Integer = p \ 2
+                Dim yo As String = yol(p)
+                Dim ln As Double
+                If p <> 1 And Val(c_ij(e)) > 0 Then
+                    ln = Val(c_ij(e)) / 1000
+                ElseIf Val(yo) > 0 And InStr(1, yo, "d") = 0 And Left(Trim(yo), 1) <> "L" Then
+                    ln = Val(yo) / 1000
+                Else
+                    If Len(Trim(yo)) <= 0 And p = 1 Then yo = Gj(Gj_ctl_cnt_gir, Gj_ctl_cnt_can, Gj_ctl_cnt_cbe)
+                    If Len(Trim(yo)) <= 0 Then yo = Gj(Gj_ctl_end_gir, Gj_ctl_end_can, Gj_ctl_end_cbe)
+                    ln = uch / 4 + Val(Bar_Len(k, z, syu_kei, yo, Con_Fc))
+                    If p = 1 Then ln = uch / 2 + Val(Bar_Len(k, z, syu_kei, yo, Con_Fc)) * 2
+                End If
+                If p = 1 Then
+                    Call Bar_Output_Gir(bui, zeKcv, kom & "中央", k, z, "", CStr(ln), "", "", ex, "", k, 0, bai)
+                Else
+                    If Gir_Rc_Ps(0) = "両端" Then ex *= 2
+                    Call Bar_Output_Gir(bui, zeKcv, kom & "端部", k, z, te(e), CStr(ln), "", "", ex, "", k, 0, bai)
                 End If
             Next p
         Next ud
     End Sub
 
     ''' <summary>
-    ''' Stirrups over the clear length at the 端部 pitch, or, when the centre (position 1) differs,
-    ''' half the length at each. Each stirrup is the section perimeter: width twice, depth once per
-    ''' leg.
+    ''' Stirrups by position over its zone (the whole clear length when every position has the
+    ''' same stirrups and section); a position with a blank pitch takes the first position's.
+    ''' Each stirrup is that position's section perimeter: width twice, depth once per leg.
     ''' </summary>
-    Private Sub Gir_Stp(ByVal zeKcv As String, ByVal b As Double, ByVal d As Double)
-        Dim same As Boolean = Len(Trim(Gir_Stp_p(1))) <= 0 Or (Gir_Stp_k(1) = Gir_Stp_k(0) And Gir_Stp_p(1) = Gir_Stp_p(0) And Gir_Stp_n(1) = Gir_Stp_n(0))
-        For c As Integer = 0 To 1
-            If same And c = 1 Then Exit For
-            Dim k As String = Gir_Stp_k(c)
-            Dim z As String = Gir_Stp_z(c)
-            Dim s_len As Double = uch
-            If Not same Then s_len = uch / 2
-            Dim ny As Integer = CInt(Val(Gir_Stp_n(c)))
-            If ny <= 0 Then ny = 2
-            Dim n As Integer = Pit2Hon(Val(Gir_Stp_p(c)) * 0.001, s_len)
-            If Len(Trim(z)) <= 0 Then
-                For i As Integer = 0 To steelBar_za_gn
-                    If steelBar_za_kyo(4, i) = k Then z = steelBar_za_kyo(3, i) : Exit For
-                Next
+    Private Sub Gir_Stp(ByVal zeKcv As String)
+        Dim same As Boolean = True
+        For c As Integer = 1 To 2
+            If zl(c) > 0 And Len(Trim(Gir_Stp_p(c))) > 0 Then
+                If Gir_Stp_k(c) <> Gir_Stp_k(0) Or Gir_Stp_p(c) <> Gir_Stp_p(0) Or Gir_Stp_n(c) <> Gir_Stp_n(0) Then same = False
             End If
-            Call Bar_Output_stp(bui, zeKcv, "STP", k, z, Gir_Stp_typ, 2, ny, n, b, d, Gj_stp_nak_gir, Gir_Stp_jnt, bai)
+            If zl(c) > 0 And (sb(c) <> sb(0) Or sd(c) <> sd(0)) Then same = False
+        Next c
+        For c As Integer = 0 To 2
+            If same And c > 0 Then Exit For
+            If zl(c) <= 0 Then Continue For
+            Dim pc As Integer = c
+            If Len(Trim(Gir_Stp_p(c))) <= 0 Then pc = 0
+            Dim k As String = Gir_Stp_k(pc)
+            Dim s_len As Double = zl(c)
+            If same Then s_len = uch
+            Dim ny As Integer = CInt(Val(Gir_Stp_n(pc)))
+            If ny <= 0 Then ny = 2
+            Dim n As Integer = Pit2Hon(Val(Gir_Stp_p(pc)) * 0.001, s_len)
+            Call Bar_Output_stp(bui, zeKcv, "STP", k, Bar_Zai(k, Gir_Stp_z(pc)), Gir_Stp_typ, 2, ny, n, sb(c), sd(c), Gj(Gj_stp_nak_gir, Gj_stp_nak_can, Gj_stp_nak_cbe), Gir_Stp_jnt, bai)
         Next c
     End Sub
+
+    ''' <summary>
+    ''' 腹筋: the largest count over the positions runs the clear length with the 腹筋定着長 at both
+    ''' ends (the list's 端部定着長 first) and joints as the main bars have them, a lap being the
+    ''' 腹筋継手長 (the list's 重ね継手長 first). Example: 2 bars, L 5.4, 30d of D10: 2*(0.3+5.4+0.3).
+    ''' </summary>
+    Private Sub Gir_Har(ByVal zeKcv As String, ByVal Con_Fc As Double)
+        Dim k As String = Gir_Har_k
+        Dim n As Integer = 0
+        For p As Integer = 0 To 2
+            n = Math.Max(n, CInt(Val(Gir_Har_n(p))))
+        Next p
+        If n <= 0 Or Len(Trim(k)) <= 1 Then Exit Sub
+        Dim J_pit As String = ""
+        For i As Integer = 0 To steelBar_za_gn
+            If steelBar_za_kyo(4, i) = k Then J_pit = steelBar_za_kyo(6, i) : Exit For
+        Next
+        If Len(Trim(J_pit)) <= 0 Then J_pit = "重ね継手"
+        If Len(Trim(Gir_Har_jnt)) > 0 Then J_pit = Gir_Har_jnt
+        Dim z As String = Bar_Zai(k, Gir_Har_z)
+        Dim syu_kei As Double = 0
+        Call Get_Mas_Bar_kei(k, syu_kei, err_string)
+        Dim tei As String = Gir_Har_t
+        If Len(Trim(tei)) <= 0 Then tei = Gj(Gj_tei_har_gir, Gj_tei_har_can, Gj_tei_har_cbe)
+        Dim te As String = Bar_Len(k, z, syu_kei, tei, Con_Fc)
+        Dim neremas As Double = 0
+        Dim jnt_len As String = ""
+        Call Calc_Bar_Joint_kasyo("梁", syu_kei, uch + Val(te) * 2, neremas)
+        If InStr(1, J_pit, "重ね") Then
+            Dim jl As String = Gir_Har_jntl
+            If Len(Trim(jl)) <= 0 Then jl = Gj(Gj_jnt_har_gir, Gj_jnt_har_can, Gj_jnt_har_cbe)
+            If neremas > 0 Then jnt_len = CStr(Trim_Keta(neremas * Val(Bar_Len(k, z, syu_kei, jl, Con_Fc)), 2))
+            neremas = 0
+        End If
+        Call Bar_Output_Gir(bui, zeKcv, "腹筋", k, z, te, CStr(uch), te, jnt_len, n, J_pit, k, neremas, bai)
+    End Sub
+
+    ''' <summary>
+    ''' 幅止筋 as Calc_Rc_Wal takes them: at each position its 段数 rows at the condition's pitch,
+    ''' each Pit2Hon over the zone less one (none when the zone is not longer than the pitch), one
+    ''' bar as long as the section width. The list's diameter comes before the condition's.
+    ''' Example: 両端 zone 2.7 @1.0: (4 - 1) * 1 段 * 0.4.
+    ''' </summary>
+    Private Sub Gir_Hab(ByVal zeKcv As String)
+        Dim k As String = Gir_Hab_k
+        If Len(Trim(k)) <= 1 Then k = Gj(Gj_hab_kei_gir, Gj_hab_kei_can, Gj_hab_kei_cbe)
+        Dim pit As Double = Val(Gj(Gj_hab_pit_gir, Gj_hab_pit_can, Gj_hab_pit_cbe)) / 1000
+        If Len(Trim(k)) <= 1 Or pit <= 0 Then Exit Sub
+        Dim z As String = Bar_Zai(k, Gir_Hab_z)
+        For p As Integer = 0 To 2
+            Dim dan As Integer = CInt(Val(Gir_Hab_n(p)))
+            If dan <= 0 Or zl(p) <= pit Then Continue For
+            Call Bar_Output_Gir(bui, zeKcv, "幅止筋", k, z, "", CStr(sb(p)), "", "", (Pit2Hon(pit, zl(p)) - 1) * dan, "", k, 0, bai)
+        Next p
+    End Sub
+
+    ''' <summary>
+    ''' 補助筋: its count over its 内法長 (the clear length when blank) with the left and right
+    ''' anchorages and one lap of its 重ね継手長, each a code, xxd or mm.
+    ''' </summary>
+    Private Sub Gir_Hoj(ByVal zeKcv As String, ByVal Con_Fc As Double)
+        Dim k As String = Gir_Hoj_k
+        Dim n As Integer = CInt(Val(Gir_Hoj_n))
+        If n <= 0 Or Len(Trim(k)) <= 1 Then Exit Sub
+        Dim z As String = Bar_Zai(k, Gir_Hoj_z)
+        Dim syu_kei As Double = 0
+        Call Get_Mas_Bar_kei(k, syu_kei, err_string)
+        Dim l As Double = Val(Gir_Hoj_l) / 1000
+        If l <= 0 Then l = uch
+        Call Bar_Output_Gir(bui, zeKcv, "補助筋", k, z, Bar_Len(k, z, syu_kei, Gir_Hoj_teL, Con_Fc), CStr(l), Bar_Len(k, z, syu_kei, Gir_Hoj_teR, Con_Fc),
+                            Bar_Len(k, z, syu_kei, Gir_Hoj_jntl, Con_Fc), n, "", k, 0, bai)
+    End Sub
+
+    ''' <summary>
+    ''' 地業 under a foundation beam, as Calc_Rc_Fnd takes it under a footing: 捨てコン and 砕石 over
+    ''' the beam width widened by the 地業出幅 on each side, the list's thicknesses and 出幅 before
+    ''' the condition's; 床付け over that area unless the list or the condition says not to.
+    ''' Example: (0.4 + 0.1*2) * 5.4 * 0.05 = 0.16 m3.
+    ''' </summary>
+    Private Sub Gir_Cig(ByVal zeKcv As String, ByVal b As Double)
+        Dim stc_t As Double = Val(IIf(Len(Trim(Gir_Cig_Stc)) > 0, Gir_Cig_Stc, Gj(Gj_stc_atu_gir, Gj_stc_atu_can, Gj_stc_atu_cbe))) / 1000
+        Dim sai_t As Double = Val(IIf(Len(Trim(Gir_Cig_Sai)) > 0, Gir_Cig_Sai, Gj(Gj_sai_atu_gir, Gj_sai_atu_can, Gj_sai_atu_cbe))) / 1000
+        Dim cig_w As Double = Val(IIf(Len(Trim(Gir_Cig_Dew)) > 0, Gir_Cig_Dew, Gj(Gj_chi_dew_gir, Gj_chi_dew_can, Gj_chi_dew_cbe))) / 1000
+        Dim bs As Double = (b + cig_w * 2) * uch
+        Dim bxh As String = RSet(Format(b + cig_w * 2, "0.000"), 7) & " *" & RSet(Format(uch, "0.00"), 7)
+        If stc_t > 0 Then
+            If Len(Trim(rc_stc_Z_zai)) <= 0 Then
+                Err_Out("err: 基礎算入層の捨ｺﾝｸﾘｰﾄ強度が未定義です。◆区分:" & no & "  符号:" & fug)
+            Else
+                Dim data(40) As Object
+                Call Line_Analysis_IO(rc_stc_Z_zai, data, 40)
+                Dim gl As String = Format(Val(Format(bs * stc_t, "0.00")) * Val(bai), "0.00")
+                Call Output_Line("  " & FixStr("", 6) & " " & FixStr(data(3), 8) & " " & FixStr(data(5), 4) & " " & FixStr(data(6), 3) & ": " & bxh & " *" & RSet(Format(stc_t, "0.000"), 7) & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m3")
+                Call Out_Bui_Syuukei(zeKcv, bui, IIf(Len(Trim(Fj_stc_kbn)) > 0, Fj_stc_kbn, "コンクリート"), data(3), "", data(5), data(6), "m3", gl, "2", "")
+            End If
+        End If
+        If sai_t > 0 Then
+            Dim gl As String = Format(Val(Format(bs * sai_t, "0.00")) * Val(bai), "0.00")
+            Call Output_Line("  " & FixStr("", 6) & " " & FixStr("砕石地業", 8) & " " & FixStr("基礎下", 4) & " " & FixStr("", 3) & ": " & bxh & " *" & RSet(Format(sai_t, "0.000"), 7) & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m3")
+            Call Out_Bui_Syuukei(zeKcv, bui, "地業", "砕石地業", "", "基礎下", "", "m3", gl, "2", "")
+        End If
+        If (stc_t > 0 Or sai_t > 0) And Gir_Toko <> "算出しない" And Gj(Gj_tok_gir, Gj_tok_can, Gj_tok_cbe) <> "拾わない" Then
+            Dim gl As String = Format(Val(Format(bs, "0.00")) * Val(bai), "0.00")
+            Call Output_Line(FixStr(" ", 78) & "床付け" & FixStr(" ", 5) & "：" & bxh & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m2")
+            Call Out_Bui_Syuukei(zeKcv, bui, "土工", "床付け", "", "つぼ･布堀部", "", "m2", gl, "2", "")
+        End If
+    End Sub
+
+    ''' <summary>The 梁条件 column of this beam's kind: 片持梁, 小梁, else 大梁 (also 基礎梁).</summary>
+    Private Function Gj(ByVal gir As String, ByVal can As String, ByVal cbe As String) As String
+        If bui = "片持梁" Then Return can
+        If bui = "小梁" Then Return cbe
+        Return gir
+    End Function
+
+    ''' <summary>A length (code, xxd or mm) by Calc_Bar_Length, its error reported; blank gives "".</summary>
+    Private Function Bar_Len(ByVal k As String, ByVal z As String, ByVal kei As Double, ByVal code As String, ByVal Con_Fc As Double) As String
+        Dim r As String = ""
+        If Len(Trim(code)) <= 0 Then Return ""
+        Call Calc_Bar_Length(k, z, kei, code, "梁", Con_Fc, r, err_string)
+        If Len(Trim(err_string)) > 0 Then Err_Out(err_string)
+        Return r
+    End Function
+
+    ''' <summary>The grade given, else that of the bar material table for the diameter.</summary>
+    Private Function Bar_Zai(ByVal k As String, ByVal z As String) As String
+        If Len(Trim(z)) > 0 Then Return z
+        For i As Integer = 0 To steelBar_za_gn
+            If steelBar_za_kyo(4, i) = k Then Return steelBar_za_kyo(3, i)
+        Next
+        Return z
+    End Function
 End Module

@@ -103,6 +103,34 @@ Public Class RcCalcTests
     End Sub
 
     <Fact>
+    Public Sub J41_Beam_with_end_and_centre_sections_haunch_web_and_tie_bars_cut_offs_a_thickening_and_a_wall()
+        ' G2 両端 400x900 (haunched 1000 at both ends) / 中央 400x700; D22 top 6/4 (list 余長 20d),
+        ' bottom 4/6; 腹筋 2-D10 (定着 40d); 幅止筋 1段; the 増打ち M1 on top (D 150) over 3000 mm;
+        ' the J41 slab; a 200 wall framing in. Conditions at their defaults.
+        Dim g2 = {"G2|部材符号||G2", "G2|梁種別|大梁||", "G2|RC断面種類|両端･中央", "G2|RC位置|両端|中央|", "G2|RC梁幅|400|400|",
+            "G2|RC梁背|900|700|", "G2|RCﾊﾝﾁ|1000|", "G2|RC主筋径|D22", "G2|RC主筋上端本数|6|4|", "G2|RC主筋上余長|20d||",
+            "G2|RC主筋下端本数|4|6|", "G2|RCSTP径|D10|D10|", "G2|RCSTP本数|2|2|", "G2|RCSTPﾋﾟｯﾁ|200|200|",
+            "G2|RC腹筋|2|2||D10|40d|||", "G2|RC幅止筋|1|1||D10|"}
+        Dim inp = {"G2|区分番号|G2|G2|2F大梁|2F|2F|1|", "G2|梁配置|基本ｽﾊﾟﾝ直接入力|X|G2|0|X1|6000|X2",
+            "G2|節点配置|||||||C1|C1|||||600|5400|600||||||||", "G2|増打ち配置|M1|上端||||3000|",
+            "G2|スラブ配置|S1|150|||0.81|片側|", "G2|壁配置|W1|200||"}
+        Dim r = Run(New Dictionary(Of String, String()) From {{"Gir_Ele_Lst.dat", Sample("Gir_Ele_Lst.dat").Concat(g2).ToArray()},
+            {"Gmas_Ele_Lst.dat", {"M1|部材符号|M1|", "M1|形式|上端|", "M1|断面|150|||"}}, {"RC個別梁_Input.dat", inp}}).Rec
+        ' Zones 2.7 + 2.7 in 0.4*0.7 (the haunched ends take the centre section): 0.76*2; haunches
+        ' 0.4*0.2*1.0/2 = 0.04*2; 増打ち 0.15*0.4*3.0 = 0.18.
+        Assert.Equal(1.78, Sum(r, "コンクリート|普通||Fc21"), 2)
+        ' Sides 0.7*2*2.7 - slab 0.15*5.4 = 2.97 and 3.78; haunch sides 0.2*1.0 *2; wall -0.2*5.4;
+        ' soffit 0.4*2.7 *2 = 2.16; 増打ち 0.15*2*3.0 = 0.90.
+        Assert.Equal(9.13, Sum(r, "型枠|普通型枠||上部"), 2)
+        ' 4+4 through (0.77+5.4+0.77); top ends 2*2 cut-offs 0.77 + 5.4/4 + 20d 0.44 = 2.56;
+        ' bottom centre 2 cut-offs 5.4/2 + 2 * 20d (condition) = 3.58: 55.52 + 10.24 + 7.16.
+        Assert.Equal(72.92, Sum(r, "鉄筋|異形鉄筋|SD345|D22"), 2)
+        ' Stirrups 28*2.2 = 61.6; 腹筋 2*(0.4+5.4+0.4 + one lap 0.15 at 6.2 m) = 12.7; 幅止筋 @1000
+        ' per zone 2.7: (4-1)*0.4 *2 = 2.4.
+        Assert.Equal(76.7, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)
+    End Sub
+
+    <Fact>
     Public Sub J42_Slab_150_thick_5400x4400_clear()
         Dim r = Kobetu("ｽﾗﾌﾞ", Slb).Rec
         Assert.Equal(3.56, Sum(r, "コンクリート|普通||Fc21"))             ' 0.15*4.4*5.4

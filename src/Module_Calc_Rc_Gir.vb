@@ -142,9 +142,10 @@ Module Module_Calc_Rc_Gir
     End Sub
 
     ''' <summary>
-    ''' Computes one beam record on every storey from sou1 to sou2: concrete b*D*L, side formwork
-    ''' less the slabs framing in and soffit formwork (none on a foundation beam), top and bottom
-    ''' main bars with their anchorage and joints, and stirrups. L is the clear length.
+    ''' Computes one beam record on every storey from sou1 to sou2: concrete b*D per section
+    ''' position and haunch, its 増打ち and a foundation beam's 地業, side formwork less the slabs
+    ''' and walls framing in and soffit formwork (none on a foundation beam), main bars with their
+    ''' anchorage, joints and cut-offs, stirrups, 腹筋, 幅止筋 and 補助筋. L is the clear length.
     ''' </summary>
     Private Sub RC_Gir(ByVal In_case As String)
         Dim i As Integer

@@ -121,6 +121,7 @@ Partial Public Class Form_Operation_execution
             Call Fnd_Ele_Development(Data_Dir & "\" & Fnd_Ele_Lst_path)
             Call Slb_Ele_Development(Data_Dir & "\" & Slb_Ele_Lst_path)
             Call Wpl_Ele_Development(Data_Dir & "\" & Wpl_Ele_Lst_path)
+            Call Gmas_Ele_Development(Data_Dir & "\" & Gmas_Ele_Lst_path)
         Else
             Call Bpl_Ele_Development(Data_Dir & "\" & Bpl_Ele_Lst_path)
         End If

@@ -525,3 +525,21 @@ Jump_2:
 	
 	
 End Class
+
+''' <summary>
+''' The 物件選択 grid. Mono leaves the selected new (blank) row out of SelectedRows; it is added
+''' back here, so the menus' guard refuses it as it does under .NET.
+''' </summary>
+Friend Class Bukken_DataGridView
+	Inherits System.Windows.Forms.DataGridView
+	
+	Public Shadows ReadOnly Property SelectedRows As List(Of DataGridViewRow)
+		Get
+			Dim wRows As New List(Of DataGridViewRow)(MyBase.SelectedRows.Cast(Of DataGridViewRow)())
+			If RowCount > 0 AndAlso Rows(RowCount - 1).IsNewRow AndAlso Rows(RowCount - 1).Selected AndAlso Not wRows.Contains(Rows(RowCount - 1)) Then
+				wRows.Add(Rows(RowCount - 1))
+			End If
+			Return wRows
+		End Get
+	End Property
+End Class

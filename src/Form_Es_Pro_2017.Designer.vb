@@ -127,7 +127,7 @@ Partial Class Form_Es_Pro_2017
         Me.Label_Work_Dir = New System.Windows.Forms.Label()
         Me.Label_Data_Dir = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.DataGridView1 = New Bukken_DataGridView()
         Me.TabPage2 = New System.Windows.Forms.TabPage()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.TextBox_PC = New System.Windows.Forms.TextBox()

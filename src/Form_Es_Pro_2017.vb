@@ -60,7 +60,7 @@ Partial Class Form_Es_Pro_2017
     ''' DataGrid1_Cell_X and DataGrid1_Cell_Y below hold a cell position as plain integers. They are
     ''' not checked against this grid's current row or column count.
     ''' </summary>
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridView1 As Bukken_DataGridView
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents userID As System.Windows.Forms.TextBox

@@ -108,4 +108,23 @@ Public Class MainWindowTests
         Assert.False(s.Visible)
         Assert.True(File.Exists(Path.Combine(t.Root, "Kankyou_ca.dat")))
     End Sub
+
+    <Fact>
+    Public Sub Menus_refuse_the_blank_row_and_a_data_folder_that_is_gone()
+        Dim t As New TestFolder("P1")
+        Dim f = Open()
+        Ui.Raise(f, "DataGridView1_CellClick", f.DataGridView1, Ui.Cell(f.DataGridView1, f.DataGridView1.RowCount - 1, 0))
+        f.建物概要ToolStripMenuItem.PerformClick()
+        Assert.True(Dialogs.Saw("物件が選択されていません。"))
+        f.Close()
+        Dim ini = Path.Combine(t.Root, "Kankyou_ca.dat")
+        File.WriteAllLines(ini, File.ReadAllLines(ini).Select(Function(l) If(l.StartsWith("データフォルダー|"), "データフォルダー|" & t.Work & "\消えた物件", l)))
+        f = Open()
+        Dialogs.Texts.Clear()
+        f.建物概要ToolStripMenuItem.PerformClick()
+        Assert.True(Dialogs.Saw("物件が選択されていません。"))
+        Assert.Empty(Application.OpenForms.OfType(Of Form_Buk_Gaiyou)())
+        Assert.False(File.Exists(t.InWork("Buk_Gaiyou.dat")))
+        f.Close()
+    End Sub
 End Class

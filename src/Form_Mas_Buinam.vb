@@ -1371,6 +1371,8 @@ Public Class Form_Mas_Buinam
                 Call Clr_Text(Wrk_Data)                 '画面クリア
                 FileCopy((Wrk_filename), (Data_path))
                 Call Data_Development()
+                Wrk_Data = Array.FindIndex({RadioButton1, RadioButton2, RadioButton3, RadioButton4, RadioButton5, RadioButton6, RadioButton7, RadioButton8, RadioButton9}, Function(r) r.Checked) + 1
+                Call Get_Master_Data(CStr(Wrk_Data))    '選択中の積算区分を再表示
             ElseIf MsgRtn = MsgBoxResult.No Then
                 Exit Sub
             End If

@@ -393,6 +393,8 @@ Public Class Form_Mas_Koumoku
 
     Private Sub Set_List_master()
 
+        ' Mono enters the first cell while it creates the window, before Load has read the lists.
+        If mas_Koj_syu_nam Is Nothing Then Exit Sub
         ' Row receives CurrentCellAddress.X, the column index of the current cell. The start value
         ' 99 matches no case below, so the list stays empty if no tab is selected. Column 0 fills
         ' the list with trade names and column 3 with units; every other column leaves it empty.
@@ -955,9 +957,9 @@ Public Class Form_Mas_Koumoku
             If Ret = MsgBoxResult.Yes Then
                 Dim Flg As Object = 0  'Flg=0:総てｸﾘｱ、Flg=1:グリッド０をクリアー
                 Call Clr_Text(Flg)
-                ' The grids are cleared before the master file replaces the local one. The copied
-                ' file reaches the grids only when Get_Master_Data runs for this category.
+                ' The grids are cleared, the master file replaces the local one and is shown.
                 FileCopy(Mast_Pos, Data_Pos)                                      'マスターからデータにコピー
+                Call Get_Master_Data()
             ElseIf Ret = MsgBoxResult.No Then
                 Exit Sub
             End If

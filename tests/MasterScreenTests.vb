@@ -185,4 +185,23 @@ Public Class MasterScreenTests
         Assert.Equal("床掘り", CStr(Grid(f, "DataGridView2").Item(0, 0).Value))
         Close(f)
     End Sub
+
+    <Fact>
+    Public Sub Reading_the_master_folder_shows_the_chosen_category_and_closing_keeps_it()
+        Dim t = Sample()
+        Dim b As New Form_Mas_Buinam
+        b.Show() : Application.DoEvents()
+        b.RadioButton4.Checked = True
+        Ui.Raise(b, "Button_Master_Get_Click", b, EventArgs.Empty)
+        Assert.Equal("事務室", CStr(b.DataGridView101.Item(0, 0).Value))
+        Close(b)
+        Assert.Contains("4|第１部位|床|事務室", Text(t, "mas_Bui_nam.dat"))
+        Dim k As New Form_Mas_Koumoku
+        k.Show() : Application.DoEvents()
+        k.RadioButton4.Checked = True
+        Ui.Raise(k, "Button_Master_Get_Click", k, EventArgs.Empty)
+        Assert.Equal("ﾌﾛｰﾘﾝｸﾞ張り", CStr(k.DataGridView101.Item(1, 0).Value))
+        Close(k)
+        Assert.StartsWith("0|内装|ﾌﾛｰﾘﾝｸﾞ張り|", Text(t, "内装_mas_Kou_Nam.dat"))
+    End Sub
 End Class

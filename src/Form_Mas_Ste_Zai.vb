@@ -15,7 +15,7 @@ Public Class Form_Mas_Ste_Zai
         Me.Visible = True : Me.Text = Taitol & "／" & Data_Dir & "　　≪" & Data_Nam & "≫"
         Me.ImeMode = ImeMode.Off
 
-        ' Menu_Rock_Off is called only on the save path when the form closes.
+        ' Menu_Rock_Off undoes it on every close, whatever the answer.
         Call Menu_Rock_On()
 
         'マスター読込(,)区切り
@@ -198,12 +198,10 @@ Public Class Form_Mas_Ste_Zai
                                           MessageBoxButtons.OK, MessageBoxIcon.Information)
 
 
-            Exit Sub
         Else
             mg = "< 鋼種ﾏｽﾀｰ >を更新しないで終了します。"
             ans = MessageBox.Show(mg, Taitol, _
                                           MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Exit Sub
         End If
 
         Call Menu_Rock_Off()

@@ -204,4 +204,18 @@ Public Class MasterScreenTests
         Close(k)
         Assert.StartsWith("0|内装|ﾌﾛｰﾘﾝｸﾞ張り|", Text(t, "内装_mas_Kou_Nam.dat"))
     End Sub
+
+    <Theory>
+    <InlineData(DialogResult.No)>
+    <InlineData(DialogResult.Cancel)>
+    Public Sub Steel_grade_master_closed_without_saving_unlocks_the_menus(reply As DialogResult)
+        Dim t = Sample()
+        Dim m = MyProject.Forms.Form_Es_Pro_2017
+        m.鋼種ﾏｽﾀｰToolStripMenuItem.PerformClick()
+        Assert.False(m.TabControl1.Enabled)
+        Dialogs.Answer = reply
+        Close(MyProject.Forms.Form_Mas_Ste_Zai)
+        Assert.True(Dialogs.Saw("更新しないで終了します"))
+        Assert.True(m.TabControl1.Enabled And m.ToolStripMenuItem24.Enabled And m.RC積算ToolStripMenuItem.Enabled)
+    End Sub
 End Class

@@ -86,7 +86,7 @@ Public Module Dialogs
             Dim t = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Texts.Add(If(t Is Nothing, f.Text, CStr(t.GetValue(f))))
             Dim buttons = f.Controls.OfType(Of Button)().ToList()
-            Dim b = If(buttons.FirstOrDefault(Function(x) x.DialogResult = Answer), buttons.First())
+            Dim b = If(buttons.FirstOrDefault(Function(x) x.DialogResult = Answer OrElse x.Text = Answer.ToString()), buttons.First())
             b.PerformClick()
         Next
     End Sub

@@ -427,8 +427,7 @@ kousyu301:
 kousyukubun:
         ' The uncommitted new row is replaced by a real row before the layer name is written.
         If DataGridView301.CurrentRow.IsNewRow Then
-            DataGridView301.Rows.Add()
-            If DataGrid301_Cell_Y > 0 Then DataGrid301_Cell_Y -= 1
+            DataGrid301_Cell_Y = DataGridView301.Rows.Add()
         End If
         DataGridView301(0, DataGrid301_Cell_Y).Value = InpBuf
         ' Moving to column 1 fires CellEnter, which switches the list from layer names to

@@ -218,4 +218,21 @@ Public Class MasterScreenTests
         Assert.True(Dialogs.Saw("更新しないで終了します"))
         Assert.True(m.TabControl1.Enabled And m.ToolStripMenuItem24.Enabled And m.RC積算ToolStripMenuItem.Enabled)
     End Sub
+
+    <Fact>
+    Public Sub Each_storey_picked_for_the_blank_row_of_concrete_placing_gets_its_own_row()
+        Dim t = Sample()
+        Dim f As New Form_Con_Pos_Add
+        f.Show() : Application.DoEvents()
+        Dim g = f.DataGridView301
+        Dim picked As New List(Of String)
+        For Each i In {0, 1, 2}
+            g.CurrentCell = g.Item(0, g.RowCount - 1)
+            f.List_mas.SelectedIndex = i
+            picked.Add(CStr(f.List_mas.SelectedItem))
+            Ui.Raise(f, "List_mas_Click", f.List_mas, EventArgs.Empty)
+        Next
+        Close(f)
+        Assert.Equal(picked, IO.File.ReadAllLines(t.InWork("サンプル", "Concrete_pos.dat")).Select(Function(l) l.Split("|"c)(0)))
+    End Sub
 End Class

@@ -262,7 +262,10 @@ Public Class Form_DB_Position
     ''' ﾕｰｻﾞｰﾌﾚｰﾑ定義 (DB_user_Frame.dat)。閉じるとメニューの鍵が外れるので、戻ったら掛け直す。
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Form_3DB_user_Frame.ShowDialog()
+        ' A new window each time: its Load replaces the designer's Column1, so a reused one fails.
+        Using wForm As New Form_3DB_user_Frame
+            wForm.ShowDialog()
+        End Using
         Menu_Rock_On()
     End Sub
 

@@ -136,4 +136,34 @@ Public Class BuildingDbTests
         Assert.Equal(2, col.Count(Function(l) l.Contains("|区分番号|") AndAlso l.Contains("|1C1|")))
         Assert.Contains(File.ReadAllLines(input_Rcichiren_Data_path(2)), Function(l) l.Contains("|区分番号|") AndAlso l.Contains("|2G1|"))
     End Sub
+
+    <Fact>
+    Public Sub User_frame_definition_reopens_with_its_saved_rows()
+        Dim t = Project()
+        Dialogs.Start()
+        Dim f = MyProject.Forms.Form_DB_Position
+        f.Show()
+        Application.DoEvents()
+        Dim seen As New List(Of String)
+        Dim closing As New List(Of Form)
+        Dim clock As New Timer With {.Interval = 50}
+        AddHandler clock.Tick, Sub()
+                                   For Each u In Application.OpenForms.OfType(Of Form_3DB_user_Frame)().Where(Function(x) x.Visible And Not closing.Contains(x)).ToList()
+                                       closing.Add(u)
+                                       seen.Add(CStr(u.DataGridView1(0, 0).Value))
+                                       If u.DataGridView1.Rows(0).IsNewRow Then u.DataGridView1.Rows.Add("X9", "X軸", "1000")
+                                       u.Close()
+                                   Next
+                               End Sub
+        clock.Start()
+        Try
+            f.Button3.PerformClick()
+            f.Button3.PerformClick()
+        Finally
+            clock.Stop()
+            f.Close()
+        End Try
+        Assert.Equal({Nothing, "X9"}, seen)
+        Assert.StartsWith("X9|X軸|1000|", File.ReadAllText(Path.Combine(Data_Dir, "DB_user_Frame.dat")))
+    End Sub
 End Class

@@ -166,4 +166,15 @@ Public Class BuildingDbTests
         Assert.Equal({Nothing, "X9"}, seen)
         Assert.StartsWith("X9|X軸|1000|", File.ReadAllText(Path.Combine(Data_Dir, "DB_user_Frame.dat")))
     End Sub
+
+    <Fact>
+    Public Sub Sample_grid_gives_each_line_the_span_to_the_next_and_storeys_from_the_foundation_up()
+        Dim t = MasterScreenTests.Sample()
+        Get_rc_vol_XY()
+        Get_rc_vol_Z()
+        Assert.Equal({6000.0, 6000.0, 0.0}, rc_vol_X_spn)
+        Assert.Equal({5000.0, 5000.0, 0.0}, rc_vol_Y_spn)
+        Assert.Equal({"FG", "1F", "2F", "RF"}, rc_vol_Z_nam)
+        Assert.Equal({3500.0, 3500.0, 0.0}, rc_vol_Z_spn)
+    End Sub
 End Class

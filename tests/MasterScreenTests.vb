@@ -185,4 +185,54 @@ Public Class MasterScreenTests
         Assert.Equal("床掘り", CStr(Grid(f, "DataGridView2").Item(0, 0).Value))
         Close(f)
     End Sub
+
+    <Fact>
+    Public Sub Reading_the_master_folder_shows_the_chosen_category_and_closing_keeps_it()
+        Dim t = Sample()
+        Dim b As New Form_Mas_Buinam
+        b.Show() : Application.DoEvents()
+        b.RadioButton4.Checked = True
+        Ui.Raise(b, "Button_Master_Get_Click", b, EventArgs.Empty)
+        Assert.Equal("事務室", CStr(b.DataGridView101.Item(0, 0).Value))
+        Close(b)
+        Assert.Contains("4|第１部位|床|事務室", Text(t, "mas_Bui_nam.dat"))
+        Dim k As New Form_Mas_Koumoku
+        k.Show() : Application.DoEvents()
+        k.RadioButton4.Checked = True
+        Ui.Raise(k, "Button_Master_Get_Click", k, EventArgs.Empty)
+        Assert.Equal("ﾌﾛｰﾘﾝｸﾞ張り", CStr(k.DataGridView101.Item(1, 0).Value))
+        Close(k)
+        Assert.StartsWith("0|内装|ﾌﾛｰﾘﾝｸﾞ張り|", Text(t, "内装_mas_Kou_Nam.dat"))
+    End Sub
+
+    <Theory>
+    <InlineData(DialogResult.No)>
+    <InlineData(DialogResult.Cancel)>
+    Public Sub Steel_grade_master_closed_without_saving_unlocks_the_menus(reply As DialogResult)
+        Dim t = Sample()
+        Dim m = MyProject.Forms.Form_Es_Pro_2017
+        m.鋼種ﾏｽﾀｰToolStripMenuItem.PerformClick()
+        Assert.False(m.TabControl1.Enabled)
+        Dialogs.Answer = reply
+        Close(MyProject.Forms.Form_Mas_Ste_Zai)
+        Assert.True(Dialogs.Saw("更新しないで終了します"))
+        Assert.True(m.TabControl1.Enabled And m.ToolStripMenuItem24.Enabled And m.RC積算ToolStripMenuItem.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Each_storey_picked_for_the_blank_row_of_concrete_placing_gets_its_own_row()
+        Dim t = Sample()
+        Dim f As New Form_Con_Pos_Add
+        f.Show() : Application.DoEvents()
+        Dim g = f.DataGridView301
+        Dim picked As New List(Of String)
+        For Each i In {0, 1, 2}
+            g.CurrentCell = g.Item(0, g.RowCount - 1)
+            f.List_mas.SelectedIndex = i
+            picked.Add(CStr(f.List_mas.SelectedItem))
+            Ui.Raise(f, "List_mas_Click", f.List_mas, EventArgs.Empty)
+        Next
+        Close(f)
+        Assert.Equal(picked, IO.File.ReadAllLines(t.InWork("サンプル", "Concrete_pos.dat")).Select(Function(l) l.Split("|"c)(0)))
+    End Sub
 End Class

@@ -330,6 +330,9 @@ Partial Public Class Form_Manual_Rc
         Combo_My.DataPropertyName = "Column1_2"
         ' The index must be read before Column1_2 is removed, so the combo column takes its place.
         ' Its name is set after the removal, so it becomes "部位".
+        ' Mono gives the grid a current cell in its new row before Load; without clearing it the
+        ' column swap below leaves that row short of cells.
+        DataGridView1.CurrentCell = Nothing
         DataGridView1.Columns.Insert(DataGridView1.Columns("Column1_2").Index, Combo_My)
         DataGridView1.Columns.Remove("Column1_2")
         Combo_My.Name = "部位"

@@ -71,6 +71,15 @@ Partial Public Class Form_Manual_Rc
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         Dim i, te As Int16
+        ' Under Mono a value typed into the blank last row is stored only after this event, when the
+        ' row has become a real one: the edit is ended once more on that row then.
+        If DataGridView1.Rows(e.RowIndex).IsNewRow Then
+            BeginInvoke(Sub()
+                            DataGridView1.CurrentCell = DataGridView1(e.ColumnIndex, e.RowIndex)
+                            DataGridView1_CellEndEdit(sender, e)
+                        End Sub)
+            Exit Sub
+        End If
 
         If DataGridView1.CurrentCellAddress.X = 0 Then
 
@@ -195,6 +204,8 @@ Partial Public Class Form_Manual_Rc
     End Sub
 
     Private Sub DataGridView2_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellEnter
+        ' Mono enters the grid's first cell while it creates the window, before Load names the files.
+        If Temp_Path_name_Header = "" Then Exit Sub
 
 
         ' Top_select comes from column 0 of the row last entered in DataGridView1. Without it this
@@ -643,6 +654,8 @@ Partial Public Class Form_Manual_Rc
 
     End Sub
     Private Sub DataGridView101_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView101.CellEnter
+        ' Mono enters the grid's first cell while it creates the window, before Load names the files.
+        If Temp_Path_name_Header = "" Then Exit Sub
 
         If Not (VB.Len(Trim(Top_select)) > 0) Then
 

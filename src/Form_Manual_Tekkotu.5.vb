@@ -50,6 +50,9 @@ Partial Public Class Form_Manual_Tekkotu
         buf_Cod.DataPropertyName = "Column1_2"  ' データのリンク
         ' The combo column takes the index of Column1_2 and then the original is removed, so the
         ' combo sits at the same position and binds through the copied DataPropertyName.
+        ' Mono gives the grid a current cell in its new row before Load; without clearing it the
+        ' column swap below leaves that row short of cells.
+        DataGridView1.CurrentCell = Nothing
         DataGridView1.Columns.Insert(DataGridView1.Columns("Column1_2").Index, buf_Cod) ''※2
         DataGridView1.Columns.Remove("Column1_2") ''※3
 

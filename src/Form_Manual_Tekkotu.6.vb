@@ -376,6 +376,15 @@ Partial Public Class Form_Manual_Tekkotu
     Private Sub DataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
 
         Dim hh As Short
+        ' Under Mono a value typed into the blank last row is stored only after this event, when the
+        ' row has become a real one: the edit is ended once more on that row then.
+        If DataGridView1.Rows(e.RowIndex).IsNewRow Then
+            BeginInvoke(Sub()
+                            DataGridView1.CurrentCell = DataGridView1(e.ColumnIndex, e.RowIndex)
+                            DataGridView1_CellEndEdit(sender, e)
+                        End Sub)
+            Exit Sub
+        End If
 
         If DataGridView1.CurrentCellAddress.X = 0 Then                                              'カラムインデックス 0(Top No)入力チェック
             ' Exits before the colouring and Calc_Keisan below.
@@ -523,6 +532,8 @@ Partial Public Class Form_Manual_Tekkotu
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     Private Sub DataGridView2_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellEnter
+        ' Mono enters the grid's first cell while it creates the window, before Load names the files.
+        If Temp_Path_name_Header = "" Then Exit Sub
 
         ' With no category selected, the position is not saved and no list is loaded.
         If Len(Trim(Top_select)) <= 0 Then

@@ -418,6 +418,8 @@ Partial Public Class Form_Manual_Tekkotu
     End Sub
 
     Private Sub DataGridView101_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView101.CellEnter
+        ' Mono enters the grid's first cell while it creates the window, before Load names the files.
+        If Temp_Path_name_Header = "" Then Exit Sub
 
         ' While Top_select is blank, every cell entry warns and stops before the cell position,
         ' IME mode and list are updated.

@@ -8,6 +8,7 @@ Partial Public Class Form_Manual_Naisou
         Add_Position = Add_Manual_StartingArgument
         If (screen_Input) Then Me.WindowState = FormWindowState.Maximized
         Menu_Rock_On()
+        Menu_Rock_File(Me.Name)
         Taitol = Add_kbn_nam(Add_Position) & "積算"
         Me.Visible = True
         Me.Text = Taitol & "／" & Data_Dir & "　　≪" & Data_Nam & "≫"

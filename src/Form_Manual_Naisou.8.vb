@@ -150,6 +150,8 @@ Partial Public Class Form_Manual_Naisou
     '//  OOOOOO 大項目工事（データーグリッドビュー） OOOOOO
 
     Private Sub DataGridView2_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellEnter
+        ' Mono enters the grid's first cell while it creates the window, before Load names the files.
+        If Temp_Path_name_Header = "" Then Exit Sub
 
         ' Nothing is recorded until a grid 1 category is chosen. The previous cell position stays
         ' in DataGrid2_Cell_X/Y.
@@ -347,6 +349,8 @@ Partial Public Class Form_Manual_Naisou
     '               +++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
 
     Private Sub DataGridView101_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView101.CellEnter
+        ' Mono enters the grid's first cell while it creates the window, before Load names the files.
+        If Temp_Path_name_Header = "" Then Exit Sub
 
         If Len(Trim(Top_select)) <= 0 Then
             smsg = "<Top No>が空白です"
@@ -410,6 +414,8 @@ Partial Public Class Form_Manual_Naisou
     '  OOOOOOO  外装・屋根工事（データーグリッドビュー2）  OOOOOOO
 
     Private Sub DataGridView102_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView102.CellEnter
+        ' Mono enters the grid's first cell while it creates the window, before Load names the files.
+        If Temp_Path_name_Header = "" Then Exit Sub
 
         ' Same gate as grid 101: a grid 1 category must be chosen first.
         If Len(Trim(Top_select)) <= 0 Then

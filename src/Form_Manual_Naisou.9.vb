@@ -6,6 +6,8 @@ Partial Public Class Form_Manual_Naisou
 
     '単―セルをクリックしてフォーカスが来た瞬間
     Private Sub DataGridView103_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView103.CellEnter
+        ' Mono enters the grid's first cell while it creates the window, before Load names the files.
+        If Temp_Path_name_Header = "" Then Exit Sub
         ' Until a Top No is chosen, every cell entry only shows this warning. IME mode,
         ' master_Position and Label_mes are then left as they were for the previous cell.
         If Len(Trim(Top_select)) <= 0 Then
@@ -66,6 +68,8 @@ Partial Public Class Form_Manual_Naisou
 
 
     Private Sub DataGridView104_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView104.CellEnter
+        ' Mono enters the grid's first cell while it creates the window, before Load names the files.
+        If Temp_Path_name_Header = "" Then Exit Sub
         ' Same Top No check as in DataGridView103_CellEnter. The stored cell position is not
         ' updated when it exits.
         If Len(Trim(Top_select)) <= 0 Then
@@ -122,6 +126,8 @@ Partial Public Class Form_Manual_Naisou
 
 
     Private Sub DataGridView105_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView105.CellEnter
+        ' Mono enters the grid's first cell while it creates the window, before Load names the files.
+        If Temp_Path_name_Header = "" Then Exit Sub
         ' Same Top No check as in DataGridView103_CellEnter.
         If Len(Trim(Top_select)) <= 0 Then
             smsg = "<Top No>が空白です"

@@ -361,6 +361,7 @@ Partial Public Class Form_Manual_Naisou
 
 
         Call Put_data()
+        Call Connection_Data()  ' 入力中のデータを入力データファイルへ
         kens_flag = False
         ' Search or replace needs an existing, non-empty data file; otherwise only a message is
         ' shown.

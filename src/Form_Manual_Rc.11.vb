@@ -153,6 +153,7 @@ Partial Public Class Form_Manual_Rc
 
             List_Serch.Items.Clear()  'リストボックスのクリア
             Call Put_data()
+            Call Connection_Data()    ' 入力中のデータを入力データファイルへ
 
             '   最初にデータファイルのチェック
             Search_flag = False
@@ -303,8 +304,8 @@ Partial Public Class Form_Manual_Rc
                             Next
                             If One_Data = True Then
                                 ' Any-match replacement overwrites only the fields whose own
-                                ' comparison hit. Unmatched fields among 2–7 keep their current
-                                ' values.
+                                ' comparison hit. Unmatched fields, the memo (field 15) too, keep
+                                ' their current values.
                                 If RadioButton2.Checked = True Then
                                     Save_Data = Data_Array(0) & Ele_k & Data_Array(1)
                                     For I = 0 To Search_Col_n - 1
@@ -318,6 +319,8 @@ Partial Public Class Form_Manual_Rc
                                     Save_Data = Save_Data & Ele_k & Data_Array(11) & Ele_k & Data_Array(12) & Ele_k & Data_Array(13) & Ele_k & Data_Array(14)
                                     If Kensaku(Search_Col_n) = True Then
                                         Save_Data = Save_Data & Ele_k & Microsoft.VisualBasic.Trim(DataGridView201(Search_Col_n, 1).Value)
+                                    Else
+                                        Save_Data = Save_Data & Ele_k & Data_Array(15)
                                     End If
                                 End If
                             End If

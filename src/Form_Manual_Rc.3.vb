@@ -120,6 +120,11 @@ Partial Public Class Form_Manual_Rc
 
         ' Shared column count used when jumping to a cell.
         RckutaiGrid_Col_n = Grid101_Col_n    'ジャンプ用ｶﾗﾑ数
+        ' Under Mono the grid's CellEnter ran before Load or as Load added the rows, before their temp
+        ' files existed; the first cell is entered afresh so the input area shows its 区分 and closing
+        ' saves it.
+        DataGridView1.CurrentCell = Nothing
+        DataGridView1.CurrentCell = DataGridView1(0, 0)
     End Sub
 
     '--------------------------------------------------------------------------------

@@ -171,6 +171,7 @@ Partial Public Class Form_Manual_Tekkotu
         End If
         List_Serch.Items.Clear()
         Put_data()          '10/06/18hide
+        Connection_Data()   ' 入力中のデータを入力データファイルへ
 
         Connfirm = False
         ' The data file must exist and be non-empty.
@@ -335,6 +336,8 @@ Partial Public Class Form_Manual_Tekkotu
                                 ktxt2 = ktxt2 & Ele_k & txt(12) & Ele_k & txt(13) & Ele_k & txt(14) & Ele_k & txt(15)
                                 If smatch(Search_Col_n) = True Then
                                     ktxt2 = ktxt2 & Ele_k & Trim(DataGridView201.Item(Search_Col_n, 1).Value)
+                                Else
+                                    ktxt2 = ktxt2 & Ele_k & txt(16)
                                 End If
                             End If
                         End If

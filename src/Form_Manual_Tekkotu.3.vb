@@ -361,5 +361,10 @@ Partial Public Class Form_Manual_Tekkotu
             End If
 
         Next i
+        ' Under Mono the grid's CellEnter ran before Load or as Load added the rows, before their temp
+        ' files existed; the first cell is entered afresh so the input area shows its 区分 and closing
+        ' saves it.
+        DataGridView1.CurrentCell = Nothing
+        DataGridView1.CurrentCell = DataGridView1(0, 0)
     End Sub
 End Class

@@ -11,6 +11,36 @@ Public Class ManualInputTests
         Return f
     End Function
 
+    ''' <summary>The screen of trade kbn, opened by its type.</summary>
+    Private Shared Function Open(form As Type, kbn As Short) As Form
+        Add_Manual_StartingArgument = kbn
+        Return MasterScreenTests.Open(form)
+    End Function
+
+    Private Shared Function C(Of T As Control)(f As Form, name As String) As T
+        Return CType(f.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>Types a 区分 row (cells joined by ",") and selects it; returns the line grid.</summary>
+    Private Shared Function Kubun(f As Form, cells As String) As DataGridView
+        Kubun(C(Of DataGridView)(f, "DataGridView1"), cells.Split(","c))
+        Return C(Of DataGridView)(f, "DataGridView101")
+    End Function
+
+    ''' <summary>Sets 検索･置換 to search (or replace by) 項目 alone over the whole file, as column col
+    ''' of the search grid, and clicks 指定実行.</summary>
+    Private Shared Sub Search(f As Form, replace As Boolean, col As Integer, find As String, Optional by As String = "")
+        C(Of RadioButton)(f, If(replace, "RadioButton2", "RadioButton1")).Checked = True
+        C(Of RadioButton)(f, "RadioButton22").Checked = True
+        C(Of RadioButton)(f, "RadioButton12").Checked = True
+        C(Of CheckBox)(f, "Check_all").Checked = False
+        C(Of CheckBox)(f, "Check_kou").Checked = True
+        Dim g = C(Of DataGridView)(f, "DataGridView201")
+        g.Item(col, 0).Value = find
+        If by <> "" Then Ui.Type(g, 1, col, by)
+        Ui.Raise(f, "Button_Serch_Click", f, EventArgs.Empty)
+    End Sub
+
     ''' <summary>Types a 区分 row and selects it, as a click on it does.</summary>
     Private Shared Sub Kubun(g As DataGridView, ParamArray cells As Object())
         g.Rows.Add(cells)
@@ -156,6 +186,118 @@ Public Class ManualInputTests
         f = Open(Of Form_Manual_Naisou)(3)
         Assert.Equal("内装_別案", f.Current_Data.Text)
         Assert.Equal("8", CStr(f.DataGridView1.Item(0, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Theory>
+    <InlineData(GetType(Form_Manual_Rc), 0)>
+    <InlineData(GetType(Form_Manual_Tekkotu), 1)>
+    Public Sub Opening_warns_of_no_Top_No_only_when_a_line_is_clicked_with_no_kubun(form As Type, kbn As Short)
+        MasterScreenTests.Sample()
+        Dim f = Open(form, kbn)
+        Assert.False(Dialogs.Saw("<Top No>が空白です"))
+        Dim g = C(Of DataGridView)(f, "DataGridView101")
+        g.CurrentCell = g.Item(2, 0)
+        Assert.True(Dialogs.Saw("<Top No>が空白です"))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Theory>
+    <InlineData(GetType(Form_Manual_Rc), 0, "ＲＣ_Input.dat")>
+    <InlineData(GetType(Form_Manual_Tekkotu), 1, "鉄骨_Input.dat")>
+    Public Sub A_kubun_typed_into_the_blank_row_is_added_and_saved(form As Type, kbn As Short, data As String)
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(form, kbn)
+        Ui.Type(C(Of DataGridView)(f, "DataGridView1"), 0, 0, "5")
+        Application.DoEvents()
+        Assert.False(Dialogs.Saw("区分番号が空白です"))
+        MasterScreenTests.Close(f)
+        Assert.StartsWith("5|区分番号|5|", File.ReadAllText(t.InWork("サンプル", data)))
+    End Sub
+
+    <Theory>
+    <InlineData(GetType(Form_Manual_Rc), 0, "1,柱,C1,1F,1F,1")>
+    <InlineData(GetType(Form_Manual_Tekkotu), 1, "1,梁,G1,2F,2F,1")>
+    Public Sub Replacing_an_item_keeps_the_memo_of_the_line(form As Type, kbn As Short, kubunRow As String)
+        MasterScreenTests.Sample()
+        Dim f = Open(form, kbn)
+        Dim g = Kubun(f, kubunRow)
+        Dim line = New Object(13 + kbn) {}
+        line(1 + kbn) = "型枠A" : line(6 + kbn) = "2*3" : line(13 + kbn) = "型枠数量"
+        Lines(f, g, 6 + kbn, line)
+        Search(f, True, 1 + kbn, "型枠A", "型枠B")
+        Assert.Equal("型枠B", CStr(g.Item(1 + kbn, 0).Value))
+        Assert.Equal("型枠数量", CStr(g.Item(13 + kbn, 0).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Theory>
+    <InlineData(GetType(Form_Manual_Rc), 0, "1,柱,C1,1F,1F,1", ",型枠A", 6)>
+    <InlineData(GetType(Form_Manual_Tekkotu), 1, "1,梁,G1,2F,2F,1", ",,型枠A", 7)>
+    <InlineData(GetType(Form_Manual_Naisou), 3, "1,事務室,1F,1", "事務室,内装,型枠A", 3)>
+    Public Sub J36_J45_J52_Search_finds_the_lines_typed_since_opening(form As Type, kbn As Short, kubunRow As String, lead As String, formula As Integer)
+        MasterScreenTests.Sample()
+        Dim f = Open(form, kbn)
+        Dim g = Kubun(f, kubunRow)
+        Dim line = New Object(formula) {}
+        lead.Split(","c).CopyTo(line, 0)
+        line(formula) = "2*3"
+        Dim item = lead.Split(","c).Length - 1
+        Lines(f, g, formula, line)
+        Search(f, False, item, "型枠A")
+        Assert.Contains(C(Of ListBox)(f, "List_Serch").Items.Cast(Of String)(), Function(x) x.Contains("|型枠A|"))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Theory>
+    <InlineData(GetType(Form_Manual_Rc), 0, "ＲＣ")>
+    <InlineData(GetType(Form_Manual_Tekkotu), 1, "鉄骨")>
+    Public Sub J38_J47_An_input_file_of_the_list_is_read_in_and_kept_as_chosen(form As Type, kbn As Short, trade As String)
+        Dim t = MasterScreenTests.Sample()
+        File.WriteAllText(t.InWork("サンプル", trade & "_別案.dat"), "7|区分番号|7||別案|1F|1F|1||" & vbLf)
+        Dim f = Open(form, kbn)
+        Dim g = C(Of DataGridView)(f, "DataGridView501")
+        g.CurrentCell = g.Item(0, g.Rows.Add("\" & trade & "_別案.dat", "○", "案2"))
+        Ui.Raise(f, "Button_inputData_Get_Click", f, EventArgs.Empty)
+        Assert.Equal("7", CStr(C(Of DataGridView)(f, "DataGridView1").Item(0, 0).Value))
+        MasterScreenTests.Close(f)
+        Assert.Contains("\" & trade & "_別案.dat|○|案2|", File.ReadAllText(t.InWork("サンプル", trade & "_InputList.dat")))
+        Assert.Contains("|別案|", File.ReadAllText(t.InWork("サンプル", trade & "_別案.dat")))
+    End Sub
+
+    <Fact>
+    Public Sub Closing_the_main_window_saves_and_closes_the_finishes_screen()
+        Dim t = MasterScreenTests.Sample()
+        Dim m = MyProject.Forms.Form_Es_Pro_2017
+        m.内装積算ToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Dim f = MyProject.Forms.Form_Manual_Naisou
+        Lines(f, Kubun(f, "1,事務室,1F,1"), {"事務室", "内装", "畳敷き", "2*3"})
+        m.Close()
+        Application.DoEvents()
+        Assert.False(f.Visible)
+        Assert.Contains("|畳敷き|", File.ReadAllText(t.InWork("サンプル", "内装_Input.dat")))
+    End Sub
+
+    <Fact>
+    Public Sub J55_Fitting_variables_come_from_the_fittings_list_and_all_lines_are_recalculated_from_it()
+        Dim t = MasterScreenTests.Sample()
+        MyProject.Forms.Form_Es_Pro_2017.建具リストToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        MyProject.Forms.Form_Tategu_Ele.DataGridView101.Rows.Add("AW1", "新設", "金属", "窓", "1", "1.80", "2.00")
+        MyProject.Forms.Form_Tategu_Ele.Close()
+        Dim f = Open(Of Form_Manual_Naisou)(4)
+        Dim g = Kubun(f, "1,AW1,1F,1")
+        Ui.Raise(f, "DataGridView1_CellEndEdit", f.DataGridView1, New DataGridViewCellEventArgs(1, 0))
+        Ui.Raise(f, "Button_Tategu_hen_Click", f, EventArgs.Empty)
+        Assert.Equal("AW1.W0", CStr(C(Of DataGridView)(f, "DataGridView2").Item(1, 0).Value))
+        Lines(f, g, {"AW1", "建具", "ｱﾙﾐ窓", "", "m2"}, {"", "", "", "X*Y"})
+        Assert.Equal("3.60", CStr(g.Item(5, 1).Value))
+        Dim list = t.InWork("サンプル", "建具_List.dat")
+        File.WriteAllText(list, File.ReadAllText(list).Replace("|1.80|", "|1.00|"))
+        Ui.Raise(f, "Button_Tategu_List_Click", f, EventArgs.Empty)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
+        Assert.Equal("2.00", CStr(g.Item(5, 1).Value))
         MasterScreenTests.Close(f)
     End Sub
 End Class

@@ -377,9 +377,10 @@ Partial Public Class Form_Manual_Tekkotu
 
         Dim hh As Short
         ' Under Mono a value typed into the blank last row is stored only after this event, when the
-        ' row has become a real one: the edit is ended once more on that row then.
+        ' row has become a real one: the edit is ended once more on that row then (not when it stays blank).
         If DataGridView1.Rows(e.RowIndex).IsNewRow Then
             BeginInvoke(Sub()
+                            If DataGridView1.Rows(e.RowIndex).IsNewRow Then Exit Sub
                             DataGridView1.CurrentCell = DataGridView1(e.ColumnIndex, e.RowIndex)
                             DataGridView1_CellEndEdit(sender, e)
                         End Sub)

@@ -20,6 +20,7 @@ Module Module_Calc_Rc_Gir
     Private s_t() As Double = {}  'スラブ厚
     Private s_l() As Double = {}  'スラブ長さ
     Private s_p() As String = {}  'スラブ位置(両側/片側)
+    Private s_v() As Double = {}  'スラブ天端ﾚﾍﾞﾙ(mm)
     Private bui As String = ""    '集計部位(大梁・小梁・片持梁・基礎梁)
     Private glv As Double         '梁天端ﾚﾍﾞﾙ(mm)
     Private m_r() As String = {}  '増打ち配置行
@@ -103,9 +104,12 @@ Module Module_Calc_Rc_Gir
                 If In_case = "個別" Then uch = Val(data(15)) / 1000
             ElseIf InStr(buf, "スラブ配置") Then
                 Dim n As Integer = s_t.Length
-                ReDim Preserve s_t(n), s_l(n), s_p(n)
+                ' 符号, 厚, 長さ, 天端ﾚﾍﾞﾙ (mm; blank is the beam's, from the 梁配置 line before it).
+                ReDim Preserve s_t(n), s_l(n), s_p(n), s_v(n)
                 s_t(n) = Val(data(3)) / 1000
                 s_l(n) = Val(data(4)) / 1000
+                s_v(n) = glv
+                If Len(Trim(data(5))) > 0 Then s_v(n) = Val(data(5))
                 s_p(n) = data(7)
             ElseIf InStr(buf, "増打ち配置") Then
                 ' 符号, 位置, 天端ﾚﾍﾞﾙ, 厚, 幅(背), 長さ (mm) as the 個別 screen and 一連 write them.
@@ -132,7 +136,7 @@ Module Module_Calc_Rc_Gir
         spn = 0 : uch = 0 : glv = 0
         m_r = New String() {} : w_t = New Double() {} : w_l = New Double() {}
         ReDim c_fu(1), c_w(1)
-        s_t = New Double() {} : s_l = New Double() {} : s_p = New String() {}
+        s_t = New Double() {} : s_l = New Double() {} : s_p = New String() {} : s_v = New Double() {}
     End Sub
 
     Private Sub Err_Out(ByVal msg As String)
@@ -365,8 +369,10 @@ Module Module_Calc_Rc_Gir
                     Warlv1 = Input_Ele(3)
                 End If
                 Dim zaimeiPos As String = FixStr(Wak_zai, 8) & " " & FixStr(pos, 8)
-                ' Sides: both faces over the full depth, less each slab's thickness over its length
-                ' (the clear length when blank) on one face, or on both for 両側.
+                ' Sides: both faces over the full depth, less each slab over its length (the clear
+                ' length when blank) on one face, or on both for 両側: only the part of its thickness
+                ' within the depth, each measured from its 天端ﾚﾍﾞﾙ. Example: beam at 0, D 700; a
+                ' 150 slab at +100 deducts 0.05, at -100 0.15, at -650 0.05, at -700 none.
                 Dim sok As Double = sd(0) * 2 * zl(0)
                 Dim ded As String = ""
                 For i = 0 To s_t.Length - 1
@@ -374,8 +380,10 @@ Module Module_Calc_Rc_Gir
                     If sl <= 0 Then sl = uch
                     Dim nf As Integer = 1
                     If InStr(1, s_p(i), "両側") Then nf = 2
-                    sok -= s_t(i) * sl * nf
-                    ded &= " -" & Format(s_t(i), "0.000") & "*" & Format(sl, "0.00") & "*" & nf
+                    Dim st As Double = Trim_Keta((Math.Min(glv, s_v(i)) - Math.Max(glv - sd(0) * 1000, s_v(i) - s_t(i) * 1000)) / 1000, 3)
+                    If st <= 0 Then Continue For
+                    sok -= st * sl * nf
+                    ded &= " -" & Format(st, "0.000") & "*" & Format(sl, "0.00") & "*" & nf
                 Next i
                 ' The other positions' sides follow on lines of their own.
                 For p As Integer = 0 To 2
@@ -399,11 +407,12 @@ Module Module_Calc_Rc_Gir
                 Next e
                 If hl(0) + hl(1) > 0 Then Call Output_Line("  " & FixStr("ﾊﾝﾁ", 6) & " " & FixStr(" ", 69) & "※ﾊﾝﾁ下面勾配型枠は計算されません。別途判定の上考慮の事。")
                 ' Walls framing in, as Calc_Rc_Col takes its 壁小口: thickness * length off the
-                ' sides when above 1.0 m2. Example: 0.2*5.4 = 1.08 is deducted, 0.15*5.4 is not.
+                ' sides when above 1.0 m2 rounded to 0.00, as the 個別 screen marks it. Example:
+                ' 0.2*5.4 = 1.08 is deducted; 0.15*5.4 = 0.81 and 0.251*4.0 = 1.004 (1.00) are not.
                 For i = 0 To w_t.Length - 1
                     Dim wl As Double = w_l(i)
                     If wl <= 0 Then wl = uch
-                    If w_t(i) * wl <= 1.0 Then Continue For
+                    If Trim_Keta(w_t(i) * wl, 2) <= 1.0 Then Continue For
                     Dim Kab_bai As String = Format(Val(Format(w_t(i) * -1 * wl, "0.00")) * Val(bai), "0.00")
                     prf_Flg = "  " & FixStr("壁小口", 6) & " " & zaimeiPos & ": " & RSet(Format(w_t(i) * -1, "0.000"), 7) & " *" & RSet(Format(wl, "0.00"), 6)
                     prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Kab_bai, 8) & " m2"
@@ -569,7 +578,8 @@ Module Module_Calc_Rc_Gir
     ''' <summary>
     ''' 腹筋: the largest count over the positions runs the clear length with the 腹筋定着長 at both
     ''' ends (the list's 端部定着長 first) and joints as the main bars have them, a lap being the
-    ''' 腹筋継手長 (the list's 重ね継手長 first). Example: 2 bars, L 5.4, 30d of D10: 2*(0.3+5.4+0.3).
+    ''' 腹筋継手長 (the list's 重ね継手長 first), each a code, xxd or mm. Example: 2 bars, L 5.4,
+    ''' the default 30 read as 30 mm: 2*(0.03+5.4+0.03); 30d of D10 would be 0.3.
     ''' </summary>
     Private Sub Gir_Har(ByVal zeKcv As String, ByVal Con_Fc As Double)
         Dim k As String = Gir_Har_k

@@ -147,6 +147,20 @@ Public Class RcCalcTests
     End Sub
 
     <Fact>
+    Public Sub J41_Beam_slab_edges_deducted_within_its_depth_by_their_levels_and_a_wall_of_1_004_m2_kept()
+        ' G1 at -50 (400x700, so its bottom at -750): a 150 slab at +50, a 200 slab 3000 long at
+        ' -650 on both sides, a 150 slab at -800; a wall 251 x 4000 = 1.004 m2, shown as 1.00.
+        Dim inp = {"G1|区分番号|G1|G1|2F大梁|2F|2F|1|", "G1|梁配置|基本ｽﾊﾟﾝ直接入力|X|G1|-50|X1|6000|X2",
+            "G1|節点配置|||||||C1|C1|||||600|5400|600||||||||", "G1|スラブ配置|S1|150||50||片側|",
+            "G1|スラブ配置||200|3000|-650||両側|", "G1|スラブ配置|S1|150||-800||片側|", "G1|壁配置||251|4000|"}
+        Dim r = Kobetu("梁", inp).Rec
+        ' Sides 0.7*2*5.4 = 7.56 less the slab parts within -50..-750: -50..-100 0.05*5.4 = 0.27,
+        ' -650..-750 0.1*3.0*2 = 0.60, none below -750: 6.69; no wall (1.00 not above 1.0); soffit
+        ' 0.4*5.4 = 2.16. (Whole slabs 0.81+1.20+0.81 would give 6.90; the wall -1.00, 7.85.)
+        Assert.Equal(8.85, Sum(r, "型枠|普通型枠||上部"), 2)
+    End Sub
+
+    <Fact>
     Public Sub A_storey_or_mark_not_in_the_lists_goes_to_the_error_list()
         Dim bad = Gir.Select(Function(l) l.Replace("G1|区分番号|G1|G1|2F大梁|2F|", "G1|区分番号|G1|G1|2F大梁|9F|")).Concat(
             Gir.Select(Function(l) l.Replace("G1", "G2").Replace("G2|梁配置|基本ｽﾊﾟﾝ直接入力|X|G2", "G2|梁配置|基本ｽﾊﾟﾝ直接入力|X|G9"))).ToArray()

@@ -580,6 +580,11 @@ Partial Friend Class Form_Gir_Ele
                 ps1.Text = "中央"
                 ps2.Text = "右端"
 
+            Case "ｉ端･中央･ｊ端"
+                ps0.Text = "ｉ端"
+                ps1.Text = "中央"
+                ps2.Text = "ｊ端"
+
             Case "外端･中央･内端"
                 ps0.Text = "外端"
                 ps1.Text = "中央"

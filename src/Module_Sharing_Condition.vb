@@ -607,7 +607,7 @@ Module Module_Sharing_Condition
                         Case "●　　　　　 （中央）" : Gj_ctl_cnt_gir = l_data(2) : Gj_ctl_cnt_can = l_data(3) : Gj_ctl_cnt_cbe = l_data(4)
                         Case "●主筋継手形式" : Gj_jnt_kei_gir = l_data(2) : Gj_jnt_kei_can = l_data(3) : Gj_jnt_kei_cbe = l_data(4)
                         Case "●主筋異径圧接" : Gj_jnt_ike_gir = l_data(2) : Gj_jnt_ike_can = l_data(3) : Gj_jnt_ike_cbe = l_data(4)
-                        Case "●主筋が連続する勾配" : Gj_ren_kob_gir = l_data(2) : Gj_ren_kob_can = l_data(3) : Gj_ren_kob_cbe = l_data(4)
+                        Case "●主筋が連続する勾配 e/D≦" : Gj_ren_kob_gir = l_data(2) : Gj_ren_kob_can = l_data(3) : Gj_ren_kob_cbe = l_data(4)
                         Case "●段差部ＳＴＰ" : Gj_stp_dan_gir = l_data(2) : Gj_stp_dan_can = l_data(3) : Gj_stp_dan_cbe = l_data(4)
                         Case "●ＳＴＰ中子筋" : Gj_stp_nak_gir = l_data(2) : Gj_stp_nak_can = l_data(3) : Gj_stp_nak_cbe = l_data(4)
                         Case "●腹筋定着長" : Gj_tei_har_gir = l_data(2) : Gj_tei_har_can = l_data(3) : Gj_tei_har_cbe = l_data(4)

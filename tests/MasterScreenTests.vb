@@ -48,6 +48,7 @@ Public Class MasterScreenTests
     <InlineData(GetType(Form_Bar_pos_Add), "DataGridView401", 0, 1, "SteelBar_fuk.dat", "35")>
     <InlineData(GetType(Form_Ste_pos_Add), "DataGridView2", 0, 1, "Steel_zai.dat", "45")>
     <InlineData(GetType(Form_Rc_Condition), "DataGridView_Gir", 1, 1, "Rc_Condition.dat", "B市")>
+    <InlineData(GetType(Form_Rc_Condition), "DataGridView_Gir", 11, 0, "Rc_Condition.dat", "1/4")>
     <InlineData(GetType(Form_S_Condition), "DataGridView1", 2, 1, "S_Condition.dat", "25")>
     Public Sub J9_J11_J13_J17_Building_and_condition_edits_survive_reopening(form As Type, gridName As String, row As Integer, col As Integer, file As String, value As String)
         Dim t = Sample()

@@ -165,6 +165,40 @@ Public Class RcCalcTests
     End Sub
 
     <Fact>
+    Public Sub J41_Beam_laid_out_i_end_centre_j_end_on_the_list_takes_each_section_over_its_zone()
+        ' G3 on the 梁リスト: ｉ端･中央･ｊ端 chosen and left; 400 wide, ｉ端 900, 中央 700, ｊ端 800 deep;
+        ' D22 4/4; STP 2-D10 @100, @200 at the centre. Clear span 5400 as J41's.
+        Dim t As New TestFolder("P")
+        Dialogs.Start()
+        MyProject.Forms.Form_Es_Pro_2017.Show()
+        Dim f = MyProject.Forms.Form_Gir_Ele
+        f.Show() : Application.DoEvents()
+        f.bfu.Focus() : Application.DoEvents()
+        f.bfu.Text = "G3"
+        f.Combo_rc_syu.Focus() : Application.DoEvents()
+        f.Combo_rc_syu.SelectedItem = "ｉ端･中央･ｊ端"
+        f.ps0.Focus() : Application.DoEvents()
+        Assert.Equal({"ｉ端", "中央", "ｊ端"}, {f.ps0.Text, f.ps1.Text, f.ps2.Text})
+        For Each c In {"bb0|400", "dd0|900", "dd1|700", "dd2|800", "bar_k|D22", "up_n0|4", "dn_n0|4", "stp_k0|D10", "stp_p0|100", "stp_k1|D10", "stp_p1|200"}
+            f.Controls.Find(c.Split("|"c)(0), True)(0).Text = c.Split("|"c)(1)
+        Next
+        f.Close()
+        Dim inp = {"G3|区分番号|G3|G3|2F大梁|2F|2F|1|", "G3|梁配置|基本ｽﾊﾟﾝ直接入力|X|G3|0|X1|6000|X2",
+            "G3|節点配置|||||||C1|C1|||||600|5400|600||||||||"}
+        Dim c3 = Run(New Dictionary(Of String, String()) From {{"Gir_Ele_Lst.dat", Sample("Gir_Ele_Lst.dat").Concat(File.ReadAllLines(t.InWork("P", "Gir_Ele_Lst.dat"))).ToArray()},
+            {"RC個別梁_Input.dat", inp}})
+        Assert.DoesNotContain("err:", c3.Err)
+        ' Zones L/4 1.35, L/2 2.7, L/4 1.35: 0.4*0.9*1.35 = 0.49, 0.4*0.7*2.7 = 0.76, 0.4*0.8*1.35 = 0.43
+        ' (all 全断面 0.4*0.9*5.4 = 1.94).
+        Assert.Equal(1.68, Sum(c3.Rec, "コンクリート|普通||Fc21"), 2)
+        ' Sides 0.9*2*1.35 = 2.43, 0.7*2*2.7 = 3.78, 0.8*2*1.35 = 2.16; soffit 0.4*5.4 = 0.54+1.08+0.54.
+        Assert.Equal(10.53, Sum(c3.Rec, "型枠|普通型枠||上部"), 2)
+        ' 13.5 pitches a zone: 15 stirrups each, 15*(0.8+1.8) + 15*(0.8+1.4) + 15*(0.8+1.6).
+        Assert.Equal(108.0, Sum(c3.Rec, "鉄筋|異形鉄筋|SD295A|D10"), 2)
+        Assert.Equal(55.52, Sum(c3.Rec, "鉄筋|異形鉄筋|SD345|D22"), 2)         ' 4+4 bars * (5.4 + 0.77*2)
+    End Sub
+
+    <Fact>
     Public Sub J57_RC_part_summary_totals_the_records_on_the_masters_and_weighs_the_bars()
         Dim c = Run(New Dictionary(Of String, String()) From {{"RC個別基礎_Input.dat", Fnd}, {"RC個別柱_Input.dat", Col},
             {"RC個別梁_Input.dat", Gir}, {"RC個別ｽﾗﾌﾞ_Input.dat", Slb}, {"RC個別壁_Input.dat", Wal}})

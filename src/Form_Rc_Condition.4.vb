@@ -258,8 +258,6 @@ Partial Public Class Form_Rc_Condition
         DataGridView_Gir.Item(2, i).Value = Gj_jnt_ike_cbe                    '　D   内径     Cm
 
         i = i + 1
-        ' This row is written like its neighbours, even though it has no label. Removing it would
-        ' move every later value up by one row.
         DataGridView_Gir.Item(0, i).Value = Gj_ren_kob_gir
         DataGridView_Gir.Item(1, i).Value = Gj_ren_kob_can
         DataGridView_Gir.Item(2, i).Value = Gj_ren_kob_cbe

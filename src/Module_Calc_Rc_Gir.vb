@@ -348,6 +348,7 @@ Module Module_Calc_Rc_Gir
                 Call Output_Line(prf_Flg)
                 Call Out_Bui_Syuukei(zeKcv, bui, "コンクリート", Kgrade, "", Cslump, Caggr, "m3", Mas_bai, "2", "")
             Next i
+            If bui = "基礎梁" And InStr(1, Gir_Gl, "算出する") > 0 Then Call Gir_Gl_Suu(zeKcv)
             If bui = "基礎梁" Then Call Gir_Cig(zeKcv, b)
 
             '---  型枠
@@ -436,7 +437,7 @@ Module Module_Calc_Rc_Gir
             If InStr(1, Rc_Calc_bar, "拾わない") Then Continue For
             If keisen_Flg Then Call Output_Line(Fuk_Line)
             Call Gir_Bar(zeKcv, Con_Fc)
-            Call Gir_Stp(zeKcv)
+            Call Gir_Stp(zeKcv, Con_Fc)
             Call Gir_Har(zeKcv, Con_Fc)
             Call Gir_Hab(zeKcv)
             Call Gir_Hoj(zeKcv, Con_Fc)
@@ -451,6 +452,8 @@ Module Module_Calc_Rc_Gir
     ''' 両端), at the centre L/2 plus the 中央 extra length at both ends. The list's 余長 (xxd, Lx)
     ''' replaces the condition's カットオフ筋余長; a plain mm there, or the end's ｶｯﾄｵﾌ全長,
     ''' replaces L/4 + 余長 (L/2 + 2*余長). Example: D22, L 5.4, 15d: 0.77 + 1.35 + 0.33 = 2.45.
+    ''' With the list's 機械定着, as Calc_Rc_Col counts a column's, each anchored bar end is one
+    ''' 機械定着 of the bar's diameter. Example: 4 through bars anchored at both ends give 8.
     ''' </summary>
     Private Sub Gir_Bar(ByVal zeKcv As String, ByVal Con_Fc As Double)
         For ud As Integer = 0 To 1
@@ -495,9 +498,11 @@ Module Module_Calc_Rc_Gir
             End If
             ' A blank anchorage code means none.
             Dim te(1) As String
+            Dim n_te As Integer = 0
             For e As Integer = 0 To 1
                 If Len(Trim(t_ij(e))) <= 0 Then t_ij(e) = tei
                 te(e) = Bar_Len(k, z, syu_kei, t_ij(e), Con_Fc)
+                If Val(te(e)) > 0 Then n_te += 1
             Next e
             Dim n_t As Integer = CInt(Val(raw(0)))
             For p As Integer = 1 To 2
@@ -512,6 +517,7 @@ Module Module_Calc_Rc_Gir
                 neremas = 0
             End If
             Call Bar_Output_Gir(bui, zeKcv, kom & "筋", k, z, te(0), CStr(uch), te(1), jnt_len, n_t, Jnt_kei, k, neremas, bai)
+            If InStr(1, Gir_Bar_tei, "機械") Then Call Bar_Output_Kikai_Teicyaku(bui, zeKcv, "機械定着", k, n_t * n_te, bai)
             For p As Integer = 0 To 2
                 Dim ex As Integer = CInt(Val(raw(p))) - n_t
                 If ex <= 0 Then Continue For
@@ -533,6 +539,7 @@ Module Module_Calc_Rc_Gir
                 Else
                     If Gir_Rc_Ps(0) = "両端" Then ex *= 2
                     Call Bar_Output_Gir(bui, zeKcv, kom & "端部", k, z, te(e), CStr(ln), "", "", ex, "", k, 0, bai)
+                    If InStr(1, Gir_Bar_tei, "機械") And Val(te(e)) > 0 Then Call Bar_Output_Kikai_Teicyaku(bui, zeKcv, "機械定着", k, ex, bai)
                 End If
             Next p
         Next ud
@@ -541,9 +548,12 @@ Module Module_Calc_Rc_Gir
     ''' <summary>
     ''' Stirrups by position over its zone (the whole clear length when every position has the
     ''' same stirrups and section); a position with a blank pitch takes the first position's.
-    ''' Each stirrup is that position's section perimeter: width twice, depth once per leg.
+    ''' Each stirrup is that position's section perimeter: width twice, depth once per leg. A
+    ''' lapped one (継手 重ね) takes the list's 重ね継手長 (code, xxd or mm) at each of its joints,
+    ''' as many as Bar_Output_stp counts for a 機械 or 圧接 one: one per leg. Example: 28 stirrups
+    ''' of 2 legs, 40d of D10: 56 * 0.40.
     ''' </summary>
-    Private Sub Gir_Stp(ByVal zeKcv As String)
+    Private Sub Gir_Stp(ByVal zeKcv As String, ByVal Con_Fc As Double)
         Dim same As Boolean = True
         For c As Integer = 1 To 2
             If zl(c) > 0 And Len(Trim(Gir_Stp_p(c))) > 0 Then
@@ -562,7 +572,13 @@ Module Module_Calc_Rc_Gir
             Dim ny As Integer = CInt(Val(Gir_Stp_n(pc)))
             If ny <= 0 Then ny = 2
             Dim n As Integer = Pit2Hon(Val(Gir_Stp_p(pc)) * 0.001, s_len)
-            Call Bar_Output_stp(bui, zeKcv, "STP", k, Bar_Zai(k, Gir_Stp_z(pc)), Gir_Stp_typ, 2, ny, n, sb(c), sd(c), Gj(Gj_stp_nak_gir, Gj_stp_nak_can, Gj_stp_nak_cbe), Gir_Stp_jnt, bai)
+            Dim z As String = Bar_Zai(k, Gir_Stp_z(pc))
+            Call Bar_Output_stp(bui, zeKcv, "STP", k, z, Gir_Stp_typ, 2, ny, n, sb(c), sd(c), Gj(Gj_stp_nak_gir, Gj_stp_nak_can, Gj_stp_nak_cbe), Gir_Stp_jnt, bai)
+            If InStr(1, Gir_Stp_jnt, "重ね") And Len(Trim(Gir_Stp_jntl)) > 0 Then
+                Dim syu_kei As Double = 0
+                Call Get_Mas_Bar_kei(k, syu_kei, err_string)
+                Call Bar_Output_Gir(bui, zeKcv, "STP継手", k, z, "", "", "", Bar_Len(k, z, syu_kei, Gir_Stp_jntl, Con_Fc), n * ny, "", k, 0, bai)
+            End If
         Next c
     End Sub
 
@@ -636,6 +652,26 @@ Module Module_Calc_Rc_Gir
         If l <= 0 Then l = uch
         Call Bar_Output_Gir(bui, zeKcv, "補助筋", k, z, Bar_Len(k, z, syu_kei, Gir_Hoj_teL, Con_Fc), CStr(l), Bar_Len(k, z, syu_kei, Gir_Hoj_teR, Con_Fc),
                             Bar_Len(k, z, syu_kei, Gir_Hoj_jntl, Con_Fc), n, "", k, 0, bai)
+    End Sub
+
+    ''' <summary>
+    ''' GL下数量 of a foundation beam whose list says 算出する, as Calc_Rc_Fnd takes a footing's:
+    ''' the beam bottom, its 天端ﾚﾍﾞﾙ less the section depth moved by the 設計GL and 現況GL levels,
+    ''' gives the part of each zone's section below GL (the whole depth when the top is below GL
+    ''' too). Example: 天端 +200, D 0.9: bottom -0.7, 0.4 * 2.70 * 0.700 = 0.76 m3.
+    ''' </summary>
+    Private Sub Gir_Gl_Suu(ByVal zeKcv As String)
+        For p As Integer = 0 To 2
+            If zl(p) <= 0 Then Continue For
+            Dim d_cigen As Double = ((rc_sGl_lvl + glv) / 1000 - sd(p)) - rc_gGl_lvl / 1000
+            Dim bbb As Double = sd(p)
+            If sd(p) + d_cigen > 0 Then bbb = Math.Abs(d_cigen)
+            If d_cigen >= 0 Then bbb = 0
+            If bbb <= 0 Then Continue For
+            Dim s_hb As String = Format(Val(Format(sb(p) * zl(p) * bbb, "0.00")) * Val(bai), "0.00")
+            Call Output_Line(FixStr(" ", 78) & "GL下 " & FixStr("ｺﾝｸﾘｰﾄ", 6) & "：" & RSet(Format(sb(p), "0.000"), 7) & " *" & RSet(Format(zl(p), "0.00"), 7) & " *" & RSet(Format(bbb, "0.000"), 7) & " *" & RSet(bai, 3) & " =" & RSet(s_hb, 8) & " m3")
+            If Val(s_hb) > 0 Then Call Out_Bui_Syuukei(zeKcv, bui, "土工", "GL下数量", "", "ｺﾝｸﾘｰﾄ", "", "m3", s_hb, "2", "")
+        Next p
     End Sub
 
     ''' <summary>

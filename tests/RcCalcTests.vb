@@ -131,6 +131,26 @@ Public Class RcCalcTests
     End Sub
 
     <Fact>
+    Public Sub J41_Foundation_beam_with_mechanical_anchors_its_GL_quantity_and_lapped_stirrups()
+        ' FG1 基礎梁 両端･中央 400x900; D22 top 6/4, bottom 4/4, 端部処理 機械定着; STP 2-D10 @200
+        ' 重ね継手 40d; GL下数量 算出する; 天端ﾚﾍﾞﾙ +200, 設計GL and 現況GL ±0. Conditions at their defaults.
+        Dim fg1 = {"FG1|部材符号||FG1", "FG1|梁種別|大梁||基礎梁", "FG1|RC断面種類|両端･中央", "FG1|RC位置|両端|中央|",
+            "FG1|RC梁幅|400||", "FG1|RC梁背|900||", "FG1|RC主筋径|D22", "FG1|RC主筋補助１|||機械定着", "FG1|RC主筋上端本数|6|4|",
+            "FG1|RC主筋下端本数|4|4|", "FG1|RCSTP径|D10||", "FG1|RCSTP補助１||重ね継手|40d", "FG1|RCSTP本数|2||",
+            "FG1|RCSTPﾋﾟｯﾁ|200||", "FG1|地業||||算出する|"}
+        Dim inp = {"FG1|区分番号|FG1|FG1|基礎梁|1F(基礎)|1F(基礎)|1|", "FG1|梁配置|基本ｽﾊﾟﾝ直接入力|X|FG1|200|X1|6000|X2",
+            "FG1|節点配置|||||||C1|C1|||||600|5400|600||||||||"}
+        Dim r = Run(New Dictionary(Of String, String()) From {{"Gir_Ele_Lst.dat", Sample("Gir_Ele_Lst.dat").Concat(fg1).ToArray()},
+            {"RC個別梁_Input.dat", inp}}).Rec
+        ' One at each L2-anchored end: top 4 through *2 + 両端 cut-offs 2*2 *1, bottom 4 through *2.
+        Assert.Equal(20.0, Sum(r, "鉄筋|機械定着||D22"))
+        ' Bottom 0.2 - 0.9 = -0.7 below GL, top above it: 0.4*2.7*0.7 = 0.76 per zone *2.
+        Assert.Equal(1.52, Sum(r, "土工|GL下数量||ｺﾝｸﾘｰﾄ"), 2)
+        ' 28 stirrups @200 * (0.4*2 + 0.9*2) = 72.8; laps 28 * 2 legs * 40d 0.40 = 22.4.
+        Assert.Equal(95.2, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)
+    End Sub
+
+    <Fact>
     Public Sub J42_Slab_150_thick_5400x4400_clear()
         Dim r = Kobetu("ｽﾗﾌﾞ", Slb).Rec
         Assert.Equal(3.56, Sum(r, "コンクリート|普通||Fc21"))             ' 0.15*4.4*5.4

@@ -169,7 +169,7 @@ label_row_del:
 
     End Sub
 
-    Private Sub ComboBox_koujikubun_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox_koujikubun.TextChanged
+    Private Sub ComboBox_koujikubun_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox_koujikubun.TextChanged, ComboBox_koujikubun.SelectedIndexChanged
         Dim moji As String
 
         ' Koj_Kbn_file is also part of the matching and sort file paths, so a change here
@@ -181,6 +181,9 @@ label_row_del:
             moji = "_" & moji
         End If
 
+        ' A pick raises TextChanged and SelectedIndexChanged (under Mono only the latter when the item
+        ' is picked again by way of the blank one), so the sheet of the 区分 shown is read once.
+        If Check_File_path = Data_Dir & "\Check_List_" & Koj_kind & moji & ".dat" Then Exit Sub
         ' A blank category gives "Check_List_<kind>.dat" and category "A" gives "Check_List_<kind>_A.dat".
         Check_File_path = Data_Dir & "\Check_List_" & Koj_kind & moji & ".dat"
 

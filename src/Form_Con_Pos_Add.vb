@@ -190,6 +190,9 @@ Public Class Form_Con_Pos_Add
             DataGridView1.Columns(i).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         Next i
         '
+        ' The levelling grid is one real row, so the values Get_Data and List_mas set on it are kept.
+        DataGridView1.AllowUserToAddRows = False
+        DataGridView1.Rows.Add()
         DataGridView1.Rows(0).HeaderCell.Value = "捨ｺﾝｸﾘｰﾄ"
         DataGridView1.Columns(6).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         DataGridView1.Columns(7).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter

@@ -405,7 +405,7 @@ Partial Public Class Form_Operation_execution
     Private Sub ComboBox_sougou_Enter(sender As System.Object, e As System.EventArgs) Handles ComboBox_sougou.Enter
         If Len(Trim(Label_Select.Text)) > 0 Then Call Put_sougou_matome()
     End Sub
-    Private Sub ComboBox_sougou_TextChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox_sougou.TextChanged
+    Private Sub ComboBox_sougou_TextChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox_sougou.TextChanged, ComboBox_sougou.SelectedIndexChanged
         Call Sougou_matome_Edit_set()
     End Sub
     Private Sub Sougou_matome_Edit_set()

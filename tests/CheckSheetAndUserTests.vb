@@ -47,6 +47,27 @@ Public Class CheckSheetAndUserTests
     End Sub
 
     <Fact>
+    Public Sub J83_A_工事区分_picked_again_by_way_of_the_blank_one_shows_its_own_sheet()
+        Dim t As TestFolder = Nothing
+        OpenSheet(t).Close()
+        File.WriteAllLines(t.InWork("サンプル", "mas_Koj_Kbn.dat"), {"|||", "別途|||"})
+        MyProject.Forms.Form_Es_Pro_2017.改修工事ToolStripMenuItem.PerformClick()
+        Dim f = MyProject.Forms.Form_Check_List2
+        Try
+            f.ComboBox_koujikubun.SelectedIndex = f.ComboBox_koujikubun.Items.IndexOf("別途")
+            f.TabPage.SelectedIndex = 0
+            f.Button_MakeSheet.PerformClick()
+            ' 別途 → blank (no sheet yet) → 別途, as a user picks them.
+            f.ComboBox_koujikubun.SelectedIndex = 0
+            Assert.Equal(0, f.DataGridView1.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+            f.ComboBox_koujikubun.SelectedIndex = f.ComboBox_koujikubun.Items.IndexOf("別途")
+            Assert.Equal("建築面積", f.DataGridView1.Item(1, 0).Value)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J84_Sheet_quantity_is_read_from_the_summary_through_the_matching()
         Dim t As TestFolder = Nothing
         Dim f = OpenSheet(t)

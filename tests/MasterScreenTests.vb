@@ -235,4 +235,20 @@ Public Class MasterScreenTests
         Close(f)
         Assert.Equal(picked, IO.File.ReadAllLines(t.InWork("サンプル", "Concrete_pos.dat")).Select(Function(l) l.Split("|"c)(0)))
     End Sub
+
+    <Fact>
+    Public Sub The_material_picked_for_the_levelling_row_of_concrete_placing_is_kept_and_shown_again()
+        Dim t = Sample()
+        Dim f As New Form_Con_Pos_Add
+        f.Show() : Application.DoEvents()
+        f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
+        f.List_mas.SelectedIndex = 1
+        Ui.Raise(f, "List_mas_Click", f.List_mas, EventArgs.Empty)
+        Close(f)
+        ' The second 材料 line of mas_Concrete.dat (Fc24), behind the 捨ｺﾝｸﾘｰﾄ tag.
+        Assert.StartsWith("捨ｺﾝｸﾘｰﾄ|材料|コンクリート|普通コンクリート||Fc24||m3|24|", Text(t, "Concrete_pos.dat"))
+        f = Open(GetType(Form_Con_Pos_Add))
+        Assert.Equal({"Fc24"}, Grid(f, "DataGridView1").Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(4).Value)))
+        Close(f)
+    End Sub
 End Class

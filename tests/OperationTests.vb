@@ -214,6 +214,22 @@ Public Class OperationTests
     End Sub
 
     <Fact>
+    Public Sub J59_A_工事区分_picked_again_by_way_of_the_blank_one_lists_its_own_工種()
+        Project()
+        Dim f = Run(Open())
+        Try
+            EditTab(f, "コンクリート")
+            ' 別途 → blank → 別途, as a user picks them: 別途 holds only the C2 column.
+            For Each kbn In {"別途", "", "別途"}
+                f.ComboBox_sougou.SelectedIndex = f.ComboBox_sougou.Items.IndexOf(kbn)
+            Next
+            Assert.Equal({"コンクリート"}, f.ListBox1.Items.Cast(Of String)())
+        Finally
+            Shut(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J61_Adding_a_工種_makes_its_star_Sort_file()
         Dim t = Project()
         Dim f = Run(Open())

@@ -253,12 +253,13 @@ Module Module_Calc_Rc_Gir
             If hl(e) > 0 Then sb(pe(e)) = sb(1) : sd(pe(e)) = sd(1)
         Next e
 
-        ' 増打ち配置: the 梁増打ち member (list) gives its position and, where the row is blank, its
-        ' thickness D, width B and length; a blank row thickness on top is its 天端ﾚﾍﾞﾙ less the
-        ' beam's, then D; a blank width is the beam width (its depth for 横), a blank length L.
+        ' 増打ち配置: the 梁増打ち member (list) gives its position (its 側面 is 横) and, where the row
+        ' is blank, its thickness D, width B and length; a blank row thickness on top is its 天端ﾚﾍﾞﾙ
+        ' less the beam's, then D; a blank width is the beam width (its depth for 横), which a list
+        ' width with a leading ＋/－ (+/-) widens or narrows; a blank length L. Example: +100 on 400.
         Dim m_n As Integer = -1
         Dim m_t(m_r.Length), m_w(m_r.Length), m_l(m_r.Length) As Double
-        Dim m_p(m_r.Length) As String
+        Dim m_p(m_r.Length), m_f(m_r.Length), m_c(m_r.Length), m_k(m_r.Length) As String
         For i = 0 To m_r.Length - 1
             Dim md(40) As Object
             Line_Analysis_IO(m_r(i), md, 40)
@@ -271,14 +272,18 @@ Module Module_Calc_Rc_Gir
                 Continue For
             End If
             m_n += 1
+            Call Gmas_Ele_Get(Gmas_fu(g))
+            m_f(m_n) = Gmas_fu(g) : m_c(m_n) = Gmas_Zcon : m_k(m_n) = Gmas_Zwak
             m_p(m_n) = Gmas_ps(g)
             If Len(Trim(m_p(m_n))) <= 0 Then m_p(m_n) = md(3)
             If Len(Trim(m_p(m_n))) <= 0 Then m_p(m_n) = "上端"
+            If m_p(m_n) = "側面" Then m_p(m_n) = "横"
             m_t(m_n) = Val(md(5)) / 1000
             If m_t(m_n) <= 0 And m_p(m_n) = "上端" And Len(Trim(md(4))) > 0 Then m_t(m_n) = (Val(md(4)) - glv) / 1000
             If m_t(m_n) <= 0 Then m_t(m_n) = Val(Gmas_dd(g)) / 1000
             m_w(m_n) = Val(md(6)) / 1000
-            If m_w(m_n) <= 0 Then m_w(m_n) = Val(Gmas_bb(g)) / 1000
+            Dim mb As String = Replace(Replace(Trim(Gmas_bb(g)), "＋", "+"), "－", "-")
+            If m_w(m_n) <= 0 Then m_w(m_n) = Val(mb) / 1000 + IIf(Left(mb, 1) = "+" Or Left(mb, 1) = "-", IIf(m_p(m_n) = "横", d, b), 0)
             If m_w(m_n) <= 0 Then m_w(m_n) = IIf(m_p(m_n) = "横", d, b)
             m_l(m_n) = Val(md(7)) / 1000
             If m_l(m_n) <= 0 Then m_l(m_n) = Val(Gmas_ll(g)) / 1000
@@ -341,12 +346,16 @@ Module Module_Calc_Rc_Gir
                 Call Output_Line(prf_Flg)
                 Call Out_Bui_Syuukei(zeKcv, bui, "コンクリート", Kgrade, "", Cslump, Caggr, "m3", Hun_bai, "2", "")
             Next e
+            ' 増打ち in its own ｺﾝｸﾘｰﾄ材料 where the list gives it (read as Gir_Zcon), and its 地業.
             For i = 0 To m_n
+                Dim mz() As Object = {Kgrade, "", Cslump, Caggr}
+                If Len(Trim(m_c(i))) > 0 Then Line_Analysis_IO_anderBar(m_c(i), mz, CL_No)
                 Dim Mas_bai As String = Format(Val(Format(m_t(i) * m_w(i) * m_l(i), "0.00")) * Val(bai), "0.00")
-                prf_Flg = "  " & FixStr("増打", 6) & " " & zaimei & ": " & RSet(Format(m_t(i), "0.000"), 7) & " *" & RSet(Format(m_w(i), "0.000"), 7) & " *" & RSet(Format(m_l(i), "0.00"), 6)
+                prf_Flg = "  " & FixStr("増打", 6) & " " & FixStr(mz(0), 8) & " " & FixStr(mz(2), 4) & " " & FixStr(mz(3), 3) & ": " & RSet(Format(m_t(i), "0.000"), 7) & " *" & RSet(Format(m_w(i), "0.000"), 7) & " *" & RSet(Format(m_l(i), "0.00"), 6)
                 prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Mas_bai, 8) & " m3"
                 Call Output_Line(prf_Flg)
-                Call Out_Bui_Syuukei(zeKcv, bui, "コンクリート", Kgrade, "", Cslump, Caggr, "m3", Mas_bai, "2", "")
+                Call Out_Bui_Syuukei(zeKcv, bui, "コンクリート", mz(0), "", mz(2), mz(3), "m3", Mas_bai, "2", "")
+                Call Gmas_Cig(zeKcv, m_f(i), IIf(m_p(i) = "横", m_t(i), m_w(i)), m_l(i))
             Next i
             If bui = "基礎梁" Then Call Gir_Cig(zeKcv, b)
 
@@ -420,15 +429,18 @@ Module Module_Calc_Rc_Gir
                         Call Out_Bui_Syuukei(zeKcv, bui, "型枠", Wak_zai, "", pos, Warlv1, "m2", Wak_bai, "2", "")
                     Next p
                 End If
-                ' 増打ち: both faces of its thickness over its length (one, its underside, for 横).
+                ' 増打ち: both faces of its thickness over its length (one, its underside, for 横), in
+                ' its own 型枠材料 where the list gives it (read as Gir_Zwak).
                 For i = 0 To m_n
                     Dim nf As Integer = 2
                     If m_p(i) = "横" Then nf = 1
+                    Dim mw() As Object = {Wak_zai, "", pos, Warlv1}
+                    If Len(Trim(m_k(i))) > 0 Then Line_Analysis_IO_anderBar(m_k(i), mw, CL_No)
                     Dim Mas_bai As String = Format(Val(Format(m_t(i) * nf * m_l(i), "0.00")) * Val(bai), "0.00")
-                    prf_Flg = "  " & FixStr("増打", 6) & " " & zaimeiPos & ": " & RSet(Format(m_t(i), "0.000"), 7) & " *" & RSet(nf, 2) & " *" & RSet(Format(m_l(i), "0.00"), 6)
+                    prf_Flg = "  " & FixStr("増打", 6) & " " & FixStr(mw(0), 8) & " " & FixStr(mw(2), 8) & ": " & RSet(Format(m_t(i), "0.000"), 7) & " *" & RSet(nf, 2) & " *" & RSet(Format(m_l(i), "0.00"), 6)
                     prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Mas_bai, 8) & " m2"
                     Call Output_Line(prf_Flg)
-                    Call Out_Bui_Syuukei(zeKcv, bui, "型枠", Wak_zai, "", pos, Warlv1, "m2", Mas_bai, "2", "")
+                    Call Out_Bui_Syuukei(zeKcv, bui, "型枠", mw(0), "", mw(2), mw(3), "m2", Mas_bai, "2", "")
                 Next i
             End If
 
@@ -440,6 +452,9 @@ Module Module_Calc_Rc_Gir
             Call Gir_Har(zeKcv, Con_Fc)
             Call Gir_Hab(zeKcv)
             Call Gir_Hoj(zeKcv, Con_Fc)
+            For i = 0 To m_n
+                Call Gmas_Bar(zeKcv, Con_Fc, m_f(i), m_t(i), m_w(i), m_l(i))
+            Next i
         Next kk
     End Sub
 
@@ -671,6 +686,128 @@ Module Module_Calc_Rc_Gir
             Call Output_Line(FixStr(" ", 78) & "床付け" & FixStr(" ", 5) & "：" & bxh & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m2")
             Call Out_Bui_Syuukei(zeKcv, bui, "土工", "床付け", "", "つぼ･布堀部", "", "m2", gl, "2", "")
         End If
+    End Sub
+
+    ''' <summary>
+    ''' 地業 under a 梁増打ち member whose 基礎 is 基礎梁, as Gir_Cig takes the beam's: 捨てコン and 砕石
+    ''' over its plan width w (its thickness for 横) widened by its 地業出幅 on each side over its
+    ''' length l, its list's thicknesses and 出幅 before the condition's; 床付け over that area
+    ''' unless the beam's list or the condition says not to. Example: (0.2 + 0.1*2) * 2.0 * 0.05.
+    ''' </summary>
+    Private Sub Gmas_Cig(ByVal zeKcv As String, ByVal fu As String, ByVal w As Double, ByVal l As Double)
+        Call Gmas_Ele_Get(fu)
+        If Gmas_Kis <> "基礎梁" Then Exit Sub
+        Dim stc_t As Double = Val(IIf(Len(Trim(Gmas_Cig_Stc)) > 0, Gmas_Cig_Stc, Gj(Gj_stc_atu_gir, Gj_stc_atu_can, Gj_stc_atu_cbe))) / 1000
+        Dim sai_t As Double = Val(IIf(Len(Trim(Gmas_Cig_Sai)) > 0, Gmas_Cig_Sai, Gj(Gj_sai_atu_gir, Gj_sai_atu_can, Gj_sai_atu_cbe))) / 1000
+        Dim cig_w As Double = Val(IIf(Len(Trim(Gmas_Cig_Dew)) > 0, Gmas_Cig_Dew, Gj(Gj_chi_dew_gir, Gj_chi_dew_can, Gj_chi_dew_cbe))) / 1000
+        Dim bs As Double = (w + cig_w * 2) * l
+        Dim bxh As String = RSet(Format(w + cig_w * 2, "0.000"), 7) & " *" & RSet(Format(l, "0.00"), 7)
+        If stc_t > 0 Then
+            If Len(Trim(rc_stc_Z_zai)) <= 0 Then
+                Err_Out("err: 基礎算入層の捨ｺﾝｸﾘｰﾄ強度が未定義です。◆区分:" & no & "  符号:" & fug)
+            Else
+                Dim data(40) As Object
+                Call Line_Analysis_IO(rc_stc_Z_zai, data, 40)
+                Dim gl As String = Format(Val(Format(bs * stc_t, "0.00")) * Val(bai), "0.00")
+                Call Output_Line("  " & FixStr("増打", 6) & " " & FixStr(data(3), 8) & " " & FixStr(data(5), 4) & " " & FixStr(data(6), 3) & ": " & bxh & " *" & RSet(Format(stc_t, "0.000"), 7) & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m3")
+                Call Out_Bui_Syuukei(zeKcv, bui, IIf(Len(Trim(Fj_stc_kbn)) > 0, Fj_stc_kbn, "コンクリート"), data(3), "", data(5), data(6), "m3", gl, "2", "")
+            End If
+        End If
+        If sai_t > 0 Then
+            Dim gl As String = Format(Val(Format(bs * sai_t, "0.00")) * Val(bai), "0.00")
+            Call Output_Line("  " & FixStr("増打", 6) & " " & FixStr("砕石地業", 8) & " " & FixStr("基礎下", 4) & " " & FixStr("", 3) & ": " & bxh & " *" & RSet(Format(sai_t, "0.000"), 7) & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m3")
+            Call Out_Bui_Syuukei(zeKcv, bui, "地業", "砕石地業", "", "基礎下", "", "m3", gl, "2", "")
+        End If
+        If (stc_t > 0 Or sai_t > 0) And Gir_Toko <> "算出しない" And Gj(Gj_tok_gir, Gj_tok_can, Gj_tok_cbe) <> "拾わない" Then
+            Dim gl As String = Format(Val(Format(bs, "0.00")) * Val(bai), "0.00")
+            Call Output_Line(FixStr(" ", 78) & "床付け" & FixStr(" ", 5) & "：" & bxh & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m2")
+            Call Out_Bui_Syuukei(zeKcv, bui, "土工", "床付け", "", "つぼ･布堀部", "", "m2", gl, "2", "")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The 梁増打ち member's own bars over its length l, its section being its width w across (its
+    ''' depth for 横) by its thickness t. 軸方向補強筋: its count, else Pit2Hon of its pitch over w,
+    ''' with each end's 定着長 (plus t for 増打厚を加算). STP (by its 形状; diameter and pitch the
+    ''' beam's first when blank) at Pit2Hon of its pitch over l: each leg t plus its 母材端 定着長, its
+    ''' top w plus, for L types, its ｽﾗﾌﾞ端 定着長; ∩型 one top and two legs, L型 one of each, LL型
+    ''' two L. 腹筋 (diameter the beam's when blank): its count, else per side Pit2Hon of its pitch
+    ''' over t less both ends (as Calc_Rc_Fnd's ﾊｶﾏ筋 Z) on both sides, as Gir_Har takes them.
+    ''' 幅止筋 (diameter the beam's when blank): its 段数, else as many as the 腹筋 rows, each row as
+    ''' Gir_Hab over l, one tie as long as w. Example: ∩型 w 0.5, t 0.2, 300: 0.5 + (0.2+0.3)*2.
+    ''' </summary>
+    Private Sub Gmas_Bar(ByVal zeKcv As String, ByVal Con_Fc As Double, ByVal fu As String, ByVal t As Double, ByVal w As Double, ByVal l As Double)
+        Call Gmas_Ele_Get(fu)
+        Dim n As Integer = CInt(Val(Gmas_Hok_n))
+        If n <= 0 Then n = Pit2Hon(Val(Gmas_Hok_p) / 1000, w)
+        Call Gmas_Str(zeKcv, Con_Fc, "増打補強", Gmas_Hok_k, Gmas_Hok_z, n, l, Gmas_Hok_teL_i, IIf(Gmas_Hok_teT_i = "増打厚を加算", t, 0), Gmas_Hok_teL_j, IIf(Gmas_Hok_teT_j = "増打厚を加算", t, 0), Gmas_Hok_jnt, Gmas_Hok_jnl)
+
+        Dim k As String = Gmas_Stp_k
+        If Len(Trim(k)) <= 1 Then k = Gir_Stp_k(0)
+        Dim pit As String = Gmas_Stp_p
+        If Len(Trim(pit)) <= 0 Then pit = Gir_Stp_p(0)
+        If Len(Trim(Gmas_Stp_typ)) > 0 And Len(Trim(k)) > 1 Then
+            Dim z As String = Bar_Zai(k, Gmas_Stp_z)
+            Dim syu_kei As Double = 0
+            Call Get_Mas_Bar_kei(k, syu_kei, err_string)
+            Dim leg As Double = t + Val(Bar_Len(k, z, syu_kei, Gmas_Stp_tei_boz, Con_Fc))
+            Dim top As Double = w
+            Dim nx As Integer = 1
+            Dim ny As Integer = 2
+            If InStr(1, Gmas_Stp_typ, "L") Then top += Val(Bar_Len(k, z, syu_kei, Gmas_Stp_tei_slb, Con_Fc)) : ny = 1
+            If Gmas_Stp_typ = "LL型" Then nx = 2 : ny = 2
+            Call Bar_Output_stp(bui, zeKcv, "増打STP", k, z, Gmas_Stp_typ, nx, ny, Pit2Hon(Val(pit) / 1000, l), top, leg, "", "", bai)
+        End If
+
+        k = Gmas_Har_k
+        If Len(Trim(k)) <= 1 Then k = Gir_Har_k
+        n = CInt(Val(Gmas_Har_n))
+        If n <= 0 Then n = (Pit2Hon(Val(Gmas_Har_p) / 1000, t) - 2) * 2
+        Dim tei As String = Gmas_Har_teL
+        If Len(Trim(tei)) <= 0 Then tei = Gj(Gj_tei_har_gir, Gj_tei_har_can, Gj_tei_har_cbe)
+        Dim jl As String = Gmas_Har_jnl
+        If Len(Trim(jl)) <= 0 Then jl = Gj(Gj_jnt_har_gir, Gj_jnt_har_can, Gj_jnt_har_cbe)
+        Call Gmas_Str(zeKcv, Con_Fc, "増打腹筋", k, Gmas_Har_z, n, l, tei, 0, tei, 0, Gmas_Har_jnt, jl)
+
+        k = Gmas_Hab_k
+        If Len(Trim(k)) <= 1 Then k = Gir_Hab_k
+        If Len(Trim(k)) <= 1 Then k = Gj(Gj_hab_kei_gir, Gj_hab_kei_can, Gj_hab_kei_cbe)
+        Dim hp As Double = Val(Gj(Gj_hab_pit_gir, Gj_hab_pit_can, Gj_hab_pit_cbe)) / 1000
+        Dim dan As Integer = CInt(Val(Gmas_Hab_n))
+        If dan <= 0 Then dan = Pit2Hon(Val(Gmas_Hab_p) / 1000, t) - 2
+        If dan > 0 And hp > 0 And l > hp And Len(Trim(k)) > 1 Then
+            Call Bar_Output_Gir(bui, zeKcv, "増打幅止", k, Bar_Zai(k, Gmas_Hab_z), "", CStr(w), "", "", (Pit2Hon(hp, l) - 1) * dan, "", k, 0, bai)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' n straight bars of a 増打ち over its length l with the 定着長 (code, xxd or mm) of each end
+    ''' plus a (m), and joints as Gir_Har takes them: the list's 継手, else the bar table's, else
+    ''' 重ね継手, a lap being jl.
+    ''' </summary>
+    Private Sub Gmas_Str(ByVal zeKcv As String, ByVal Con_Fc As Double, ByVal kom As String, ByVal k As String, ByVal z As String, ByVal n As Integer,
+                         ByVal l As Double, ByVal tL As String, ByVal aL As Double, ByVal tR As String, ByVal aR As Double, ByVal jnt As String, ByVal jl As String)
+        If n <= 0 Or Len(Trim(k)) <= 1 Then Exit Sub
+        z = Bar_Zai(k, z)
+        Dim syu_kei As Double = 0
+        Call Get_Mas_Bar_kei(k, syu_kei, err_string)
+        Dim teL As String = CStr(Val(Bar_Len(k, z, syu_kei, tL, Con_Fc)) + aL)
+        Dim teR As String = CStr(Val(Bar_Len(k, z, syu_kei, tR, Con_Fc)) + aR)
+        Dim J_pit As String = jnt
+        If Len(Trim(J_pit)) <= 0 Then
+            For i As Integer = 0 To steelBar_za_gn
+                If steelBar_za_kyo(4, i) = k Then J_pit = steelBar_za_kyo(6, i) : Exit For
+            Next
+        End If
+        If Len(Trim(J_pit)) <= 0 Then J_pit = "重ね継手"
+        Dim neremas As Double = 0
+        Dim jnt_len As String = ""
+        Call Calc_Bar_Joint_kasyo("梁", syu_kei, l + Val(teL) + Val(teR), neremas)
+        If InStr(1, J_pit, "重ね") Then
+            If neremas > 0 Then jnt_len = CStr(Trim_Keta(neremas * Val(Bar_Len(k, z, syu_kei, jl, Con_Fc)), 2))
+            neremas = 0
+        End If
+        Call Bar_Output_Gir(bui, zeKcv, kom, k, z, teL, CStr(l), teR, jnt_len, n, J_pit, k, neremas, bai)
     End Sub
 
     ''' <summary>The 梁条件 column of this beam's kind: 片持梁, 小梁, else 大梁 (also 基礎梁).</summary>

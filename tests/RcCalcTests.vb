@@ -139,6 +139,38 @@ Public Class RcCalcTests
     End Sub
 
     <Fact>
+    Public Sub J41_Thickenings_on_the_side_and_with_a_signed_width_take_their_own_bars_materials_and_ground_work()
+        ' The J41 beam G1 (400x700, L 5.4) with two 梁増打ち as their screen saves them: M1 上端 D 200,
+        ' 増打幅 +100, its own Fc18 and 基礎部 formwork, 補強筋 D13 @200 (定着 200 each end, i end
+        ' 増打厚を加算), STP ∩型 D10 @250 (母材端 300), 腹筋 2-D10 (定着 100), 幅止筋 D10 1段, over
+        ' 3000; M2 側面 D 200, 増打幅 －200, 基礎 基礎梁 with 捨ｺﾝ 50, 砕石 100, 出幅 100, over 2000.
+        Dim m = {"M1|部材符号|M1|", "M1|形式|上端|", "M1|断面|200|+100||", "M1|補強筋|D13||200||||200|200|増打厚を加算|",
+            "M1|STP|∩型|D10||250|300|", "M1|腹筋|D10|||2|||100", "M1|幅止筋|D10|||1", "M1|地業|||",
+            "M1|材料|普通__Fc18__m3|普通型枠__基礎部__m2", "M2|部材符号|M2|", "M2|形式|側面|基礎梁", "M2|断面|200|－200||",
+            "M2|補強筋||||||||||", "M2|STP||||||", "M2|腹筋|||||||", "M2|幅止筋||||", "M2|地業|50|100|100", "M2|材料||"}
+        Dim inp = Gir.Concat({"G1|増打ち配置|M1|上端||||3000|", "G1|増打ち配置|M2|側面||||2000|"}).ToArray()
+        Dim c = Run(New Dictionary(Of String, String()) From {{"Gmas_Ele_Lst.dat", m}, {"RC個別梁_Input.dat", inp}})
+        Dim r = c.Rec
+        Assert.DoesNotContain("err:", c.Err)
+        ' G1 1.51; M2 as 横 in the beam depth less 200: 0.2*(0.7-0.2)*2.0 = 0.20.
+        Assert.Equal(1.71, Sum(r, "コンクリート|普通||Fc21"), 2)
+        ' M1 in its own concrete, the beam width plus 100: 0.2*(0.4+0.1)*3.0 = 0.30.
+        Assert.Equal(0.3, Sum(r, "コンクリート|普通||Fc18"), 2)
+        ' G1 8.91; M2 one face (横): 0.2*1*2.0 = 0.40.
+        Assert.Equal(9.31, Sum(r, "型枠|普通型枠||上部"), 2)
+        ' M1 both faces in its own formwork: 0.2*2*3.0 = 1.20.
+        Assert.Equal(1.2, Sum(r, "型枠|普通型枠||基礎部"), 2)
+        ' M2's 地業 under its thickness (横): (0.2 + 0.1*2) * 2.0 = 0.80 * 0.05 and * 0.1.
+        Assert.Equal(0.04, Sum(r, "地業|普通||Fc18"), 2)
+        Assert.Equal(0.08, Sum(r, "地業|砕石地業||基礎下"), 2)
+        ' M1 補強筋 Pit2Hon(0.2, 0.5) = 4 * (0.2 + 0.2 + 3.0 + 0.2) = 14.4.
+        Assert.Equal(14.4, Sum(r, "鉄筋|異形鉄筋|SD295A|D13"), 2)
+        ' G1 stirrups 61.6; M1 STP 13 @250 over 3.0 * (0.5 + (0.2+0.3)*2) = 19.5; 腹筋
+        ' 2*(0.1+3.0+0.1) = 6.4; 幅止筋 @1000 over 3.0: (4-1) * 0.5 = 1.5.
+        Assert.Equal(89.0, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)
+    End Sub
+
+    <Fact>
     Public Sub J43_Wall_150_thick_with_an_opening_deducted()
         Dim r = Kobetu("壁", Wal).Rec
         Assert.Equal(1.54, Sum(r, "コンクリート|普通||Fc21"), 2)          ' 0.15*5.4*2.3 - 0.15*1.8*1.2

@@ -147,9 +147,10 @@ Module Module_Calc_Rc_Gir
 
     ''' <summary>
     ''' Computes one beam record on every storey from sou1 to sou2: concrete b*D per section
-    ''' position and haunch, its 増打ち and a foundation beam's 地業, side formwork less the slabs
-    ''' and walls framing in and soffit formwork (none on a foundation beam), main bars with their
-    ''' anchorage, joints and cut-offs, stirrups, 腹筋, 幅止筋 and 補助筋. L is the clear length.
+    ''' position and haunch, its 増打ち and a foundation beam's GL下数量 and 地業, side formwork less
+    ''' the slabs (within its depth) and walls framing in and soffit formwork (none on a foundation
+    ''' beam), main bars with their anchorage, 機械定着, joints and cut-offs, stirrups with their
+    ''' laps, 腹筋, 幅止筋 and 補助筋, then each 増打ち's own bars. L is the clear length.
     ''' </summary>
     Private Sub RC_Gir(ByVal In_case As String)
         Dim i As Integer
@@ -359,10 +360,11 @@ Module Module_Calc_Rc_Gir
                 prf_Flg &= " *" & RSet(bai, 3) & " =" & RSet(Mas_bai, 8) & " m3"
                 Call Output_Line(prf_Flg)
                 Call Out_Bui_Syuukei(zeKcv, bui, "コンクリート", mz(0), "", mz(2), mz(3), "m3", Mas_bai, "2", "")
-                Call Gmas_Cig(zeKcv, m_f(i), IIf(m_p(i) = "横", m_t(i), m_w(i)), m_l(i))
+                Call Gmas_Ele_Get(m_f(i))
+                If Gmas_Kis = "基礎梁" Then Call Gir_Cig(zeKcv, "増打", IIf(m_p(i) = "横", m_t(i), m_w(i)), m_l(i), Gmas_Cig_Stc, Gmas_Cig_Sai, Gmas_Cig_Dew)
             Next i
             If bui = "基礎梁" And InStr(1, Gir_Gl, "算出する") > 0 Then Call Gir_Gl_Suu(zeKcv)
-            If bui = "基礎梁" Then Call Gir_Cig(zeKcv, b)
+            If bui = "基礎梁" Then Call Gir_Cig(zeKcv, "", b, uch, Gir_Cig_Stc, Gir_Cig_Sai, Gir_Cig_Dew)
 
             '---  型枠
             If InStr(1, Rc_Calc_wak, "拾わない") = 0 Then
@@ -618,29 +620,11 @@ Module Module_Calc_Rc_Gir
         For p As Integer = 0 To 2
             n = Math.Max(n, CInt(Val(Gir_Har_n(p))))
         Next p
-        If n <= 0 Or Len(Trim(k)) <= 1 Then Exit Sub
-        Dim J_pit As String = ""
-        For i As Integer = 0 To steelBar_za_gn
-            If steelBar_za_kyo(4, i) = k Then J_pit = steelBar_za_kyo(6, i) : Exit For
-        Next
-        If Len(Trim(J_pit)) <= 0 Then J_pit = "重ね継手"
-        If Len(Trim(Gir_Har_jnt)) > 0 Then J_pit = Gir_Har_jnt
-        Dim z As String = Bar_Zai(k, Gir_Har_z)
-        Dim syu_kei As Double = 0
-        Call Get_Mas_Bar_kei(k, syu_kei, err_string)
         Dim tei As String = Gir_Har_t
         If Len(Trim(tei)) <= 0 Then tei = Gj(Gj_tei_har_gir, Gj_tei_har_can, Gj_tei_har_cbe)
-        Dim te As String = Bar_Len(k, z, syu_kei, tei, Con_Fc)
-        Dim neremas As Double = 0
-        Dim jnt_len As String = ""
-        Call Calc_Bar_Joint_kasyo("梁", syu_kei, uch + Val(te) * 2, neremas)
-        If InStr(1, J_pit, "重ね") Then
-            Dim jl As String = Gir_Har_jntl
-            If Len(Trim(jl)) <= 0 Then jl = Gj(Gj_jnt_har_gir, Gj_jnt_har_can, Gj_jnt_har_cbe)
-            If neremas > 0 Then jnt_len = CStr(Trim_Keta(neremas * Val(Bar_Len(k, z, syu_kei, jl, Con_Fc)), 2))
-            neremas = 0
-        End If
-        Call Bar_Output_Gir(bui, zeKcv, "腹筋", k, z, te, CStr(uch), te, jnt_len, n, J_pit, k, neremas, bai)
+        Dim jl As String = Gir_Har_jntl
+        If Len(Trim(jl)) <= 0 Then jl = Gj(Gj_jnt_har_gir, Gj_jnt_har_can, Gj_jnt_har_cbe)
+        Call Gir_Str(zeKcv, Con_Fc, "腹筋", k, Gir_Har_z, n, uch, tei, 0, tei, 0, Gir_Har_jnt, jl)
     End Sub
 
     ''' <summary>
@@ -701,16 +685,17 @@ Module Module_Calc_Rc_Gir
 
     ''' <summary>
     ''' 地業 under a foundation beam, as Calc_Rc_Fnd takes it under a footing: 捨てコン and 砕石 over
-    ''' the beam width widened by the 地業出幅 on each side, the list's thicknesses and 出幅 before
-    ''' the condition's; 床付け over that area unless the list or the condition says not to.
-    ''' Example: (0.4 + 0.1*2) * 5.4 * 0.05 = 0.16 m3.
+    ''' the width b widened by the 地業出幅 on each side over the length l, the list's thicknesses
+    ''' and 出幅 before the condition's; 床付け over that area unless the beam's list or the
+    ''' condition says not to. A 梁増打ち member whose 基礎 is 基礎梁 takes its own the same way, over
+    ''' its width (its thickness for 横). Example: (0.4 + 0.1*2) * 5.4 * 0.05 = 0.16 m3.
     ''' </summary>
-    Private Sub Gir_Cig(ByVal zeKcv As String, ByVal b As Double)
-        Dim stc_t As Double = Val(IIf(Len(Trim(Gir_Cig_Stc)) > 0, Gir_Cig_Stc, Gj(Gj_stc_atu_gir, Gj_stc_atu_can, Gj_stc_atu_cbe))) / 1000
-        Dim sai_t As Double = Val(IIf(Len(Trim(Gir_Cig_Sai)) > 0, Gir_Cig_Sai, Gj(Gj_sai_atu_gir, Gj_sai_atu_can, Gj_sai_atu_cbe))) / 1000
-        Dim cig_w As Double = Val(IIf(Len(Trim(Gir_Cig_Dew)) > 0, Gir_Cig_Dew, Gj(Gj_chi_dew_gir, Gj_chi_dew_can, Gj_chi_dew_cbe))) / 1000
-        Dim bs As Double = (b + cig_w * 2) * uch
-        Dim bxh As String = RSet(Format(b + cig_w * 2, "0.000"), 7) & " *" & RSet(Format(uch, "0.00"), 7)
+    Private Sub Gir_Cig(ByVal zeKcv As String, ByVal kom As String, ByVal b As Double, ByVal l As Double, ByVal stc As String, ByVal sai As String, ByVal dew As String)
+        Dim stc_t As Double = Val(IIf(Len(Trim(stc)) > 0, stc, Gj(Gj_stc_atu_gir, Gj_stc_atu_can, Gj_stc_atu_cbe))) / 1000
+        Dim sai_t As Double = Val(IIf(Len(Trim(sai)) > 0, sai, Gj(Gj_sai_atu_gir, Gj_sai_atu_can, Gj_sai_atu_cbe))) / 1000
+        Dim cig_w As Double = Val(IIf(Len(Trim(dew)) > 0, dew, Gj(Gj_chi_dew_gir, Gj_chi_dew_can, Gj_chi_dew_cbe))) / 1000
+        Dim bs As Double = (b + cig_w * 2) * l
+        Dim bxh As String = RSet(Format(b + cig_w * 2, "0.000"), 7) & " *" & RSet(Format(l, "0.00"), 7)
         If stc_t > 0 Then
             If Len(Trim(rc_stc_Z_zai)) <= 0 Then
                 Err_Out("err: 基礎算入層の捨ｺﾝｸﾘｰﾄ強度が未定義です。◆区分:" & no & "  符号:" & fug)
@@ -718,50 +703,13 @@ Module Module_Calc_Rc_Gir
                 Dim data(40) As Object
                 Call Line_Analysis_IO(rc_stc_Z_zai, data, 40)
                 Dim gl As String = Format(Val(Format(bs * stc_t, "0.00")) * Val(bai), "0.00")
-                Call Output_Line("  " & FixStr("", 6) & " " & FixStr(data(3), 8) & " " & FixStr(data(5), 4) & " " & FixStr(data(6), 3) & ": " & bxh & " *" & RSet(Format(stc_t, "0.000"), 7) & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m3")
+                Call Output_Line("  " & FixStr(kom, 6) & " " & FixStr(data(3), 8) & " " & FixStr(data(5), 4) & " " & FixStr(data(6), 3) & ": " & bxh & " *" & RSet(Format(stc_t, "0.000"), 7) & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m3")
                 Call Out_Bui_Syuukei(zeKcv, bui, IIf(Len(Trim(Fj_stc_kbn)) > 0, Fj_stc_kbn, "コンクリート"), data(3), "", data(5), data(6), "m3", gl, "2", "")
             End If
         End If
         If sai_t > 0 Then
             Dim gl As String = Format(Val(Format(bs * sai_t, "0.00")) * Val(bai), "0.00")
-            Call Output_Line("  " & FixStr("", 6) & " " & FixStr("砕石地業", 8) & " " & FixStr("基礎下", 4) & " " & FixStr("", 3) & ": " & bxh & " *" & RSet(Format(sai_t, "0.000"), 7) & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m3")
-            Call Out_Bui_Syuukei(zeKcv, bui, "地業", "砕石地業", "", "基礎下", "", "m3", gl, "2", "")
-        End If
-        If (stc_t > 0 Or sai_t > 0) And Gir_Toko <> "算出しない" And Gj(Gj_tok_gir, Gj_tok_can, Gj_tok_cbe) <> "拾わない" Then
-            Dim gl As String = Format(Val(Format(bs, "0.00")) * Val(bai), "0.00")
-            Call Output_Line(FixStr(" ", 78) & "床付け" & FixStr(" ", 5) & "：" & bxh & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m2")
-            Call Out_Bui_Syuukei(zeKcv, bui, "土工", "床付け", "", "つぼ･布堀部", "", "m2", gl, "2", "")
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' 地業 under a 梁増打ち member whose 基礎 is 基礎梁, as Gir_Cig takes the beam's: 捨てコン and 砕石
-    ''' over its plan width w (its thickness for 横) widened by its 地業出幅 on each side over its
-    ''' length l, its list's thicknesses and 出幅 before the condition's; 床付け over that area
-    ''' unless the beam's list or the condition says not to. Example: (0.2 + 0.1*2) * 2.0 * 0.05.
-    ''' </summary>
-    Private Sub Gmas_Cig(ByVal zeKcv As String, ByVal fu As String, ByVal w As Double, ByVal l As Double)
-        Call Gmas_Ele_Get(fu)
-        If Gmas_Kis <> "基礎梁" Then Exit Sub
-        Dim stc_t As Double = Val(IIf(Len(Trim(Gmas_Cig_Stc)) > 0, Gmas_Cig_Stc, Gj(Gj_stc_atu_gir, Gj_stc_atu_can, Gj_stc_atu_cbe))) / 1000
-        Dim sai_t As Double = Val(IIf(Len(Trim(Gmas_Cig_Sai)) > 0, Gmas_Cig_Sai, Gj(Gj_sai_atu_gir, Gj_sai_atu_can, Gj_sai_atu_cbe))) / 1000
-        Dim cig_w As Double = Val(IIf(Len(Trim(Gmas_Cig_Dew)) > 0, Gmas_Cig_Dew, Gj(Gj_chi_dew_gir, Gj_chi_dew_can, Gj_chi_dew_cbe))) / 1000
-        Dim bs As Double = (w + cig_w * 2) * l
-        Dim bxh As String = RSet(Format(w + cig_w * 2, "0.000"), 7) & " *" & RSet(Format(l, "0.00"), 7)
-        If stc_t > 0 Then
-            If Len(Trim(rc_stc_Z_zai)) <= 0 Then
-                Err_Out("err: 基礎算入層の捨ｺﾝｸﾘｰﾄ強度が未定義です。◆区分:" & no & "  符号:" & fug)
-            Else
-                Dim data(40) As Object
-                Call Line_Analysis_IO(rc_stc_Z_zai, data, 40)
-                Dim gl As String = Format(Val(Format(bs * stc_t, "0.00")) * Val(bai), "0.00")
-                Call Output_Line("  " & FixStr("増打", 6) & " " & FixStr(data(3), 8) & " " & FixStr(data(5), 4) & " " & FixStr(data(6), 3) & ": " & bxh & " *" & RSet(Format(stc_t, "0.000"), 7) & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m3")
-                Call Out_Bui_Syuukei(zeKcv, bui, IIf(Len(Trim(Fj_stc_kbn)) > 0, Fj_stc_kbn, "コンクリート"), data(3), "", data(5), data(6), "m3", gl, "2", "")
-            End If
-        End If
-        If sai_t > 0 Then
-            Dim gl As String = Format(Val(Format(bs * sai_t, "0.00")) * Val(bai), "0.00")
-            Call Output_Line("  " & FixStr("増打", 6) & " " & FixStr("砕石地業", 8) & " " & FixStr("基礎下", 4) & " " & FixStr("", 3) & ": " & bxh & " *" & RSet(Format(sai_t, "0.000"), 7) & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m3")
+            Call Output_Line("  " & FixStr(kom, 6) & " " & FixStr("砕石地業", 8) & " " & FixStr("基礎下", 4) & " " & FixStr("", 3) & ": " & bxh & " *" & RSet(Format(sai_t, "0.000"), 7) & " *" & RSet(bai, 3) & " =" & RSet(gl, 8) & " m3")
             Call Out_Bui_Syuukei(zeKcv, bui, "地業", "砕石地業", "", "基礎下", "", "m3", gl, "2", "")
         End If
         If (stc_t > 0 Or sai_t > 0) And Gir_Toko <> "算出しない" And Gj(Gj_tok_gir, Gj_tok_can, Gj_tok_cbe) <> "拾わない" Then
@@ -778,7 +726,7 @@ Module Module_Calc_Rc_Gir
     ''' beam's first when blank) at Pit2Hon of its pitch over l: each leg t plus its 母材端 定着長, its
     ''' top w plus, for L types, its ｽﾗﾌﾞ端 定着長; ∩型 one top and two legs, L型 one of each, LL型
     ''' two L. 腹筋 (diameter the beam's when blank): its count, else per side Pit2Hon of its pitch
-    ''' over t less both ends (as Calc_Rc_Fnd's ﾊｶﾏ筋 Z) on both sides, as Gir_Har takes them.
+    ''' over t less both ends (as Calc_Rc_Fnd's ﾊｶﾏ筋 Z) on both sides, as the beam's 腹筋.
     ''' 幅止筋 (diameter the beam's when blank): its 段数, else as many as the 腹筋 rows, each row as
     ''' Gir_Hab over l, one tie as long as w. Example: ∩型 w 0.5, t 0.2, 300: 0.5 + (0.2+0.3)*2.
     ''' </summary>
@@ -786,7 +734,7 @@ Module Module_Calc_Rc_Gir
         Call Gmas_Ele_Get(fu)
         Dim n As Integer = CInt(Val(Gmas_Hok_n))
         If n <= 0 Then n = Pit2Hon(Val(Gmas_Hok_p) / 1000, w)
-        Call Gmas_Str(zeKcv, Con_Fc, "増打補強", Gmas_Hok_k, Gmas_Hok_z, n, l, Gmas_Hok_teL_i, IIf(Gmas_Hok_teT_i = "増打厚を加算", t, 0), Gmas_Hok_teL_j, IIf(Gmas_Hok_teT_j = "増打厚を加算", t, 0), Gmas_Hok_jnt, Gmas_Hok_jnl)
+        Call Gir_Str(zeKcv, Con_Fc, "増打補強", Gmas_Hok_k, Gmas_Hok_z, n, l, Gmas_Hok_teL_i, IIf(Gmas_Hok_teT_i = "増打厚を加算", t, 0), Gmas_Hok_teL_j, IIf(Gmas_Hok_teT_j = "増打厚を加算", t, 0), Gmas_Hok_jnt, Gmas_Hok_jnl)
 
         Dim k As String = Gmas_Stp_k
         If Len(Trim(k)) <= 1 Then k = Gir_Stp_k(0)
@@ -813,7 +761,7 @@ Module Module_Calc_Rc_Gir
         If Len(Trim(tei)) <= 0 Then tei = Gj(Gj_tei_har_gir, Gj_tei_har_can, Gj_tei_har_cbe)
         Dim jl As String = Gmas_Har_jnl
         If Len(Trim(jl)) <= 0 Then jl = Gj(Gj_jnt_har_gir, Gj_jnt_har_can, Gj_jnt_har_cbe)
-        Call Gmas_Str(zeKcv, Con_Fc, "増打腹筋", k, Gmas_Har_z, n, l, tei, 0, tei, 0, Gmas_Har_jnt, jl)
+        Call Gir_Str(zeKcv, Con_Fc, "増打腹筋", k, Gmas_Har_z, n, l, tei, 0, tei, 0, Gmas_Har_jnt, jl)
 
         k = Gmas_Hab_k
         If Len(Trim(k)) <= 1 Then k = Gir_Hab_k
@@ -827,12 +775,12 @@ Module Module_Calc_Rc_Gir
     End Sub
 
     ''' <summary>
-    ''' n straight bars of a 増打ち over its length l with the 定着長 (code, xxd or mm) of each end
-    ''' plus a (m), and joints as Gir_Har takes them: the list's 継手, else the bar table's, else
-    ''' 重ね継手, a lap being jl.
+    ''' n straight bars (the 腹筋, a 増打ち's) over the length l with the 定着長 (code, xxd or mm) of
+    ''' each end plus a (m), and joints as the main bars have them: the list's 継手, else the bar
+    ''' table's, else 重ね継手, a lap being jl at each joint.
     ''' </summary>
-    Private Sub Gmas_Str(ByVal zeKcv As String, ByVal Con_Fc As Double, ByVal kom As String, ByVal k As String, ByVal z As String, ByVal n As Integer,
-                         ByVal l As Double, ByVal tL As String, ByVal aL As Double, ByVal tR As String, ByVal aR As Double, ByVal jnt As String, ByVal jl As String)
+    Private Sub Gir_Str(ByVal zeKcv As String, ByVal Con_Fc As Double, ByVal kom As String, ByVal k As String, ByVal z As String, ByVal n As Integer,
+                        ByVal l As Double, ByVal tL As String, ByVal aL As Double, ByVal tR As String, ByVal aR As Double, ByVal jnt As String, ByVal jl As String)
         If n <= 0 Or Len(Trim(k)) <= 1 Then Exit Sub
         z = Bar_Zai(k, z)
         Dim syu_kei As Double = 0

@@ -105,6 +105,11 @@ Module Module_Sharing_Ele_Gir
         Gir_Bar_yol_i_dn = ""
         Gir_Bar_yol_c_dn = ""
         Gir_Bar_yol_j_dn = ""
+        Gir_Bar_jnt = ""
+        Gir_Bar_tei = ""
+        Gir_Bar_tei_i_up = "" : Gir_Bar_tei_j_up = "" : Gir_Bar_tei_i_dn = "" : Gir_Bar_tei_j_dn = ""
+        Gir_Bar_cut_i_up = "" : Gir_Bar_cut_j_up = "" : Gir_Bar_cut_i_dn = "" : Gir_Bar_cut_j_dn = ""
+        Gir_Stp_typ = "" : Gir_Stp_jnt = "" : Gir_Stp_jntl = ""
         ' Arrays declared with upper bound 2 hold three positions, so this loop must run to 2 to
         ' clear them all. Arrays with upper bound 1 are cleared in the loop below.
         For i As Short = 0 To 2
@@ -127,6 +132,7 @@ Module Module_Sharing_Ele_Gir
         Gir_Har_k = ""
         Gir_Har_z = ""
         Gir_Har_t = ""
+        Gir_Har_jnt = "" : Gir_Har_jntl = ""
         Gir_Hab_k = ""
         Gir_Hab_z = ""
         Gir_Zcon = ""

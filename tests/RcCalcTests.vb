@@ -140,14 +140,15 @@ Public Class RcCalcTests
             "FG1|RCSTPﾋﾟｯﾁ|200||", "FG1|地業||||算出する|"}
         Dim inp = {"FG1|区分番号|FG1|FG1|基礎梁|1F(基礎)|1F(基礎)|1|", "FG1|梁配置|基本ｽﾊﾟﾝ直接入力|X|FG1|200|X1|6000|X2",
             "FG1|節点配置|||||||C1|C1|||||600|5400|600||||||||"}
+        ' The plain J41 beam G1 follows and takes none of FG1's 機械定着 or laps.
         Dim r = Run(New Dictionary(Of String, String()) From {{"Gir_Ele_Lst.dat", Sample("Gir_Ele_Lst.dat").Concat(fg1).ToArray()},
-            {"RC個別梁_Input.dat", inp}}).Rec
+            {"RC個別梁_Input.dat", inp.Concat(Gir).ToArray()}}).Rec
         ' One at each L2-anchored end: top 4 through *2 + 両端 cut-offs 2*2 *1, bottom 4 through *2.
         Assert.Equal(20.0, Sum(r, "鉄筋|機械定着||D22"))
         ' Bottom 0.2 - 0.9 = -0.7 below GL, top above it: 0.4*2.7*0.7 = 0.76 per zone *2.
         Assert.Equal(1.52, Sum(r, "土工|GL下数量||ｺﾝｸﾘｰﾄ"), 2)
-        ' 28 stirrups @200 * (0.4*2 + 0.9*2) = 72.8; laps 28 * 2 legs * 40d 0.40 = 22.4.
-        Assert.Equal(95.2, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)
+        ' 28 stirrups @200 * (0.4*2 + 0.9*2) = 72.8; laps 28 * 2 legs * 40d 0.40 = 22.4; G1's 61.6.
+        Assert.Equal(156.8, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)
     End Sub
 
     <Fact>

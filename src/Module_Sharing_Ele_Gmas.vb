@@ -62,12 +62,13 @@ Module Module_Sharing_Ele_Gmas
 
 
     ''' <summary>
-    ''' Blanks every field for a new member. Gmas_Bfu, Gmas_Zcon, Gmas_Zwak and Gmas_Zero_Flg are
-    ''' not reset here, so they keep their last values.
+    ''' Blanks every field for a new member. Gmas_Bfu and Gmas_Zero_Flg are not reset here, so they
+    ''' keep their last values.
     ''' </summary>
     Sub Gmas_Ele_Clr()
         '2014-06-24 配筋の空白化　（注意）空白は入力なしを意味する
         Gmas_Com = ""
+        Gmas_Zcon = "" : Gmas_Zwak = ""
         Gmas_Kis = ""
         Gmas_pos = ""
         Gmas_Cig_Stc = ""

@@ -164,11 +164,12 @@ Public Class RcCalcTests
         ' The J41 beam G1 (400x700, L 5.4) with two 梁増打ち as their screen saves them: M1 上端 D 200,
         ' 増打幅 +100, its own Fc18 and 基礎部 formwork, 補強筋 D13 @200 (定着 200 each end, i end
         ' 増打厚を加算), STP ∩型 D10 @250 (母材端 300), 腹筋 2-D10 (定着 100), 幅止筋 D10 1段, over
-        ' 3000; M2 側面 D 200, 増打幅 －200, 基礎 基礎梁 with 捨ｺﾝ 50, 砕石 100, 出幅 100, over 2000.
+        ' 3000; M2 側面 D 200, 増打幅 －200, 基礎 基礎梁 with 捨ｺﾝ 50, 砕石 100, 出幅 100, over 2000, with
+        ' no 材料 line (the beam's materials, not M1's).
         Dim m = {"M1|部材符号|M1|", "M1|形式|上端|", "M1|断面|200|+100||", "M1|補強筋|D13||200||||200|200|増打厚を加算|",
             "M1|STP|∩型|D10||250|300|", "M1|腹筋|D10|||2|||100", "M1|幅止筋|D10|||1", "M1|地業|||",
             "M1|材料|普通__Fc18__m3|普通型枠__基礎部__m2", "M2|部材符号|M2|", "M2|形式|側面|基礎梁", "M2|断面|200|－200||",
-            "M2|補強筋||||||||||", "M2|STP||||||", "M2|腹筋|||||||", "M2|幅止筋||||", "M2|地業|50|100|100", "M2|材料||"}
+            "M2|補強筋||||||||||", "M2|STP||||||", "M2|腹筋|||||||", "M2|幅止筋||||", "M2|地業|50|100|100"}
         Dim inp = Gir.Concat({"G1|増打ち配置|M1|上端||||3000|", "G1|増打ち配置|M2|側面||||2000|"}).ToArray()
         Dim c = Run(New Dictionary(Of String, String()) From {{"Gmas_Ele_Lst.dat", m}, {"RC個別梁_Input.dat", inp}})
         Dim r = c.Rec

@@ -4,6 +4,7 @@ Partial Public Class Form_Manual_Naisou
     Inherits System.Windows.Forms.Form
 
     Private Sub DataGridView104_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView104.CellEndEdit
+        If Edit_On_New_Row(DataGridView104, e, AddressOf DataGridView104_CellEndEdit) Then Exit Sub
 
         ' Row 0 has no row above. A "*" typed there is left as text and goes on into the lookup
         ' and recalculation below.
@@ -86,6 +87,7 @@ Partial Public Class Form_Manual_Naisou
     ''' repeated in the other.
     ''' </summary>
     Private Sub DataGridView105_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView105.CellEndEdit
+        If Edit_On_New_Row(DataGridView105, e, AddressOf DataGridView105_CellEndEdit) Then Exit Sub
         If DataGridView105.CurrentCellAddress.Y > 0 Then
 
             If DataGridView105.CurrentCellAddress.X = 0 Then

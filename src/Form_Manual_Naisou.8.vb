@@ -53,6 +53,7 @@ Partial Public Class Form_Manual_Naisou
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        If Edit_On_New_Row(DataGridView1, e, AddressOf DataGridView1_CellEndEdit) Then Exit Sub
 
         If DataGridView1.CurrentCellAddress.X = 0 Then
             '   入力された区分記号をチェックする

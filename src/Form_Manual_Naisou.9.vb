@@ -187,6 +187,7 @@ Partial Public Class Form_Manual_Naisou
     ''' above, so a '*' typed in row 0 stays as typed.
     ''' </summary>
     Private Sub DataGridView101_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
         '先頭文字が*なら、真上と同じデータを入力する。
         If DataGridView101.CurrentCellAddress.Y > 0 Then
 
@@ -279,6 +280,7 @@ Partial Public Class Form_Manual_Naisou
     ''' Same steps as DataGridView101_CellEndEdit, applied to DataGridView102.
     ''' </summary>
     Private Sub DataGridView102_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView102.CellEndEdit
+        If Edit_On_New_Row(DataGridView102, e, AddressOf DataGridView102_CellEndEdit) Then Exit Sub
         '先頭文字が*なら、真上と同じデータを入力する。
         If DataGridView102.CurrentCellAddress.Y > 0 Then
 
@@ -362,6 +364,7 @@ Partial Public Class Form_Manual_Naisou
     ''' Same steps as DataGridView101_CellEndEdit, applied to DataGridView103.
     ''' </summary>
     Private Sub DataGridView103_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView103.CellEndEdit
+        If Edit_On_New_Row(DataGridView103, e, AddressOf DataGridView103_CellEndEdit) Then Exit Sub
         '先頭文字が*なら、真上と同じデータを入力する。
         If DataGridView103.CurrentCellAddress.Y > 0 Then
 

@@ -71,16 +71,7 @@ Partial Public Class Form_Manual_Rc
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         Dim i, te As Int16
-        ' Under Mono a value typed into the blank last row is stored only after this event, when the
-        ' row has become a real one: the edit is ended once more on that row then (not when it stays blank).
-        If DataGridView1.Rows(e.RowIndex).IsNewRow Then
-            BeginInvoke(Sub()
-                            If DataGridView1.Rows(e.RowIndex).IsNewRow Then Exit Sub
-                            DataGridView1.CurrentCell = DataGridView1(e.ColumnIndex, e.RowIndex)
-                            DataGridView1_CellEndEdit(sender, e)
-                        End Sub)
-            Exit Sub
-        End If
+        If Edit_On_New_Row(DataGridView1, e, AddressOf DataGridView1_CellEndEdit) Then Exit Sub
 
         If DataGridView1.CurrentCellAddress.X = 0 Then
 

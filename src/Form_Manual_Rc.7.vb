@@ -9,6 +9,7 @@ Partial Public Class Form_Manual_Rc
     ''' セル更新後、所定の処理を実行します
     ''' </summary>
     Private Sub DataGridView101_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
 
         Dim Row_xi As Short
         Dim Col_yi As Short

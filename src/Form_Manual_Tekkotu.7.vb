@@ -449,6 +449,7 @@ Partial Public Class Form_Manual_Tekkotu
     End Sub
 
     Private Sub DataGridView101_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
         Dim i As Short
         ' Row 0 has no row above, so neither the "*" copy-down nor the bolt length work runs
         ' there.

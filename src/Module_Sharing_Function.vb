@@ -346,4 +346,22 @@ line_END:
         End If
         RoundUp = ans
     End Function
+
+    ''' <summary>
+    ''' Under Mono a value typed into a grid's blank last row is stored only after CellEndEdit, once
+    ''' the row has become a real one. For an edit ended on that row this returns True and runs the
+    ''' handler again then, on the edited cell (not when the row stays blank), and puts the current
+    ''' cell back where Tab or Enter moved it unless the handler moved it.
+    ''' </summary>
+    Public Function Edit_On_New_Row(ByVal grid As DataGridView, ByVal e As DataGridViewCellEventArgs, ByVal handler As DataGridViewCellEventHandler) As Boolean
+        If Not grid.Rows(e.RowIndex).IsNewRow Then Return False
+        grid.BeginInvoke(Sub()
+                             If e.RowIndex >= grid.RowCount OrElse grid.Rows(e.RowIndex).IsNewRow Then Exit Sub
+                             Dim moved As DataGridViewCell = grid.CurrentCell
+                             grid.CurrentCell = grid(e.ColumnIndex, e.RowIndex)
+                             handler(grid, e)
+                             If moved IsNot Nothing AndAlso moved.DataGridView Is grid AndAlso grid.CurrentCell Is grid(e.ColumnIndex, e.RowIndex) Then grid.CurrentCell = moved
+                         End Sub)
+        Return True
+    End Function
 End Module

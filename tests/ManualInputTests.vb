@@ -205,14 +205,35 @@ Public Class ManualInputTests
     <Theory>
     <InlineData(GetType(Form_Manual_Rc), 0, "ＲＣ_Input.dat")>
     <InlineData(GetType(Form_Manual_Tekkotu), 1, "鉄骨_Input.dat")>
+    <InlineData(GetType(Form_Manual_Naisou), 3, "内装_Input.dat")>
     Public Sub A_kubun_typed_into_the_blank_row_is_added_and_saved(form As Type, kbn As Short, data As String)
         Dim t = MasterScreenTests.Sample()
         Dim f = Open(form, kbn)
-        Ui.Type(C(Of DataGridView)(f, "DataGridView1"), 0, 0, "5")
+        Dim g = C(Of DataGridView)(f, "DataGridView1")
+        Ui.Type(g, 0, 0, "5")
         Application.DoEvents()
         Assert.False(Dialogs.Saw("区分番号が空白です"))
+        Assert.Equal(1, g.CurrentCellAddress.Y)
         MasterScreenTests.Close(f)
         Assert.StartsWith("5|区分番号|5|", File.ReadAllText(t.InWork("サンプル", data)))
+    End Sub
+
+    <Theory>
+    <InlineData(GetType(Form_Manual_Rc), 0, "1,柱,C1,1F,1F,2", 6, "ＲＣ_Input.dat", "|2.0*3.5||7.00|14.00|")>
+    <InlineData(GetType(Form_Manual_Tekkotu), 1, "1,梁,G1,2F,2F,2", 7, "鉄骨_Input.dat", "|2.0*3.5||7.00|14.00|")>
+    <InlineData(GetType(Form_Manual_Naisou), 3, "1,事務室,1F,1", 3, "内装_Input.dat", "|計||7.00|7.00|")>
+    Public Sub J35_J44_J51_A_line_typed_into_the_blank_row_is_computed_when_its_edit_ends(form As Type, kbn As Short, kubunRow As String, formula As Integer, data As String, saved As String)
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(form, kbn)
+        Dim g = Kubun(f, kubunRow)
+        If kbn = 3 Then Lines(f, g, {"事務室", "内装", "ﾌﾛｰﾘﾝｸﾞ張り", "", "m2"})
+        For Each line In If(kbn = 3, {"2.0*3.5", "計"}, {"2.0*3.5"})
+            Ui.Type(g, g.RowCount - 1, formula, line)
+            Application.DoEvents()
+        Next
+        Assert.Equal(g.RowCount - 1, g.CurrentCellAddress.Y)
+        MasterScreenTests.Close(f)
+        Assert.Contains(saved, File.ReadAllText(t.InWork("サンプル", data)))
     End Sub
 
     <Theory>

@@ -260,8 +260,9 @@ Module Module_Calc_Rc_Gir
 
         ' 増打ち配置: the 梁増打ち member (list) gives its position (its 側面 is 横) and, where the row
         ' is blank, its thickness D, width B and length; a blank row thickness on top is its 天端ﾚﾍﾞﾙ
-        ' less the beam's, then D; a blank width is the beam width (its depth for 横), which a list
-        ' width with a leading ＋/－ (+/-) widens or narrows; a blank length L. Example: +100 on 400.
+        ' less the beam's, then D; a blank width is the list's; a row or list width with a leading
+        ' ＋/－ (+/-) widens or narrows the beam width (its depth for 横), and a blank one is that
+        ' width; a blank length L. Example: +100 on 400.
         Dim m_n As Integer = -1
         Dim m_t(m_r.Length), m_w(m_r.Length), m_l(m_r.Length) As Double
         Dim m_p(m_r.Length), m_f(m_r.Length), m_c(m_r.Length), m_k(m_r.Length) As String
@@ -286,7 +287,8 @@ Module Module_Calc_Rc_Gir
             m_t(m_n) = Val(md(5)) / 1000
             If m_t(m_n) <= 0 And m_p(m_n) = "上端" And Len(Trim(md(4))) > 0 Then m_t(m_n) = (Val(md(4)) - glv) / 1000
             If m_t(m_n) <= 0 Then m_t(m_n) = Val(Gmas_dd(g)) / 1000
-            m_w(m_n) = Val(md(6)) / 1000
+            Dim rb As String = Replace(Replace(Trim(md(6)), "＋", "+"), "－", "-")
+            m_w(m_n) = Val(rb) / 1000 + IIf(Left(rb, 1) = "+" Or Left(rb, 1) = "-", IIf(m_p(m_n) = "横", d, b), 0)
             Dim mb As String = Replace(Replace(Trim(Gmas_bb(g)), "＋", "+"), "－", "-")
             If m_w(m_n) <= 0 Then m_w(m_n) = Val(mb) / 1000 + IIf(Left(mb, 1) = "+" Or Left(mb, 1) = "-", IIf(m_p(m_n) = "横", d, b), 0)
             If m_w(m_n) <= 0 Then m_w(m_n) = IIf(m_p(m_n) = "横", d, b)

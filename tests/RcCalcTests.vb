@@ -159,18 +159,21 @@ Public Class RcCalcTests
         Assert.Contains("2F|床|鉄筋|異形鉄筋|SD295A|D13||m|131.60|2|鉄筋数量", r)   ' short bottom: 28 @200 * (4.4+0.15*2)
     End Sub
 
-    <Fact>
-    Public Sub J41_Thickenings_on_the_side_and_with_a_signed_width_take_their_own_bars_materials_and_ground_work()
+    <Theory>
+    <InlineData("", "", "", "")>
+    <InlineData("200", "+100", "200", "－200")>
+    Public Sub J41_Thickenings_on_the_side_and_with_a_signed_width_take_their_own_bars_materials_and_ground_work(d1 As String, b1 As String, d2 As String, b2 As String)
         ' The J41 beam G1 (400x700, L 5.4) with two 梁増打ち as their screen saves them: M1 上端 D 200,
         ' 増打幅 +100, its own Fc18 and 基礎部 formwork, 補強筋 D13 @200 (定着 200 each end, i end
         ' 増打厚を加算), STP ∩型 D10 @250 (母材端 300), 腹筋 2-D10 (定着 100), 幅止筋 D10 1段, over
         ' 3000; M2 側面 D 200, 増打幅 －200, 基礎 基礎梁 with 捨ｺﾝ 50, 砕石 100, 出幅 100, over 2000, with
-        ' no 材料 line (the beam's materials, not M1's).
+        ' no 材料 line (the beam's materials, not M1's). Each is typed with D and 幅 left blank, or
+        ' picked from the 個別RC 梁 list, which copies the list's D and signed 幅 into the row.
         Dim m = {"M1|部材符号|M1|", "M1|形式|上端|", "M1|断面|200|+100||", "M1|補強筋|D13||200||||200|200|増打厚を加算|",
             "M1|STP|∩型|D10||250|300|", "M1|腹筋|D10|||2|||100", "M1|幅止筋|D10|||1", "M1|地業|||",
             "M1|材料|普通__Fc18__m3|普通型枠__基礎部__m2", "M2|部材符号|M2|", "M2|形式|側面|基礎梁", "M2|断面|200|－200||",
             "M2|補強筋||||||||||", "M2|STP||||||", "M2|腹筋|||||||", "M2|幅止筋||||", "M2|地業|50|100|100"}
-        Dim inp = Gir.Concat({"G1|増打ち配置|M1|上端||||3000|", "G1|増打ち配置|M2|側面||||2000|"}).ToArray()
+        Dim inp = Gir.Concat({$"G1|増打ち配置|M1|上端||{d1}|{b1}|3000|", $"G1|増打ち配置|M2|側面||{d2}|{b2}|2000|"}).ToArray()
         Dim c = Run(New Dictionary(Of String, String()) From {{"Gmas_Ele_Lst.dat", m}, {"RC個別梁_Input.dat", inp}})
         Dim r = c.Rec
         Assert.DoesNotContain("err:", c.Err)
@@ -247,6 +250,10 @@ Public Class RcCalcTests
         f.Combo_rc_syu.SelectedItem = "ｉ端･中央･ｊ端"
         f.ps0.Focus() : Application.DoEvents()
         Assert.Equal({"ｉ端", "中央", "ｊ端"}, {f.ps0.Text, f.ps1.Text, f.ps2.Text})
+        ' The steel layout names its positions alike.
+        f.Combo_Ste_syu.Focus() : Application.DoEvents()
+        f.Combo_Ste_syu.SelectedItem = "ｉ端･中央･ｊ端"
+        Assert.Equal({"ｉ端", "中央", "ｊ端"}, {f.ss0.Text, f.ss1.Text, f.ss2.Text})
         For Each c In {"bb0|400", "dd0|900", "dd1|700", "dd2|800", "bar_k|D22", "up_n0|4", "dn_n0|4", "stp_k0|D10", "stp_p0|100", "stp_k1|D10", "stp_p1|200"}
             f.Controls.Find(c.Split("|"c)(0), True)(0).Text = c.Split("|"c)(1)
         Next

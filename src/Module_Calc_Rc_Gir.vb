@@ -287,10 +287,11 @@ Module Module_Calc_Rc_Gir
             m_t(m_n) = Val(md(5)) / 1000
             If m_t(m_n) <= 0 And m_p(m_n) = "上端" And Len(Trim(md(4))) > 0 Then m_t(m_n) = (Val(md(4)) - glv) / 1000
             If m_t(m_n) <= 0 Then m_t(m_n) = Val(Gmas_dd(g)) / 1000
-            Dim rb As String = Replace(Replace(Trim(md(6)), "＋", "+"), "－", "-")
-            m_w(m_n) = Val(rb) / 1000 + IIf(Left(rb, 1) = "+" Or Left(rb, 1) = "-", IIf(m_p(m_n) = "横", d, b), 0)
-            Dim mb As String = Replace(Replace(Trim(Gmas_bb(g)), "＋", "+"), "－", "-")
-            If m_w(m_n) <= 0 Then m_w(m_n) = Val(mb) / 1000 + IIf(Left(mb, 1) = "+" Or Left(mb, 1) = "-", IIf(m_p(m_n) = "横", d, b), 0)
+            For Each wb As String In {md(6), Gmas_bb(g)}
+                wb = Replace(Replace(Trim(wb), "＋", "+"), "－", "-")
+                m_w(m_n) = Val(wb) / 1000 + IIf(Left(wb, 1) = "+" Or Left(wb, 1) = "-", IIf(m_p(m_n) = "横", d, b), 0)
+                If m_w(m_n) > 0 Then Exit For
+            Next wb
             If m_w(m_n) <= 0 Then m_w(m_n) = IIf(m_p(m_n) = "横", d, b)
             m_l(m_n) = Val(md(7)) / 1000
             If m_l(m_n) <= 0 Then m_l(m_n) = Val(Gmas_ll(g)) / 1000

@@ -117,6 +117,7 @@ Partial Public Class Form_Check_List2
     ''' nor recalculated.
     ''' </summary>
     Private Sub DataGridView_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit, DataGridView2.CellEndEdit, DataGridView3.CellEndEdit, DataGridView4.CellEndEdit, DataGridView5.CellEndEdit, DataGridView6.CellEndEdit, DataGridView7.CellEndEdit
+        If Edit_On_New_Row(CType(sender, DataGridView), e, AddressOf DataGridView_CellEndEdit) Then Exit Sub
         'セル編集確定後に発生する。
         Select Case TabPage.SelectedIndex
             Case 0

@@ -771,9 +771,10 @@ Public Class Form_Cig_Ele
 
     End Sub
     Private Sub DataGridView101_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
 
         ' Row 0 has no row above, so "*" is handled only from row 1 on. A "*" in column 0 copies
-        ' the whole row above up to HiroiGrid_Col_n. In any other column it copies only that cell
+        ' the whole row above up to Grid101_Col_n, this grid's last column. In any other column it copies only that cell
         ' from the row above.
         If DataGridView101.CurrentCellAddress.Y > 0 Then
             If DataGridView101.CurrentCellAddress.X = 0 Then
@@ -781,7 +782,7 @@ Public Class Form_Cig_Ele
                 wk = Mid(DataGridView101.Item(DataGridView101.CurrentCellAddress.X, DataGridView101.CurrentCellAddress.Y).Value, 1, 1)
                 If wk = "*" Then
                     Dim i As Short
-                    For i = 0 To HiroiGrid_Col_n
+                    For i = 0 To Grid101_Col_n
                         DataGridView101.Item(i, DataGridView101.CurrentCellAddress.Y).Value = DataGridView101.Item(i, DataGridView101.CurrentCellAddress.Y - 1).Value
                     Next
                 End If

@@ -258,6 +258,7 @@ Err_:
 		End If
 	End Sub
 	Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+		If Edit_On_New_Row(DataGridView1, e, AddressOf DataGridView1_CellEndEdit) Then Exit Sub
 		Dim Sr_nam As String
 		Dim wData_Nam As String
 		Dim wData_Dir As String

@@ -75,6 +75,7 @@ Partial Public Class Form_Flo_Ele
 		Pict1.Invalidate()
 	End Sub
 	Private Sub DataGridView_Cbe_CellEndEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_Cbe.CellEndEdit
+		If Edit_On_New_Row(DataGridView_Cbe, e, AddressOf DataGridView_Cbe_CellEndEdit) Then Exit Sub
 		' Mid with only a start of 1 returns the whole string, so the test is for a key cell that
 		' is exactly "*". Row 0 is excluded because the row above is copied.
 		If Mid(DataGridView_Cbe.Item(0, Grid_Cbe_Cell_Y).Value, 1) = "*" And Grid_Cbe_Cell_Y > 0 Then
@@ -130,6 +131,7 @@ Partial Public Class Form_Flo_Ele
 		Pict1.Invalidate()
 	End Sub
 	Private Sub DataGridView_Slb_CellEndEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_Slb.CellEndEdit
+		If Edit_On_New_Row(DataGridView_Slb, e, AddressOf DataGridView_Slb_CellEndEdit) Then Exit Sub
 		If Mid(DataGridView_Slb.Item(0, Grid_Slb_Cell_Y).Value, 1) = "*" And Grid_Slb_Cell_Y > 0 Then
 			Dim n As Integer
 			For n = 0 To Grid_Slb_Col_n

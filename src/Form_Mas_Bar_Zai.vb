@@ -149,6 +149,7 @@ Public Class Form_Mas_Bar_Zai
 #Region "<Grid101_CellEndEdit>"
 
     Private Sub DataGridView101_CellEndEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
         Dim Col_ As Int16
         ' Typing "*" in the first column copies every column from the row above, which also
         ' overwrites the "*". The first row is skipped because it has no row above.

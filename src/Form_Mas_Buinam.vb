@@ -619,6 +619,7 @@ Public Class Form_Mas_Buinam
     '                       データグリッド101　セル終了編集操作処理
     '******************************************************************************
     Private Sub DataGridView101_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
         Dim Colu As Int16 '列
         If DataGridView101.CurrentCellAddress.Y <= 0 Then Exit Sub                              '先頭行は除外
         If DataGridView101.CurrentCellAddress.X <> 0 Then Exit Sub                              '対象列チェック
@@ -643,6 +644,7 @@ Public Class Form_Mas_Buinam
     '                       データグリッド102　セル終了編集操作処理
     '******************************************************************************
     Private Sub DataGridView102_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView102.CellEndEdit
+        If Edit_On_New_Row(DataGridView102, e, AddressOf DataGridView102_CellEndEdit) Then Exit Sub
         Dim Colu As Int16 '列
         If DataGridView102.CurrentCellAddress.Y <= 0 Then Exit Sub                              '先頭行は除外
         If DataGridView102.CurrentCellAddress.X <> 0 Then Exit Sub                              '対象列チェック
@@ -667,6 +669,7 @@ Public Class Form_Mas_Buinam
     '                       データグリッド103　セル終了編集操作処理
     '******************************************************************************
     Private Sub DataGridView103_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView103.CellEndEdit
+        If Edit_On_New_Row(DataGridView103, e, AddressOf DataGridView103_CellEndEdit) Then Exit Sub
         Dim Colu As Int16 '列
         If DataGridView103.CurrentCellAddress.Y <= 0 Then Exit Sub                              '先頭行は除外
         If DataGridView103.CurrentCellAddress.X <> 0 Then Exit Sub                              '対象列チェック
@@ -692,6 +695,7 @@ Public Class Form_Mas_Buinam
     '                       データグリッド104　セル終了編集操作処理
     '******************************************************************************
     Private Sub DataGridView104_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView104.CellEndEdit
+        If Edit_On_New_Row(DataGridView104, e, AddressOf DataGridView104_CellEndEdit) Then Exit Sub
         Dim Colu As Int16 '列
         If DataGridView104.CurrentCellAddress.Y <= 0 Then Exit Sub                              '先頭行は除外
         If DataGridView104.CurrentCellAddress.X <> 0 Then Exit Sub                              '対象列チェック
@@ -716,6 +720,7 @@ Public Class Form_Mas_Buinam
     '                       データグリッド105　セル終了編集操作処理
     '******************************************************************************
     Private Sub DataGridView105_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView105.CellEndEdit
+        If Edit_On_New_Row(DataGridView105, e, AddressOf DataGridView105_CellEndEdit) Then Exit Sub
         Dim Colu As Int16 '列
         If DataGridView105.CurrentCellAddress.Y <= 0 Then Exit Sub                              '先頭行は除外
         If DataGridView105.CurrentCellAddress.X <> 0 Then Exit Sub                              '対象列チェック

@@ -342,6 +342,7 @@ Partial Public Class Form_Mas_Buinam_kutai
 
     Private Sub Rc_View_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) _
                                                         Handles Rc_View.CellEndEdit
+        If Edit_On_New_Row(Rc_View, e, AddressOf Rc_View_CellEndEdit) Then Exit Sub
         Dim r, c As Short
         Dim ss As String = ""
         Dim flag As Boolean = False
@@ -499,6 +500,7 @@ RC_FOR_out:
 
     Private Sub S_View_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) _
                                                     Handles S_View.CellEndEdit
+        If Edit_On_New_Row(S_View, e, AddressOf S_View_CellEndEdit) Then Exit Sub
 
         Dim r, c As Short
         Dim ss As String = ""

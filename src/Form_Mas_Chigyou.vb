@@ -135,6 +135,7 @@ Public Class Form_Mas_Chigyou
     End Sub
 
     Private Sub DataGridView301_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView301.CellEndEdit
+        If Edit_On_New_Row(DataGridView301, e, AddressOf DataGridView301_CellEndEdit) Then Exit Sub
         If DataGridView301.CurrentCellAddress.Y > 0 Then
             If DataGridView301.CurrentCellAddress.X = 0 Then
                 ' Typing "*" in column 0 copies every column of the row above into this row. Row 0

@@ -163,6 +163,7 @@ Public Class Form_Mas_Concrete
     End Sub
 
     Private Sub DataGridView301_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView301.CellEndEdit
+        If Edit_On_New_Row(DataGridView301, e, AddressOf DataGridView301_CellEndEdit) Then Exit Sub
 
         Dim i, ii As Int16
 

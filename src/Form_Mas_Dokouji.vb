@@ -170,6 +170,7 @@ Public Class Form_Mas_Dokouji
     Private Grid301_Col_n As Short = 11                 'ｸﾞﾘｯﾄﾞ列行数
     'セルの値が変更され、フォーカスが移った時に集計処理
     Private Sub DataGridView301_CellEndEdit(ByVal sender As System.Object, e As DataGridViewCellEventArgs) Handles DataGridView301.CellEndEdit
+        If Edit_On_New_Row(DataGridView301, e, AddressOf DataGridView301_CellEndEdit) Then Exit Sub
         '現在セルの位置
         If Me.DataGridView301.CurrentCellAddress.Y > 0 Then
             If Me.DataGridView301.CurrentCellAddress.X = 0 Then

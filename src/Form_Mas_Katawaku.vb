@@ -162,6 +162,7 @@ Public Class Form_Mas_Katawaku
     End Sub
 
     Private Sub DataGridView301_CellEndEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView301.CellEndEdit
+        If Edit_On_New_Row(DataGridView301, e, AddressOf DataGridView301_CellEndEdit) Then Exit Sub
         '"*  "緩み-----------------------
         If DataGridView301.CurrentCellAddress.Y > 0 Then
             If DataGridView301.CurrentCellAddress.X = 0 Then

@@ -205,6 +205,7 @@ Public Class Form_Mas_Kojkbn
     End Sub
 
     Private Sub DataGridView101_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
 
         Dim masNam As String = Trim(DataGridView101.Item(0, DataGrid101_Cell_Y).Value)
         Select Case DataGrid101_Cell_X

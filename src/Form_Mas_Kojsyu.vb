@@ -198,6 +198,7 @@ Public Class Form_Mas_Kojsyu
     '　 グリッド101　データ入力
     '********************************************************************************
     Private Sub DataGridView101_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
 
         ' The name is read from the edited row whatever column was edited.
         Dim w_kBN As String = Trim(DataGridView101(0, DataGrid101_Cell_Y).Value)

@@ -444,32 +444,27 @@ Public Class Form_Mas_Koumoku
         Select Case TabControl1.SelectedIndex
             Case 0
                 If DataGridView101.CurrentRow.IsNewRow Then
-                    DataGridView101.Rows.Add()            '空白行だったらプラスする。
-                    If DataGrid101_Cell_Y > 0 Then DataGrid101_Cell_Y -= 1
+                    DataGrid101_Cell_Y = DataGridView101.Rows.Add()            '空白行だったらプラスする。
                 End If
                 DataGridView101(DataGridView101.CurrentCellAddress.X, DataGrid101_Cell_Y).Value = Select_Item
             Case 1
                 If DataGridView102.CurrentRow.IsNewRow Then
-                    DataGridView102.Rows.Add()            '空白行だったらプラスする。
-                    If DataGrid102_Cell_Y > 0 Then DataGrid102_Cell_Y -= 1
+                    DataGrid102_Cell_Y = DataGridView102.Rows.Add()            '空白行だったらプラスする。
                 End If
                 DataGridView102(DataGridView102.CurrentCellAddress.X, DataGrid102_Cell_Y).Value = Select_Item
             Case 2
                 If DataGridView103.CurrentRow.IsNewRow Then
-                    DataGridView103.Rows.Add()            '空白行だったらプラスする。
-                    If DataGrid103_Cell_Y > 0 Then DataGrid103_Cell_Y -= 1
+                    DataGrid103_Cell_Y = DataGridView103.Rows.Add()            '空白行だったらプラスする。
                 End If
                 DataGridView103(DataGridView103.CurrentCellAddress.X, DataGrid103_Cell_Y).Value = Select_Item
             Case 3
                 If DataGridView104.CurrentRow.IsNewRow Then
-                    DataGridView104.Rows.Add()            '空白行だったらプラスする。
-                    If DataGrid104_Cell_Y > 0 Then DataGrid104_Cell_Y -= 1
+                    DataGrid104_Cell_Y = DataGridView104.Rows.Add()            '空白行だったらプラスする。
                 End If
                 DataGridView104(DataGridView104.CurrentCellAddress.X, DataGrid104_Cell_Y).Value = Select_Item
             Case 4
                 If DataGridView105.CurrentRow.IsNewRow Then
-                    DataGridView105.Rows.Add()            '空白行だったらプラスする。
-                    If DataGrid105_Cell_Y > 0 Then DataGrid105_Cell_Y -= 1
+                    DataGrid105_Cell_Y = DataGridView105.Rows.Add()            '空白行だったらプラスする。
                 End If
                 DataGridView105(DataGridView105.CurrentCellAddress.X, DataGrid105_Cell_Y).Value = Select_Item
         End Select
@@ -480,6 +475,7 @@ Public Class Form_Mas_Koumoku
 
 #Region "〇　DataGridView100の各セルで　＊印は、上と同じ"
     Private Sub DataGridView101_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
         ' Row 0 has no row above it to copy from.
         If DataGridView101.CurrentCellAddress.Y <= 0 Then Exit Sub            '０行より上には出来ない
         If DataGridView101.CurrentCellAddress.X <> 0 Then Exit Sub            '変更したｾﾙ(列)「０」以外は次に処理するｾﾙ１つ前のセルをコピー
@@ -524,6 +520,7 @@ Public Class Form_Mas_Koumoku
     End Sub
 
     Private Sub DataGridView102_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView102.CellEndEdit
+        If Edit_On_New_Row(DataGridView102, e, AddressOf DataGridView102_CellEndEdit) Then Exit Sub
         If DataGridView102.CurrentCellAddress.Y <= 0 Then Exit Sub            '０行より上には出来ない
         If DataGridView102.CurrentCellAddress.X <> 0 Then Exit Sub            '変更したｾﾙ(列)「０」以外は次に処理するｾﾙ１つ前のセルをコピー
         ' Same "*" rule as DataGridView101_CellEndEdit.
@@ -555,6 +552,7 @@ Public Class Form_Mas_Koumoku
     End Sub
 
     Private Sub DataGridView103_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView103.CellEndEdit
+        If Edit_On_New_Row(DataGridView103, e, AddressOf DataGridView103_CellEndEdit) Then Exit Sub
         If DataGridView103.CurrentCellAddress.Y <= 0 Then Exit Sub            '０行より上には出来ない
         If DataGridView103.CurrentCellAddress.X <> 0 Then Exit Sub            '変更したｾﾙ(列)「０」以外は次に処理するｾﾙ１つ前のセルをコピー
         ' Same "*" rule as DataGridView101_CellEndEdit.
@@ -586,6 +584,7 @@ Public Class Form_Mas_Koumoku
     End Sub
 
     Private Sub DataGridView104_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView104.CellEndEdit
+        If Edit_On_New_Row(DataGridView104, e, AddressOf DataGridView104_CellEndEdit) Then Exit Sub
         If DataGridView104.CurrentCellAddress.Y <= 0 Then Exit Sub            '０行より上には出来ない
         If DataGridView104.CurrentCellAddress.X <> 0 Then Exit Sub            '変更したｾﾙ(列)「０」以外は次に処理するｾﾙ１つ前のセルをコピー
         ' Same "*" rule as DataGridView101_CellEndEdit.
@@ -617,6 +616,7 @@ Public Class Form_Mas_Koumoku
     End Sub
 
     Private Sub DataGridView105_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView105.CellEndEdit
+        If Edit_On_New_Row(DataGridView105, e, AddressOf DataGridView105_CellEndEdit) Then Exit Sub
         If DataGridView105.CurrentCellAddress.Y <= 0 Then Exit Sub            '０行より上には出来ない
         If DataGridView105.CurrentCellAddress.X <> 0 Then Exit Sub            '変更したｾﾙ(列)「０」以外は次に処理するｾﾙ１つ前のセルをコピー
         ' Same "*" rule as DataGridView101_CellEndEdit.

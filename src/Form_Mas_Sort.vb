@@ -518,6 +518,7 @@ Public Class Form_Mas_Sort
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        If Edit_On_New_Row(DataGridView1, e, AddressOf DataGridView1_CellEndEdit) Then Exit Sub
         If DataGridView1.CurrentCellAddress.Y > 0 Then
             If DataGridView1.CurrentCellAddress.X = 0 Then
                 ' Typing * in column 0 copies every column of the row above into this row. The row
@@ -532,6 +533,7 @@ Public Class Form_Mas_Sort
         End If
     End Sub
     Private Sub DataGridView2_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellEndEdit
+        If Edit_On_New_Row(DataGridView2, e, AddressOf DataGridView2_CellEndEdit) Then Exit Sub
         If DataGridView2.CurrentCellAddress.Y > 0 Then
             If DataGridView2.CurrentCellAddress.X = 0 Then
                 If Trim(DataGridView2.Item(0, DataGrid2_Cell_Y).Value) = "*" Then
@@ -543,6 +545,7 @@ Public Class Form_Mas_Sort
         End If
     End Sub
     Private Sub DataGridView3_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView3.CellEndEdit
+        If Edit_On_New_Row(DataGridView3, e, AddressOf DataGridView3_CellEndEdit) Then Exit Sub
         If DataGridView3.CurrentCellAddress.Y > 0 Then
             If DataGridView3.CurrentCellAddress.X = 0 Then
                 If Trim(DataGridView3.Item(0, DataGrid3_Cell_Y).Value) = "*" Then
@@ -554,6 +557,7 @@ Public Class Form_Mas_Sort
         End If
     End Sub
     Private Sub DataGridView4_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView4.CellEndEdit
+        If Edit_On_New_Row(DataGridView4, e, AddressOf DataGridView4_CellEndEdit) Then Exit Sub
         If DataGridView4.CurrentCellAddress.Y > 0 Then
             If DataGridView4.CurrentCellAddress.X = 0 Then
                 If Trim(DataGridView4.Item(0, DataGrid4_Cell_Y).Value) = "*" Then

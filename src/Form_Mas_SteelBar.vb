@@ -200,6 +200,7 @@ Public Class Form_Mas_SteelBar
     ''' <para>区分に * が入力されたら、前行の内容をコピー</para>
     ''' </summary>
     Private Sub DataGridView301_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView301.CellEndEdit
+        If Edit_On_New_Row(DataGridView301, e, AddressOf DataGridView301_CellEndEdit) Then Exit Sub
         With DataGridView301
             '内容により編集内容コピー
             '区分に * 入力後 -->その前の行の内容 コピー

@@ -284,6 +284,7 @@ Public Class Form_Mas_Steel_Kata
 
 
     Private Sub DataGridView301_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView301.CellEndEdit
+        If Edit_On_New_Row(DataGridView301, e, AddressOf DataGridView301_CellEndEdit) Then Exit Sub
         Dim kan As Short
         ' Row 0 is excluded because there is no row above it to copy from.
         If DataGridView301.CurrentCellAddress.Y > 0 Then

@@ -106,6 +106,7 @@ Next_X:
         DataGrid101_Cell_Y = DataGridView101.CurrentCellAddress.Y
     End Sub
     Private Sub DataGridView101_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
         ' The first row has no row above it to copy from.
         If DataGridView101.CurrentCellAddress.Y <= 0 Then Exit Sub
         If DataGridView101.CurrentCellAddress.X <> 0 Then Exit Sub

@@ -145,6 +145,7 @@ Public Class Form_Mas_Tannam
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        If Edit_On_New_Row(DataGridView1, e, AddressOf DataGridView1_CellEndEdit) Then Exit Sub
         Dim n As Short
 
         If Me.DataGridView1.CurrentCellAddress.Y > 0 Then

@@ -570,6 +570,7 @@ Partial Public Class Form_Operation_execution
     End Sub
 
     Private Sub DataGridView11_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView11.CellEndEdit
+        If Edit_On_New_Row(DataGridView11, e, AddressOf DataGridView11_CellEndEdit) Then Exit Sub
         Call Calc_keisan()
         Call Put_sougou_matome()
     End Sub

@@ -325,6 +325,7 @@ J2000:
     '*　備考　　　：
     '***********************************************************
     Private Sub DataGridView1_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        If Edit_On_New_Row(DataGridView1, e, AddressOf DataGridView1_CellEndEdit) Then Exit Sub
         Dim i As Short
         Dim flg As Boolean
 

@@ -100,6 +100,7 @@ Partial Public Class Form_RcKobetu_Gir
 
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        If Edit_On_New_Row(DataGridView1, e, AddressOf DataGridView1_CellEndEdit) Then Exit Sub
         Dim cols As Short
 
         If Me.DataGridView1.CurrentCellAddress.X = 0 Then

@@ -391,6 +391,7 @@ Partial Public Class Form_RcKobetu_Gir
     End Sub
 
     Private Sub DataGridView_Gmas_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_Gmas.CellEndEdit
+        If Edit_On_New_Row(DataGridView_Gmas, e, AddressOf DataGridView_Gmas_CellEndEdit) Then Exit Sub
         Call Put_Data()
     End Sub
 
@@ -399,6 +400,7 @@ Partial Public Class Form_RcKobetu_Gir
     End Sub
 
     Private Sub DataGridView_Slb_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_Slb.CellEndEdit
+        If Edit_On_New_Row(DataGridView_Slb, e, AddressOf DataGridView_Slb_CellEndEdit) Then Exit Sub
         Call Put_Data()
     End Sub
 

@@ -10,6 +10,7 @@ Partial Public Class Form_RcKobetu_Wpl
     '-------------------------------------------------
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        If Edit_On_New_Row(DataGridView1, e, AddressOf DataGridView1_CellEndEdit) Then Exit Sub
         Dim i As Short
         ' セルの入力終了の時に行う処理 入力せず移動のとき
         If DataGridView1.CurrentCellAddress.X = 0 Then

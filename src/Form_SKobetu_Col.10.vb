@@ -183,6 +183,7 @@ Partial Public Class Form_SKobetu_Col
 
 #Region "DataGridView2_CellEndEdit"
     Private Sub DataGridView2_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellEndEdit
+        If Edit_On_New_Row(DataGridView2, e, AddressOf DataGridView2_CellEndEdit) Then Exit Sub
         Dim i As Short
         'ブロック"*"
         If DataGridView2.CurrentCellAddress.Y > 0 Then
@@ -452,6 +453,7 @@ Partial Public Class Form_SKobetu_Col
 
 #Region "DataGridView101_CellEndEdit"
     Private Sub DataGridView101_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
         Dim i As Short
         'ブロック"*"
         If DataGridView101.CurrentCellAddress.Y > 0 Then

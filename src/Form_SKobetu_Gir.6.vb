@@ -77,6 +77,7 @@ Partial Public Class Form_SKobetu_Gir
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        If Edit_On_New_Row(DataGridView1, e, AddressOf DataGridView1_CellEndEdit) Then Exit Sub
         Dim i_Grid As Short
 
         '確認項目を選ぶ

@@ -28,6 +28,7 @@ Partial Public Class Form_SKobetu_Gir
 
     End Sub
     Private Sub DataGridView101_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
+        If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
         Dim i As Short
 
         '部材名完成長さheiz_t2  *マーク　があったら 直上行と同じデータとする

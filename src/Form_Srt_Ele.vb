@@ -395,6 +395,7 @@ sin_loop1:
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        If Edit_On_New_Row(DataGridView1, e, AddressOf DataGridView1_CellEndEdit) Then Exit Sub
 
         If DataGridView1.CurrentCellAddress.Y > 0 Then
             If DataGridView1.CurrentCellAddress.X = 0 Then

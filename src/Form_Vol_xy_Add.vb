@@ -458,11 +458,13 @@ Public Class Form_Vol_xy_Add
 
     '--------------------  現在値が変更されたとき -----------------------------------------------------
     Private Sub DataGridView_x_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView_x.CellEndEdit
+        If Edit_On_New_Row(DataGridView_x, e, AddressOf DataGridView_x_CellEndEdit) Then Exit Sub
         Set_span_All("X")
     End Sub
 
     '--------------------  現在値が変更されたとき -----------------------------------------------------
     Private Sub DataGridView_y_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView_y.CellEndEdit
+        If Edit_On_New_Row(DataGridView_y, e, AddressOf DataGridView_y_CellEndEdit) Then Exit Sub
         Set_span_All("Y")
     End Sub
 

@@ -357,6 +357,7 @@ Public Class Form_Vol_z_Add
     End Sub
 
     Private Sub DataGridView301_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView301.CellEndEdit
+        If Edit_On_New_Row(DataGridView301, e, AddressOf DataGridView301_CellEndEdit) Then Exit Sub
         Dim i As Short
         Dim Flg As Boolean
 

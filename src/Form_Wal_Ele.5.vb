@@ -666,6 +666,7 @@ Partial Public Class Form_Wal_Ele
         Call Set_List_master()
     End Sub
     Private Sub DataGridView_Opn_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_Opn.CellEndEdit
+        If Edit_On_New_Row(DataGridView_Opn, e, AddressOf DataGridView_Opn_CellEndEdit) Then Exit Sub
         ' Columns 2 and 3 hold positions with an L/R or D/U prefix, stored upper-case so that
         ' "l500" becomes "L500". The column comes from Grid_Opn_Cell_X, set in CellEnter, rather
         ' than from e.
@@ -734,6 +735,7 @@ Partial Public Class Form_Wal_Ele
     End Sub
 
     Private Sub DataGridView_Srt_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_Srt.CellEndEdit
+        If Edit_On_New_Row(DataGridView_Srt, e, AddressOf DataGridView_Srt_CellEndEdit) Then Exit Sub
 
         ' Typing "*" in column 0 of any row after the first copies the whole row above into this
         ' row, column 0 included, so the "*" itself is overwritten. Row 0 has no row above, so it

@@ -153,7 +153,8 @@ Module Module_Sharing_Addition
     Public Cig_fu() As String
     Public Cig_nm() As String
     Public Wpl_n As Integer
-    Public Wpl_fu() As String
+    ' One blank entry, as for Gir_fu: under Mono a screen enters its 壁 grid before Load reads the list.
+    Public Wpl_fu(0) As String
     Public Wpl_at() As String
     Public Wal_n As Integer
     Public Wal_fu() As String

@@ -1,4 +1,4 @@
-Imports System.Reflection
+﻿Imports System.Reflection
 Imports System.Drawing
 
 ''' <summary>個別 input screens (J39–J43 RC, J48–J49 S), opened directly as their licence-gated
@@ -138,5 +138,15 @@ Public Class KobetuScreenTests
         Assert.Equal(2, p.RowCount)
         MasterScreenTests.Close(f)
         Assert.DoesNotContain("通しﾀﾞｲﾔ|22", Input(t, "S個別柱_Input.dat"))
+    End Sub
+
+    ' Opened as the first screen after start: the member lists stand as the program starts them.
+    <Fact>
+    Public Sub The_beam_screen_opens_before_the_member_lists_have_been_read()
+        MasterScreenTests.Sample()
+        GetType(Module_Sharing_Addition).TypeInitializer.Invoke(Nothing, Nothing)
+        Dim f = Open(GetType(Form_RcKobetu_Gir))
+        Assert.True(f.Visible)
+        MasterScreenTests.Close(f)
     End Sub
 End Class

@@ -226,4 +226,31 @@ Public Class CheckSheetAndUserTests
             CloseAll()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub J83_A_数量_typed_into_the_blank_row_is_formatted_saved_and_totalled()
+        Dim t As TestFolder = Nothing
+        Dim f = OpenSheet(t)
+        Try
+            f.TabPage.SelectedIndex = 0
+            f.Button_MakeSheet.PerformClick()
+            ' 12 typed into the blank row shows as 12.0 and is there after reopening.
+            Dim g = f.DataGridView1
+            Dim n = g.RowCount - 1
+            Ui.Type(g, n, 3, "12")
+            Application.DoEvents()
+            Assert.Equal("12.0", g.Item(3, n).Value)
+            f.Close()
+            MyProject.Forms.Form_Es_Pro_2017.改修工事ToolStripMenuItem.PerformClick()
+            g = MyProject.Forms.Form_Check_List2.DataGridView1
+            Assert.Equal("12.0", g.Item(3, n).Value)
+            ' Marked +, it is summed into a 計 row typed into the blank row under it.
+            Ui.Type(g, n, 4, "+")
+            Ui.Type(g, n + 1, 1, "計")
+            Application.DoEvents()
+            Assert.Equal("12.0", g.Item(3, n + 1).Value)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
 End Class

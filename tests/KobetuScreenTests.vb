@@ -140,6 +140,39 @@ Public Class KobetuScreenTests
         Assert.DoesNotContain("通しﾀﾞｲﾔ|22", Input(t, "S個別柱_Input.dat"))
     End Sub
 
+    ' A No. typed into the blank row is taken up when its edit ends: no 区分番号が空白です,
+    ' and the 区分 is saved.
+    <Fact>
+    Public Sub J40_A_kubun_typed_into_the_blank_row_is_kept_and_saved()
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(GetType(Form_RcKobetu_Col))
+        Dim g = Grid(f)
+        Ui.Type(g, g.RowCount - 1, 0, "1")
+        Application.DoEvents()
+        Assert.False(Dialogs.Saw("区分番号が空白です"))
+        MasterScreenTests.Close(f)
+        Assert.StartsWith("1|区分番号|1|", Input(t, "RC個別柱_Input.dat"))
+    End Sub
+
+    ' A 増打ち typed into the blank row of beam G1's 増打ち grid keeps its 符号 and is saved
+    ' as a 増打ち配置 line.
+    <Fact>
+    Public Sub J41_An_added_thickness_typed_into_the_blank_row_is_saved()
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(GetType(Form_RcKobetu_Gir))
+        Dim g = Grid(f)
+        Ui.Type(g, 0, 0, "1")
+        Application.DoEvents()
+        Ui.Type(g, 0, 1, "G1")
+        Dim m = MasterScreenTests.Grid(f, "DataGridView_Gmas")
+        Ui.Type(m, m.RowCount - 1, 0, "ZU1")
+        Application.DoEvents()
+        Ui.Type(m, 0, 2, "50")
+        Assert.Equal("ZU1", CStr(m.Item(0, 0).Value))
+        MasterScreenTests.Close(f)
+        Assert.Contains("1|増打ち配置|ZU1||50|", Input(t, "RC個別梁_Input.dat"))
+    End Sub
+
     ' Opened as the first screen after start: the member lists stand as the program starts them.
     <Fact>
     Public Sub The_beam_screen_opens_before_the_member_lists_have_been_read()

@@ -85,10 +85,8 @@ Public Class MainWindowTests
         Dim t As New TestFolder("P1")
         Dim f = Open()
         Dim r = f.DataGridView1.RowCount - 1
-        ' Mono keeps a name typed into the blank last row out of the row until that edit has
-        ' ended, so the name is taken when the cell is edited again.
         Ui.Type(f.DataGridView1, r, 0, "新規")
-        Ui.Type(f.DataGridView1, r, 0, "新規")
+        Application.DoEvents()
         Assert.True(Dialogs.Saw("[新規]を新規作成しますか"))
         Assert.True(Directory.Exists(t.InWork("新規", "Output")))
         Assert.True(File.Exists(t.InWork("新規", "mas_Dokouji.dat")))

@@ -64,6 +64,32 @@ Public Class MasterScreenTests
     End Sub
 
     <Fact>
+    Public Sub A_storey_typed_into_the_blank_row_is_totalled_and_offered_as_design_GL()
+        Sample()
+        Dim f = CType(Open(GetType(Form_Vol_z_Add)), Form_Vol_z_Add)
+        Dim g = f.DataGridView301
+        Ui.Type(g, g.RowCount - 1, 2, "3000")
+        Application.DoEvents()
+        Assert.Contains("10,000", f.Label_z.Text)
+        Ui.Type(g, g.RowCount - 1, 0, "PH")
+        Application.DoEvents()
+        Assert.Contains("PH", f.ComboBox_GL.Items.Cast(Of String)())
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub A_span_typed_into_the_blank_row_is_added_to_the_X_and_Y_totals()
+        Sample()
+        Dim f = CType(Open(GetType(Form_Vol_xy_Add)), Form_Vol_xy_Add)
+        For Each side In {(f.DataGridView_x, f.Label_x, "13,000"), (f.DataGridView_y, f.Label_y, "11,000")}
+            Ui.Type(side.Item1, side.Item1.RowCount - 1, 1, "1000")
+            Application.DoEvents()
+            Assert.Contains(side.Item3, side.Item2.Text)
+        Next
+        Close(f)
+    End Sub
+
+    <Fact>
     Public Sub J12_Rounding_and_loss_are_saved_and_read_as_the_output_applies_them()
         Dim t = Sample()
         Dim f = New Form_Calc_Add_Conditions
@@ -251,5 +277,44 @@ Public Class MasterScreenTests
         f = Open(GetType(Form_Con_Pos_Add))
         Assert.Equal({"Fc24"}, Grid(f, "DataGridView1").Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(4).Value)))
         Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub A_star_typed_into_the_blank_row_of_a_master_copies_the_row_above_and_is_saved()
+        Dim t = Sample()
+        Dim f = Open(GetType(Form_Mas_Tannam))
+        Dim g = Grid(f, "DataGridView1")
+        Ui.Type(g, g.RowCount - 1, 0, "*")
+        Application.DoEvents()
+        Close(f)
+        Dim lines = IO.File.ReadAllLines(t.InWork("サンプル", "mas_Tan_nam.dat"))
+        Assert.Equal(lines(lines.Length - 2), lines.Last())
+    End Sub
+
+    <Fact>
+    Public Sub A_name_typed_into_the_blank_row_of_the_work_division_master_gets_its_default_title()
+        Sample()
+        Dim f = Open(GetType(Form_Mas_Kojkbn))
+        Dim g = Grid(f, "DataGridView101")
+        Ui.Type(g, g.RowCount - 1, 0, "外構工事")
+        Application.DoEvents()
+        Assert.Equal(Data_Nam & "≪外構工事≫", CStr(g.Item(3, 0).Value))
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub A_pick_from_the_list_with_the_blank_row_of_the_finish_items_current_goes_into_the_added_row()
+        Sample()
+        Dim k As New Form_Mas_Koumoku
+        k.Show() : Application.DoEvents()
+        k.RadioButton4.Checked = True
+        Ui.Raise(k, "Button_Master_Get_Click", k, EventArgs.Empty)
+        ' Row 0 is the one read from the master folder; row 1 is the blank row.
+        Dim g = k.DataGridView101
+        g.CurrentCell = g.Item(0, g.RowCount - 1)
+        k.List_mas.SelectedIndex = 0
+        Ui.Raise(k, "List_mas_Click", k.List_mas, EventArgs.Empty)
+        Assert.Equal({"内装", CStr(k.List_mas.SelectedItem)}, {CStr(g.Item(0, 0).Value), CStr(g.Item(0, 1).Value)})
+        Close(k)
     End Sub
 End Class

@@ -182,4 +182,27 @@ Public Class MemberListTests
             main.Close()
         End Try
     End Sub
+
+    ' 床下地業: "*" in 工種 copies the row above, into a row already made or into the blank row.
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub Floor_base_star_in_the_first_column_copies_the_row_above(blank As Boolean)
+        Dim t = MasterScreenTests.Sample()
+        Dim f = MasterScreenTests.Open(GetType(Form_Cig_Ele))
+        Add(f, "C1")
+        Dim g = MasterScreenTests.Grid(f, "DataGridView101")
+        Ui.Type(g, 0, 0, "K1")
+        Application.DoEvents()
+        Ui.Type(g, 0, 1, "X1")
+        If Not blank Then
+            Ui.Type(g, 1, 1, "Y1")
+            Application.DoEvents()
+        End If
+        Ui.Type(g, 1, 0, "*")
+        Application.DoEvents()
+        MasterScreenTests.Close(f)
+        Dim rows = File.ReadAllLines(t.InWork("サンプル", "Cig_Ele_Lst.dat"))
+        Assert.Equal(2, rows.Count(Function(r) r.StartsWith("C1|データ|K1|X1|")))
+    End Sub
 End Class

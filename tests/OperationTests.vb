@@ -333,4 +333,22 @@ Public Class OperationTests
             Shut(f)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub J59_Text_typed_into_the_blank_row_is_computed_and_saved_at_once()
+        Dim t = Project()
+        Dim f = Run(Open())
+        Try
+            Dim g = EditTab(f, "コンクリート")
+            ' A まとめ over 10 bytes is marked; a row given a 区分 is written to the Sort file.
+            Ui.Type(g, g.RowCount - 1, 0, "コンクリート打設")
+            Application.DoEvents()
+            Assert.Equal(Drawing.Color.LightYellow, g(0, g.RowCount - 2).Style.BackColor)
+            Ui.Type(g, g.RowCount - 1, 6, "計算行")
+            Application.DoEvents()
+            Assert.StartsWith("||||||計算行|", File.ReadAllLines(t.InWork("P", "Temp", "コンクリート_Sort.dat")).Last())
+        Finally
+            Shut(f)
+        End Try
+    End Sub
 End Class

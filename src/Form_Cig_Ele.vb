@@ -774,8 +774,8 @@ Public Class Form_Cig_Ele
         If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
 
         ' Row 0 has no row above, so "*" is handled only from row 1 on. A "*" in column 0 copies
-        ' the whole row above up to Grid101_Col_n, this grid's last column. In any other column it copies only that cell
-        ' from the row above.
+        ' the whole row above up to Grid101_Col_n, this grid's last column. In any other column it
+        ' copies only that cell from the row above.
         If DataGridView101.CurrentCellAddress.Y > 0 Then
             If DataGridView101.CurrentCellAddress.X = 0 Then
                 Dim wk As String = ""

@@ -439,7 +439,7 @@ Public Class Form_Mas_Koumoku
         ' A click on empty space in the list gives SelectedIndex -1.
         If List_mas.SelectedIndex < 0 Then Exit Sub
         ' The picked text goes into the current column of the row that CellEnter recorded for the
-        ' visible grid.
+        ' visible grid, or of the row added when the blank row is current.
         Dim Select_Item As String = Trim(List_mas.Items(List_mas.SelectedIndex))
         Select Case TabControl1.SelectedIndex
             Case 0

@@ -1,4 +1,4 @@
-﻿Imports System.Reflection
+Imports System.Reflection
 Imports System.Drawing
 
 ''' <summary>個別 input screens (J39–J43 RC, J48–J49 S), opened directly as their licence-gated

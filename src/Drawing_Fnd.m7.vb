@@ -1125,7 +1125,7 @@ Module Module_Drawing_Fnd_Lst
                         End If
                         If Len(Trim(hkz)) > 1 Then
                             If hnz > 0 Or hpz > 0 Then
-                                Call Get_Draw_Bar_Kei(hky, hsw, hth)
+                                Call Get_Draw_Bar_Kei(hkz, hsw, hth)
                                 hon = hnz
                                 If hon <= 0 Or hpz > 0 Then
                                     ' Side bars are spread over the height between the bottom bar
@@ -2694,18 +2694,18 @@ Module Module_Drawing_Fnd_Lst
                 f_x = e_l + e_r + p_x * 2
                 f_y = e_d + e_u + p_y * 2
                 f_p(0).X = -(e_l + p_x)
-                f_p(0).Y = e_u + p_y / 2
+                f_p(0).Y = e_u + p_y
                 f_p(1).X = e_r + p_x
-                f_p(1).Y = e_u + p_y / 2
+                f_p(1).Y = e_u + p_y
                 f_p(2).X = e_r + p_x
-                f_p(2).Y = -(e_d + p_y / 2)
+                f_p(2).Y = -(e_d + p_y)
                 f_p(3).X = -(e_l + p_x)
-                f_p(3).Y = -(e_d + p_y / 2)
+                f_p(3).Y = -(e_d + p_y)
 
                 ' The 7-pile "並列" layout is staggered by p_x/2, with three piles in the middle row
                 ' and two in the rows above and below.
                 k_p(0).X = f_p(0).X + e_l
-                k_p(0).Y = f_p(0).Y - f_y / 2
+                k_p(0).Y = f_p(0).Y - e_u - p_y
                 k_p(1).X = k_p(0).X + p_x / 2
                 k_p(1).Y = k_p(0).Y - p_y
                 k_p(2) = New Point(k_p(0).X + p_x, k_p(0).Y)
@@ -2756,7 +2756,7 @@ Module Module_Drawing_Fnd_Lst
                 f_p(3).Y = -(e_d + p_y)
 
                 k_p(0).X = f_p(0).X + e_l
-                k_p(0).Y = f_p(0).Y - p_y * 2 - e_d
+                k_p(0).Y = f_p(0).Y - p_y * 2 - e_u
                 k_p(1) = New Point(k_p(0).X + p_x, k_p(0).Y)
                 k_p(2) = New Point(k_p(1).X + p_x, k_p(0).Y)
 
@@ -2816,12 +2816,12 @@ Module Module_Drawing_Fnd_Lst
 
                 k_p(0).X = f_p(0).X + e_l
                 k_p(0).Y = f_p(0).Y - e_u - p_y
-                k_p(1) = New Point(k_p(0).X + p_x, k_p(0).Y)
-                k_p(2) = New Point(k_p(1).X + p_x, k_p(0).Y)
+                k_p(1).X = k_p(0).X + p_x / 2
+                k_p(1).Y = k_p(0).Y + p_y
+                k_p(2) = New Point(k_p(0).X + p_x, k_p(0).Y)
 
-                k_p(3).X = k_p(0).X + p_x / 2
-                k_p(3).Y = k_p(0).Y + p_y
-                k_p(4) = New Point(k_p(3).X + p_x, k_p(3).Y)
+                k_p(3) = New Point(k_p(1).X + p_x, k_p(1).Y)
+                k_p(4) = New Point(k_p(2).X + p_x, k_p(2).Y)
 
                 k_p(5).X = k_p(0).X + p_x / 2
                 k_p(5).Y = k_p(0).Y - p_y
@@ -2884,7 +2884,8 @@ Module Module_Drawing_Fnd_Lst
                 l1y = f_p(0).Y - e_u
 
 
-                For i = 0 To k_n - 1
+                ' k_p holds nine points, so at most nine piles are placed, in either direction.
+                For i = 0 To Math.Min(k_n - 1, UBound(k_p))
                     k_p(i).X = da
                     k_p(i).Y = l1y
                     da = da + p_x
@@ -2910,7 +2911,7 @@ Module Module_Drawing_Fnd_Lst
                 ' The Y line starts e_d above the bottom edge and steps up by p_y.
                 l1y = f_p(0).Y - f_y + e_d
 
-                For i = 0 To k_n - 1
+                For i = 0 To Math.Min(k_n - 1, UBound(k_p))
                     k_p(i).X = da
                     k_p(i).Y = l1y
                     l1y = l1y + p_y

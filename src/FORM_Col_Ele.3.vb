@@ -404,6 +404,7 @@ Partial Class Form_Col_Ele
 		Dim KeyCode As Short = eventArgs.KeyCode
 
 		Dim B_no As String
+		Dim Index As Object = 0
 
 
 		' KeyDown fires before the ListBox moves its own selection. SelectedIndex still names the
@@ -412,11 +413,14 @@ Partial Class Form_Col_Ele
 			' At the first item Up loads nothing. With no selection (-1), Up loads nothing but
 			' Down loads item 0.
 			If List_no.SelectedIndex > 0 Then
+				If Len(Trim(bfu.Text)) > 0 Then
+					Put_data(Index)
+				End If
 				B_no = Trim(VB.Left(List_no.Items(List_no.SelectedIndex - 1), 10))
 				bfu.Text = B_no
 
-				' Unlike the click handler, no Put_data runs first, so the fields on screen are
-				' replaced without being stored.
+				' As in the click handler, Put_data runs first, so the fields on screen are
+				' stored before being replaced.
 				Call Col_Ele_Get(bfu.Text, kai.Text, fug.Text)
 				Call Set_Ele_Text()
 
@@ -426,6 +430,9 @@ Partial Class Form_Col_Ele
 		If KeyCode = System.Windows.Forms.Keys.Down Then
 			If List_no.SelectedIndex < List_no.Items.Count - 1 Then
 
+				If Len(Trim(bfu.Text)) > 0 Then
+					Put_data(Index)
+				End If
 				B_no = Trim(VB.Left(List_no.Items(List_no.SelectedIndex + 1), 10))
 				bfu.Text = B_no
 

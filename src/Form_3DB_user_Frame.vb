@@ -165,22 +165,26 @@ R3001:
             ' Enter is turned into Tab so input moves to the next cell instead of the row below.
             SendKeys.Send("{TAB}")
         ElseIf e.KeyCode = Keys.Delete Then
-            ''" 切取範囲作成
-            DataGrid1_Select_n = DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
-            ' The buffer is indexed as (column, row). Its row bound is the selected count, and
-            ' only entries 0 to count-1 are filled.
-            ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
-            Dim j As Short = 0
+            smsg = "<選択行>を削除します。よろしいですか？"
+            ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If ans = MsgBoxResult.Yes Then
+                ''" 切取範囲作成
+                DataGrid1_Select_n = DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
+                ' The buffer is indexed as (column, row). Its row bound is the selected count, and
+                ' only entries 0 to count-1 are filled.
+                ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
+                Dim j As Short = 0
                 On Error Resume Next
                 Dim r As System.Windows.Forms.DataGridViewRow
                 For Each r In DataGridView1.SelectedRows
+                    If r.IsNewRow Then Continue For
                     For i = 0 To Grid1_Col_n
                         DataGrid1_Select_y(i, j) = DataGridView1(i, r.Index).Value
                     Next
                     j = j + 1
                     DataGridView1.Rows.Remove(DataGridView1.Rows.Item(r.Index))
                 Next
+                DataGrid1_Select_n = j
             ElseIf ans = MsgBoxResult.No Then
                 Exit Sub
             End If
@@ -347,19 +351,21 @@ R3001:
         ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
         ' Deleted rows go into the copy buffer so they can be pasted back as a cut.
-        DataGrid1_Select_n = DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
-        ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
-        Dim j As Short = 0
         If ans = MsgBoxResult.Yes Then
+            DataGrid1_Select_n = DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
+            ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
+            Dim j As Short = 0
             On Error Resume Next
             Dim r As System.Windows.Forms.DataGridViewRow
             For Each r In DataGridView1.SelectedRows
+                If r.IsNewRow Then Continue For
                 For i = 0 To Grid1_Col_n
                     DataGrid1_Select_y(i, j) = DataGridView1(i, r.Index).Value
                 Next
                 j = j + 1
                 DataGridView1.Rows.Remove(DataGridView1.Rows.Item(r.Index))
             Next
+            DataGrid1_Select_n = j
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If

@@ -207,7 +207,11 @@ Partial Public Class Form_Bpl_Ele
         ' "H=" is offered as a prefix to type after. This handler does not touch Master_Potision
         ' or Bui_Potision, so the list and its click target stay as the previous field set them.
         If Len(Trim(std_h.Text)) <= 0 Then std_h.Text = "H="
-        std_h.SelectAll()
+        If std_h.Text = "H=" Then
+            std_h.Select(Len(std_h.Text), 0)
+        Else
+            std_h.SelectAll()
+        End If
     End Sub
 
     Private Sub Std_h_KeyDown(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyEventArgs) Handles std_h.KeyDown

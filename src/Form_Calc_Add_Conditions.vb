@@ -61,6 +61,7 @@ Public Class Form_Calc_Add_Conditions
         If Len(Dir(Data_path)) > 0 Then
             If FileLen(Data_path) > 0 Then
                 FileOpen(1, Data_path, OpenMode.Input)   '存在すれば開く
+                Try
                 Do Until EOF(1)   'ファイルの終わりを調べる 
                     Wk_b = LineInput(1)                   '1行読み込み
                     ' Cleared for each line so a short line cannot keep fields left over from the
@@ -73,6 +74,7 @@ Public Class Form_Calc_Add_Conditions
                             ' Indices follow the order Put_data writes: 1 is CheckBox1, then 2 to
                             ' 11 as below. The "True"/"False" text becomes Boolean through late
                             ' binding.
+                            CheckBox1.Checked = Low_dat(1)
                             CheckBox2.Checked = Low_dat(2)          '「１未満の場合、少数第３位を四捨五入」とする。【岡山地方に多い】
                             CheckBox3.Checked = Low_dat(3)          '「鉄筋材料の重量は、トン単位の場合、少数以下第３位を四捨五入」とする。
                             Combo_bar_ton.Text = Low_dat(4)
@@ -84,6 +86,9 @@ Public Class Form_Calc_Add_Conditions
                             Combo_ste_kg.Text = Low_dat(10)
                             CheckBox7.Checked = Low_dat(11)         '木材材料の数量は、少数以下第３位を四捨五入」とする。
                         Case "ロス"
+                            If Syu_n >= DataGridView11.RowCount - 1 Then
+                                DataGridView11.RowCount = DataGridView11.RowCount + 1
+                            End If
                             For ii = 0 To Grid11_Col_n
                                 ' Rows fill in file order, not by material name; field 1 goes to
                                 ' column 0.
@@ -93,7 +98,9 @@ Public Class Form_Calc_Add_Conditions
                         Case Else
                     End Select
                 Loop
+                Finally
                 FileClose(1)                      'ファイルクローズ
+                End Try
             End If
         End If
 

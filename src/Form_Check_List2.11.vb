@@ -471,7 +471,7 @@ Partial Public Class Form_Check_List2
                             ' Pasting into the matching grid uses its own column count.
                             nn = CInt(Grid_matching_Col_n)
                     End Select
-                    For i = 0 To CShort(nn)
+                    For i = 0 To CShort(Math.Min(nn, Grid_Select_y.GetUpperBound(0)))
                         Select Case kd
                             Case 0
                                 DataGridView1.Item(i, k1).Value = CStr(Grid_Select_y(i, j))

@@ -221,31 +221,31 @@ Partial Public Class Form_Check_List2
                 For l = CShort(Current_DataGridview_Gyo) To gyo
                     Select Case g
                         Case 0
-                            For j = 0 To 12
+                            For j = 0 To Grid_Col_n
                                 Max_Col(j) = Trim(CStr(DataGridView1(j, l).Value))
                             Next
                         Case 1
-                            For j = 0 To 12
+                            For j = 0 To Grid_Col_n
                                 Max_Col(j) = Trim(CStr(DataGridView2(j, l).Value))
                             Next
                         Case 2
-                            For j = 0 To 12
+                            For j = 0 To Grid_Col_n
                                 Max_Col(j) = Trim(CStr(DataGridView3(j, l).Value))
                             Next
                         Case 3
-                            For j = 0 To 12
+                            For j = 0 To Grid_Col_n
                                 Max_Col(j) = Trim(CStr(DataGridView4(j, l).Value))
                             Next
                         Case 4
-                            For j = 0 To 12
+                            For j = 0 To Grid_Col_n
                                 Max_Col(j) = Trim(CStr(DataGridView5(j, l).Value))
                             Next
                         Case 5
-                            For j = 0 To 12
+                            For j = 0 To Grid_Col_n
                                 Max_Col(j) = Trim(CStr(DataGridView6(j, l).Value))
                             Next
                         Case 6
-                            For j = 0 To 12
+                            For j = 0 To Grid_Col_n
                                 Max_Col(j) = Trim(CStr(DataGridView7(j, l).Value))
                             Next
                     End Select
@@ -297,6 +297,8 @@ Partial Public Class Form_Check_List2
                                         xx1 = CInt(sCol(13) + ((wCol(13) - e.Graphics.MeasureString(Prn_String, font6).Width) / 2))
                                     Case 14
                                         xx1 = CInt(sCol(14) + sp)
+                                    Case 15
+                                        xx1 = CInt(sCol(15) + sp)
                                 End Select
 
                                 ' A value in column 0 starts a new group, so a rule is drawn
@@ -317,11 +319,14 @@ Partial Public Class Form_Check_List2
                     End If
 
                     '最大行間をMAX
-                    If Current_Gyou >= Print_MaxRow Then
+                    If Current_Gyou >= Print_MaxRow AndAlso Has_Print_Row(g, l + 1) Then
                         e.HasMorePages = True
                         Current_Gyou = 0
                         Current_DataGridview_Gyo = l + 1
                         e.Graphics.DrawLine(pen, sCol(0), y, sCol(CShort(Grid_Col_n + 1)), y)
+                        pen.Dispose()
+                        borderPen.Dispose()
+                        cell_Border.Dispose()
                         Exit Sub
                     Else
                         If l = gyo Then
@@ -353,6 +358,19 @@ Partial Public Class Form_Check_List2
                 Exit For
             Next g
         End If
+        pen.Dispose()
+        borderPen.Dispose()
+        cell_Border.Dispose()
     End Sub
+
+    Private Function Has_Print_Row(g As Short, s As Integer) As Boolean
+        Dim dgv() As DataGridView = {DataGridView1, DataGridView2, DataGridView3, DataGridView4, DataGridView5, DataGridView6, DataGridView7}
+        For r As Integer = s To dgv(g).Rows.Count - 1
+            For c As Integer = 0 To Grid_Col_n
+                If Len(Trim(CStr(dgv(g)(c, r).Value))) > 0 Then Return True
+            Next
+        Next
+        Return False
+    End Function
 
 End Class

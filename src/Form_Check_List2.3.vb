@@ -11,8 +11,8 @@ Partial Public Class Form_Check_List2
         Dim i As Short
 
         Me.Visible = True
-        ' The title is built before Buk_Gaiyou.dat is read, so it shows Data_Nam as it stood on
-        ' entry, not the name read from the file below.
+        ' The title is built before Buk_Gaiyou.dat is read, and is set again after the file below
+        ' has been read so that it shows the name read from the file.
         Me.Text = Taitol & "／" & Data_Dir & "　　≪" & Data_Nam & "≫"
         Me.ImeMode = System.Windows.Forms.ImeMode.Off
         '最大表示
@@ -109,6 +109,7 @@ Partial Public Class Form_Check_List2
                 FileClose(1)
             End If
         End If
+        Me.Text = Taitol & "／" & Data_Dir & "　　≪" & Data_Nam & "≫"
         '「工事区分」の表示
         ReDim Calc_Koj_Kbn_nam(Calc_Koj_Kbn_n)
         ReDim Calc_Koj_Kbn_meisyou(Calc_Koj_Kbn_n)

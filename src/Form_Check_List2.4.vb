@@ -344,9 +344,8 @@ Partial Public Class Form_Check_List2
                 Button_matchi.Enabled = False
 
             Case Else
-                ' The label uses e.Index, the tab now being painted, so the text shows that tab's
-                ' name.
-                Button_MakeSheet.Text = tab_Nam(e.Index) & vbCrLf & "ﾁｪｯｸｼｰﾄ作成"
+                ' The label uses SelectedIndex, so the text shows the selected tab's name.
+                Button_MakeSheet.Text = tab_Nam(TabPage.SelectedIndex) & vbCrLf & "ﾁｪｯｸｼｰﾄ作成"
                 Button_MakeSheet.Enabled = True
 
                 Check_machi_Data()
@@ -399,11 +398,11 @@ Partial Public Class Form_Check_List2
     End Sub
     ''' <summary>
     ''' Builds the matching-sheet button from the category chosen in ComboBox_matchi and whether
-    ''' that category's grid holds rows. Runs only while tab 10 is selected.
+    ''' that category's grid holds rows. Runs only while tab 7 is selected.
     ''' </summary>
     Private Sub Check_Checksheet_Data()
 
-        If TabPage.SelectedIndex <> 10 Then Exit Sub
+        If TabPage.SelectedIndex <> 7 Then Exit Sub
 
         Dim Check_str As String
         Check_str = Trim(Me.ComboBox_matchi.Text)

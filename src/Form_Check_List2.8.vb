@@ -456,14 +456,14 @@ Partial Public Class Form_Check_List2
                                 Case "≒"
                                     ' han_rit here is in percentage points of the ratio. For
                                     ' example, han_rit 3 accepts 97% to 103%. "≧" below applies
-                                    ' the same two-sided test.
+                                    ' only the lower bound of this test.
                                     If Val(win_KM_Kekuka) >= 100 - han_rit And Val(win_KM_Kekuka) <= 100 + han_rit Then
                                         wk_km_tuika = "OK"
                                     Else
                                         wk_km_tuika = "NO"
                                     End If
                                 Case "≧"
-                                    If Val(win_KM_Kekuka) >= 100 - han_rit And Val(win_KM_Kekuka) <= 100 + han_rit Then
+                                    If Val(win_KM_Kekuka) >= 100 - han_rit Then
                                         wk_km_tuika = "OK"
                                     Else
                                         wk_km_tuika = "NO"

@@ -206,10 +206,10 @@ Public Class Form_Cig_Ele
             End If
         Next
         FileClose(11)
-        ' The list file is replaced only when the merged output has content. If every temp file is
-        ' missing or empty, the old list file is kept.
+        ' The list file is replaced when the merged output has content or the list is empty. If the
+        ' list has codes but every temp file is missing or empty, the old list file is kept.
         If Len(Dir(File_path_Put)) > 0 Then
-            If FileLen(File_path_Put) > 0 Then
+            If FileLen(File_path_Put) > 0 Or List_no.Items.Count = 0 Then
                 ' Rename fails when the target exists, so the old list file is deleted first.
                 If Len(Dir(Data_path_Lst)) > 0 Then Kill(Data_path_Lst)
                 Rename(File_path_Put, Data_path_Lst)
@@ -292,7 +292,7 @@ Public Class Form_Cig_Ele
                 Else
                     key_wk = List_no.Items(i)
                 End If
-                If Trim(key_wk) = Trim(bfu.Text) Then
+                If Trim(key_wk) = Trim(fu) Then
                     List_no.Items(i) = key & " " & cm
                     List_no.SelectedIndex = i
                     Exit Sub
@@ -374,6 +374,7 @@ Public Class Form_Cig_Ele
     Private Sub Cig_Data_Get(ByVal In_no As String, ByVal In_mod As String)
 
         Dim wrkFlg As Object
+        If In_mod = "Copy" AndAlso Len(Dir(Data_Dir & "\Temp\Cig_Ele_" & Set_Ident_Code(In_no) & ".tmp")) <= 0 Then Exit Sub
         wrkFlg = 0                                  'ｸﾘｱ時フラグ設定(0:全クリア、1:符号クリア以外)
         Call Clr_Text(wrkFlg)
 
@@ -535,8 +536,6 @@ Public Class Form_Cig_Ele
         End If
 
         Dim wrkFlg As Object
-        wrkFlg = 0                          'クリア時フラグ
-        Call Clr_Text(wrkFlg)
 
         FileOpen(201, fpath, OpenMode.Input)
 
@@ -559,6 +558,8 @@ Public Class Form_Cig_Ele
             FileClose(201)
             Exit Sub
         End If
+        wrkFlg = 0                          'クリア時フラグ
+        Call Clr_Text(wrkFlg)
         j = 0
         Dim k As Integer = 0
         ' Moves back to byte 1 so the loop reads the header line again and takes the comment from
@@ -607,7 +608,7 @@ Public Class Form_Cig_Ele
         smsg = "< " & key & " >を削除します。よろしいですか？"
         ans = MessageBox.Show(smsg, msgTitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
         If ans = vbYes Then
-            Dim pth As String = Data_Dir & "\Cig_Ele_" & Set_Ident_Code(key) & ".tmp"
+            Dim pth As String = Data_Dir & "\Temp\Cig_Ele_" & Set_Ident_Code(key) & ".tmp"
             If Len(Dir(pth)) > 0 Then Kill(pth)
             List_no.Items.RemoveAt(List_no.SelectedIndex)
 
@@ -939,8 +940,7 @@ Public Class Form_Cig_Ele
             ' Picking from the master list while the placeholder row is current first adds a real
             ' row to write into.
             If DataGridView101.CurrentRow.IsNewRow Then
-                DataGridView101.Rows.Add()
-                If DataGrid101_Cell_Y > 0 Then DataGrid101_Cell_Y -= 1
+                DataGrid101_Cell_Y = DataGridView101.Rows.Add()
             End If
             Select Case DataGridView101.CurrentCellAddress.X
                 Case 0

@@ -61,7 +61,7 @@ Partial Friend Class Form_Col_Ele
             Dim datafile As String
             ' The temp file name is built from the code through Set_Ident_Code. A missing file is
             ' skipped, so deleting a list entry that has no file still works.
-            datafile = Data_Dir & "\Col_Ele_" & Set_Ident_Code(ln) & ".tmp"
+            datafile = Data_Dir & "\Temp\Col_Ele_" & Set_Ident_Code(ln) & ".tmp"
             If Len(Dir(datafile, FileAttribute.Normal)) > 0 Then Kill(datafile)
             ' RemoveAt uses SelectedIndex, so the file must be deleted and the list line removed
             ' before anything changes the selection.
@@ -220,7 +220,7 @@ Partial Friend Class Form_Col_Ele
             ' Same split as Kai_Enter, so focus can arrive at fug by mouse or Tab and still get
             ' the split values.
             If W_Char Like "*[a-z,A-Z,ａ-ｚ,Ａ-Ｚ]*" Then
-                If Strw > 1 Then Col_Kai = Mid(bfu.Text, 1, Strw - 1) Else Col_Kai = 0
+                If Strw > 1 Then Col_Kai = Mid(bfu.Text, 1, Strw - 1) Else Col_Kai = ""
                 Col_Fug = Mid(bfu.Text, Strw)
                 kai.Text = Col_Kai
                 fug.Text = Col_Fug

@@ -262,6 +262,7 @@ jnt_ele:
             Combo_master.Items.Add(mas_koz_name(N))
         Next
         Combo_master.Text = mas_koz_name(id_num)
+        ListBox_mas.Items.Clear()
         Dim FILENAME As String
         FILENAME = Data_Dir & "\" & mas_koz_file(id_num)
         ' Dir returns an empty string for a missing file, and FileLen is 0 for an empty one. In

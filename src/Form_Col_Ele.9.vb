@@ -17,6 +17,7 @@ Partial Friend Class Form_Col_Ele
         Dim x(1), y(1) As Double
         Dim c As Short
         Dim D_scales As Double
+        Dim Con_scales As Double
         Dim Scales As Double
         Dim X0, Y0 As Double
         ' xx and yy are Integer, so each assignment of a Double result rounds it, with halves
@@ -416,7 +417,7 @@ Partial Friend Class Form_Col_Ele
                     If Sn_bolts > 0 Then
                         ' Dividing by the count minus one puts the first and last bars on the
                         ' corners, so this pass also draws the corner bars.
-                        Sn_Pitch_y = (D_height - Sn_bk_y * 2) / (Sn_bolts - 1)
+                        If Sn_bolts > 1 Then Sn_Pitch_y = (D_height - Sn_bk_y * 2) / (Sn_bolts - 1)
                         Sn_st_x = X0 - D_width / 2 + Sn_bk_x - Sn_L_B / 2
                         Sn_end_y = X0 + D_width / 2 - Sn_bk_x - Sn_L_B / 2
                         Sn_st_y = Y0 - D_height / 2 + Sn_bk_y - Sn_L_B / 2
@@ -430,7 +431,7 @@ Partial Friend Class Form_Col_Ele
                     '_y
                     Sn_bolts = Val(sn_yn.Text)
                     If Sn_bolts > 0 Then
-                        Sn_Pitch_y = (D_width - Sn_bk_x * 2) / (Sn_bolts - 1)
+                        If Sn_bolts > 1 Then Sn_Pitch_y = (D_width - Sn_bk_x * 2) / (Sn_bolts - 1)
                         Sn_st_x = X0 - D_width / 2 + Sn_bk_x - Sn_L_B / 2 + Sn_Pitch_y
                         Sn_st_y = Y0 - D_height / 2 + Sn_bk_y - Sn_L_B / 2
                         Sn_end_y = Y0 + D_height / 2 - Sn_bk_y - Sn_L_B / 2
@@ -459,12 +460,13 @@ Partial Friend Class Form_Col_Ele
             If Combo_Koz.Text = "S" Then
                 koz_str = ""
                 ReDim steel_koz_s(6)
+                Con_scales = D_scales
                 D_scales = 1
 
                 For K = 0 To 1
                     'x向き鉄骨
                     Dim tzx As Control
-                    tzx = TabPage3.Controls.Item("bzx" & CStr(I))
+                    tzx = TabPage3.Controls.Item("bzx" & CStr(K))
                     set_data = tzx.Text
                     ' The text is written back from set_data after the call. Element 0 is read as
                     ' the member width and element 1 as its depth, and koz_str receives the shape
@@ -479,7 +481,7 @@ Partial Friend Class Form_Col_Ele
                 'y向き鉄骨
                 For K = 0 To 1
                     Dim tzy As Control
-                    tzy = TabPage3.Controls.Item("bzy" & CStr(I))
+                    tzy = TabPage3.Controls.Item("bzy" & CStr(K))
                     set_data = tzy.Text
                     Get_Steel_Element(set_data, koz_str, steel_koz_s)
                     tzy.Text = set_data
@@ -664,6 +666,7 @@ Partial Friend Class Form_Col_Ele
 
                     End Select
                 End If
+                D_scales = Con_scales
 
             ElseIf Combo_Koz.Text = "SRC" Then
                 '
@@ -1121,6 +1124,15 @@ Partial Friend Class Form_Col_Ele
             ' Moving the origin down half the picture puts level 1 in the lower half.
             Y0 = Y0 + Pict_height2
         Next I
+        Pict1Pen.Dispose()
+        Steel_pen.Dispose()
+        Steel_Pen_h.Dispose()
+        Hidden_Pen.Dispose()
+        Pen_Main_Stell.Dispose()
+        pn_pen.Dispose()
+        col_strip_pen.Dispose()
+        hj_pen.Dispose()
+        the_Pict.Dispose()
     End Sub
 
 End Class

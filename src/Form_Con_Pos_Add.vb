@@ -79,7 +79,10 @@ Public Class Form_Con_Pos_Add
             While Not EOF(1)
                 InpBuf = LineInput(1)
                 If Len(Trim(InpBuf)) > 0 Then
-                    If InStr(1, InpBuf, "ｺﾝｸﾘｰﾄ") Then
+                    Dim cnt_max As Short = 20
+                    Dim cnt_Line(cnt_max) As Object
+                    Line_Analysis_IO(InpBuf, cnt_Line, cnt_max)
+                    If cnt_Line(0) = "材料" Then
                         Kom_n += 1
                     End If
                 End If

@@ -52,10 +52,10 @@ Public Class Form_DB_Position_Edit
         For i = 0 To Grd_Db_Count
             With Grd_Pos_Db(i)
                 If Len(.no) > 0 Then
-                    DataGridView1.Rows.Add()
-                    DataGridView1.Item(0, i).Value = .z
-                    DataGridView1.Item(1, i).Value = .x
-                    DataGridView1.Item(2, i).Value = .y
+                    Dim r As Integer = DataGridView1.Rows.Add()
+                    DataGridView1.Item(0, r).Value = .z
+                    DataGridView1.Item(1, r).Value = .x
+                    DataGridView1.Item(2, r).Value = .y
                 End If
             End With
         Next
@@ -1091,8 +1091,8 @@ Public Class Form_DB_Position_Edit
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ans = MessageBox.Show("加えた変更を更新しないで終了します。よろしいですか？", Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
         If ans = MsgBoxResult.Yes Then
+            Me.Close()
         End If
-        Me.Close()
     End Sub
 
     ''' <summary>

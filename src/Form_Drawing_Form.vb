@@ -39,6 +39,7 @@ Public Class Form_Drawing_Form
 
         '-------------------------------------
         FileOpen(51, Drawing_Element_path, OpenMode.Input)
+        Try
 
         '件数の計測
         Draw_Data_Count = -1              '件数
@@ -73,6 +74,7 @@ Public Class Form_Drawing_Form
         Seek(51, 1)
         While Not (EOF(51))
             Line_b = LineInput(51)
+            If Len(Trim$(Line_b)) = 0 Then Continue While
             ' Cleared for each line so that fields from the previous line do not carry over.
             ReDim Line_data(ln_data_Num)
             Line_Analysis_IO(Line_b, Line_data, ln_data_Num)
@@ -96,7 +98,9 @@ Public Class Form_Drawing_Form
             ini_c += 1
         End While
 
-        FileClose(51)
+        Finally
+            FileClose(51)
+        End Try
 
 
         'DXFファイルの出力
@@ -194,10 +198,12 @@ Public Class Form_Drawing_Form
                     ' -270.
                     If e0 = 360 Then e0 = 0
                     ' GDI+ angles run clockwise with y pointing down, so the arc is mirrored:
-                    ' start is 360 - e1 and the sweep is e1 - e0. For e0 = 0 and e1 = 90, it
-                    ' starts at 270 and sweeps 90, which is the upper-right quarter on screen.
+                    ' start is 360 - e1 and the sweep is e1 - e0, plus 360 when negative. For
+                    ' e0 = 0 and e1 = 90, it starts at 270 and sweeps 90, which is the
+                    ' upper-right quarter on screen.
                     Draw_Data(3) = CSng(Math.Abs(e1 - 360.0))
                     Draw_Data(4) = CSng(e1 - e0)
+                    If Draw_Data(4) < 0 Then Draw_Data(4) += 360
                     e.Graphics.DrawArc(pen, Draw_Data(0), Draw_Data(1), Draw_Data(2), Draw_Data(2), Draw_Data(3), Draw_Data(4))
 
                 Case "文字"
@@ -205,17 +211,19 @@ Public Class Form_Drawing_Form
                     ' Font throws on a size of zero or less, so text that is too small at this
                     ' scale is skipped.
                     If dds > 0 Then
-                        Dim f As New Font("ＭＳ ゴシック", dds)
+                        Using f As New Font("ＭＳ ゴシック", dds)
                         Draw_Data(0) = CSng(Draw_Ele_Pos(kk, 0) * sc)
                         ' Moves the text up by its height so that the given y is its bottom, not
                         ' its top.
                         Draw_Data(1) = CSng(((Draw_yousi_y * Draw_scale - Draw_Ele_Pos(kk, 1)) * sc) - dds)
                         ' For text, the kind field holds the string to draw.
                         e.Graphics.DrawString(Draw_Ele_Knd(kk), f, Brushes.Black, Draw_Data(0), Draw_Data(1))
+                        End Using
                     End If
             End Select
 
         Next
+        pen.Dispose()
 
     End Sub
     Private Sub Pict1_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict1.MouseClick, Pict1.Click
@@ -323,14 +331,18 @@ Public Class Form_Drawing_Form
 
                 Case "文字"
                     Dim dds As Single = CSng(Draw_Ele_Pos(i, 3) * sc * 0.8)
-                    Dim f As New Font("ＭＳ ゴシック", dds)
+                    If dds > 0 Then
+                    Using f As New Font("ＭＳ ゴシック", dds)
                     Draw_Data(0) = CInt(Draw_Ele_Pos(i, 0) * sc)
                     Draw_Data(1) = CInt(((Draw_yousi_y * Draw_scale - Draw_Ele_Pos(i, 1)) * sc) - dds)
                     g.Graphics.DrawString(Draw_Ele_Knd(i), f, Brushes.Black, Draw_Data(0), Draw_Data(1))
+                    End Using
+                    End If
 
             End Select
 
         Next
+        pen.Dispose()
 
 
     End Sub

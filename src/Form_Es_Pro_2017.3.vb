@@ -9,11 +9,11 @@ Partial Friend Class Form_Es_Pro_2017
 
     Private Sub Form_Es_Pro_2017_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
-        ' Any other running process with the same name counts as a second copy. Exiting here skips
-        ' all settings loading for this form.
+        ' Any other running process with the same name counts as a second copy. End stops this
+        ' copy at once, before any settings are loaded, and FormClosed does not run to save them.
         If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 Then
             MessageBox.Show("多重起動はできません。")
-            Exit Sub
+            End
         End If
 
 
@@ -56,10 +56,10 @@ Partial Friend Class Form_Es_Pro_2017
         If Len(Dir(Kankyou_path, vbNormal)) > 0 Then
             If FileLen(Kankyou_path) > 0 Then
                 FileOpen(1, Kankyou_path, OpenMode.Input) ' ファイルをオープン
+                Try
                 Do Until EOF(1)
-                    ' Input reads one comma- or newline-delimited field at a time, so a value
-                    ' containing a comma arrives as separate items.
-                    Input(1, Buf_line)
+                    ' The whole line is read, so a value containing a comma stays in one piece.
+                    Buf_line = LineInput(1)
                     If InStr(1, Buf_line, "|") = 0 Then
                         '区切り文字なし
                     Else
@@ -94,7 +94,7 @@ Partial Friend Class Form_Es_Pro_2017
                                 user_id_check = Mid(Buf_line, InStr(1, Buf_line, "|") + 1)
                             Case "手拾い画面"
                                 ' The text must convert to Boolean, such as "True" or "False".
-                                ' Anything else throws before FileClose is reached.
+                                ' Anything else throws, and FileClose still runs in Finally.
                                 screen_Input = Mid(Buf_line, InStr(1, Buf_line, "|") + 1)
                             Case "演算出力画面"
                                 screen_Output = Mid(Buf_line, InStr(1, Buf_line, "|") + 1)
@@ -105,7 +105,9 @@ Partial Friend Class Form_Es_Pro_2017
                         End Select
                     End If
                 Loop
+                Finally
                 FileClose(1)
+                End Try
             End If
         End If
 
@@ -143,9 +145,11 @@ Partial Friend Class Form_Es_Pro_2017
         If Len(Trim(Label_Data_Dir.Text)) > 0 Then
             If Directory.Exists(Trim(Label_Data_Dir.Text)) = False Then
                 MsgBox("物件ﾌｫﾙﾀﾞｰ<" & Label_Data_Dir.Text & ">が見つかりません。" & vbCrLf & "物件選択にて作業物件を指定してください。")
-                ' Only the label falls back to the work folder. Data_Dir was copied earlier and
-                ' keeps the path that was read.
+                ' The label and Data_Dir fall back to the work folder, and that folder is
+                ' written again by Set_Current_Dir.
                 Label_Data_Dir.Text = Label_Work_Dir.Text
+                Data_Dir = Label_Data_Dir.Text
+                Call Set_Current_Dir()
                 err_flg = True
             End If
         Else

@@ -79,7 +79,7 @@
 				DataGridView1.Rows.Add()
 				' Keeps only the part after the work folder and its separator. For "C:\W\ABC"
 				' under "C:\W", the start is 1 + 4 + 1 = 6, which gives "ABC".
-				DataGridView1.Item(0, file_row).Value = Mid(file, InStr(1, file, Label_Work_Dir.Text) + Len(Label_Work_Dir.Text) + 1)
+				DataGridView1.Item(0, file_row).Value = Mid(file, InStr(1, file, Label_Work_Dir.Text) + Len(Label_Work_Dir.Text.TrimEnd("\"c)) + 1)
 				Dim iTemp_path As String
 				iTemp_path = file & "\Temp"
 				If Not System.IO.Directory.Exists(iTemp_path) Then
@@ -96,21 +96,6 @@
 				
 				wData_File = stPath & "\" & DataGridView1.Item(0, file_row).Value & "\" & Data_nam_path
 				
-				'物件選択してある場合は一覧取得と同時にカーソル位置を
-				If Trim(Label_Data_Dir.Text) = Trim(stPath & "\" & DataGridView1.Item(0, file_row).Value) Then
-					
-					DataGrid1_Cell_Y = CInt(file_row)
-					
-					DataGridView1.Rows(DataGrid1_Cell_Y).Selected = True
-					DataGridView1.CurrentCell = DataGridView1.Item(0, DataGrid1_Cell_Y)
-					
-					Data_Nam = CStr(DataGridView1.Item(2, DataGrid1_Cell_Y).Value)
-					Data_Presentation = CStr(DataGridView1.Item(3, DataGrid1_Cell_Y).Value)
-					Data_Customer = CStr(DataGridView1.Item(4, DataGrid1_Cell_Y).Value)
-					
-					Form_Calc_Addition_no = DataGrid1_Cell_Y
-					wFlg = True
-				End If
 				wMsg = ""
 				If Len(Dir(wData_File)) > 0 Then
 					If FileLen(wData_File) > 0 Then
@@ -135,6 +120,22 @@
 						End If
 						FileClose(1)
 					End If
+				End If
+				
+				'物件選択してある場合は一覧取得と同時にカーソル位置を
+				If Trim(Label_Data_Dir.Text) = Trim(stPath & "\" & DataGridView1.Item(0, file_row).Value) Then
+					
+					DataGrid1_Cell_Y = CInt(file_row)
+					
+					DataGridView1.Rows(DataGrid1_Cell_Y).Selected = True
+					DataGridView1.CurrentCell = DataGridView1.Item(0, DataGrid1_Cell_Y)
+					
+					Data_Nam = CStr(DataGridView1.Item(2, DataGrid1_Cell_Y).Value)
+					Data_Presentation = CStr(DataGridView1.Item(3, DataGrid1_Cell_Y).Value)
+					Data_Customer = CStr(DataGridView1.Item(4, DataGrid1_Cell_Y).Value)
+					
+					Form_Calc_Addition_no = DataGrid1_Cell_Y
+					wFlg = True
 				End If
 				file_row = file_row + 1
 			End While
@@ -444,13 +445,13 @@ Jump_2:
 				wFlg = False
 				Dim wUserDir As String
 				' Current_Dir in the chosen work folder holds the last used data folder as its
-				' first field.
+				' first line.
 				wUserDir = Trim(Label_Work_Dir.Text) & "\" & Current_Dir
 				If Len(Trim(wUserDir)) > 0 Then
 					If System.IO.File.Exists(wUserDir) Then
 						FileOpen(1, wUserDir, OpenMode.Input, OpenAccess.Default)
 						Dim t_wi_row As String = ""
-						Input(1, t_wi_row)
+						t_wi_row = LineInput(1)
 						FileClose(1)
 						
 						' A saved data folder is only restored if it still exists.
@@ -469,9 +470,12 @@ Jump_2:
 				If wFlg Then
 					' Returning keeps the restored data folder in Label_Data_Dir. The lines below
 					' would overwrite it with the work folder.
+					Work_Dir = Label_Work_Dir.Text
 					Exit Sub
 				End If
 			End If
+		Else
+			Exit Sub
 		End If
 		
 		Work_Dir = Label_Work_Dir.Text

@@ -389,6 +389,7 @@ Partial Friend Class Form_Es_Pro_2017
         ' Output mode creates or truncates the file before the check below. A blank folder name
         ' therefore leaves it empty, and the next right-click disables paste.
         FileOpen(11, temp_file_name, OpenMode.Output)
+        Try
 
         ' Column 0 of the current cell's row holds the project folder name. A blank or all-space
         ' name stops the copy.
@@ -407,6 +408,10 @@ Partial Friend Class Form_Es_Pro_2017
             PrintLine(11, Tmp_str)
             FileClose(11)
         End If
+        Catch
+            FileClose(11)
+            Throw
+        End Try
     End Sub
 
 End Class

@@ -35,6 +35,7 @@ Partial Class Form_Es_Pro_2017
                 If FileLen(DataFileName) > 0 Then
                     ' File number 1 is free to reuse here because the .tmp file was closed above.
                     FileOpen(1, DataFileName, OpenMode.Input)
+                    Try
                     ' A bound of 20 gives 21 slots, indexes 0 to 20.
                     Dim retLineCount As Short = 20
                     Dim retTokens(retLineCount) As Object
@@ -53,7 +54,9 @@ Partial Class Form_Es_Pro_2017
                             DataGridView1.Item(n, DataGridView1.CurrentCellAddress.Y).Value = retTokens(n - 1)
                         Next n
                     End If
+                    Finally
                     FileClose(1)
+                    End Try
                 End If
             End If
             MsgBox("コピー終了しました。") '--------------- End

@@ -185,6 +185,11 @@ Partial Public Class Form_Flo_Ele
 		With DataGridView_Pos
 			.RowCount = bun_n
 
+			For row_n = 0 To DataGridView_Pos.RowCount - 1
+				DataGridView_Pos.Item(0, row_n).Style.BackColor = System.Drawing.Color.Empty
+				DataGridView_Pos.Item(1, row_n).Style.BackColor = System.Drawing.Color.Empty
+			Next
+
 			'X方向
 			For row_n = bun_xn - 1 To DataGridView_Pos.RowCount - 1
 				DataGridView_Pos.Item(0, row_n).Style.BackColor = System.Drawing.SystemColors.Control
@@ -320,6 +325,8 @@ Partial Public Class Form_Flo_Ele
 	Private Sub 行コピー100ToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles 行コピー100ToolStripMenuItem.Click
 		Dim nCNT As Short
 		Dim rCNT As Short
+
+		If Tool_pos <> "Cbe" And Tool_pos <> "Slb" Then Exit Sub
 
 		'選択行数を取得する
 		Select Case Tool_pos

@@ -108,7 +108,7 @@ Partial Public Class Form_Flo_Ele
             Next i
         Else
             For i = 1 To buny - 1
-                yPos(i) = CInt(yPos(i - 1) - DataGridView_Pos(1, i - 1).Value * PBZR)
+                yPos(i) = CInt(yPos(i - 1) - Val(DataGridView_Pos(1, i - 1).Value) * PBZR)
             Next i
             yPos(i) = CInt(fl_T - YL * PBZR)
         End If
@@ -158,7 +158,7 @@ Partial Public Class Form_Flo_Ele
             If Mid(Name_X1, 1, 1) = "X" Then
                 ' This check reads only the character after the letter, so a single-digit axis
                 ' number is what it tests; valid numbers are 1 to bunx+1.
-                X1 = Mid(Name_X1, 2, 1)
+                X1 = Val(Mid(Name_X1, 2, 1))
                 If X1 <= 0 Or X1 > bunx + 1 Then
                     smsg = "<" & Name_X1 & ">にはスラブは配置できません。処理中止"
                 End If
@@ -166,7 +166,7 @@ Partial Public Class Form_Flo_Ele
                 smsg = "<" & Name_X1 & ">指定された ﾛｰｶﾙ軸名が不正です。処理中止"
             End If
             If Mid(Name_X2, 1, 1) = "X" Then
-                X2 = Mid(Name_X2, 2, 1)
+                X2 = Val(Mid(Name_X2, 2, 1))
                 If X2 <= 0 Or X2 > bunx + 1 Then
                     smsg = "<" & Name_X2 & ">にはスラブは配置できません。処理中止"
                 End If
@@ -174,7 +174,7 @@ Partial Public Class Form_Flo_Ele
                 smsg = "<" & Name_X2 & ">指定された ﾛｰｶﾙ軸名が不正です。処理中止"
             End If
             If Mid(Name_Y1, 1, 1) = "Y" Then
-                Y1 = Mid(Name_Y1, 2, 1)
+                Y1 = Val(Mid(Name_Y1, 2, 1))
                 If Y1 <= 0 Or Y1 > buny + 1 Then
                     smsg = "<" & Name_Y1 & ">にはスラブは配置できません。処理中止"
                 End If
@@ -182,7 +182,7 @@ Partial Public Class Form_Flo_Ele
                 smsg = "<" & Name_Y1 & ">指定された ﾛｰｶﾙ軸名が不正です。処理中止"
             End If
             If Mid(Name_Y2, 1, 1) = "Y" Then
-                Y2 = Mid(Name_Y2, 2, 1)
+                Y2 = Val(Mid(Name_Y2, 2, 1))
                 If Y2 <= 0 Or Y2 > buny + 1 Then
                     smsg = "<" & Name_Y2 & ">にはスラブは配置できません。処理中止"
                 End If
@@ -217,7 +217,7 @@ Partial Public Class Form_Flo_Ele
                         yy1 = Val(Mid(Name_Y1, 2))
                     End If
                     If Name_Y2.Length > 1 Then
-                        yy2 = Mid(Name_Y2, 2)
+                        yy2 = Val(Mid(Name_Y2, 2))
                     End If
 
                     '必要情報の有無(スラブのローカル座標）　↓の x_1などは配列 0～ひとつずれる
@@ -331,13 +331,13 @@ Partial Public Class Form_Flo_Ele
                     Dim wkdata As Integer
                     ' The letter of the first name sets the direction; for both letters, only
                     ' numbers 2 through the division count plus 1 pass this check.
-                    wkdata = Mid(Name_X1, 2, 1)
+                    wkdata = Val(Mid(Name_X1, 2, 1))
                     If wkdata <= 1 Or wkdata > bunx + 1 Then
                         smsg = "<" & Name_X1 & ">には梁は配置できません。処理中止"
                     End If
                 ElseIf Mid(Name_X1, 1, 1) = "Y" Then
                     Dim wkdata As Integer
-                    wkdata = Mid(Name_X1, 2, 1)
+                    wkdata = Val(Mid(Name_X1, 2, 1))
                     If wkdata <= 1 Or wkdata > buny + 1 Then
                         smsg = "<" & Name_X1 & ">には梁は配置できません。処理中止"
                     End If
@@ -345,15 +345,17 @@ Partial Public Class Form_Flo_Ele
                     smsg = "<" & Name_X1 & ">指定された ﾛｰｶﾙ軸名が不正です。処理中止"
                 End If
 
-                If Mid(Name_X2, 1, 1) = "X" Then
+                If Mid(Name_X2, 1, 1) <> Mid(Name_X1, 1, 1) Then
+                    smsg = "<" & Name_X2 & ">指定された ﾛｰｶﾙ軸名が不正です。処理中止"
+                ElseIf Mid(Name_X2, 1, 1) = "X" Then
                     Dim wkdata As Integer
-                    wkdata = Mid(Name_X2, 2, 1)
+                    wkdata = Val(Mid(Name_X2, 2, 1))
                     If wkdata <= 1 Or wkdata > bunx + 1 Then
                         smsg = "<" & Name_X2 & ">には梁は配置できません。処理中止"
                     End If
                 ElseIf Mid(Name_X2, 1, 1) = "Y" Then
                     Dim wkdata As Integer
-                    wkdata = Mid(Name_X2, 2, 1)
+                    wkdata = Val(Mid(Name_X2, 2, 1))
                     If wkdata <= 1 Or wkdata > buny + 1 Then
                         smsg = "<" & Name_X2 & ">には梁は配置できません。処理中止"
                     End If
@@ -390,7 +392,7 @@ Partial Public Class Form_Flo_Ele
                             Y1 = Val(Mid(Name_Y1, 2))
                         End If
                         If Name_Y2.Length > 1 Then
-                            yy1 = Mid(Name_Y2, 2)
+                            yy1 = Val(Mid(Name_Y2, 2))
                         End If
 
                         '必要情報の有無(梁のローカル座標）　↓の x_1などは配列 0～ひとつずれる
@@ -398,12 +400,12 @@ Partial Public Class Form_Flo_Ele
                             ' With an X prefix, one vertical beam is drawn on every X axis from X1
                             ' to xx1; the loop draws nothing when xx1 is less than X1.
                             If Mid(Name_X1, 1, 1) = "X" Then
-                                If Y1 - 1 > buny Then                               ' Yが分割数を超えてたら
+                                If Y1 - 1 > buny Or Y1 <= 0 Then                               ' Yが分割数を超えてたら
                                     err_mes.Text = "※(Y)範囲指定ｴﾗｰ"
                                     ' Stops only the remaining beams of this row.
                                     Exit For
                                 End If
-                                If yy1 - 1 > buny Then                               ' Yが分割数を超えてたら
+                                If yy1 - 1 > buny Or yy1 <= 0 Then                               ' Yが分割数を超えてたら
                                     err_mes.Text = "※(Y)範囲指定ｴﾗｰ"
                                     Exit For
                                 End If
@@ -429,11 +431,11 @@ Partial Public Class Form_Flo_Ele
                             ElseIf Mid(Name_X1, 1, 1) = "Y" Then
                                 ' With a Y prefix the beams lie along Y axes, and the Y columns
                                 ' hold X axis numbers, so they are checked against bunx.
-                                If Y1 - 1 > bunx Then                               ' Xが分割数を超えてたら
+                                If Y1 - 1 > bunx Or Y1 <= 0 Then                               ' Xが分割数を超えてたら
                                     err_mes.Text = "※(X)範囲指定ｴﾗｰ"
                                     Exit For
                                 End If
-                                If yy1 - 1 > bunx Then                               ' Xが分割数を超えてたら
+                                If yy1 - 1 > bunx Or yy1 <= 0 Then                               ' Xが分割数を超えてたら
                                     err_mes.Text = "※(X)範囲指定ｴﾗｰ"
                                     Exit For
                                 End If
@@ -462,5 +464,11 @@ Partial Public Class Form_Flo_Ele
                 End If
             End If
         Next i
+
+        FontSample1.Dispose()
+        cyanPen.Dispose()
+        GripPen.Dispose()
+        blackPen.Dispose()
+        redPen.Dispose()
     End Sub
 End Class

@@ -432,11 +432,10 @@ Partial Class Form_Fnd_Ele
         Next
         FileClose(11)
 
-        ' The old list file is replaced only when the work file has content, so an empty list
-        ' leaves the previous file in place. Kill comes before Rename because Rename fails if the
-        ' target already exists.
+        ' The old list file is replaced when the work file has content or the list is empty.
+        ' Kill comes before Rename because Rename fails if the target already exists.
         If Len(Dir(Work_File_Name)) > 0 Then
-            If FileLen(Work_File_Name) > 0 Then
+            If FileLen(Work_File_Name) > 0 Or List_no.Items.Count = 0 Then
                 If Len(Dir(Data_path_Lst)) > 0 Then
                     Kill(Data_path_Lst)
                 End If
@@ -463,7 +462,7 @@ Partial Class Form_Fnd_Ele
         Dim df1 As String = FixStr(df, 6)
 
         ' An existing item is replaced in place when its first 10 characters, trimmed, equal the
-        ' code in bfu. Otherwise a new item is added.
+        ' passed code fu. Otherwise a new item is added.
         For i = 0 To List_no.Items.Count - 1
             If Len(Trim(List_no.Items(i))) > 0 Then
                 Dim m1 As String = ""
@@ -474,7 +473,7 @@ Partial Class Form_Fnd_Ele
                     m1 = List_no.Items(i)
                 End If
 
-                If Trim(m1) = Trim(bfu.Text) Then
+                If Trim(m1) = Trim(fu) Then
 
                     '差し替え
                     List_no.Items(i) = fu1 & typ1 & " " & lx1 & "x" & ly1 & "_" & dd1 & "_" & df1

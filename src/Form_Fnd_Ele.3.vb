@@ -248,7 +248,8 @@ L0:
         Dim KeyCode As Short = eventArgs.KeyCode
 
         ' 38 is Up, 40 Down, 37 Left, 36 Home, 35 End and 13 Enter. The same codes drive the
-        ' field-to-field navigation below.
+        ' field-to-field navigation below. As in Click, the code on screen is saved first.
+        If (KeyCode = 38 Or KeyCode = 40) And Len(Trim(bfu.Text)) > 0 Then Call Put_data(0)
         If (KeyCode = 38) Then
             If List_no.SelectedIndex > 0 Then
                 bfu.Text = Trim(Strings.Left(List_no.Items(List_no.SelectedIndex - 1), 10))
@@ -284,7 +285,7 @@ L0:
     Private Sub コピーToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles コピーToolStripMenuItem.Click
 
         ' Only the leading 10-character code is kept for a later paste.
-        If Len(Trim(List_no.Items(List_no.SelectedIndex))) > 10 Then
+        If List_no.SelectedIndex >= 0 AndAlso Len(Trim(List_no.Items(List_no.SelectedIndex))) > 10 Then
             List_no_Copy_fu = Trim(Mid(List_no.Items(List_no.SelectedIndex), 1, 10))
         End If
 
@@ -328,7 +329,7 @@ L0:
         Dim response As MsgBoxResult
         Dim Dat_Code As String
         Dim File_Name As String
-        Dat_Code = Trim(Strings.Left(List_no.Items(List_no.SelectedIndex), 10))
+        Dat_Code = If(List_no.SelectedIndex < 0, "", Trim(Strings.Left(List_no.Items(List_no.SelectedIndex), 10)))
 
         If Len(Trim(Dat_Code)) <= 0 Then
             msg = "削除符号が指定されていません。"
@@ -339,10 +340,10 @@ L0:
             response = MessageBox.Show(msg, MsgTitle, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
         End If
         If response = MsgBoxResult.Yes Then
-            ' Each code's definition is stored as Data_Dir\Fnd_Ele_<ident>.tmp. Dir returns an
+            ' Each code's definition is stored as Data_Dir\Temp\Fnd_Ele_<ident>.tmp. Dir returns an
             ' empty string when the file is absent, so Kill only runs when there is something to
             ' delete.
-            File_Name = Data_Dir & "\" & "Fnd_Ele_" & Set_Ident_Code(Dat_Code) & ".tmp"
+            File_Name = Data_Dir & "\Temp\" & "Fnd_Ele_" & Set_Ident_Code(Dat_Code) & ".tmp"
             If Len(Dir(File_Name)) > 0 Then Kill(File_Name)
             List_no.Items.RemoveAt(List_no.SelectedIndex)
             ' Passing 1 also blanks bfu. bfu_Enter and List_no_Click save only when bfu is

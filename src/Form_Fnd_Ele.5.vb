@@ -76,16 +76,16 @@ Partial Public Class Form_Fnd_Ele
             Me.bfu.Focus()
         Else
             If KeyCode = System.Windows.Forms.Keys.Up Then
-                Me.cex.Focus()
+                Me.cey.Focus()
             End If
             If KeyCode = System.Windows.Forms.Keys.Down Or KeyCode = System.Windows.Forms.Keys.Return Then
                 Me.Combo_Ctyp.Focus()
             End If
             If KeyCode = System.Windows.Forms.Keys.Left Then
                 ' SelectAll on entry leaves SelectionStart at 0, so pressing Left right after
-                ' entering jumps back to cex instead of collapsing the selection.
+                ' entering jumps back to cey instead of collapsing the selection.
                 If Me.c_h.SelectionStart = 0 Then
-                    Me.cex.Focus()
+                    Me.cey.Focus()
                 End If
             End If
         End If

@@ -111,7 +111,7 @@ Partial Class Form_Fnd_Ele
             pp(cnt).Y = y_c + pp(cnt).Y * rto
         Next cnt
 
-        g.DrawPolygon(New Pen(Color.Black), pp)
+        g.DrawPolygon(pn, pp)
 
         '杭付きの時は杭を描画---------------------------------
         If Combo_Ktyp.Text = "杭基礎" Then
@@ -127,8 +127,8 @@ Partial Class Form_Fnd_Ele
                 kp_d(cnt).Y = y_c + kp(cnt).Y * rto
             Next cnt
 
-            ' kp holds nine points, so this loop relies on k_n being at most 9.
-            For cnt = 0 To kof_n - 1
+            ' kp holds nine points, so at most nine piles are drawn.
+            For cnt = 0 To Math.Min(kof_n - 1, 8)
                 ' The bounding box is shifted by half the diameter so the circle is centred on the
                 ' pile.
                 Dim da As Integer = Val(kku.Text) * rto
@@ -161,7 +161,7 @@ Partial Class Form_Fnd_Ele
                 pp_c(cnt).Y = y_c + pp_c(cnt).Y * rto
             Next cnt
 
-            g.DrawPolygon(New Pen(Color.LightGray), pp_c)
+            g.DrawPolygon(pn_g, pp_c)
 
         ElseIf cdx_ > 0 And cdy_ <= 0 Then
 
@@ -173,7 +173,10 @@ Partial Class Form_Fnd_Ele
         End If
 
         'ただし、基礎梁長さgll=0の時即ちGL-0の時Exit Subする
-        If gll_ <= 0 Then Exit Sub
+        If gll_ <= 0 Then
+            g.Dispose() : pn.Dispose() : pn_c.Dispose() : pn_g.Dispose() : pn_r.Dispose()
+            Exit Sub
+        End If
 
         '---------------------------------------------
         Dim cg_x, cg_y As Double
@@ -213,7 +216,7 @@ Partial Class Form_Fnd_Ele
             fp(cnt).Y = cg_y + fp(cnt).Y * rto
         Next cnt
 
-        g.DrawPolygon(New Pen(Color.Black), fp)
+        g.DrawPolygon(pn, fp)
 
         '根開きの描画
         If fdb_ > 0 Then
@@ -237,7 +240,7 @@ Partial Class Form_Fnd_Ele
                 kp(cnt).Y = cg_y + kp(cnt).Y * rto
             Next cnt
 
-            For cnt = 0 To kof_n - 1
+            For cnt = 0 To Math.Min(kof_n - 1, 8)
                 Dim da As Integer = Val(kku.Text) * rto
                 xp = kp(cnt).X - da / 2.0#
                 xq = kp(cnt).X + da / 2.0#
@@ -248,6 +251,8 @@ Partial Class Form_Fnd_Ele
                 g.DrawLine(pn_c, xq, yp, xq, yq)
             Next cnt
         End If
+
+        g.Dispose() : pn.Dispose() : pn_c.Dispose() : pn_g.Dispose() : pn_r.Dispose()
 
     End Sub
 

@@ -36,7 +36,7 @@ Public Class Form_Fukugou_Reference
                 ' Only lines keyed 共通データフォルダー are used; a later match overwrites an earlier one.
                 Do While Not EOF(1)
                     ' Read the file One Line at a time
-                    Input(1, buf)
+                    buf = LineInput(1)
                     'パス名の取り出し
                     If InStr(1, buf, "|") <> 0 Then
                         wk = Mid(buf, 1, InStr(1, buf, "|") - 1)
@@ -62,7 +62,7 @@ Public Class Form_Fukugou_Reference
                 ' Read after Kankyou_ca.dat, so a value saved here replaces the one found there.
                 Do While Not EOF(1)
                     ' Read the file One Line at a time
-                    Input(1, buf)
+                    buf = LineInput(1)
                     'パス名の取り出し
                     If InStr(1, buf, "|") <> 0 Then
                         wk = Mid(buf, 1, InStr(1, buf, "|") - 1)

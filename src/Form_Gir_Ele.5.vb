@@ -15,6 +15,8 @@ Partial Friend Class Form_Gir_Ele
 
         Dim Cd As Short = eventArgs.KeyCode
 
+        ' As in Click, the member on screen is saved before the neighbour is loaded.
+        If (Cd = System.Windows.Forms.Keys.Up Or Cd = System.Windows.Forms.Keys.Down) And Len(Trim(bfu.Text)) > 0 Then Call Put_data(0)
         Dim flg1 As Boolean
         If Cd = System.Windows.Forms.Keys.Up Then
             If List_no.SelectedIndex > 0 Then
@@ -54,6 +56,7 @@ Partial Friend Class Form_Gir_Ele
     Private Sub コピーToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles コピーToolStripMenuItem.Click
         ' Items longer than 10 characters keep only the leading code slice. Shorter ones are the
         ' bare code and are taken whole.
+        If List_no.SelectedIndex < 0 Then Exit Sub
         If Len(Trim(List_no.Items(List_no.SelectedIndex))) > 10 Then
             List_no_Copy_fu = Trim(Mid(List_no.Items(List_no.SelectedIndex), 1, 10))
         Else
@@ -95,7 +98,7 @@ Partial Friend Class Form_Gir_Ele
         Dim ans As Microsoft.VisualBasic.MsgBoxResult
         ' Deletion acts on the selected item's code slice, the same first 10 characters used for
         ' copy and load.
-        Dim List_del As String = Trim(Microsoft.VisualBasic.Left(CStr(List_no.Items(List_no.SelectedIndex)), 10))
+        Dim List_del As String = If(List_no.SelectedIndex < 0, "", Trim(Microsoft.VisualBasic.Left(CStr(List_no.Items(List_no.SelectedIndex)), 10)))
 
         ttl = "部材定義"
         If Len(Trim(List_del)) <= 0 Then
@@ -105,10 +108,10 @@ Partial Friend Class Form_Gir_Ele
             msg = "< " & List_del & " >を削除します。よろしいですか？"
             ans = MessageBox.Show(msg, ttl, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If ans = MsgBoxResult.Yes Then
-                ' Each member has its own temporary file in Data_Dir, keyed by Set_Ident_Code. Dir
+                ' Each member has its own temporary file in Data_Dir\Temp, keyed by Set_Ident_Code. Dir
                 ' returns an empty string when the file is absent, and Kill is skipped then
                 ' because it raises an error on a missing file.
-                Dim path As String = Data_Dir & "\Gir_Ele_" & Set_Ident_Code(List_del) & ".tmp"
+                Dim path As String = Data_Dir & "\Temp\Gir_Ele_" & Set_Ident_Code(List_del) & ".tmp"
                 If Len(Dir(path)) > 0 Then Kill(path)
                 ' The file is removed before the item, while SelectedIndex still points at the
                 ' confirmed entry.
@@ -232,9 +235,9 @@ Partial Friend Class Form_Gir_Ele
                 If i > 1 Then
                     Gir_Sou = Mid(bfu.Text, 1, mji - 1)
                 Else
-                    ' With a leading letter, as in "G1", this path stores 0 as the prefix.
+                    ' With a leading letter, as in "G1", this path stores an empty string as the prefix.
                     ' Fug_Enter stores an empty string for the same case.
-                    Gir_Sou = 0
+                    Gir_Sou = ""
                 End If
 
                 Gir_Fug = Mid(bfu.Text, mji)

@@ -412,9 +412,9 @@ Partial Friend Class Form_Gir_Ele
                 Me.bfu.Focus()
             Case System.Windows.Forms.Keys.Up
                 yol_c_up.Focus()
-            ' After yol_c_dn, Down and Enter go to up_n1, the first field of section 1.
+            ' After yol_c_dn, Down and Enter go to up_n2, the first field of section 2.
             Case System.Windows.Forms.Keys.Down, System.Windows.Forms.Keys.Enter
-                up_n1.Focus()
+                up_n2.Focus()
             Case System.Windows.Forms.Keys.Left
                 If yol_c_dn.SelectionStart = 0 Then yol_c_up.Focus()
         End Select

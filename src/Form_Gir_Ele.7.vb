@@ -1175,7 +1175,7 @@ Partial Friend Class Form_Gir_Ele
 			Case "全断面"
 				bz1.Text = bz0.Text
 				bz2.Text = bz0.Text
-			Case "両端･中央"
+			Case "両端･中央", "基端･先端"
 				bz2.Text = bz0.Text
 		End Select
 		Call Draw_Pict1_Gir_Ele()

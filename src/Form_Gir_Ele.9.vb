@@ -300,7 +300,7 @@ Partial Class Form_Gir_Ele
                     Dim har_kei As Integer = CInt(Val(Mid(har_k.Text, 2)) * 1.3 * kka)
 
                     '片側腹筋
-                    If Val(stp_n0.Text) = 1 Then
+                    If Val(TabPage1.Controls("stp_n" & i).Text) = 1 Then
                         '腹筋間隔
                         Dim haba_gri As Double = (tka_hirei - ghf_min * 2 - bar_kei * 2) / (n + 1)
                         Dim x1 As Integer = CInt(x_cen - har_kei)
@@ -504,6 +504,16 @@ Partial Class Form_Gir_Ele
             ' Move on to the next third of the picture box.
             x_cen += Pict_kukan
         Next
+
+        pen_sol.Dispose()
+        pen_S_mash.Dispose()
+        pen_S_sol.Dispose()
+        pen_S_ichi.Dispose()
+        pen_B_sol.Dispose()
+        pen_B_ichi.Dispose()
+        pen_S_shade.Dispose()
+        pen_B_shade.Dispose()
+        g.Dispose()
 
     End Sub
 

@@ -93,7 +93,7 @@ Partial Public Class Form_Gmas_Ele
     ''' <summary>
     ''' KeyDown runs before the list moves its own selection, so the row one above or below
     ''' SelectedIndex is the one being moved to, and it is loaded here. At the first or last row
-    ''' nothing is loaded. These paths do not call Put_data(0) before bfu.Text changes.
+    ''' nothing is loaded. These paths call Put_data(0) before bfu.Text changes.
     ''' </summary>
     Private Sub List_no_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles List_no.KeyDown
         ' Keys codes without modifiers are below 256, so KeyCode fits in a Short.
@@ -102,6 +102,7 @@ Partial Public Class Form_Gmas_Ele
         Select Case KeyCode
             Case System.Windows.Forms.Keys.Up
                 If List_no.SelectedIndex > 0 Then
+                    If Len(Trim(bfu.Text)) > 0 Then Call Put_data(0)
                     bfu.Text = VB.Trim(VB.Left(List_no.Items(List_no.SelectedIndex - 1), 10))   '区分符号にデータをコピー
                     Call Gmas_Ele_Get(bfu.Text)  'エレメントデータ説明
                     '区分是正
@@ -109,6 +110,7 @@ Partial Public Class Form_Gmas_Ele
                 End If
             Case System.Windows.Forms.Keys.Down
                 If List_no.SelectedIndex < List_no.Items.Count - 1 Then
+                    If Len(Trim(bfu.Text)) > 0 Then Call Put_data(0)
                     bfu.Text = VB.Trim(VB.Left(List_no.Items((List_no.SelectedIndex + 1)), 10))   '区分符号にデータをコピー
                     Call Gmas_Ele_Get(bfu.Text)  'エレメントデータ説明
                     '区分是正
@@ -212,9 +214,9 @@ Partial Public Class Form_Gmas_Ele
         ' As with paste, only Yes deletes; the DialogResult is compared through the matching
         ' MsgBoxResult numbers.
         If C_Msg = MsgBoxResult.Yes Then
-            ' Each element has its own file under Data_Dir, named from Set_Ident_Code applied to
-            ' the code: Data_Dir, then "\Gir_Ele_", the converted code and ".tmp".
-            Fname = Data_Dir & "\Gir_Ele_" & Set_Ident_Code(Ident_Code) & ".tmp"
+            ' Each element has its own file under Data_Dir\Temp, named from Set_Ident_Code applied to
+            ' the code: Data_Dir, then "\Temp\Gmas_Ele_", the converted code and ".tmp".
+            Fname = Data_Dir & "\Temp\Gmas_Ele_" & Set_Ident_Code(Ident_Code) & ".tmp"
 
             ' Kill raises an error when no file matches, so the file is removed only if Dir finds
             ' it. An element that was never saved to a file is still dropped from the list.
@@ -459,7 +461,7 @@ Partial Public Class Form_Gmas_Ele
             Case System.Windows.Forms.Keys.Home
                 bfu.Focus()
 
-            Case System.Windows.Forms.Keys.Enter
+            Case System.Windows.Forms.Keys.Up
                 Combo_pos.Focus()
 
             Case System.Windows.Forms.Keys.Down,
@@ -497,7 +499,7 @@ Partial Public Class Form_Gmas_Ele
             Case System.Windows.Forms.Keys.Home
                 bfu.Focus()
 
-            Case System.Windows.Forms.Keys.Enter
+            Case System.Windows.Forms.Keys.Up
                 Ddd.Focus()
 
             Case System.Windows.Forms.Keys.Down,
@@ -535,7 +537,7 @@ Partial Public Class Form_Gmas_Ele
             Case System.Windows.Forms.Keys.Home
                 bfu.Focus()
 
-            Case System.Windows.Forms.Keys.Enter
+            Case System.Windows.Forms.Keys.Up
                 Www.Focus()
 
             Case System.Windows.Forms.Keys.Down,
@@ -572,7 +574,7 @@ Partial Public Class Form_Gmas_Ele
             Case System.Windows.Forms.Keys.Home
                 bfu.Focus()
 
-            Case System.Windows.Forms.Keys.Enter
+            Case System.Windows.Forms.Keys.Up
                 Slb.Focus()
 
             Case System.Windows.Forms.Keys.Down,
@@ -643,6 +645,12 @@ Partial Public Class Form_Gmas_Ele
 
         Select Case KeyCode
 
+
+            Case System.Windows.Forms.Keys.End
+                Me.Close()
+
+            Case System.Windows.Forms.Keys.Home
+                bfu.Focus()
 
             Case System.Windows.Forms.Keys.Up
                 Zcon.Focus()

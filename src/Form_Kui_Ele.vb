@@ -113,10 +113,10 @@ Public Class Form_Kui_Ele
         Next
         FileClose(11)
 
-        ' Only a non-empty work file replaces the list. When no temp file has content, the old
-        ' list file is kept as it was.
+        ' A non-empty work file, or an empty list, replaces the list file. When the list has codes
+        ' but no temp file has content, the old list file is kept as it was.
         If Len(Dir(wo_out)) > 0 Then
-            If FileLen(wo_out) > 0 Then
+            If FileLen(wo_out) > 0 Or List_no.Items.Count = 0 Then
                 ' Rename fails when the target exists, so the old list file is removed first.
                 If Len(Dir(Data_path_Lst)) > 0 Then Kill(Data_path_Lst)
                 Rename(wo_out, Data_path_Lst)
@@ -145,10 +145,9 @@ Public Class Form_Kui_Ele
                     txt = List_no.Items(i)
                 End If
 
-                ' Rows are matched against the code box, not fu. In the loader the box is still
-                ' empty, so every 杭形状 line read is appended as a new row, even one whose code
-                ' already has a row.
-                If Strings.Trim(txt) = Strings.Trim(bfu.Text) Then
+                ' Rows are matched against fu, so a code read twice by the loader replaces its row
+                ' instead of adding a second one.
+                If Strings.Trim(txt) = Strings.Trim(fu) Then
                     List_no.Items(i) = ww & k01 & "-" & k02 & "-" & k03 & " " & typ
                     List_no.SelectedIndex = i
                     Exit Sub
@@ -312,11 +311,12 @@ Public Class Form_Kui_Ele
 
     ''' <summary>
     ''' KeyDown arrives before the ListBox moves its selection, so SelectedIndex still points at the
-    ''' old row and ±1 is the row being moved to. Unlike Click, no Put_data runs here.
+    ''' old row and ±1 is the row being moved to. As in Click, the entry on screen is saved first.
     ''' </summary>
     Private Sub List_no_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles List_no.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
 
+        If (KeyCode = System.Windows.Forms.Keys.Up Or KeyCode = System.Windows.Forms.Keys.Down) And Len(Strings.Trim(bfu.Text)) > 0 Then Call Put_data(0)
         If KeyCode = System.Windows.Forms.Keys.Up Then
             If List_no.SelectedIndex > 0 Then
                 bfu.Text = Strings.Trim(Strings.Left(List_no.Items(List_no.SelectedIndex - 1), 10))
@@ -1450,7 +1450,7 @@ Public Class Form_Kui_Ele
     End Sub
     Private Sub hpd_Enter(sender As Object, e As EventArgs) Handles hpd.Enter
         If Len(Strings.Trim(hpd.Text)) <= 1 Then hpd.Text = hpc.Text
-        hpd.SelectionStart = 1
+        hpd.SelectionStart = 0
         hpd.SelectionLength = Len(hpd.Text)
         hpd.Focus()
     End Sub
@@ -1639,5 +1639,7 @@ Public Class Form_Kui_Ele
             rr1 = rr1 + gx + (xc * 2)
         Next
 
+        myPen.Dispose() : myPen1.Dispose() : myPen2.Dispose() : myPen3.Dispose()
+        g.Dispose()
     End Sub
 End Class

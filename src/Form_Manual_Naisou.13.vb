@@ -318,7 +318,6 @@ L_Last:
                 ' A zero-length file is never passed on to Get_Select_Data.
                 If FileLen(full_path) <= 0 Then
                     smsg = full_path & "ﾃﾞｰﾀｻｲｽﾞがｾﾞﾛです。処理中止。"
-                    ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 Else
                     Call Get_Select_Data(Select_name)
@@ -373,7 +372,7 @@ L_Last:
     End Sub
 
     Private Sub Put_Select_Data()
-        If DataGridView1.RowCount < 0 Then
+        If DataGridView1.RowCount <= 0 Then
             smsg = "ﾃﾞｰﾀがｾﾞﾛ件です。処理中止します。"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Exit Sub

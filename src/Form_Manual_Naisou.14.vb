@@ -121,6 +121,24 @@ Partial Public Class Form_Manual_Naisou
                 ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End If
 
+        Else
+            Temp_Path_name_Header = In_nam
+            Me.Data_path = Module_Sharing_Element_Add.Data_Dir & "\" & Me.Temp_Path_name_Header & ".dat"
+            Clr_Text(0)  'メモリのクリア
+            DataGridView1.Rows.Clear()
+            DataGridView2.Rows.Clear()
+            DataGridView101.Rows.Clear()
+            DataGridView102.Rows.Clear()
+            DataGridView103.Rows.Clear()
+            DataGridView104.Rows.Clear()
+            DataGridView105.Rows.Clear()
+            DataGridView1.ClearSelection()
+            Set_DataGridview100_Color() '100番台の色付け
+
+            Me.Current_Data.Text = Me.Temp_Path_name_Header & ".dat"
+            Me.TabControl1.TabPages(8).Text = "入力ﾃﾞｰﾀ 【 " & Me.Temp_Path_name_Header & " 】"
+            smsg = Me.Temp_Path_name_Header & " を新規作成します。"
+            ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End If
 
 

@@ -244,9 +244,9 @@ Partial Public Class Form_Manual_Naisou
                     Dim Kou_Hab As String = ""
 
                     hwork_doru = Trim(DataGridView101.Item(3, a).Value)
-                    ' This first section evaluates unit-quantity rows with 0 as the second
-                    ' argument. The other four sections pass hwok_kSur.
-                    Calculation_Line2(hwork_doru, 0, kek, Kou_Hab, smsg)
+                    ' Like the other four sections, unit-quantity rows pass hwok_kSur as the
+                    ' second argument.
+                    Calculation_Line2(hwork_doru, hwok_kSur, kek, Kou_Hab, smsg)
 
                     Dim syos_kek As String = ""
                     ' Unit-quantity rows always use "6" as the Beam_Adjustment setting, whatever

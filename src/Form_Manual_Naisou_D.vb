@@ -381,6 +381,7 @@ Partial Public Class Form_Manual_Naisou
             FileOpen(1, Data_path, OpenMode.Input)      '部品別
             Dim work_path As String
             work_path = Data_Dir & "\Temp\Serch_Work.tmp"
+            Try
             FileOpen(101, work_path, OpenMode.Output)   'tempファイル
             Dim total_j As Short                        '項目数
             Dim data1 As String
@@ -427,7 +428,7 @@ Partial Public Class Form_Manual_Naisou
                         data_No = Ele(2)
                         List_Serch.SelectedIndex = List_Serch.Items.Add(Trim("■No." & data_No & "--------------------------------------"))
                     End If
-                    If Ele(1) = "部位" And Len(Trim(Ele(3))) > 0 Then        '部位行の場合
+                    If Ele(1) = "部位" And Len(Trim(Ele(3))) > 0 And (RadioButton11.Checked = False Or Trim(data_No) = Top_select) Then        '部位行の場合
 
                         ' Ky_f(i) pairs search column i with record field Ele(i + 3) and
                         ' replacement DataGridView201(i, 2). Ky_f(0) to Ky_f(6) are set below, so
@@ -562,8 +563,10 @@ Partial Public Class Form_Manual_Naisou
                     PrintLine(101, Pre_buf)
                 End If
             Loop
+            Finally
             FileClose(1)
             FileClose(101)
+            End Try
 
             ' FileCopy overwrites Data_path, and an empty work file leaves the data untouched. The
             ' grid, Top_select and the detail view are then reloaded from the rewritten file.

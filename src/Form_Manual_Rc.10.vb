@@ -441,7 +441,9 @@ L1:
                         ' becomes "2*7+1".
                         zu1 = Trim(Mid(zu1, 1, p1 - 1)) & sg & Trim(Mid(zu1, p3 + 1))
 
-                        Call Beam_Adjustment(kek, zu1, sg)
+                        Dim Kek_Line1 As String = ""
+                        Call Calculation_Line_Rckutai(zu1, "RC", CStr(DataGridView1.Item(1, DataGrid1_Cell_Y).Value), Kom_Mix_den, CStr(DataGridView101.Item(3, r).Value), Kom_wei, CStr(DataGridView101.Item(2, r).Value), CStr(DataGridView101.Item(10, r).Value), kek, Kek_Line1, smsg)
+                        Call Beam_Adjustment(kek, Trim(DataGridView101.Item(10, r).Value), sg)
                         DataGridView101.Item(8, r).Value = sg
                         'Rev.9.37 鉄筋数量も再計算
                         Dim temp0 As Double

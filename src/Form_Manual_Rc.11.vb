@@ -208,7 +208,7 @@ Partial Public Class Form_Manual_Rc
                         Sch_Kutai_No = CStr(Data_Array(2))
                         List_Serch.SelectedIndex = List_Serch.Items.Add(Microsoft.VisualBasic.Trim("■No." & Sch_Kutai_No & "--------------------------------------"))
                     End If
-                    If Data_Array(1) = "拾い" Then
+                    If Data_Array(1) = "拾い" AndAlso (RadioButton11.Checked = False OrElse Microsoft.VisualBasic.Trim(Sch_Kutai_No) = Top_select) Then
                         Dim Kensaku(Search_Col_n) As Boolean
                         Dim Sch_wrk As String
                         Dim Col_i As System.Int16

@@ -77,25 +77,23 @@ Partial Public Class Form_Manual_Rc
             Dim col As Integer
 
             '移動先に選択行を移動
-            If row = top_row + 1 Then
-                ' With rows 0..4 and row 2 selected, row 3 gets old row 2 and row drops to 2, so
-                ' the shift below puts old row 3 there: 0,1,3,2,4.
-                For copy_s = 0 To sel_num
-                    For col = 0 To Grid101_Col_n
-                        DataGridView101(col, row).Value = selcopy(col, copy_s)
-                        ' Moved rows stay selected; all others are cleared below.
-                        DataGridView101.Rows(row).Selected = True
-                    Next
-                    row = row - 1
+            If row > 0 AndAlso DataGridView101.Rows(row - 1).Selected = True Then
+                ' With rows 0..4 and row 2 selected, row 3 gets old row 2 and row 2 then gets
+                ' old row 3 from the shift below: 0,1,3,2,4.
+                For col = 0 To Grid101_Col_n
+                    DataGridView101(col, row).Value = selcopy(col, copy_s)
+                    ' Moved rows stay selected; all others are cleared below.
+                    DataGridView101.Rows(row).Selected = True
                 Next
+                copy_s = copy_s + 1
+            Else
+                '移動先に選択行の下の行を１段上にシフト
+                For col = 0 To Grid101_Col_n
+                    DataGridView101(col, row).Value = copy_temp(col, copy_t)
+                    DataGridView101.Rows(row).Selected = False
+                Next
+                copy_t = copy_t + 1
             End If
-
-            '移動先に選択行の下の行を１段上にシフト
-            For col = 0 To Grid101_Col_n
-                DataGridView101(col, row).Value = copy_temp(col, copy_t)
-                DataGridView101.Rows(row).Selected = False
-            Next
-            copy_t = copy_t + 1
         Next
 
 

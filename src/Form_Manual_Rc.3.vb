@@ -158,9 +158,9 @@ Partial Public Class Form_Manual_Rc
                 point = False
                 temp_kj_kbn = ""
                 Do While Not EOF(1)
-                    ' A header whose next non-blank line is another header has no take-off lines,
-                    ' so it is reported when that next header is read. Blank lines neither set nor
-                    ' clear the flag.
+                    ' A header whose next non-blank line is another header, or which ends the file,
+                    ' has no take-off lines, so it is reported at that header or after the loop.
+                    ' Blank lines neither set nor clear the flag.
                     Line_buf = LineInput(1)
                     If Len(Trim(Line_buf)) > 0 Then
                         Spara_Max = 20
@@ -182,6 +182,10 @@ Partial Public Class Form_Manual_Rc
                         pen = pen + 1
                     End If
                 Loop
+                If point Then
+                    smsg = "区分番号＜" + temp_kj_kbn + "＞。拾いがｾﾞﾛ件です！"
+                    ans = MessageBox.Show(smsg, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
                 FileClose(1)
             End If
         End If
@@ -347,12 +351,12 @@ Partial Public Class Form_Manual_Rc
                     Temp_buf = LineInput(1)
                     ' Any line containing the tag anywhere is taken as a row record.
                     If InStr(1, Temp_buf, "区分番号") Then
-                        DataGridView1.Rows.Add()
                         ReDim Sparam(Spara_Max)
                         Call Line_Analysis_IO(Temp_buf, Sparam, Spara_Max)
                         If Len(Trim(Sparam(0))) = 0 Then
                             Continue Do
                         End If
+                        DataGridView1.Rows.Add()
                         For i = 0 To Grid1_Col_n
                             ' Grid column i takes field i+2, so Grid1_Col_n + 2 must not exceed
                             ' Spara_Max (20).

@@ -158,6 +158,7 @@ Partial Public Class Form_Manual_Rc
 
         e.Graphics.FillRectangle(brBack, e.Bounds)
         e.Graphics.DrawString(tabText, e.Font, brText, e.Bounds, sf)
+        sf.Dispose()
 
     End Sub
 
@@ -449,6 +450,7 @@ Partial Public Class Form_Manual_Rc
             If FileLen(In_path) > 0 Then
 
                 FileOpen(11, In_path, OpenMode.Input)
+                Try
 
                 Local_before_num = ""
 
@@ -466,7 +468,7 @@ Partial Public Class Form_Manual_Rc
                             '新しい区対号
                             If InStr(1, in_line, "区分番号") <> 0 Then
 
-                                If Local_before_num.Length > 0 And Local_before_num <> Local_new_num Then
+                                If Local_before_num.Length > 0 Then
                                     FileClose(1)
                                 End If
 
@@ -497,8 +499,10 @@ Partial Public Class Form_Manual_Rc
                     End If
 
                 Loop
+                Finally
                 FileClose(1)
                 FileClose(11)
+                End Try
 
             End If
         End If

@@ -336,6 +336,7 @@ Partial Public Class Form_Manual_Rc
 
         For i = 0 To DataGridView101.RowCount - 1
             Ele_d = Ele_h & "拾い"
+            Fctl = False
 
             For j = 0 To Grid101_Col_n
                 If Len(Trim(DataGridView101.Item(j, i).Value)) > 0 Then
@@ -365,7 +366,7 @@ Partial Public Class Form_Manual_Rc
 
         Dim temp() As Object
 
-        If Len(Trim(DataGridView1.Item(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse Len(Trim(DataGridView1.Item(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
 
             smsg = "貼付け先の区分Noが空白です。処理中止"
             ans = MessageBox.Show(smsg, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -518,7 +519,7 @@ Partial Public Class Form_Manual_Rc
         Dim ss As String
 
         ' Y is -1 when there is no current cell.
-        If DataGridView1.CurrentCellAddress.Y < 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y).IsNewRow Then
             smsg = "切取行が指定されていません。"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
 

@@ -334,8 +334,9 @@ Partial Public Class Form_Manual_Rc
         flag = TabControl1.SelectedIndex
         Select Case flag
             Case 0              'ﾀﾌﾞNO= 0(仮定断面入力)
-                On Error Resume Next
+                On Error GoTo 0
                 For Each Row_Data As DataGridViewRow In Me.DataGridView101.SelectedRows
+                    If Row_Data.IsNewRow Then Continue For
                     'ｺﾋﾟｰ
                     For Col_xi = 0 To Grid101_Col_n
                         RckutaiGrid_Select_y(Col_xi, Row_yi) = DataGridView101.Item(Col_xi, Row_Data.Index).Value
@@ -344,6 +345,7 @@ Partial Public Class Form_Manual_Rc
                     '削除
                     DataGridView101.Rows.Remove(DataGridView101.Rows(Row_Data.Index))
                 Next
+                RckutaiGrid_Select_n = Row_yi
         End Select
 
         Calc_Keisan()
@@ -607,8 +609,9 @@ Partial Public Class Form_Manual_Rc
             Dim S_Col_yi As Integer = 0
             Dim Col_xi As Integer
             '---------------------------------------------------------------------
-            On Error Resume Next
+            On Error GoTo 0
             For Each Row_Data As DataGridViewRow In Me.DataGridView301.SelectedRows
+                If Row_Data.IsNewRow Then Continue For
                 'ｺﾋﾟｰ
                 For Col_xi = 0 To Grid301_Col_n
                     DataGrid301_Select_y(Col_xi, S_Col_yi) = DataGridView301.Item(Col_xi, Row_Data.Index).Value
@@ -617,6 +620,7 @@ Partial Public Class Form_Manual_Rc
                 '削除
                 DataGridView301.Rows.Remove(DataGridView301.Rows(Row_Data.Index))
             Next
+            DataGrid301_Select_n = S_Col_yi
             '---------------------------------------------------------------------
 
         ElseIf ans = MsgBoxResult.No Then

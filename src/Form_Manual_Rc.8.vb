@@ -301,6 +301,7 @@ Partial Public Class Form_Manual_Rc
             ' row is skipped, and the loop goes on with the next statement.
             On Error Resume Next
             For Each r As DataGridViewRow In DataGridView501.SelectedRows
+                If r.IsNewRow Then Continue For
                 For jj = 0 To Grid501_Col_n
                     DataGrid501_Select_y(jj, ii) = CType(DataGridView501(jj, r.Index).Value, String)
                 Next
@@ -309,6 +310,7 @@ Partial Public Class Form_Manual_Rc
                 ' the removal.
                 DataGridView501.Rows.Remove(DataGridView501.Rows(r.Index))
             Next
+            DataGrid501_Select_n = ii
 
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
@@ -416,7 +418,7 @@ Partial Public Class Form_Manual_Rc
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        If DataGridView1.RowCount < 0 Then
+        If DataGridView1.RowCount <= 0 Then
             smsg = "ﾃﾞｰﾀがｾﾞﾛ件です。処理中止します。"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -424,6 +426,11 @@ Partial Public Class Form_Manual_Rc
 
         ' The name is re-read here, so the file saved is the one named in the row last entered,
         ' not the one checked above.
+        If Len(Trim(CType(DataGridView501(0, DataGrid501_Cell_Y).Value, String))) <= 0 Then
+            smsg = "ﾃﾞｰﾀ名が空白です。処理中止します。"
+            ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
         If InStr(1, CType(DataGridView501(0, DataGrid501_Cell_Y).Value, String), ".dat") <> 0 Then
             Temp_Path_name_Header = Mid(CType(DataGridView501(0, DataGrid501_Cell_Y).Value, String), _
             1, InStr(1, CType(DataGridView501(0, DataGrid501_Cell_Y).Value, String), ".dat") - 1)
@@ -507,13 +514,12 @@ Partial Public Class Form_Manual_Rc
             flg = False
         End If
 
-        '【用途】指定したオブジェクトの文字列をクリア関数
-        Call Clr_Text(0)
-
         If flg = True Then
             smsg = Temp_Path_name_Header & ".datを呼び出します。OK？"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If ans = MsgBoxResult.Yes Then
+                '【用途】指定したオブジェクトの文字列をクリア関数
+                Call Clr_Text(0)
                 DataGridView1.Rows.Clear()
                 Call Start_DataGridview1()
                 ' This reads the row of the current cell after Start_DataGridview1 has run.
@@ -533,7 +539,8 @@ Partial Public Class Form_Manual_Rc
                 Exit Sub
             End If
         Else
-
+            '【用途】指定したオブジェクトの文字列をクリア関数
+            Call Clr_Text(0)
         End If
 
     End Sub

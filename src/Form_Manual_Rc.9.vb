@@ -140,10 +140,7 @@ Partial Public Class Form_Manual_Rc
             If TabControl1.SelectedIndex = 0 Then
                 'ｸﾞﾘｯﾄﾞ１０１
                 If DataGridView101.CurrentRow.IsNewRow = True Then
-                    DataGridView101.Rows.Add()
-                    If DataGrid101_Cell_Y > 0 Then
-                        DataGrid101_Cell_Y -= 1
-                    End If
+                    DataGrid101_Cell_Y = DataGridView101.Rows.Add()
                 End If
 
                 Select Case DataGridView101.CurrentCellAddress.X
@@ -182,6 +179,8 @@ Partial Public Class Form_Manual_Rc
                         ' Editing continues at column 6 once the pick has filled columns 1 to 5.
                         DataGridView101.CurrentCell = DataGridView101.Item(6, DataGrid101_Cell_Y)
                         DataGridView101.BeginEdit(True)                       '編集モード
+                    Case 10
+                        DataGridView101.Item(10, DataGrid101_Cell_Y).Value = str
                 End Select
             End If
         End If

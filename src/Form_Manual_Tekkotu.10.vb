@@ -25,10 +25,12 @@ Partial Public Class Form_Manual_Tekkotu
         ' is.
         If RadioButton1.Checked = False And RadioButton2.Checked = False And _
             RadioButton21.Checked = False And RadioButton22.Checked = False Then Exit Sub
-        ' Unticking Check_all runs its handler, which also clears Check_kbn. Check_kbn is not
-        ' cleared anywhere else here, so it keeps its tick when Check_all was already clear.
+        ' Unticking Check_all runs its handler, which also clears Check_kbn. Check_kbn is also
+        ' cleared below, so it loses its tick when Check_all was already clear.
         Check_all.Checked = False
         Check_all.BackColor = Color.Empty
+        Check_kbn.Checked = False
+        Check_kbn.BackColor = Color.Empty
         ' Each box that actually goes from ticked to clear runs its own handler, which greys its
         ' column in both rows. A box that was already clear raises no event.
         Check_ksy.Checked = False

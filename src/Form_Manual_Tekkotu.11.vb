@@ -316,6 +316,13 @@ Next_Do:
                 If wei_flg = True Then
                     If wei_Loop_flg = False Then
                         n_end = True
+                        If Len(Trim(DataGridView101.Item(8, i).Value)) > 0 Then
+                            For j = 0 To dai_Hen_n - 1
+                                If Trim(DataGridView101.Item(8, i).Value) = Trim(dai_Hen_nam(j)) Then
+                                    dai_Hen_kek(j) = Val(DataGridView101.Item(9, i).Value)
+                                End If
+                            Next j
+                        End If
                     End If
                 End If
                 If n_end = True Then GoTo next_i

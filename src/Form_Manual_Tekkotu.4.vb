@@ -44,6 +44,10 @@ Partial Public Class Form_Manual_Tekkotu
                         row_count = row_count + 1
                     End If
                 End While
+                If (chk_y = True) Then
+                    smsg = "区分番号＜" & chk_n & "＞。拾いがｾﾞﾛ件です！"
+                    ans = MessageBox.Show(smsg, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
                 FileClose(1)
             End If
         End If
@@ -162,10 +166,10 @@ Partial Public Class Form_Manual_Tekkotu
                     ' A header is any line containing "区分番号" anywhere. The closing check instead
                     ' compares field 1 exactly.
                     If (InStr(1, tmp, "区分番号") <> 0) Then
-                        DataGridView1.Rows.Add()
                         ReDim obj_tmp(n)
                         Call Line_Analysis_IO(tmp, obj_tmp, n)
                         If (Len(Trim(obj_tmp(0))) > 0) Then
+                            DataGridView1.Rows.Add()
                             For kk = 0 To Grid1_Col_n Step 1
                                 ' Fields 0 and 1 are skipped. Columns 0 to Grid1_Col_n take fields
                                 ' 2 to Grid1_Col_n+2, which must fit within the 20 parsed fields.

@@ -177,7 +177,7 @@ Partial Public Class Form_Manual_Tekkotu
                         If Len(Trim(Ident_Bu)) > 0 Then
                             ' A 区分番号 line starts a new temp file for its identifier.
                             If InStr(1, Line_Data, "区分番号") <> 0 Then
-                                If Srch_Ident.Length > 0 And Srch_Ident <> Ident_Bu Then
+                                If Srch_Ident.Length > 0 Then
                                     FileClose(1)
                                 End If
                                 Srch_Ident = Ident_Bu

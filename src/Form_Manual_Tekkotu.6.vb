@@ -140,7 +140,7 @@ Partial Public Class Form_Manual_Tekkotu
         Dim j_rec As Integer
 
         ' The paste target must already have a category number.
-        If Len(Trim(DataGridView1(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then  'データあるか
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse Len(Trim(DataGridView1(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then  'データあるか
             smsg = "貼付け先の区分Noが空白です。処理中止"
             ans = MessageBox.Show(smsg, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -293,19 +293,19 @@ Partial Public Class Form_Manual_Tekkotu
 
         Dim Cut_Teki As String
 
-        Cut_Teki = Trim(DataGridView1(0, DataGridView1.CurrentCellAddress.Y).Value) & "  " & Trim(DataGridView1(1, DataGridView1.CurrentCellAddress.Y).Value)
         ' Y is -1 when there is no current cell.
         If DataGridView1.CurrentCellAddress.Y < 0 Then                                                'カレント行が全行選択か
             smsg = "切取行が指定されていません。"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
+        Cut_Teki = Trim(DataGridView1(0, DataGridView1.CurrentCellAddress.Y).Value) & "  " & Trim(DataGridView1(1, DataGridView1.CurrentCellAddress.Y).Value)
 
         smsg = "< " & Cut_Teki & " >を切取ります。よろしいですか？"
 
         ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
         ' Only Yes removes the row. Calc_Keisan runs whatever the answer.
-        If ans = MsgBoxResult.Yes Then
+        If ans = MsgBoxResult.Yes AndAlso Not DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y).IsNewRow Then
             DataGridView1.Rows.Remove(DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y))                                     'カレント行を削除する
         ElseIf ans = MsgBoxResult.No Then
         End If

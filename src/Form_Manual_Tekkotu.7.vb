@@ -451,7 +451,7 @@ Partial Public Class Form_Manual_Tekkotu
     Private Sub DataGridView101_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView101.CellEndEdit
         If Edit_On_New_Row(DataGridView101, e, AddressOf DataGridView101_CellEndEdit) Then Exit Sub
         Dim i As Short
-        ' Row 0 has no row above, so neither the "*" copy-down nor the bolt length work runs
+        ' Row 0 has no row above, so the "*" copy-down does not run
         ' there.
         If DataGridView101.CurrentCellAddress.Y > 0 Then
             ' A value starting with "*" copies from the row above. In column 0 it copies the whole
@@ -466,6 +466,7 @@ Partial Public Class Form_Manual_Tekkotu
                         DataGridView101(DataGridView101.CurrentCellAddress.X, DataGridView101.CurrentCellAddress.Y).Value = DataGridView101(DataGridView101.CurrentCellAddress.X, DataGridView101.CurrentCellAddress.Y - 1).Value
                     End If
             End Select
+        End If
             If DataGridView101.CurrentCellAddress.X = 5 Then
                 Dim Kind_titles As String = DataGridView101(0, DataGridView101.CurrentCellAddress.Y).Value
                 Dim Kind_Blt As String = DataGridView101(2, DataGridView101.CurrentCellAddress.Y).Value
@@ -479,7 +480,7 @@ Partial Public Class Form_Manual_Tekkotu
                     ' With Futai "A", Kijitu_L is "(A)".
                     Kijitu_L = "(" & VB.Trim(Futai.Text) & ")"
                 End If
-                If VB.InStr(1, DataGridView101(5, DataGridView101.CurrentCellAddress.Y).Value, Kijitu_L) Then
+                If VB.Len(Kijitu_L) > 0 And VB.InStr(1, DataGridView101(5, DataGridView101.CurrentCellAddress.Y).Value, Kijitu_L) Then
                     Kijitu_Lb = True
                 End If
 
@@ -529,8 +530,6 @@ Partial Public Class Form_Manual_Tekkotu
                 End If
 
             End If
-
-        End If
 
 
         If DataGridView101.CurrentCellAddress.X = 7 Then

@@ -28,7 +28,7 @@ Partial Public Class Form_Manual_Tekkotu
             For wk_irow = DataGrid501_Select_n - 1 To 0 Step -1
                 DataGridView501.Rows.Insert(wk_cell_y)
                 For wk_icol = 0 To Grid501_Col_n
-                    DataGridView101.Item(wk_icol, wk_cell_y).Value = RckutaiGrid_Select_y(wk_icol, wk_irow)
+                    DataGridView501.Item(wk_icol, wk_cell_y).Value = DataGrid501_Select_y(wk_icol, wk_irow)
                 Next
                 wk_cell_y = wk_cell_y + 1
             Next
@@ -122,23 +122,24 @@ Partial Public Class Form_Manual_Tekkotu
         End If
     End Sub
     Private Sub Button_inputData_Put_Click(sender As Object, e As EventArgs) Handles Button_inputData_Put.Click
+        If InStr(1, DataGridView501(0, DataGrid501_Cell_Y).Value, ".dat") Then
+            Temp_Path_name_Header = Mid(DataGridView501(0, DataGrid501_Cell_Y).Value, 1, InStr(1, DataGridView501(0, DataGrid501_Cell_Y).Value, ".dat") - 1)
+        Else
+            Temp_Path_name_Header = Trim(DataGridView501(0, DataGrid501_Cell_Y).Value)
+        End If
+
         If Not (Len(Trim(Temp_Path_name_Header)) > 0) Then
             smsg = "ﾃﾞｰﾀ名が空白です。処理中止します。"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
-        If DataGridView1.RowCount < 0 Then
+        If DataGridView1.RowCount <= 0 Then
             smsg = "ﾃﾞｰﾀがｾﾞﾛ件です。処理中止します。"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
-        If InStr(1, DataGridView501(0, DataGrid501_Cell_Y).Value, ".dat") Then
-            Temp_Path_name_Header = Mid(DataGridView501(0, DataGrid501_Cell_Y).Value, 1, InStr(1, DataGridView501(0, DataGrid501_Cell_Y).Value, ".dat") - 1)
-        Else
-            Temp_Path_name_Header = Trim(DataGridView501(0, DataGrid501_Cell_Y).Value)
-        End If
         smsg = Temp_Path_name_Header & ".datを保存します。OK？"
         ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
@@ -352,8 +353,7 @@ Partial Public Class Form_Manual_Tekkotu
                 ' When the current row is the new-entry row, a real row is added first, so the
                 ' values are written to a committed row.
                 If DataGridView101.CurrentRow.IsNewRow Then
-                    DataGridView101.Rows.Add()
-                    If DataGrid101_Cell_Y > 0 Then DataGrid101_Cell_Y -= 1
+                    DataGrid101_Cell_Y = DataGridView101.Rows.Add()
                 End If
                 Select Case DataGridView101.CurrentCellAddress.X
                     Case 0
@@ -406,6 +406,8 @@ Partial Public Class Form_Manual_Tekkotu
                         ' Editing starts at once, so the user can type straight after the "L=" or
                         ' "H=" marker.
                         DataGridView101.BeginEdit(True)
+                    Case 11
+                        DataGridView101.Item(11, DataGrid101_Cell_Y).Value = wk_Value
                 End Select
             End If
         End If

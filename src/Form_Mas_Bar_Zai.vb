@@ -255,21 +255,23 @@ Public Class Form_Mas_Bar_Zai
         Dim result As MsgBoxResult
         msg_k = "<選択行>を削除します。よろしいですか？"
         result = MessageBox.Show(msg_k, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
-        DataGrid101_Select_n = DataGridView101.Rows.GetRowCount(DataGridViewElementStates.Selected)
-        ReDim DataGrid101_Select_y(Grid101_Col_n, DataGrid101_Select_n)
         i1 = 0
         If result = MsgBoxResult.Yes Then
+            DataGrid101_Select_n = DataGridView101.Rows.GetRowCount(DataGridViewElementStates.Selected)
+            ReDim DataGrid101_Select_y(Grid101_Col_n, DataGrid101_Select_n)
             On Error Resume Next    '2017/1/24 追加
 
             ' Each row is buffered before it is removed, so 行貼付 can insert the deleted rows again.
             ' Delete therefore works as cut.
             For Each dgvRow As DataGridViewRow In DataGridView101.SelectedRows
+                If dgvRow.IsNewRow Then Continue For
                 For i = 0 To Grid101_Col_n
                     DataGrid101_Select_y(i, i1) = DataGridView101(i, dgvRow.Index).Value
                 Next
                 i1 = i1 + 1
                 DataGridView101.Rows.Remove(DataGridView101.Rows(dgvRow.Index))
             Next
+            DataGrid101_Select_n = i1
         ElseIf result = MsgBoxResult.No Then
             Exit Sub
         End If

@@ -232,6 +232,7 @@ Public Class Form_Mas_Chigyou
             r = 0
             On Error Resume Next
             For Each row As DataGridViewRow In DataGridView301.SelectedRows
+                If row.IsNewRow Then Continue For
                 ' 指定行の各列のデーターを取得
                 For c = 0 To Grid301_Col_n
                     DataGrid301_Select_y(c, r) = DataGridView301(c, row.Index).Value
@@ -239,6 +240,7 @@ Public Class Form_Mas_Chigyou
                 r += 1
                 DataGridView301.Rows.Remove(DataGridView301.Rows(row.Index))
             Next
+            DataGrid301_Select_n = r
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If

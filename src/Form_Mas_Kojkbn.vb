@@ -341,13 +341,14 @@ Public Class Form_Mas_Kojkbn
         Dim ans As MsgBoxResult
         ans = MessageBox.Show(mes, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
-        DataGrid101_Select_n = DataGridView101.Rows.GetRowCount(DataGridViewElementStates.Selected)
-        ReDim DataGrid101_Select_y(Grid101_Col_n, DataGrid101_Select_n)
         Dim r As Int16 = 0
         If ans = MsgBoxResult.Yes Then
+            DataGrid101_Select_n = DataGridView101.Rows.GetRowCount(DataGridViewElementStates.Selected)
+            ReDim DataGrid101_Select_y(Grid101_Col_n, DataGrid101_Select_n)
             On Error Resume Next
 
             For Each objDataGridViewRow As DataGridViewRow In DataGridView101.SelectedRows
+                If objDataGridViewRow.IsNewRow Then Continue For
 
 
                 For i As Int16 = 0 To Grid101_Col_n
@@ -359,6 +360,7 @@ Public Class Form_Mas_Kojkbn
 
                 DataGridView101.Rows.Remove(DataGridView101.Rows(objDataGridViewRow.Index))
             Next
+            DataGrid101_Select_n = r
 
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub

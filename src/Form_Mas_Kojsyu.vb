@@ -44,10 +44,12 @@ Public Class Form_Mas_Kojsyu
                 ' Returning here skips grid setup and loading. The form stays open with an empty
                 ' grid, and closing it still runs Put_Master_Data on Data_path.
                 Dim Mag As String = "工種ﾏｽﾀｰがﾏｽﾀｰﾌｫﾙﾀﾞｰに見当たりません！"
+                MessageBox.Show(Mag, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return
             Else
                 If FileLen(Dir_path) <= 0 Then
                     Dim Mag As String = "工種ﾏｽﾀｰのｻｲｽﾞが 0以下です！"
+                    MessageBox.Show(Mag, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
                 End If
                 FileCopy(Dir_path, Data_path)                       'ファイル複写
@@ -364,13 +366,13 @@ Public Class Form_Mas_Kojsyu
         ans = MessageBox.Show(Mag2, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
         Dim i, j As Int16
-        DataGrid101_Select_n = Me.DataGridView101.Rows.GetRowCount(DataGridViewElementStates.Selected)
-        ' This runs before the answer is checked, so No or Cancel still resets the copy buffer to
-        ' empty slots and sets the count to the selected rows.
-        ReDim DataGrid101_Select_y(Grid101_Col_n, DataGrid101_Select_n)
 
         i = 0
         If ans = vbYes Then
+            ' This runs only after Yes, so the copy buffer is reset to empty slots and the count
+            ' set to the selected rows.
+            DataGrid101_Select_n = Me.DataGridView101.Rows.GetRowCount(DataGridViewElementStates.Selected)
+            ReDim DataGrid101_Select_y(Grid101_Col_n, DataGrid101_Select_n)
             ' From here on, any run-time error in this handler is skipped and execution goes on
             ' with the next statement.
             On Error Resume Next
@@ -381,10 +383,12 @@ Public Class Form_Mas_Kojsyu
                 For j = 0 To Grid101_Col_n
                     DataGrid101_Select_y(j, i) = CStr(Me.DataGridView101.Item(j, cell.Index).Value)
                 Next
-                i += 1
+                Err.Clear()
                 Me.DataGridView101.Rows.Remove(DataGridView101.Rows(cell.Index))
+                If Err.Number = 0 Then i += 1
 
             Next
+            DataGrid101_Select_n = i
 
         ElseIf ans = vbNo Then
             Exit Sub

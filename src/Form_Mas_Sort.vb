@@ -177,9 +177,8 @@ Public Class Form_Mas_Sort
                     Dim R_CNT As Integer = 0
                     Select Case i
                         Case 0
-                            ' Rows are cleared only when there is a file to read. With no file and
-                            ' no master, rows already in the grid stay and the defaults below
-                            ' follow them.
+                            ' Rows are cleared here when there is a file to read. With no file and
+                            ' no master, they are cleared below before the defaults are added.
                             DataGridView1.Rows.Clear()
                         Case 1
                             DataGridView2.Rows.Clear()
@@ -235,9 +234,9 @@ Public Class Form_Mas_Sort
             ' file of blank lines. They fill column 0 only and reach disk when the form closes.
             If Read_flg = False Then
                 Select Case i
-                    ' 25 rows, indexes 0 to 24, written by fixed index. This assumes the grid had
-                    ' no rows before.
+                    ' 25 rows, indexes 0 to 24, written by fixed index after the grid is cleared.
                     Case 0
+                        DataGridView1.Rows.Clear()
                         DataGridView1.Rows.Add()
                         DataGridView1(0, 0).Value = "全合算"
                         DataGridView1.Rows.Add()
@@ -294,6 +293,7 @@ Public Class Form_Mas_Sort
 
                     ' 14 rows, indexes 0 to 13, in column 0 only.
                     Case 1
+                        DataGridView2.Rows.Clear()
                         DataGridView2.Rows.Add()
                         DataGridView2(0, 0).Value = "床付け"
                         DataGridView2.Rows.Add()
@@ -329,6 +329,7 @@ Public Class Form_Mas_Sort
                     ' 12 rows, indexes 0 to 11. The third list (Case 2) has no defaults and stays
                     ' empty.
                     Case 3
+                        DataGridView4.Rows.Clear()
                         DataGridView4.Rows.Add()
                         DataGridView4(0, 0).Value = "■■Σは式中に１個■■"
                         DataGridView4.Rows.Add()
@@ -859,11 +860,10 @@ Public Class Form_Mas_Sort
 
         Select Case TabControl1.SelectedIndex
             Case 0
-                DataGrid1_Select_n = DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
-                ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
-
                 Dim J_Dmy As Short = 0
                 If rtn = MsgBoxResult.Yes Then
+                    DataGrid1_Select_n = DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
+                    ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
                     ' Errors during removal are passed over so the remaining selected rows are
                     ' still tried. If any error occurred, the handler ends after the loop.
                     On Error Resume Next
@@ -873,9 +873,11 @@ Public Class Form_Mas_Sort
                             ' become the paste buffer and delete works as cut.
                             DataGrid1_Select_y(i, J_Dmy) = DataGridView1(i, DG1.Index).Value
                         Next i
-                        J_Dmy = J_Dmy + 1
+                        Err.Clear()
                         DataGridView1.Rows.Remove(DataGridView1.Rows(DG1.Index))
+                        If Err.Number = 0 Then J_Dmy = J_Dmy + 1
                     Next
+                    DataGrid1_Select_n = J_Dmy
                     If Err.Number Then
                         Exit Sub
                     End If
@@ -883,19 +885,20 @@ Public Class Form_Mas_Sort
                     Exit Sub
                 End If
             Case 1
-                DataGrid2_Select_n = DataGridView2.Rows.GetRowCount(DataGridViewElementStates.Selected)
-                ReDim DataGrid2_Select_y(Grid2_Col_n, DataGrid2_Select_n)
-
                 Dim J_Dmy As Short = 0
                 If rtn = MsgBoxResult.Yes Then
+                    DataGrid2_Select_n = DataGridView2.Rows.GetRowCount(DataGridViewElementStates.Selected)
+                    ReDim DataGrid2_Select_y(Grid2_Col_n, DataGrid2_Select_n)
                     On Error Resume Next
                     For Each DG2 As DataGridViewRow In DataGridView2.SelectedRows
                         For i As Short = 0 To Grid2_Col_n
                             DataGrid2_Select_y(i, J_Dmy) = DataGridView2(i, DG2.Index).Value
                         Next i
-                        J_Dmy = J_Dmy + 1
+                        Err.Clear()
                         DataGridView2.Rows.Remove(DataGridView2.Rows(DG2.Index))
+                        If Err.Number = 0 Then J_Dmy = J_Dmy + 1
                     Next
+                    DataGrid2_Select_n = J_Dmy
                     If Err.Number Then
                         Exit Sub
                     End If
@@ -903,19 +906,20 @@ Public Class Form_Mas_Sort
                     Exit Sub
                 End If
             Case 2
-                DataGrid3_Select_n = DataGridView3.Rows.GetRowCount(DataGridViewElementStates.Selected)
-                ReDim DataGrid3_Select_y(Grid3_Col_n, DataGrid3_Select_n)
-
                 Dim J_Dmy As Short = 0
                 If rtn = MsgBoxResult.Yes Then
+                    DataGrid3_Select_n = DataGridView3.Rows.GetRowCount(DataGridViewElementStates.Selected)
+                    ReDim DataGrid3_Select_y(Grid3_Col_n, DataGrid3_Select_n)
                     On Error Resume Next
                     For Each DG3 As DataGridViewRow In DataGridView3.SelectedRows
                         For i As Short = 0 To Grid3_Col_n
                             DataGrid3_Select_y(i, J_Dmy) = DataGridView3(i, DG3.Index).Value
                         Next i
-                        J_Dmy = J_Dmy + 1
+                        Err.Clear()
                         DataGridView3.Rows.Remove(DataGridView3.Rows(DG3.Index))
+                        If Err.Number = 0 Then J_Dmy = J_Dmy + 1
                     Next
+                    DataGrid3_Select_n = J_Dmy
                     If Err.Number Then
                         Exit Sub
                     End If
@@ -923,19 +927,20 @@ Public Class Form_Mas_Sort
                     Exit Sub
                 End If
             Case 3
-                DataGrid4_Select_n = DataGridView4.Rows.GetRowCount(DataGridViewElementStates.Selected)
-                ReDim DataGrid4_Select_y(Grid4_Col_n, DataGrid4_Select_n)
-
                 Dim J_Dmy As Short = 0
                 If rtn = MsgBoxResult.Yes Then
+                    DataGrid4_Select_n = DataGridView4.Rows.GetRowCount(DataGridViewElementStates.Selected)
+                    ReDim DataGrid4_Select_y(Grid4_Col_n, DataGrid4_Select_n)
                     On Error Resume Next
                     For Each DG4 As DataGridViewRow In DataGridView4.SelectedRows
                         For i As Short = 0 To Grid4_Col_n
                             DataGrid4_Select_y(i, J_Dmy) = DataGridView4(i, DG4.Index).Value
                         Next i
-                        J_Dmy = J_Dmy + 1
+                        Err.Clear()
                         DataGridView4.Rows.Remove(DataGridView4.Rows(DG4.Index))
+                        If Err.Number = 0 Then J_Dmy = J_Dmy + 1
                     Next
+                    DataGrid4_Select_n = J_Dmy
                     If Err.Number Then
                         Exit Sub
                     End If

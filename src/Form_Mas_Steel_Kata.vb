@@ -214,6 +214,11 @@ Public Class Form_Mas_Steel_Kata
                                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If ans = MsgBoxResult.Yes Then
                 Call Put_Data()
+            ElseIf ans = MsgBoxResult.Cancel Then
+                RemoveHandler ComboBox_syu.TextChanged, AddressOf ComboBox_syu_TextChanged
+                ComboBox_syu.Text = old_kozai
+                AddHandler ComboBox_syu.TextChanged, AddressOf ComboBox_syu_TextChanged
+                Exit Sub
             End If
         End If
         ' This must come after the save prompt, so the rows just shown are written to the previous
@@ -399,9 +404,11 @@ Public Class Form_Mas_Steel_Kata
                 For kan = 0 To Grid301_Col_n
                     DataGrid301_Select_y(kan, cn) = DataGridView301.Item(kan, r.Index).Value
                 Next kan
-                cn += 1
+                Err.Clear()
                 DataGridView301.Rows.Remove(DataGridView301.Rows(r.Index))
+                If Err.Number = 0 Then cn += 1
             Next r
+            DataGrid301_Select_n = cn
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If

@@ -51,10 +51,12 @@ Public Class Form_Mas_Tannam
                 Mess = "単位ﾏｽﾀｰがﾏｽﾀｰﾌｫﾙﾀﾞｰに見当たりません！"
                 ' When the master file is missing or empty, nothing is loaded and the grid opens
                 ' empty.
+                MessageBox.Show(Mess, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
             If FileLen(dp) <= 0 Then
                 Mess = "単位ﾏｽﾀｰのｻｲｽﾞが 0以下です！"
+                MessageBox.Show(Mess, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
             FileCopy(dp, Data_path)
@@ -272,14 +274,13 @@ Public Class Form_Mas_Tannam
         Mess = "<選択行>を削除します。よろしいですか？"
         MsgBoxResult = MessageBox.Show(Mess, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
-        ' The buffer is resized before the answer is checked. Because ReDim without Preserve
-        ' clears it, even No or Cancel replaces the copy buffer with empty entries sized to the
-        ' current selection.
-        DataGrid1_Select_n = Me.DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
-        ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
-        n = 0
-
+        ' The buffer is resized only after Yes. Because ReDim without Preserve clears it, No or
+        ' Cancel must leave the copy buffer untouched.
         If MsgBoxResult = MsgBoxResult.Yes Then
+
+            DataGrid1_Select_n = Me.DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
+            ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
+            n = 0
 
             On Error Resume Next
 
@@ -289,9 +290,11 @@ Public Class Form_Mas_Tannam
                 For Ws = 0 To Grid1_Col_n
                     DataGrid1_Select_y(Ws, n) = Me.DataGridView1(Ws, LRow.Index).Value
                 Next
-                n += 1
+                Err.Clear()
                 Me.DataGridView1.Rows.Remove(Me.DataGridView1.Rows.Item(LRow.Index))
+                If Err.Number = 0 Then n += 1
             Next
+            DataGrid1_Select_n = n
 
         ElseIf MsgBoxResult = MsgBoxResult.No Then
             Exit Sub

@@ -49,6 +49,7 @@ Public Class Form_Master_Edit
         Label1.Text = In_Dat
         DataGridView1.ColumnCount = Grid_Count + 1
         Dim Data As String
+        If Len(Trim(Data_path)) = 0 Then Exit Sub
         Dim sr As System.IO.StreamReader = New System.IO.StreamReader(Data_path, Encoding.Default)
         DataGridView1.Rows.Clear()
         DataGridView1.Columns(0).Width = 300
@@ -108,6 +109,7 @@ Public Class Form_Master_Edit
         Dim Ans As MsgBoxResult
 
         Dim Gx As Integer = DataGridView1.CurrentCell.RowIndex
+        If DataGridView1.Rows(Gx).IsNewRow Then Exit Sub
         mes = "< " & DataGridView1(0, Gx).Value & " >を削除します。よろしいですか？"
         Ans = MessageBox.Show(mes, labl, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
@@ -142,7 +144,7 @@ Public Class Form_Master_Edit
     End Sub
 
     Private Sub Button_mov_dn_Click(sender As Object, e As EventArgs) Handles Button_mov_dn.Click
-        If DataGrid1_Cell_Y < 0 OrElse DataGrid1_Cell_Y + 1 >= DataGridView1.RowCount Then Exit Sub
+        If DataGrid1_Cell_Y < 0 OrElse DataGrid1_Cell_Y + 1 >= DataGridView1.RowCount OrElse DataGridView1.Rows(DataGrid1_Cell_Y + 1).IsNewRow Then Exit Sub
         Dim Hold(0 To Grid_Count) As String
 
         For K As Int16 = 0 To Grid_Count

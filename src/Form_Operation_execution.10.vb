@@ -289,8 +289,7 @@ loop1:
                             iBuf2 = iBuf2 & FixStr(Data1(6), 7)          'Data1(6):区分
                         End If
                     End If
-                    If Data1(6) = "計算行" And
-                        Len(Trim(Data1(7))) > 0 Then      'Modi ココから
+                    If Data1(6) = "計算行" Then      'Modi ココから
                         iBuf2 = iBuf2 & FixStr(Data1(7), 22)         'Data1(7):部位(計算式)--3行統合時2行に変更:2017.06.02修正
                     Else
                         iBuf2 = iBuf2 & FixStr(Data1(7), 15)          'Data1(7):部位(計算式)

@@ -77,7 +77,7 @@ Partial Public Class Form_Operation_execution
                             strA = strA & "基礎形式" & FixStr(" ", 1)   'Empty string creation
                             strA = strA & "基礎形状" & FixStr(" ", 2)
                             strA = strA & "基礎寸法" & FixStr(" ", 3)
-                            strA = strA & "基礎厚" & FixStr(" ", 3)
+                            strA = strA & "基礎厚" & FixStr(" ", 4)
                             strA = strA & "GL下寸法" & FixStr(" ", 3)
                             strA = strA & "ベース筋" & FixStr(" ", 9)
                             strA = strA & "ハカマ筋"
@@ -87,7 +87,7 @@ Partial Public Class Form_Operation_execution
                         End If
                         strA = " ・" & FixStr(Fnd_Bfu, 10)
                         strA = strA & FixStr(Fnd_Ktyp, 8) & " " & FixStr(Fnd_Ftyp, 8)
-                        strA = strA & " " & RSet(Fnd_flx, 4) & " " & RSet(Fnd_fly, 4) & " " & RSet(Fnd_fdk, 4) & " " & RSet(Fnd_fds, 4) & " " & RSet(Fnd_fdb, 4) & RSet(Fnd_gll, 4)
+                        strA = strA & " " & RSet(Fnd_flx, 4) & " " & RSet(Fnd_fly, 4) & " " & RSet(Fnd_fdk, 4) & " " & RSet(Fnd_fds, 4) & " " & RSet(Fnd_fdb, 4) & " " & RSet(Fnd_gll, 4)
                         'Foundation bar
                         strA = strA & " " & RSet(Fnd_bnx, 2) & "-" & FixStr(Fnd_bkx, 3)       'Base bar_x
                         strA = strA & " " & RSet(Fnd_bny, 2) & "-" & FixStr(Fnd_bky, 3)       'Base bar_y

@@ -175,6 +175,7 @@ Partial Public Class Form_Operation_execution
             ' M_Cell(Max_col) has Max_col + 1 slots, so loops running 0 To Max_col write that many
             ' fields, each followed by a comma.
             Max_col = Val(kei_Ret.Text)
+            Try
             FileOpen(1, f_nam, OpenMode.Input)
             ' Output mode overwrites any CSV left from an earlier run.
             FileOpen(11, f_nam1, OpenMode.Output)
@@ -299,7 +300,7 @@ Partial Public Class Form_Operation_execution
                     M_Cell(Top_bai) = Top_kai_bai1
 
                     For j = 0 To Max_col
-                        Kei_cell = Kei_cell & M_Cell(j) & ","
+                        Kei_cell = Kei_cell & CsvField(M_Cell(j)) & ","
                     Next j
                     PrintLine(11, Kei_cell)
                     ' Only header rows are echoed to the list. Other rows go to the file alone.
@@ -363,7 +364,7 @@ Partial Public Class Form_Operation_execution
                     M_Cell(Kei_com) = Kei_sihen1
 
                     For j = 0 To Max_col
-                        Kei_cell = Kei_cell & M_Cell(j) & ","
+                        Kei_cell = Kei_cell & CsvField(M_Cell(j)) & ","
                     Next j
                     PrintLine(11, Kei_cell)
 
@@ -389,7 +390,7 @@ Partial Public Class Form_Operation_execution
                     M_Cell(Sub_no) = Sub_no1
                     M_Cell(Sub_nam) = Sub1
                     For j = 0 To Max_col
-                        Kei_cell = Kei_cell & M_Cell(j) & ","
+                        Kei_cell = Kei_cell & CsvField(M_Cell(j)) & ","
                     Next j
                     PrintLine(11, Kei_cell)
                     GoTo Next_K
@@ -431,7 +432,7 @@ Partial Public Class Form_Operation_execution
                     M_Cell(Keisuu) = sH1
 
                     For j = 0 To Max_col
-                        Kei_cell = Kei_cell & M_Cell(j) & ","
+                        Kei_cell = Kei_cell & CsvField(M_Cell(j)) & ","
                     Next j
                     PrintLine(11, Kei_cell)
                     GoTo Next_K
@@ -460,8 +461,8 @@ Partial Public Class Form_Operation_execution
                     M_Cell(Gyou_kekka) = Gyou_kekka2
                     M_Cell(Gyou_sql) = Gyou_sql2
 
-                    For j = 0 To Val(kei_Ret.Text) - 1
-                        Kei_cell = Kei_cell & M_Cell(j) & ","
+                    For j = 0 To Max_col
+                        Kei_cell = Kei_cell & CsvField(M_Cell(j)) & ","
                     Next j
                     PrintLine(11, Kei_cell)
                     GoTo Next_K
@@ -501,7 +502,7 @@ Partial Public Class Form_Operation_execution
                     M_Cell(Tani_syo) = Tanisyou2
 
                     For j = 0 To Max_col
-                        Kei_cell = Kei_cell & M_Cell(j) & ","
+                        Kei_cell = Kei_cell & CsvField(M_Cell(j)) & ","
                     Next j
                     PrintLine(11, Kei_cell)
                     ' FlgD covers one line. A later subtotal needs another "計＝" line.
@@ -511,8 +512,10 @@ Partial Public Class Form_Operation_execution
                 End If
 Next_K:
             Loop
+            Finally
             FileClose(1)
             FileClose(11)
+            End Try
             ' The completion notice is appended once for each converted category.
             List_err.SelectedIndex = List_err.Items.Add("　")
             List_err.SelectedIndex = List_err.Items.Add("□□□□□□□□□□□□□□□□□□")
@@ -522,5 +525,12 @@ Next_K:
             List_err.SelectedIndex = List_err.Items.Add("　")
         Next
     End Sub
+
+    Private Function CsvField(ByVal s As String) As String
+        If InStr(1, s, ",") > 0 Then
+            Return """" & Replace(s, """", """""") & """"
+        End If
+        Return s
+    End Function
 #End Region
 End Class

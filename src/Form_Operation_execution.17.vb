@@ -127,6 +127,7 @@ Partial Public Class Form_Operation_execution
                         ' line height per printed line.
                         Dim Y_Position As Integer = CInt(marginY)
                         Dim Numbering_Print As String = ""
+                        Dim Numbering_Done As Boolean = False
                         Do Until EOF(1)
                             Dim Line_Sub_Work As String = ""
                             Line_Sub_Work = LineInput(1)
@@ -147,7 +148,7 @@ Partial Public Class Form_Operation_execution
                                     ElseIf InStr(1, ComboBox_pageStyle.Text, "（") <> 0 Then
                                         Numbering_Print = "（" & Trim(Str(Numbering_No)) & "）"
                                     ElseIf InStr(1, ComboBox_pageStyle.Text, "－") <> 0 Then
-                                        Numbering_Print = "（" & Trim(Str(Numbering_No)) & "）"
+                                        Numbering_Print = "－" & Trim(Str(Numbering_No)) & "－"
                                     Else
                                         Numbering_Print = Trim(Str(Numbering_No))
                                     End If
@@ -171,9 +172,9 @@ Partial Public Class Form_Operation_execution
                                 End If
                                 e.HasMorePages = True
                                 If EOF(1) Then
-                                    ' Undo the advance, because the block after the loop numbers
-                                    ' this same page and advances the count again.
-                                    Numbering_No -= 1
+                                    ' This page is already numbered or suppressed, so the block
+                                    ' after the loop leaves it alone.
+                                    Numbering_Done = True
                                     Exit Do
                                 End If
                                 ' Leave file 1 open and the category counter unchanged, so the
@@ -185,7 +186,7 @@ Partial Public Class Form_Operation_execution
                             End If
                             Y_Position += fontP07.GetHeight(e.Graphics)
                         Loop
-                        If CheckBox_Numbering.Checked = True Then
+                        If CheckBox_Numbering.Checked = True And Numbering_Done = False Then
                             If InStr(1, ComboBox_pageStyle.Text, "【") <> 0 Then
                                 Numbering_Print = "【" & Trim(Str(Numbering_No)) & "】"
                             ElseIf InStr(1, ComboBox_pageStyle.Text, "＜") <> 0 Then
@@ -193,7 +194,7 @@ Partial Public Class Form_Operation_execution
                             ElseIf InStr(1, ComboBox_pageStyle.Text, "（") <> 0 Then
                                 Numbering_Print = "（" & Trim(Str(Numbering_No)) & "）"
                             ElseIf InStr(1, ComboBox_pageStyle.Text, "－") <> 0 Then
-                                Numbering_Print = "（" & Trim(Str(Numbering_No)) & "）"
+                                Numbering_Print = "－" & Trim(Str(Numbering_No)) & "－"
                             Else
                                 Numbering_Print = Trim(Str(Numbering_No))
                             End If
@@ -213,6 +214,11 @@ Partial Public Class Form_Operation_execution
             End If
             Printer_kbn_Count += 1
         Next
+        fontP11.Dispose()
+        fontP10.Dispose()
+        fontP09.Dispose()
+        fontP08.Dispose()
+        fontP07.Dispose()
 
 
     End Sub

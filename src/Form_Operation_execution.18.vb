@@ -125,7 +125,7 @@ Partial Public Class Form_Operation_execution
                                 ' fields from a longer previous line cannot carry over.
                                 ReDim pline(comq)
                                 Call Line_Analysis_IO(tLine, pline, comq)
-                                If (InStr(1, tLine, "以降") And InStr(1, tLine, "しない")) Then
+                                If (InStr(1, tLine, "以降") > 0 And InStr(1, tLine, "しない") > 0) Then
                                     FileClose(1)
                                     ' Continue For moves on to the next type and skips the
                                     ' FileClose after the loop, so the input file is closed here
@@ -504,6 +504,7 @@ Partial Public Class Form_Operation_execution
         End If
 
         FileOpen(111, dat_file, OpenMode.Input)
+        Try
 
         Dim q As Short
         Dim pline() As Object
@@ -546,8 +547,8 @@ Partial Public Class Form_Operation_execution
                     Dim icol, irow As Integer
                     icol = Val(pline(2))
                     irow = Val(pline(3))
-                    If icol >= 0 And icol <= Val(uch_Ret.Text) Then
-                        If irow >= 0 And irow <= Val(uch_Dan.Text) Then
+                    If icol >= 0 And icol < Val(uch_Ret.Text) Then
+                        If irow >= 0 And irow < Val(uch_Dan.Text) Then
                             DataGridView_uch.Item(icol, irow).Value = pline(4)
                         End If
                     End If
@@ -558,7 +559,9 @@ Partial Public Class Form_Operation_execution
 
         Loop
 
-        FileClose(111)
+        Finally
+            FileClose(111)
+        End Try
 
     End Sub
 

@@ -71,6 +71,7 @@ Partial Public Class Form_Operation_execution
         Dim in_buff, b3 As String
         ''データ読込
         FileOpen(111, f_name, OpenMode.Input)
+        Try
         Do Until EOF(111)
             in_buff = LineInput(111)
             ' A fresh buffer for every line, so a short line cannot carry fields left over from
@@ -94,8 +95,8 @@ Partial Public Class Form_Operation_execution
                 Dim r, t As Integer
                 r = Val(buff(2))    ''列
                 t = Val(buff(3))    ''段
-                If r >= 0 And r <= Val(kei_Ret.Text) Then
-                    If t >= 0 And t <= Val(kei_Dan.Text) Then
+                If r >= 0 And r < Val(kei_Ret.Text) Then
+                    If t >= 0 And t < Val(kei_Dan.Text) Then
                         DataGridView_kei.Item(r, t).Value = buff(4)
                     End If
                 End If
@@ -104,7 +105,9 @@ Partial Public Class Form_Operation_execution
                 kei_File_name = buff(2)
             End If
         Loop
-        FileClose(111)
+        Finally
+            FileClose(111)
+        End Try
     End Sub
 #End Region
 

@@ -298,7 +298,7 @@ Partial Public Class Form_Operation_execution
 
         Dim i As Integer
         For i = 0 To ListBox1.Items.Count - 1
-            If kousyu1 = Trim(ListBox1.Items(i)) Then
+            If kousyu1 = Trim(ListBox1.Items(i)) OrElse "★" & kousyu1 = Trim(ListBox1.Items(i)) Then
                 smsg = "<指定された工種は既に存在します。処理中止>"
                 ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ComboBox_kousyu.Text = ""

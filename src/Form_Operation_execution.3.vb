@@ -24,17 +24,22 @@ Partial Public Class Form_Operation_execution
         FI = Data_Dir & "\Temp\*.bak"
         If Len(Dir(FI, FileAttribute.Normal)) > 0 Then Kill(FI)
         Dim di As String = Data_Dir & "\Temp"
-        ' From here any error jumps to er, which skips the remaining deletes and both data writes
-        ' but still re-enables the menus.
-        On Error GoTo er
+        ' A file that cannot be deleted here is left in place, and the data writes still run.
+        On Error Resume Next
         For Each FI In My.Computer.FileSystem.GetFiles(di)
             ' Only zero-length files are deleted.
             If Len(Dir(FI, FileAttribute.Normal)) > 0 Then If FileLen(FI) <= 0 Then Kill(FI) '容量なしファイル
         Next
+        ' From here an error is reported at er and processing continues with the next step,
+        ' so the menus are still re-enabled.
+        On Error GoTo er
         Call Put_uchwake_Data() '内訳データの書き込み
         Call Put_keisan_Data() '計算データの書き込
-er:
         Call Menu_Rock_Off()
+        Exit Sub
+er:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+        Resume Next
     End Sub
 #End Region
 

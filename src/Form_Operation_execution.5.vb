@@ -458,14 +458,16 @@ Partial Public Class Form_Operation_execution
         ' is the item about to become selected.
         If KeyCode = System.Windows.Forms.Keys.Up Then
             If ListBox1.SelectedIndex > 0 Then
-                ' Only the first 10 characters of the item are kept as the selection.
-                Label_Select.Text = Trim(Microsoft.VisualBasic.Left(ListBox1.Items(ListBox1.SelectedIndex - 1), 10))
+                ' The whole item text is kept as the selection.
+                If Len(Trim(Label_Select.Text)) > 0 Then Call Put_sougou_matome()
+                Label_Select.Text = Trim(ListBox1.Items(ListBox1.SelectedIndex - 1))
                 Call Get_sougou_matome()
             End If
         End If
         If KeyCode = System.Windows.Forms.Keys.Down Then
             If ListBox1.SelectedIndex < ListBox1.Items.Count - 1 Then
-                Label_Select.Text = Trim(Microsoft.VisualBasic.Left(ListBox1.Items(ListBox1.SelectedIndex + 1), 10))
+                If Len(Trim(Label_Select.Text)) > 0 Then Call Put_sougou_matome()
+                Label_Select.Text = Trim(ListBox1.Items(ListBox1.SelectedIndex + 1))
                 Call Get_sougou_matome()
             End If
         End If
@@ -599,9 +601,9 @@ Partial Public Class Form_Operation_execution
         FileOpen(101, fnam, OpenMode.Output)
 
         For i = 0 To DataGridView11.RowCount - 1
-            ' Only rows with text in column 6 are saved. A row that Get_sougou_matome loaded for
-            ' its column 0 alone is dropped here.
-            If Len(Trim(DataGridView11(6, i).Value)) > 0 Then
+            ' Rows with text in column 6 or column 0 are saved, matching what Get_sougou_matome
+            ' loads.
+            If Len(Trim(DataGridView11(6, i).Value)) > 0 Or Len(Trim(DataGridView11(0, i).Value)) > 0 Then
                 Dim Wline As String = DataGridView11(0, i).Value
                 For j = 1 To DataGrid11_Col_n
                     ' Columns are joined with Ele_k, for example "a" & Ele_k & "b" & Ele_k & "c"

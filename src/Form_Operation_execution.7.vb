@@ -210,8 +210,8 @@ Partial Public Class Form_Operation_execution
         Dim asubuf As String = ""
         Dim i, ii As Integer
 
-        ' The size stays 99 whatever is read, so at most 100 names fit across all files, and the
-        ' caller scans all slots and skips blanks.
+        ' The size starts at 99 and grows while names are read, and the caller scans all slots
+        ' and skips blanks.
         Global_hen_n = 99
         ReDim Global_hen(Global_hen_n) : ReDim Global_val(Global_hen_n)
         Dim bk_s As Integer = 0
@@ -231,6 +231,7 @@ Partial Public Class Form_Operation_execution
                     If Len(Dir(biko_pt)) > 0 Then
                         If FileLen(biko_pt) > 0 Then
                             FileOpen(1, biko_pt, OpenMode.Input)
+                            Try
                             Dim syu_cnt As Integer = 0
                             Seek(1, 1)
                             Do Until EOF(1)
@@ -243,6 +244,10 @@ Partial Public Class Form_Operation_execution
                                 Line_Analysis_IO(asubuf, d, mas_n)
 
                                 If Len(Trim(CType(d(9), String))) > 0 Then
+                                    If bk_s > Global_hen_n Then
+                                        Global_hen_n = Global_hen_n * 2 + 1
+                                        ReDim Preserve Global_hen(Global_hen_n) : ReDim Preserve Global_val(Global_hen_n)
+                                    End If
 
                                     If Mid(CType(d(9), String), 1, 1) = "$" Then
                                         Global_hen(bk_s) = CType(d(9), String)
@@ -261,7 +266,9 @@ Partial Public Class Form_Operation_execution
                                 End If
 
                             Loop
-                            FileClose(1)
+                            Finally
+                                FileClose(1)
+                            End Try
                         End If
                     End If
 

@@ -45,13 +45,15 @@ Partial Public Class Form_Operation_execution
                 ' A grid row whose name matches a global variable sets a value instead of adding a
                 ' name.
                 Dim FLG10 As Boolean = False
+                Dim g As Integer = 0
                 For k = 0 To Global_hen_n
                     If Len(Trim(Global_hen(k))) > 0 Then
                         If Trim(Global_hen(k)) = Trim(DataGridView11.Item(9, i).Value) Then
-                            mat_Hen_kek(j) = Trim(DataGridView11.Item(8, i).Value)
+                            mat_Hen_kek(g) = Trim(DataGridView11.Item(8, i).Value)
                             FLG10 = True
                             Exit For
                         End If
+                        g = g + 1
                     End If
                 Next k
                 If FLG10 = False Then
@@ -77,6 +79,7 @@ Partial Public Class Form_Operation_execution
                         ans = MessageBox.Show("代入変数重複" & " " & "<ｴﾗｰ:" & Trim(mat_Hen_nam(j)) & ">", Taitol,
                                                              MessageBoxButtons.OK,
                                                              MessageBoxIcon.Information)
+                        FLG8 = True
                         GoTo KEISAN_ROUND
                     End If
                 End If

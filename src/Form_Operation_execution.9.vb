@@ -34,6 +34,7 @@ Partial Public Class Form_Operation_execution
             ' Opened before the input list is checked, so every category gets a temp file, left
             ' empty when it has no list or no marked lines. The enable step below treats an empty
             ' file as absent.
+            Try
             FileOpen(101, input_path(i), OpenMode.Output)
 
             Dim LinkFile1 As String = Data_Dir & "\" & Add_kbn_nam(i) & "_InputList.dat"
@@ -216,6 +217,9 @@ Partial Public Class Form_Operation_execution
             ' File number 101 is reused for every category, so it must be closed before the next
             ' pass opens it again.
             FileClose(101)
+            Finally
+                FileClose(1, 2, 101)
+            End Try
         Next
 
         List_err.SelectedIndex = List_err.Items.Add("○○○ ﾌﾟﾘﾌﾟﾘﾁｪｯｸ (End  ) 区分ﾏｽﾀｰ・工種ﾏｽﾀｰﾁｪｯｸ ")

@@ -83,6 +83,7 @@ Partial Public Class Form_RcKobetu_Col
                     gl_(i) += rc_sGl_lvl
                 Next i
 
+                gl_p = 0
                 Dim fd As Boolean = False
 
                 ' The bottom level is taken only if the bottom floor comes before the top floor in
@@ -299,7 +300,7 @@ Partial Public Class Form_RcKobetu_Col
             ' c_gl is never negative and is 0 when fnd_lv is at or above rc_gGl_lvl. Example:
             ' fnd_lv of -1500 with both ground levels at 0 gives 1500.
             If fnd_lv - rc_gGl_lvl < 0 Then
-                c_gl.Text = CStr(Math.Abs(fnd_lv + rc_sGl_lvl - rc_gGl_lvl))
+                c_gl.Text = CStr(Math.Abs(fnd_lv - rc_gGl_lvl))
             Else
                 c_gl.Text = CStr(0)
             End If

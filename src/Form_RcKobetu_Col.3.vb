@@ -45,7 +45,7 @@ Partial Public Class Form_RcKobetu_Col
         ' shows "±", and a positive level keeps the default "－".
         If rc_sGl_lvl < 0.0 Then keta = "＋" Else If rc_sGl_lvl = 0.0 Then keta = "±"
 
-        sGL.Text = "＜設計GL＝" + rc_sGl_nam + keta + CStr(rc_sGl_lvl) + "＞"
+        sGL.Text = "＜設計GL＝" + rc_sGl_nam + keta + CStr(Abs(rc_sGl_lvl)) + "＞"
 
         Call Set_DataGrid_Format()
         Call Start_DataGridview1()
@@ -144,12 +144,12 @@ Partial Public Class Form_RcKobetu_Col
                 Do Until EOF(1)   ' Loop until end of file.
                     SLine = LineInput(1)   ' Read line into variable.
                     If InStr(1, SLine, "区分番号") Then
-                        DataGridView1.Rows.Add()
                         ' The array is cleared for each line so that a shorter line cannot keep
                         ' fields from the previous one.
                         ReDim Ini_txt(ij_Ans_n) '20181205
                         Call Line_Analysis_IO(SLine, Ini_txt, ij_Ans_n)
                         If Len(Trim(Ini_txt(0))) > 0 Then
+                            DataGridView1.Rows.Add()
                             Dim j_n As Short
                             For j_n = 0 To Grid1_Col_n
                                 ' Grid column j takes field j+2. Grid1_Col_n must stay at or below
@@ -170,8 +170,8 @@ Partial Public Class Form_RcKobetu_Col
                                 DataGridView1(1, i_n).Style.BackColor = Color.LightYellow
                                 DataGridView1(5, i_n).Style.BackColor = Color.LightCyan
                             End If
-                            ' i_n advances only when field 0 is non-blank. Otherwise the next
-                            ' record is written into the row already added here.
+                            ' A row is added and i_n advances only when field 0 is non-blank.
+                            ' Otherwise no row is added for the line.
                             i_n = i_n + 1
                         End If
                     End If

@@ -169,7 +169,7 @@ Partial Public Class Form_RcKobetu_Col
         If KeyCode = 38 Then whh3.Focus()
         If KeyCode = 37 Then If wme3.SelectionStart = 0 Then whh3.Focus() '←キー
         If KeyCode = 40 Or KeyCode = 13 Then cfu_up.Focus()
-        If KeyCode = 39 Then If wme3.SelectionStart = Len(wme3.Text) Then wfu1.Focus() '→キー
+        If KeyCode = 39 Then If wme3.SelectionStart = Len(wme3.Text) Then cfu_up.Focus() '→キー
     End Sub
 
     Private Sub Wme3_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles wme3.Leave

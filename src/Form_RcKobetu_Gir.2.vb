@@ -32,14 +32,14 @@ Partial Public Class Form_RcKobetu_Gir
         End If
 
         Dim inSgw As String = "－"
-        ' Positive levels show "－" before the number, negative ones "＋" and zero "±". CStr keeps
-        ' the value's own minus sign.
+        ' Positive levels show "－" before the number, negative ones "＋" and zero "±". The number
+        ' itself is shown without its own sign.
         If rc_sGl_lvl < 0 Then
             inSgw = "＋"
         ElseIf rc_sGl_lvl = 0 Then
             inSgw = "±"
         End If
-        sGL.Text = "＜設計GL＝" + rc_sGl_nam + inSgw + CStr(rc_sGl_lvl) + "＞"
+        sGL.Text = "＜設計GL＝" + rc_sGl_nam + inSgw + CStr(Math.Abs(rc_sGl_lvl)) + "＞"
 
         Call Set_DataGrid_Format()
         Call Start_DataGridview1()
@@ -97,7 +97,7 @@ Partial Public Class Form_RcKobetu_Gir
                 ' files without a prefix are removed too.
                 For ii = 0 To mas_Koj_kbn_n
                     mgn_nam = ""
-                    If Len(Trim(mas_Koj_kbn_nam(ii))) > 0 Then mgn_nam = Trim(mas_Koj_kbn_nam(ii) + "_")
+                    If Len(Trim(mas_Koj_kbn_nam(ii))) > 0 Then mgn_nam = Trim(mas_Koj_kbn_nam(ii)) + "_"
                     fnam = Data_Dir + "\Temp\" + mgn_nam + nam + "_集計.tmp"
                     If Len(Dir(fnam, FileAttribute.Normal)) > 0 Then Kill(fnam)
                     ' A blank layer name is skipped so the unsuffixed summary file is not targeted
@@ -164,14 +164,13 @@ Partial Public Class Form_RcKobetu_Gir
                     ' Only lines containing this marker become entries. Other lines are ignored.
                     If InStr(1, inLine, "区分番号") <> 0 Then
 
-                        DataGridView1.Rows.Add()
-
                         ' Clearing the array per line stops fields from the previous line leaking
                         ' into a shorter one.
                         ReDim aColumns(aColumns_n)
 
                         Call Line_Analysis_IO(inLine, aColumns, aColumns_n)
                         If Len(Trim(aColumns(0))) > 0 Then   '区分番号
+                            DataGridView1.Rows.Add()
                             For jj = 0 To Grid1_Col_n
                                 ' Grid column jj takes field jj+2, skipping the first two fields.
                                 ' Grid1_Col_n + 2 must not exceed 40.

@@ -287,6 +287,7 @@ Connection_Data_next:
         End If
 
         Combo_calc.Text = ""
+        Combo_hou.SelectedIndex = -1
         inam.Text = ""
         jnam.Text = ""
         spn.Text = ""
@@ -413,7 +414,7 @@ Connection_Data_next:
                             ' A 区分番号 line starts a new file for its key. Lines of a key that come
                             ' before its 区分番号 line are dropped, because they do not match Pre_No.
                             If InStr(1, Pri_Dat, "区分番号") <> 0 Then
-                                If Pre_No.Length > 0 And Pre_No <> No Then
+                                If Pre_No.Length > 0 Then
                                     FileClose(1)
                                 End If
                                 Pre_No = No

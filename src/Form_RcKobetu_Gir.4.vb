@@ -187,8 +187,8 @@ Partial Public Class Form_RcKobetu_Gir
         Next i
         '  スラブ配置
         For i = 0 To DataGridView_Slb.RowCount - 1   '行　Y
-            ' Slab and wall rows are written when column 1 or 2 has a value. Paste checks Lstr(2)
-            ' and Lstr(3) again before adding a row.
+            ' Slab and wall rows are written when column 1 or 2 has a value. Paste checks Lstr(3)
+            ' and Lstr(4) again before adding a row.
             If Len(Trim(CStr(DataGridView_Slb(1, i).Value))) > 0 Or Len(Trim(CStr(DataGridView_Slb(2, i).Value))) > 0 Then
                 g_Temp_mem = g_temp & "スラブ配置"
                 For sw1 = 0 To Grid_Slb_Col_n
@@ -215,7 +215,7 @@ Partial Public Class Form_RcKobetu_Gir
     '   コンテキストメニュー.行の貼付け
     '--------------------------------------------------------------------
     Private Sub 貼付けToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 貼付けToolStripMenuItem.Click
-        If Len(Trim(DataGridView1(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse Len(Trim(DataGridView1(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
             smsg = "貼付け先の区分Noが空白です。処理中止"
             ans = MessageBox.Show(smsg, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -366,7 +366,7 @@ NEXT3:
             Continue Do
 NEXT4:
             '   スラブ配置
-            If Len(Trim(CStr(Lstr(2)))) > 0 Or Len(Trim(CStr(Lstr(3)))) > 0 Then
+            If Len(Trim(CStr(Lstr(3)))) > 0 Or Len(Trim(CStr(Lstr(4)))) > 0 Then
                 DataGridView_Slb.Rows.Add()
                 For j = 0 To Grid_Slb_Col_n
                     DataGridView_Slb(j, ii4).Value = Lstr(j + 2)
@@ -377,7 +377,7 @@ NEXT4:
             Continue Do
 NEXT5:
             '   壁配置
-            If Len(Trim(CStr(Lstr(2)))) > 0 Or Len(Trim(CStr(Lstr(3)))) > 0 Then
+            If Len(Trim(CStr(Lstr(3)))) > 0 Or Len(Trim(CStr(Lstr(4)))) > 0 Then
                 DataGridView_Wal.Rows.Add()
                 For j = 0 To Grid_Wal_Col_n
                     DataGridView_Wal(j, ii5).Value = Lstr(j + 2)
@@ -400,7 +400,7 @@ Exit_:
     Private Sub 削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 削除ToolStripMenuItem.Click
         Dim Ret As String
         ' CurrentCellAddress.Y is -1 when the grid has no current cell.
-        If DataGridView1.CurrentCellAddress.Y < 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y).IsNewRow Then
             smsg = "切取行が指定されていません。"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub

@@ -305,18 +305,50 @@ Partial Public Class Form_RcKobetu_Gir
         ' The first 10 characters hold the symbol, matching the FixStr width of 10 used in
         ' Set_List_master; change both widths together.
         Dim sec2 As String = VB.Trim(VB.Left(List_mas.Items(List_mas.SelectedIndex), 10))
-        ' The list position is used as the master array index, so the two line up only while
-        ' Set_List_master has skipped no blank entry ahead of it.
+        ' The list position is turned back into the master array index by stepping over the
+        ' blank entries that Set_List_master leaves out of the list.
         Dim inx As Integer = List_mas.SelectedIndex
+        Dim pos As Integer = List_mas.SelectedIndex
+        Dim k As Integer
+        If master_nam = "増打符号" Then
+            For k = 0 To Gmas_n
+                If VB.Len(VB.Trim(Gmas_fu(k))) > 0 Then
+                    If pos = 0 Then
+                        inx = k
+                        Exit For
+                    End If
+                    pos -= 1
+                End If
+            Next
+        ElseIf InStr(1, master_nam, "スラブ", CompareMethod.Binary) Then
+            For k = 0 To Slb_n
+                If VB.Len(VB.Trim(Slb_fu(k))) > 0 Then
+                    If pos = 0 Then
+                        inx = k
+                        Exit For
+                    End If
+                    pos -= 1
+                End If
+            Next
+        ElseIf InStr(1, master_nam, "壁", CompareMethod.Binary) Then
+            For k = 0 To Wpl_n
+                If VB.Len(VB.Trim(Wpl_fu(k))) > 0 Then
+                    If pos = 0 Then
+                        inx = k
+                        Exit For
+                    End If
+                    pos -= 1
+                End If
+            Next
+        End If
         If VB.Len(VB.Trim(sect)) > 0 Then
             If master_nam = "増打符号" Then
                 ' Picking while on the new row first adds a real row, and the stored row indexes
-                ' then step back by one, never below zero. Symbol rows are written at
+                ' are then set to the added row. Symbol rows are written at
                 ' DataGrid_Gmas_Cell_Y, while slab and wall rows are written at master_pos.
                 If DataGridView_Gmas.CurrentRow.IsNewRow Then
-                    Me.DataGridView_Gmas.Rows.Add()
-                    If DataGrid_Gmas_Cell_Y > 0 Then DataGrid_Gmas_Cell_Y -= 1
-                    If master_pos > 0 Then master_pos -= 1
+                    master_pos = Me.DataGridView_Gmas.Rows.Add()
+                    DataGrid_Gmas_Cell_Y = master_pos
                 End If
                 DataGridView_Gmas.Item(0, Me.DataGrid_Gmas_Cell_Y).Value = sec2
                 DataGridView_Gmas.Item(1, Me.DataGrid_Gmas_Cell_Y).Value = Gmas_ps(inx)
@@ -378,17 +410,15 @@ Partial Public Class Form_RcKobetu_Gir
 
             ElseIf InStr(1, master_nam, "スラブ", CompareMethod.Binary) Then
                 If DataGridView_Slb.CurrentRow.IsNewRow Then
-                    Me.DataGridView_Slb.Rows.Add()
-                    If DataGrid_Slb_Cell_Y > 0 Then DataGrid_Slb_Cell_Y -= 1
-                    If master_pos > 0 Then master_pos -= 1
+                    master_pos = Me.DataGridView_Slb.Rows.Add()
+                    DataGrid_Slb_Cell_Y = master_pos
                 End If
                 DataGridView_Slb.Item(0, Me.master_pos).Value = sec2
                 DataGridView_Slb.Item(1, Me.master_pos).Value = Slb_at(inx)
             ElseIf InStr(1, master_nam, "壁", CompareMethod.Binary) Then
                 If DataGridView_Wal.CurrentRow.IsNewRow Then
-                    Me.DataGridView_Wal.Rows.Add()
-                    If DataGrid_Wal_Cell_Y > 0 Then DataGrid_Wal_Cell_Y -= 1
-                    If master_pos > 0 Then master_pos -= 1
+                    master_pos = Me.DataGridView_Wal.Rows.Add()
+                    DataGrid_Wal_Cell_Y = master_pos
                 End If
                 DataGridView_Wal.Item(0, Me.master_pos).Value = sec2
                 DataGridView_Wal.Item(1, Me.master_pos).Value = Wpl_at(inx)

@@ -326,7 +326,7 @@ Partial Class Form_RcKobetu_Gir
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         If KeyCode = 35 Then Me.Close() : Exit Sub
-        If KeyCode = 38 Then gfuL.Focus()
+        If KeyCode = 38 Then glv.Focus()
         If KeyCode = 40 Or KeyCode = 13 Then glvL.Focus()
         If KeyCode = 39 Then
             If gfuL.SelectionStart = Len(gfuL.Text) Then
@@ -335,7 +335,7 @@ Partial Class Form_RcKobetu_Gir
         End If
         If KeyCode = 37 Then
             If gfuL.SelectionStart = 0 Then
-                gfuL.Focus()
+                glv.Focus()
             End If
         End If
     End Sub
@@ -395,6 +395,7 @@ Partial Class Form_RcKobetu_Gir
 
     Private Sub GfuR_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles gfuR.Enter
         If Len(Trim(gfuR.Text)) <= 0 Then gfuR.Text = "    "
+        gfuR.SelectAll()
         Call Set_Color("梁右")
         Label_Gir.Text = "★当該梁の右側に連続する梁符号"
         master_nam = "右端梁"
@@ -405,7 +406,7 @@ Partial Class Form_RcKobetu_Gir
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         If KeyCode = 35 Then Me.Close() : Exit Sub
-        If KeyCode = 38 Then gfuR.Focus()
+        If KeyCode = 38 Then glvL.Focus()
         If KeyCode = 40 Or KeyCode = 13 Then glvR.Focus()
         If KeyCode = 39 Then
             If gfuR.SelectionStart = Len(gfuR.Text) Then
@@ -414,7 +415,7 @@ Partial Class Form_RcKobetu_Gir
         End If
         If KeyCode = 37 Then
             If gfuR.SelectionStart = 0 Then
-                gfuR.Focus()
+                glvL.Focus()
             End If
         End If
     End Sub

@@ -127,10 +127,11 @@ Partial Public Class Form_RcKobetu_Gir
             Select Case Tool_pos
                 Case "Gmas"
                     ' Once executed, this stays in force to the end of the procedure. An error
-                    ' here or in Calc_Keisan or Put_Data moves on to the next statement instead of
-                    ' stopping.
-                    On Error Resume Next
+                    ' here or in Calc_Keisan or Put_Data shows a message and then moves on to the
+                    ' next statement.
+                    On Error GoTo Del_Err
                     For Each row As DataGridViewRow In DataGridView_Gmas.SelectedRows
+                        If row.IsNewRow Then Continue For
                         For i = 0 To Grid_Gmas_Col_n
                             Module_Sharing_Addition.HiroiGrid_Select_y(i, j) = DataGridView_Gmas(i, row.Index).Value
                         Next
@@ -138,8 +139,9 @@ Partial Public Class Form_RcKobetu_Gir
                         DataGridView_Gmas.Rows.Remove(DataGridView_Gmas.Rows(row.Index))
                     Next
                 Case "Slb"
-                    On Error Resume Next
+                    On Error GoTo Del_Err
                     For Each row As DataGridViewRow In DataGridView_Slb.SelectedRows
+                        If row.IsNewRow Then Continue For
                         For i = 0 To Grid_Slb_Col_n
                             Module_Sharing_Addition.HiroiGrid_Select_y(i, j) = DataGridView_Slb(i, row.Index).Value
                         Next
@@ -147,8 +149,9 @@ Partial Public Class Form_RcKobetu_Gir
                         DataGridView_Slb.Rows.Remove(DataGridView_Slb.Rows(row.Index))
                     Next
                 Case "Wal"
-                    On Error Resume Next
+                    On Error GoTo Del_Err
                     For Each row As DataGridViewRow In DataGridView_Wal.SelectedRows
+                        If row.IsNewRow Then Continue For
                         For i = 0 To Grid_Wal_Col_n
                             Module_Sharing_Addition.HiroiGrid_Select_y(i, j) = DataGridView_Wal(i, row.Index).Value
                         Next
@@ -161,6 +164,10 @@ Partial Public Class Form_RcKobetu_Gir
         ' Runs even when the user declines the deletion.
         Calc_Keisan()
         Put_Data()
+        Exit Sub
+Del_Err:
+        MessageBox.Show(Err.Description, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Resume Next
     End Sub
 
     Private Sub DataGridView_Gmas_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView_Gmas.KeyDown
@@ -178,8 +185,8 @@ Partial Public Class Form_RcKobetu_Gir
 
     ''' <summary>
     ''' Acts on the grid named by Tool_pos rather than the grid that raised KeyDown. The KeyDown
-    ''' handlers do not set Tool_pos. After its own On Error line, errors are skipped through
-    ''' Calc_Keisan and Put_Data as in the menu delete.
+    ''' handlers do not set Tool_pos. After its own On Error line, errors are shown and then
+    ''' skipped through Calc_Keisan and Put_Data as in the menu delete.
     ''' </summary>
     Private Sub Del_DataGrid()
         smsg = "<選択行>を削除します。よろしいですか？"
@@ -201,8 +208,9 @@ Partial Public Class Form_RcKobetu_Gir
 
             Select Case Tool_pos
                 Case "Gmas"
-                    On Error Resume Next
+                    On Error GoTo Del_Err
                     For Each row As DataGridViewRow In DataGridView_Gmas.SelectedRows
+                        If row.IsNewRow Then Continue For
                         For i = 0 To Grid_Gmas_Col_n
                             Module_Sharing_Addition.HiroiGrid_Select_y(i, j) = DataGridView_Gmas(i, row.Index).Value
                         Next
@@ -210,8 +218,9 @@ Partial Public Class Form_RcKobetu_Gir
                         DataGridView_Gmas.Rows.Remove(DataGridView_Gmas.Rows(row.Index))
                     Next
                 Case "Slb"
-                    On Error Resume Next
+                    On Error GoTo Del_Err
                     For Each row As DataGridViewRow In DataGridView_Slb.SelectedRows
+                        If row.IsNewRow Then Continue For
                         For i = 0 To Grid_Slb_Col_n
                             Module_Sharing_Addition.HiroiGrid_Select_y(i, j) = DataGridView_Slb(i, row.Index).Value
                         Next
@@ -219,8 +228,9 @@ Partial Public Class Form_RcKobetu_Gir
                         DataGridView_Slb.Rows.Remove(DataGridView_Slb.Rows(row.Index))
                     Next
                 Case "Wal"
-                    On Error Resume Next
+                    On Error GoTo Del_Err
                     For Each row As DataGridViewRow In DataGridView_Wal.SelectedRows
+                        If row.IsNewRow Then Continue For
                         For i = 0 To Grid_Wal_Col_n
                             Module_Sharing_Addition.HiroiGrid_Select_y(i, j) = DataGridView_Wal(i, row.Index).Value
                         Next
@@ -232,6 +242,10 @@ Partial Public Class Form_RcKobetu_Gir
 
         Calc_Keisan()
         Put_Data()
+        Exit Sub
+Del_Err:
+        MessageBox.Show(Err.Description, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Resume Next
     End Sub
 
 End Class

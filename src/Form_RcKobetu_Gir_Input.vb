@@ -161,7 +161,7 @@ Partial Public Class Form_RcKobetu_Gir
 
     Private Sub FyoL_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fyoL.Leave
         If Len(VB.Trim(fyoL.Text)) > 0 Then
-            VB.Trim(fyoL.Text.ToUpper())
+            fyoL.Text = VB.Trim(fyoL.Text.ToUpper())
         End If
         ' Trimming removes the four-space padding added on Enter before Put_Data reads the box.
         fyoL.Text = VB.Trim(fyoL.Text)
@@ -344,7 +344,7 @@ Partial Public Class Form_RcKobetu_Gir
 
     Private Sub FyoR_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fyoR.Leave
         If Len(VB.Trim(fyoR.Text)) > 0 Then
-            VB.Trim(fyoR.Text.ToUpper())
+            fyoR.Text = VB.Trim(fyoR.Text.ToUpper())
         End If
         fyoR.Text = VB.Trim(fyoR.Text)
         Call Put_Data()

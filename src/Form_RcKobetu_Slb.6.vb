@@ -7,7 +7,7 @@ Partial Public Class Form_RcKobetu_Slb
 #Region "右クリックメニュー"
     Private Sub 貼付けToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 貼付けToolStripMenuItem.Click
         ' Pasting needs a section number already in column 0 of the current row.
-        If Len(Trim(DataGridView1.Item(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse Len(Trim(DataGridView1.Item(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
             smsg = "貼付け先の区分Noが空白です。処理中止"
             ans = MessageBox.Show(smsg, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -197,7 +197,7 @@ next_icou:
     Private Sub 削除ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 削除ToolStripMenuItem.Click
         Dim msg As String
         ' CurrentCellAddress.Y is -1 when there is no current cell.
-        If DataGridView1.CurrentCellAddress.Y < 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y).IsNewRow Then
             smsg = "切取行が指定されていません。"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)  ' 情報メッセージ
             Exit Sub

@@ -630,12 +630,11 @@ Partial Public Class Form_RcKobetu_Slb
             tei_Du.Focus()
         End If
         If KeyCode = System.Windows.Forms.Keys.Down Or KeyCode = System.Windows.Forms.Keys.Return Then
-            ' Down, Enter and Right from tei_Dd go straight to hxn1. combo_wakD also leads to
-            ' hxn1, but this path does not pass through it.
-            hxn1.Focus()
+            ' Down, Enter and Right from tei_Dd go to combo_wakD, which then leads on to hxn1.
+            combo_wakD.Focus()
         End If
         If KeyCode = System.Windows.Forms.Keys.Right Then
-            If tei_Dd.SelectionStart = Len(tei_Dd.Text) Then hxn1.Focus()
+            If tei_Dd.SelectionStart = Len(tei_Dd.Text) Then combo_wakD.Focus()
         End If
         If KeyCode = System.Windows.Forms.Keys.Left Then
             If tei_Dd.SelectionStart = 0 Then tei_Du.Focus()
@@ -717,7 +716,7 @@ Partial Public Class Form_RcKobetu_Slb
 
         If eventArgs.KeyCode = System.Windows.Forms.Keys.Left Or eventArgs.KeyCode = System.Windows.Forms.Keys.Right Then eventArgs.Handled = True
         If KeyCode = System.Windows.Forms.Keys.Return Then
-            ' Combo_ukeY hands on to hxn1, the same field that tei_Dd and combo_wakD lead to.
+            ' Combo_ukeY hands on to hxn1, the same field that combo_wakD leads to.
             hxn1.Focus()
         End If
         If KeyCode = System.Windows.Forms.Keys.Right Then

@@ -31,8 +31,9 @@ Partial Public Class Form_RcKobetu_Wpl
             j = 0
             Select Case Tool_pos
                 Case "Opn"
-                    On Error Resume Next
+                    On Error GoTo Err_Del
                     For Each rows1 As DataGridViewRow In DataGridView_Opn.SelectedRows
+                        If rows1.IsNewRow Then Continue For
                         ' The inclusive column bound must stay at or below DataGrid_Col_max_n, the
                         ' buffer's first dimension.
                         For i = 0 To Grid_Opn_Col_n
@@ -44,8 +45,9 @@ Partial Public Class Form_RcKobetu_Wpl
                         DataGridView_Opn.Rows.Remove(DataGridView_Opn.Rows(rows1.Index))
                     Next rows1
                 Case "Srt"
-                    On Error Resume Next
+                    On Error GoTo Err_Del
                     For Each rows1 As DataGridViewRow In DataGridView_Srt.SelectedRows
+                        If rows1.IsNewRow Then Continue For
                         For i = 0 To Grid_Srt_Col_n
                             HiroiGrid_Select_y(i, j) = DataGridView_Srt(i, rows1.Index).Value
                         Next i
@@ -59,6 +61,9 @@ Partial Public Class Form_RcKobetu_Wpl
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If
+        Exit Sub
+Err_Del:
+        MessageBox.Show(Err.Description, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
 
@@ -100,8 +105,9 @@ Partial Public Class Form_RcKobetu_Wpl
             j = 0
             Select Case Tool_pos
                 Case "Opn"
-                    On Error Resume Next
+                    On Error GoTo Err_Del
                     For Each rows1 As DataGridViewRow In DataGridView_Opn.SelectedRows
+                        If rows1.IsNewRow Then Continue For
                         For i = 0 To Grid_Opn_Col_n
                             HiroiGrid_Select_y(i, j) = DataGridView_Opn(i, rows1.Index).Value
                         Next i
@@ -109,8 +115,9 @@ Partial Public Class Form_RcKobetu_Wpl
                         DataGridView_Opn.Rows.Remove(DataGridView_Opn.Rows(rows1.Index))
                     Next rows1
                 Case "Srt"
-                    On Error Resume Next
+                    On Error GoTo Err_Del
                     For Each rows1 As DataGridViewRow In DataGridView_Srt.SelectedRows
+                        If rows1.IsNewRow Then Continue For
                         For i = 0 To Grid_Srt_Col_n
                             HiroiGrid_Select_y(i, j) = DataGridView_Srt(i, rows1.Index).Value
                         Next i
@@ -124,6 +131,9 @@ Partial Public Class Form_RcKobetu_Wpl
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If
+        Exit Sub
+Err_Del:
+        MessageBox.Show(Err.Description, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
 End Class

@@ -54,7 +54,7 @@ Partial Public Class Form_RcKobetu_Wpl
 		ElseIf rc_sGl_lvl = 0 Then
 			nam_h = "±"
 		End If
-		sGL.Text = "＜設計GL＝" & rc_sGl_nam & nam_h & rc_sGl_lvl & "＞"
+		sGL.Text = "＜設計GL＝" & rc_sGl_nam & nam_h & Math.Abs(rc_sGl_lvl) & "＞"
 
 
 		'-----------------
@@ -250,12 +250,12 @@ Partial Public Class Form_RcKobetu_Wpl
 					' Only the 区分番号 lines become grid rows. The other line types of a record are
 					' skipped here.
 					If InStr(1, data, "区分番号") <> 0 Then
-						DataGridView1.Rows.Add()
 						ReDim dmy(col_max)
 						Call Line_Analysis_IO(data, dmy, col_max)
 						' j advances only for lines with a key, so the next key's values go to the
 						' next unfilled index.
 						If Len(Trim(dmy(0))) > 0 Then
+							DataGridView1.Rows.Add()
 							For k = 0 To Grid1_Col_n
 								' Field 0 is the record key and field 1 is the "区分番号" tag, so grid
 								' column k is read from field k+2.

@@ -211,6 +211,7 @@ Partial Public Class Form_RcKobetu_Wpl
         If Flg = "1" Then DataGridView1.Item(0, DataGrid1_Cell_Y).Value = ""
 
         Combo_calc.Text = ""
+        Combo_hou.SelectedIndex = -1
         inam.Text = ""
         jnam.Text = ""
         spn.Text = ""
@@ -338,7 +339,7 @@ Partial Public Class Form_RcKobetu_Wpl
                         ' A new division header closes the previous output file. Each division's
                         ' lines must be contiguous: a division that appears again later reopens
                         ' its file in Output mode and loses the earlier block.
-                        If Dvs_No.Length > 0 And Dvs_No <> Wk_Dvs_No Then FileClose(1)
+                        If Dvs_No.Length > 0 Then FileClose(1)
                         Dvs_No = Wk_Dvs_No
                         '--- 区分毎にファイルを作成 ---
                         Dim D_Fil As String = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(Dvs_No) & ".tmp"

@@ -261,11 +261,10 @@ Partial Public Class Form_RcKobetu_Wpl
         ElseIf InStr(1, master_nam, "建具記号") <> 0 Then
             Dim i As Short  '
             ' A real row is added instead of writing into the new-row placeholder. The stored
-            ' positions are then moved up by one, never below 0.
+            ' positions are then set to the added row.
             If DataGridView_Opn.CurrentRow.IsNewRow Then
-                DataGridView_Opn.Rows.Add()
-                If Grid_Opn_Cell_Y > 0 Then Grid_Opn_Cell_Y -= 1 ' 行位置（１つさげる）
-                If master_pos > 0 Then master_pos -= 1 ' 行位置（１つさげる）
+                master_pos = DataGridView_Opn.Rows.Add() ' 行位置（追加行）
+                Grid_Opn_Cell_Y = master_pos ' 行位置（追加行）
             End If
             ' master_pos is a DataGridView_Opn row here, not a DataGridView1 row.
             DataGridView_Opn.Item(0, master_pos).Value = stmp2 '建具記号
@@ -320,8 +319,7 @@ Partial Public Class Form_RcKobetu_Wpl
             Next i
         ElseIf master_nam = "壁ｽﾘｯﾄ" Then
             If DataGridView_Srt.CurrentRow.IsNewRow Then
-                DataGridView_Srt.Rows.Add()
-                If Grid_Srt_Cell_Y > 0 Then Grid_Srt_Cell_Y -= 1 ' 行位置（１つさげる）
+                Grid_Srt_Cell_Y = DataGridView_Srt.Rows.Add() ' 行位置（追加行）
             End If
             DataGridView_Srt.Item(0, Grid_Srt_Cell_Y).Value = sTmp ' 区分番号_区分壁_表
             Dim rec As String = ""

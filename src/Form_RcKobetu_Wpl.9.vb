@@ -193,6 +193,7 @@ Partial Public Class Form_RcKobetu_Wpl
             For i = 0 To rc_vol_Z_n
                 aaal(i) = aaal(i) + rc_sGl_lvl
             Next i
+            c1 = 0
             no1 = False
             ' Adds heights from storey 1 up to, not including, storey 2, so storey 2 must come
             ' after storey 1 in the list. If it comes first, the loop stops before anything is

@@ -158,12 +158,12 @@ Partial Public Class Form_Rc_Condition
         DataGrid_Fnd_Cell_Y = DataGridView_Fnd.CurrentCellAddress.Y
         ' IME is turned off so numbers and codes such as D13@200 are typed half-width.
         DataGridView_Fnd.ImeMode = System.Windows.Forms.ImeMode.Off
-        ' The list is rebuilt on every cell entry. Row 17 has no case below, so its list stays
-        ' empty.
+        ' The list is rebuilt on every cell entry. Rows with no case below, such as row 15, keep
+        ' an empty list.
         List_mas.Items.Clear()
 
         Select Case DataGrid_Fnd_Cell_Y
-            Case 0, 4, 8, 15
+            Case 0, 4, 8, 17
                 List_mas.Items.Add("L1")
                 List_mas.Items.Add("L2")
             Case 1

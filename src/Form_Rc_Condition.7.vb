@@ -355,11 +355,11 @@ Partial Public Class Form_Rc_Condition
     End Sub
 
     ''' <summary>
-    ''' Clicking a tab clears the hint and the list. Otherwise values offered for a cell in one grid
+    ''' Clicking or changing a tab clears the hint and the list. Otherwise values offered for a cell in one grid
     ''' could be picked while another tab is showing and written into that tab's grid at its stored
     ''' cell.
     ''' </summary>
-    Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click
+    Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click, TabControl1.SelectedIndexChanged
         Me.Label_mes.Text = ""
         List_mas.Items.Clear()
     End Sub

@@ -16,20 +16,21 @@ Partial Public Class Form_SKobetu_Col
         If Changing Then Exit Sub
         Changing = True
 
-        ' The row is always DataGrid2_Cell_Y, set in CellEnter, not e.RowIndex, so every value
-        ' read and written here belongs to the row of the last entered cell.
-        If Len(Trim(DataGridView2(1, DataGrid2_Cell_Y).Value)) > 0 Then
-            Call Gir_Ele_Get(Trim(DataGridView2(1, DataGrid2_Cell_Y).Value), "", "", IC)
+        ' The row is e.RowIndex, the row of the changed cell, so every value read and written
+        ' here belongs to that row. A header text change (row -1, raised by .NET) has no row.
+        If e.RowIndex < 0 Then Changing = False : Exit Sub
+        If Len(Trim(DataGridView2(1, e.RowIndex).Value)) > 0 Then
+            Call Gir_Ele_Get(Trim(DataGridView2(1, e.RowIndex).Value), "", "", IC)
             '通しﾀﾞｲﾔならH,B共に *2（部材の種類が''梁''のときのみ取り込み）---------------------
-            Select Case Trim(DataGridView2(0, DataGrid2_Cell_Y).Value)
+            Select Case Trim(DataGridView2(0, e.RowIndex).Value)
                 ' Columns 2 and 3 come from slot 2 for L and D and from slot 0 for R and U. Any
                 ' other code in column 0 leaves them unchanged.
                 Case "L", "D"
-                    DataGridView2(2, DataGrid2_Cell_Y).Value = Gir_Ste_koz(2)
-                    DataGridView2(3, DataGrid2_Cell_Y).Value = Gir_Ste_zaf(2)
+                    DataGridView2(2, e.RowIndex).Value = Gir_Ste_koz(2)
+                    DataGridView2(3, e.RowIndex).Value = Gir_Ste_zaf(2)
                 Case "R", "U"
-                    DataGridView2(2, DataGrid2_Cell_Y).Value = Gir_Ste_koz(0)
-                    DataGridView2(3, DataGrid2_Cell_Y).Value = Gir_Ste_zaf(0)
+                    DataGridView2(2, e.RowIndex).Value = Gir_Ste_koz(0)
+                    DataGridView2(3, e.RowIndex).Value = Gir_Ste_zaf(0)
             End Select
         End If
         'パネル幅計算(自動)
@@ -42,7 +43,7 @@ Partial Public Class Form_SKobetu_Col
             Fig_bw = Panel_dew_ww1
         End If
         'パネル'ﾀﾞｲﾔ位置寸法１（H)（通しﾀﾞｲﾔなら）--------------------------------------
-        Select Case Trim(DataGridView2(13, DataGrid2_Cell_Y).Value)
+        Select Case Trim(DataGridView2(13, e.RowIndex).Value)
             Case "通しﾀﾞｲﾔ"
                 Dim wx As Double
                 Dim wy As Double
@@ -52,9 +53,9 @@ Partial Public Class Form_SKobetu_Col
                 ' both sides. For example 400 + 25 * 2 = 450.
                 wx = Col_Bx + Fig_bw * 2
                 wy = Col_By + Fig_bw * 2
-                DataGridView2(16, DataGrid2_Cell_Y).Value = wx
-                DataGridView2(17, DataGrid2_Cell_Y).Value = wy
-                DataGridView2(15, DataGrid2_Cell_Y).Value = Scj_dai_soto_zai    'S13.04.23
+                DataGridView2(16, e.RowIndex).Value = wx
+                DataGridView2(17, e.RowIndex).Value = wy
+                DataGridView2(15, e.RowIndex).Value = Scj_dai_soto_zai    'S13.04.23
             Case "内ﾀﾞｲﾔ"
                 ' Any member code containing "H" takes this branch. Every other code is treated as
                 ' a box section.
@@ -65,18 +66,18 @@ Partial Public Class Form_SKobetu_Col
                     ' before Trim_Keta.
                     wx = Trim_Keta((Col_Bx - Col_Web_t) / 2, 0)
                     wy = Col_By - Col_Flange_t * 2
-                    DataGridView2(16, DataGrid2_Cell_Y).Value = wx
-                    DataGridView2(17, DataGrid2_Cell_Y).Value = wy
+                    DataGridView2(16, e.RowIndex).Value = wx
+                    DataGridView2(17, e.RowIndex).Value = wy
                 Else                                            '角形鋼のとき
                     Dim wx As Double
                     Dim wy As Double
                     ' This is the inside size between the flanges. For example 400 - 19 * 2 = 362.
                     wx = Col_Bx - Col_Flange_t * 2
                     wy = Col_By - Col_Flange_t * 2
-                    DataGridView2(16, DataGrid2_Cell_Y).Value = wx
-                    DataGridView2(17, DataGrid2_Cell_Y).Value = wy
+                    DataGridView2(16, e.RowIndex).Value = wx
+                    DataGridView2(17, e.RowIndex).Value = wy
                 End If
-                DataGridView2(15, DataGrid2_Cell_Y).Value = Scj_dai_uch_zai     'S13.04.23
+                DataGridView2(15, e.RowIndex).Value = Scj_dai_uch_zai     'S13.04.23
         End Select
         Changing = False
     End Sub
@@ -221,15 +222,15 @@ Partial Public Class Form_SKobetu_Col
             Dim tgt_gp0 As Point = MousePosition           '絶対クリック位置（X,Y)
 
             If DataGridView2.GetCellCount(DataGridViewElementStates.Selected) <= 0 Then              '選択されているセルがない
-                行追加100ToolStripMenuItem.Enabled = False
-                行コピー100ToolStripMenuItem.Enabled = False
-                行貼付け100ToolStripMenuItem.Enabled = False
-                行削除100ToolStripMenuItem.Enabled = False
+                行追加2ToolStripMenuItem.Enabled = False
+                行コピー2ToolStripMenuItem.Enabled = False
+                行貼付2ToolStripMenuItem.Enabled = False
+                行削除2ToolStripMenuItem.Enabled = False
             Else                                                                  '選択されている
-                行追加100ToolStripMenuItem.Enabled = True
-                行コピー100ToolStripMenuItem.Enabled = True
-                行貼付け100ToolStripMenuItem.Enabled = True
-                行削除100ToolStripMenuItem.Enabled = True
+                行追加2ToolStripMenuItem.Enabled = True
+                行コピー2ToolStripMenuItem.Enabled = True
+                行貼付2ToolStripMenuItem.Enabled = True
+                行削除2ToolStripMenuItem.Enabled = True
             End If
             ContextMenuStrip2.Show(tgt_gp0)
         End If
@@ -462,9 +463,9 @@ Partial Public Class Form_SKobetu_Col
                     DataGridView101.Item(i, DataGridView101.CurrentCellAddress.Y).Value = DataGridView101.Item(i, DataGridView101.CurrentCellAddress.Y - 1).Value
                 Next
             End If
+        End If
 
-            ' The bolt length step sits inside the row > 0 check, so an edit of column 5 on the
-            ' first row never recalculates it.
+            ' The bolt length step runs on every row, including the first.
             If DataGridView101.CurrentCellAddress.X = 5 Then
                 Dim mg_m_1, xx, ss, mz, mg As String
                 mg_m_1 = DataGridView101.Item(0, DataGridView101.CurrentCellAddress.Y).Value
@@ -507,7 +508,6 @@ Partial Public Class Form_SKobetu_Col
                     End If
                 End If
             End If
-        End If
         ' The length checks run on every row, including row 0. They only warn, and the text is
         ' kept as entered.
         If DataGridView101.CurrentCellAddress.X = 7 Then             '計算式

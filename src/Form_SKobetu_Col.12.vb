@@ -462,9 +462,9 @@ Partial Public Class Form_SKobetu_Col
                 PL_atu = 0
 
 
-                Call Set_Panel_PL(PL_sa, Col_Flange_t_0, Daiya_PL_min_jyo, Daiya_PL_siz_up_jyo, PL_atu, Sen_Mei_2)
+                Call Set_Panel_PL(PL_sa, Col_Flange_t_1, Daiya_PL_min_jyo, Daiya_PL_siz_up_jyo, PL_atu, Sen_Mei_2)
                 MAX_Fuzoku_Col_14(bot_Pl) = PL_atu
-                MAX_Fuzoku_Col_15(bot_Pl) = bot_gen - MAX_Fuzoku_Col_14(bot_Pl)
+                MAX_Fuzoku_Col_15(bot_Pl) = bot_syita + MAX_Fuzoku_Col_14(bot_Pl)
 
             End If
 
@@ -818,7 +818,7 @@ Partial Public Class Form_SKobetu_Col
     ''' Picks a diaphragm thickness from the standard plate table. In_Pt0 is the height the plate
     ''' must cover, In_Pt1 a column flange thickness (0 when not required), In_Ptmin a floor, and
     ''' In_up_siz how many table steps to go up. The table is scanned from index 0 and the first
-    ''' entry not below the height is taken, so it must be in ascending order for the smallest fit
+    ''' entry not below the height or In_Pt1 is taken, so it must be in ascending order for the smallest fit
     ''' to be found.
     ''' </summary>
     Private Sub Set_Panel_PL(ByVal In_Pt0 As Double, ByVal In_Pt1 As Double, ByVal In_Ptmin As Double, ByVal In_up_siz As Integer, ByRef out_pt As Double, ByRef ret_string As String)
@@ -847,7 +847,7 @@ Partial Public Class Form_SKobetu_Col
             ' Example with a table of 16, 19, 22, 25 and In_up_siz 1: a height of 17 first fits 19
             ' at index 1, so index 2 gives 22. That is then raised to In_Ptmin if In_Ptmin is
             ' larger.
-            If In_Pt0 <= Standard_kouhan_atu(jj) Then
+            If In_Pt0 <= Standard_kouhan_atu(jj) AndAlso In_Pt1 <= Standard_kouhan_atu(jj) Then
                 out_pt = Standard_kouhan_atu(jj + In_up_siz)
                 out_pt = Math.Max(out_pt, In_Ptmin)
                 Exit Sub
@@ -855,7 +855,7 @@ Partial Public Class Form_SKobetu_Col
         Next jj
 
         ' This is reached only when no size was found. out_pt still holds the caller's value here;
-        ' this part only decides whether to set the message, which is skipped when In_Pt1 itself
+        ' this part only decides whether to set and show the message, which is skipped when In_Pt1 itself
         ' fits the table.
         If out_pt < In_Pt1 Then
             For jj = 0 To Standard_kouhan_n Step 1
@@ -872,6 +872,7 @@ Partial Public Class Form_SKobetu_Col
 
         If Longl = False Then
             ret_string = "PL-" & In_Pt0 & " and PL-" & In_Pt1 & " (" & In_up_siz & "ｻｲｽﾞｱｯﾌﾟ) 条件に合致する板厚が見あたりません。"
+            MessageBox.Show(ret_string, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
 
     End Sub

@@ -90,7 +90,7 @@ Partial Public Class Form_SKobetu_Col
             soto_Daiya_PL_jyo = Trim(Scj_dai_soto_jy0) & " " & Trim(Scj_dai_soto_jy2)
         End If
         If (Len(Trim(Scj_dai_uch_jy1)) > 0 Or Len(Trim(Scj_dai_uch_jy3)) > 0) Then
-            uchi_Daiya_PL_jyo = Trim(Scj_dai_uch_jy1) & " " & Trim(Scj_dai_uch_jy2)
+            uchi_Daiya_PL_jyo = Trim(Scj_dai_uch_jy1) & " " & Trim(Scj_dai_uch_jy3)
         End If
         If (Len(Trim(Scj_dai_max_atu)) > 0) Then
             ' The thickness limits are taken only when the condition field is non-blank. Otherwise

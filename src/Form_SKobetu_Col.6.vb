@@ -14,7 +14,7 @@ Partial Public Class Form_SKobetu_Col
         Dim secd_card As Integer
 
         '--- Grid1内現在行　●------------------
-        If Len(Trim(DataGridView1.Item(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse Len(Trim(DataGridView1.Item(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
             smsg = "貼付け先の区分Noが空白です。処理中止"
             ans = MessageBox.Show(smsg, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -190,7 +190,7 @@ Next_Line:
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             ' Only Yes removes the row. No jumps to label_n and Cancel falls through to it, so
             ' Put_Data runs on every path except the no-selection exit.
-            If ans = MsgBoxResult.Yes Then
+            If ans = MsgBoxResult.Yes AndAlso Not DataGridView1.Rows.Item(DataGridView1.CurrentCellAddress.Y).IsNewRow Then
                 DataGridView1.Rows.Remove(DataGridView1.Rows.Item(DataGridView1.CurrentCellAddress.Y))
             ElseIf ans = MsgBoxResult.No Then
                 GoTo label_n

@@ -36,9 +36,9 @@ Partial Public Class Form_SKobetu_Col
                 List_mas.Items.Add("なし")
                 For i = 0 To else_n
                     If Len(Trim(else_nam(i))) > 0 Then
-                        ' Upper-casing and then converting to hiragana lets katakana or full-width
-                        ' spellings of the plating attribute match "めっき".
-                        If InStr(1, StrConv(StrConv(else_zok(i), vbUpperCase), vbHiragana), "めっき") <> 0 Then
+                        ' Upper-casing and widening and then converting to hiragana lets katakana,
+                        ' half-width or full-width spellings of the plating attribute match "めっき".
+                        If InStr(1, StrConv(StrConv(else_zok(i), vbUpperCase Or vbWide), vbHiragana), "めっき") <> 0 Then
                             List_mas.Items.Add(else_nam(i))
                         End If
                     End If

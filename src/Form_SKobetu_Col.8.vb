@@ -20,11 +20,10 @@ Partial Public Class Form_SKobetu_Col
         If Len(Trim(yobi11)) > 0 Then
             If master_nam = "手計算" Then
                 ' The grid's placeholder new row cannot hold a picked value, so a real row is
-                ' added first. The cached row index is then stepped back by one, but never below
-                ' 0, and every write in this Select uses that cached index rather than CurrentRow.
+                ' added first. The cached row index is then set to the added row, and every write
+                ' in this Select uses that cached index rather than CurrentRow.
                 If DataGridView101.CurrentRow.IsNewRow = True Then
-                    DataGridView101.Rows.Add()
-                    If DataGrid101_Cell_Y > 0 Then DataGrid101_Cell_Y -= 1
+                    DataGrid101_Cell_Y = DataGridView101.Rows.Add()
                 End If
 
                 ' The branch depends on the current grid column. Columns 0, 1 and 3 take the whole
@@ -409,10 +408,10 @@ Partial Public Class Form_SKobetu_Col
                 jnt.Focus()
             End If
             If (KeyCode = System.Windows.Forms.Keys.Right) Then
-                ' Down and Return go to jnt, but Right at the end of the text goes to Edge_il.
+                ' Down and Return go to jnt, and so does Right at the end of the text.
                 If Center_l.SelectionStart = Len(Center_l.Text) Then
 
-                    Edge_il.Focus()
+                    jnt.Focus()
                 End If
             End If
             If (KeyCode = System.Windows.Forms.Keys.Left) Then

@@ -779,6 +779,7 @@ Partial Public Class Form_SKobetu_Col
                 ' row, whose own height is not added. If end_Fl is listed before str_Fl, the loop
                 ' ends with nothing added.
                 Dim hanei_flag As Boolean = False
+                knd = 0
                 For i = 0 To rc_vol_Z_n
                     If str_Fl = rc_vol_Z_snm(i) Then
                         Ij_Lvl_i = KiSonDan6(i)

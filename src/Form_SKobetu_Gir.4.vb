@@ -282,6 +282,7 @@ Partial Public Class Form_SKobetu_Gir
             DataGridView1(0, DataGrid1_Cell_Y).Value = ""
         End If
         Combo_calc.Text = ""
+        Combo_hou.Text = ""
         Combo_pos.Text = ""
         Combo_yoko.Text = ""
         spn_siki.Text = ""
@@ -422,9 +423,9 @@ Partial Public Class Form_SKobetu_Gir
                             ' A 区分番号 line starts a new temp file for its key. Output mode
                             ' truncates any file left from an earlier split.
                             If InStr(1, Ele_line, "区分番号") <> 0 Then
-                                ' Handle 1 is closed only when a different key starts. The first
-                                ' 区分番号 line has nothing to close.
-                                If Ele_no.Length > 0 And Ele_no <> Ele_No_w Then
+                                ' Handle 1 is closed when a key starts. The first 区分番号 line has
+                                ' nothing to close.
+                                If Ele_no.Length > 0 Then
                                     FileClose(1)
                                 End If
                                 Ele_no = Ele_No_w

@@ -38,13 +38,9 @@ Partial Public Class Form_SKobetu_Gir
         If master_nam = "手計算" Then
 
             ' Rows.Add inserts the row ahead of the new-row placeholder. DataGrid101_Cell_Y is
-            ' then stepped back by one, but never below zero.
+            ' then set to the added row.
             If DataGridView101.CurrentRow.IsNewRow = True Then
-                DataGridView101.Rows.Add()
-
-                If DataGrid101_Cell_Y > 0 Then
-                    DataGrid101_Cell_Y = DataGrid101_Cell_Y - 1
-                End If
+                DataGrid101_Cell_Y = DataGridView101.Rows.Add()
             End If
 
             ' Columns 0, 1 and 3 take the whole line and move one column right, while column 2 is
@@ -712,7 +708,7 @@ Partial Public Class Form_SKobetu_Gir
 
             If spnl.SelectionStart = Len(spnl.Text) Then
 
-                jnam.Focus()
+                Combo_jntL.Focus()
                 Exit Sub
 
             End If

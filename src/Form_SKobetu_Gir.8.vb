@@ -324,6 +324,7 @@ Partial Public Class Form_SKobetu_Gir
         End If
         ' Put_Data runs after the clearing, so the emptied dependent fields are saved together
         ' with the blank code.
+        cfuL.Text = Trim(cfuL.Text)
         Call Put_Data()
     End Sub
     Private Sub CyoL_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cyoL.Enter
@@ -806,17 +807,21 @@ Partial Public Class Form_SKobetu_Gir
     Private Sub You_W_j_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles You_W_j.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
+        If KeyCode = System.Windows.Forms.Keys.End Then
+            Close()
+            Exit Sub
+        End If
         If KeyCode = 38 Then
             You_Fd_j.Focus()
         End If
         If KeyCode = 40 Or KeyCode = 13 Then
-            ' Down, Enter and Right from the last weld field go to sabi_Pos, and Up from sabi_Kom
+            ' Down, Enter and Right from the last weld field go to sabi_Kom, and Up from sabi_Kom
             ' comes back here.
-            sabi_Pos.Focus()
+            sabi_Kom.Focus()
         End If
         If KeyCode = 39 Then
             If You_W_j.SelectionStart = Len(You_W_j.Text) Then
-                sabi_Pos.Focus()
+                sabi_Kom.Focus()
             End If
         End If
         If KeyCode = 37 Then

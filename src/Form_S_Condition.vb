@@ -12,6 +12,7 @@ Public Class Form_S_Condition
 
     Private Data_path As String
     Private DataGrid_pos As String
+    Private Data_loaded As Boolean = False
 
 
     ''' <summary>
@@ -112,6 +113,7 @@ Public Class Form_S_Condition
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         Else
             Call Get_Data()
+            Data_loaded = True
             Label_mes.Text = ""
 
             ' Get_Data has already set Combo_taika.Text. On a DropDown combo that text stands even
@@ -124,12 +126,12 @@ Public Class Form_S_Condition
 
     End Sub
     ''' <summary>
-    ''' Saves on every close, however the form is closed, so the data file always reflects the grids
-    ''' as they stand. Menu_Rock_Off pairs with Menu_Rock_On in Load.
+    ''' Saves on close, however the form is closed, once the saved values have been loaded, so the data
+    ''' file reflects the grids as they stand. Menu_Rock_Off pairs with Menu_Rock_On in Load.
     ''' </summary>
     Private Sub Form_Rc_Condition_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 
-        Call Put_Data()
+        If Data_loaded Then Call Put_Data()
         Call Menu_Rock_Off()
 
     End Sub
@@ -979,7 +981,7 @@ Public Class Form_S_Condition
     ''' The list is cleared so that choices built for one tab cannot be clicked into the remembered
     ''' cell of another tab.
     ''' </summary>
-    Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click
+    Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click, TabControl1.SelectedIndexChanged
 
         Label_mes.Text = ""
         List_mas.Items.Clear()

@@ -273,9 +273,10 @@ Public Class Form_Slb_Ele
         ' 要素消失
 
         If Len(Dir(Ele_Add_Work, FileAttribute.Normal)) > 0 Then
-            If FileLen(Ele_Add_Work) > 0 Then
+            If FileLen(Ele_Add_Work) > 0 Or List_no.Items.Count = 0 Then
                 ' The old list file is deleted first because Rename cannot overwrite an existing
-                ' file. If the work file came out empty, the existing list file is kept as it was.
+                ' file. If the work file came out empty while the list has marks, the existing list
+                ' file is kept as it was.
                 If Len(Dir(Data_path_Lst, FileAttribute.Normal)) > 0 Then Kill(Data_path_Lst)
                 Rename(Ele_Add_Work, Data_path_Lst)
             End If
@@ -305,10 +306,9 @@ Public Class Form_Slb_Ele
                 Else
                     Fu_rec = List_no.Items(ii)
                 End If
-                ' Rows are matched against the mark in bfu, not against the fu argument. During
-                ' Load bfu is still blank, so no row matches and every record from the file is
-                ' appended.
-                If Trim(Fu_rec) = Trim(bfu.Text) Then
+                ' Rows are matched against the fu argument, so a mark read twice during Load
+                ' replaces its row instead of adding a second one.
+                If Trim(Fu_rec) = Trim(fu) Then
                     List_no.Items(ii) = Fu_Str + " " + B_Str0 + "-" + B_Str1 + "  " + hh
                     List_no.SelectedIndex = ii
                     Exit Sub
@@ -530,6 +530,7 @@ Public Class Form_Slb_Ele
     Private Sub List_no_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles List_no.Click
         '--　上書処理
         If Len(Trim(bfu.Text)) > 0 Then Put_data(0)
+        If List_no.SelectedIndex < 0 Then Exit Sub
         bfu.Text = Trim(Microsoft.VisualBasic.Left(List_no.Items(List_no.SelectedIndex), 10))
         Slb_Ele_Get(bfu.Text)
         Set_Ele_Text()
@@ -537,7 +538,7 @@ Public Class Form_Slb_Ele
 
     ''' <summary>
     ''' At KeyDown the selection has not yet moved. The neighbour row, the one the ListBox is about
-    ''' to select, is therefore loaded. Unlike Click, this path does not call Put_data.
+    ''' to select, is therefore loaded. Like Click, this path first saves the entry on screen when a mark is set.
     ''' </summary>
     Private Sub List_no_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles List_no.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
@@ -546,6 +547,7 @@ Public Class Form_Slb_Ele
         Const vbKeyDown As Integer = &H28
 
         ' カーソルキー
+        If (KeyCode = vbKeyUp Or KeyCode = vbKeyDown) And Len(Trim(bfu.Text)) > 0 Then Put_data(0)
         If KeyCode = vbKeyUp Then '  上
             If List_no.SelectedIndex > 0 Then
                 bfu.Text = Trim(Microsoft.VisualBasic.Left(List_no.Items(List_no.SelectedIndex - 1), 10))
@@ -582,6 +584,7 @@ Public Class Form_Slb_Ele
     ''' mark column.
     ''' </summary>
     Private Sub コピーToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles コピーToolStripMenuItem.Click
+        If List_no.SelectedIndex < 0 Then Exit Sub
         If Len(Trim(List_no.Items(List_no.SelectedIndex))) > 10 Then
             List_no_Copy_fu = Trim(Mid(List_no.Items(List_no.SelectedIndex), 1, 10))
         End If
@@ -622,6 +625,7 @@ Public Class Form_Slb_Ele
         Dim ttl As String = "部材定義"
         Dim msg As String
         Dim res As MsgBoxResult
+        If List_no.SelectedIndex < 0 Then Exit Sub
         Dim del_fu As String = Trim(Microsoft.VisualBasic.Left(List_no.Items(List_no.SelectedIndex), 10))
 
         If Len(Trim(del_fu)) <= 0 Then
@@ -634,7 +638,7 @@ Public Class Form_Slb_Ele
 
         Select Case res
             Case MsgBoxResult.Yes
-                Dim FNAME As String = Data_Dir & "\Slb_Ele_" & Set_Ident_Code(del_fu) & ".tmp"
+                Dim FNAME As String = Data_Dir & "\Temp\Slb_Ele_" & Set_Ident_Code(del_fu) & ".tmp"
                 If Len(Dir(FNAME, FileAttribute.Normal)) > 0 Then Kill(FNAME)
                 ' Removing the row drops the mark from the next Connection_Data pass, which writes
                 ' only marks still listed.

@@ -217,18 +217,21 @@ sin_loop1:
 
         If e.KeyCode = Keys.Delete Then
 
-            DataGrid1_Select_n = DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
-            ' The row bound equals the selected count, so the buffer has one slot more than it
-            ' fills.
-            ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
+            smsg = "<選択行>を削除します。よろしいですか？"
+            ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
             Dim i2, i1 As Int16
             i1 = 0
 
             If ans = vbYes Then
 
+                DataGrid1_Select_n = DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
+                ' The row bound equals the selected count, so the buffer has one slot more than it
+                ' fills.
+                ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
                 On Error Resume Next
                 For Each myRow As DataGridViewRow In DataGridView1.SelectedRows
+                    If myRow.IsNewRow Then Continue For
                     ' すべての選択列を削除
                     For i2 = 0 To Grid1_Col_n
                         ' Deleted rows are kept in the copy buffer, so they can be pasted back as
@@ -238,6 +241,7 @@ sin_loop1:
                     i1 = i1 + 1
                     DataGridView1.Rows.Remove(DataGridView1.Rows(myRow.Index))
                 Next myRow
+                DataGrid1_Select_n = i1
 
             ElseIf ans = vbNo Then
 
@@ -379,9 +383,7 @@ sin_loop1:
 
                 If DataGridView1.CurrentRow.IsNewRow Then
                     'Rowを追加
-                    DataGridView1.Rows.Add()
-                    '一つ上に移動
-                    If DataGrid1_Cell_Y > 0 Then DataGrid1_Cell_Y -= 1
+                    DataGrid1_Cell_Y = DataGridView1.Rows.Add()
                 End If
                 DataGridView1.Item(DataGrid1_Cell_X, DataGrid1_Cell_Y).Value = Wk_Str
 
@@ -500,10 +502,9 @@ sin_loop1:
 
         smsg = "<選択行>を削除します。よろしいですか？"
         ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+        If ans <> vbYes Then Exit Sub
 
         DataGrid1_Select_n = DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
-        ' The buffer is resized and cleared here before the answer is checked, so this also
-        ' happens on No or Cancel.
         ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
 
         Dim i2, i1 As Int16
@@ -513,6 +514,7 @@ sin_loop1:
 
             On Error Resume Next
             For Each myRow As DataGridViewRow In DataGridView1.SelectedRows
+                If myRow.IsNewRow Then Continue For
                 ' すべての選択列を削除
                 For i2 = 0 To Grid1_Col_n
                     DataGrid1_Select_y(i2, i1) = DataGridView1.Item(i2, myRow.Index).Value
@@ -520,6 +522,7 @@ sin_loop1:
                 i1 = i1 + 1
                 DataGridView1.Rows.Remove(DataGridView1.Rows(myRow.Index))
             Next myRow
+            DataGrid1_Select_n = i1
 
         ElseIf ans = vbNo Then
 

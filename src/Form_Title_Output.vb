@@ -73,6 +73,7 @@ Public Class Form_Title_Output
                 hou0.Text = "※柱剛域長も増打分考慮する。"
 
             Case "Form_Gouiki_Col" '柱剛域長考慮
+                Data_path = Data_Dir + "\Gouiki_Col_Tit.dat"
                 Title.Text = "柱剛域長考慮"
                 Sec1.Text = "§３-４．剛域長考慮"
                 Sec2.Text = "１）柱剛域長考慮"

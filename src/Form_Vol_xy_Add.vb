@@ -251,6 +251,7 @@ Public Class Form_Vol_xy_Add
                 Next
                 n_current += 1
             Next
+            Set_span_All("X")
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If
@@ -270,6 +271,7 @@ Public Class Form_Vol_xy_Add
             '------　選択の行を配列に格納　-------
             On Error Resume Next
             For Each row As DataGridViewRow In DataGridView_x.SelectedRows
+                If row.IsNewRow Then Continue For
                 For col = 0 To Grid_x_Col_n
                     DataGrid_x_Select_y(col, m) = DataGridView_x(col, row.Index).Value()
                 Next
@@ -277,6 +279,8 @@ Public Class Form_Vol_xy_Add
                 'シングル・カラー削除
                 DataGridView_x.Rows.Remove(DataGridView_x.Rows(row.Index))
             Next
+            DataGrid_x_Select_n = m
+            Set_span_All("X")
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If
@@ -377,6 +381,7 @@ Public Class Form_Vol_xy_Add
                 Next
                 n_current += 1
             Next
+            Set_span_All("Y")
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If
@@ -394,6 +399,7 @@ Public Class Form_Vol_xy_Add
             '------　選択の行を配列に格納　-------
             On Error Resume Next
             For Each row As DataGridViewRow In DataGridView_y.SelectedRows
+                If row.IsNewRow Then Continue For
                 For col = 0 To Grid_y_Col_n
                     DataGrid_y_Select_y(col, m) = DataGridView_y(col, row.Index).Value()
                 Next
@@ -401,6 +407,8 @@ Public Class Form_Vol_xy_Add
                 'シングル・カラー削除
                 DataGridView_y.Rows.Remove(DataGridView_y.Rows(row.Index))
             Next
+            DataGrid_y_Select_n = m
+            Set_span_All("Y")
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If

@@ -319,6 +319,7 @@ Public Class Form_Vol_z_Add
                 Next
                 rw = rw + 1
             Next
+            Call Set_span_All("Z")
 
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
@@ -341,6 +342,10 @@ Public Class Form_Vol_z_Add
             rw = 0
             On Error Resume Next
             For Each r As DataGridViewRow In Me.DataGridView301.SelectedRows
+                If r.IsNewRow Then
+                    DataGrid301_Select_n -= 1
+                    Continue For
+                End If
                 For i2 = 0 To Grid301_Col_n
                     DataGrid301_Select_y(i2, rw) = DataGridView301(i2, r.Index).Value
                 Next
@@ -348,6 +353,7 @@ Public Class Form_Vol_z_Add
                 DataGridView301.Rows.Remove(DataGridView301.Rows.Item(r.Index))
 
             Next
+            Call Set_span_All("Z")
 
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
@@ -534,6 +540,10 @@ Public Class Form_Vol_z_Add
         e.Graphics.DrawString("（－）",
                               drawFont, Brushes.Red, pp(0).X + 10, pp(0).Y - S_size / 2)
 
+        drawFont.Dispose()
+        pen1.Dispose()
+        pen2.Dispose()
+        pen3.Dispose()
     End Sub
 
     ''' <summary>
@@ -609,6 +619,10 @@ Public Class Form_Vol_z_Add
         e.Graphics.DrawString("（－）",
                               drawFont, Brushes.Red, pp(0).X + 10, pp(0).Y - S_size / 2)
 
+        drawFont.Dispose()
+        pen1.Dispose()
+        pen2.Dispose()
+        pen3.Dispose()
     End Sub
 
     Private Sub Msg_Box(ByRef message, ByRef taitl)

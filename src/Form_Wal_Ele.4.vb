@@ -171,9 +171,9 @@ Partial Public Class Form_Wal_Ele
                 Else
                     tmp1 = List_no.Items(i)
                 End If
-                ' The match is made against the number in bfu, not against fu, so the entry
-                ' replaced is the one for the member now being edited.
-                If VB.Trim(tmp1) = VB.Trim(Me.bfu.Text) Then
+                ' The match is made against fu, so a number read twice while loading replaces
+                ' its entry instead of adding a second one.
+                If VB.Trim(tmp1) = VB.Trim(fu) Then
                     List_no.Items(i) = wfu & " " & wbx & " " & by
                     List_no.SelectedIndex = i
                     Exit Sub
@@ -301,10 +301,10 @@ Partial Public Class Form_Wal_Ele
         Next i
         FileClose(11)
         If VB.Len(Dir(myDataFile, vbNormal)) > 0 Then
-            If FileLen(myDataFile) > 0 Then
+            If FileLen(myDataFile) > 0 Or List_no.Items.Count = 0 Then
                 ' Rename does not overwrite an existing file, so the old data file is deleted
-                ' first. This runs only when the merged file has content, so an all-empty list
-                ' leaves the old data file in place.
+                ' first. This runs when the merged file has content or the list is empty, so a
+                ' list whose members have no data leaves the old data file in place.
                 If VB.Len(Dir(Data_path, vbNormal)) > 0 Then Kill(Data_path)
                 Rename(myDataFile, Data_path)
             End If
@@ -319,6 +319,13 @@ Partial Public Class Form_Wal_Ele
         Me.Copy_fu.Text = ""
         Me.wpl.Text = ""
         Me.sde_ll.Text = ""
+        Me.sde_rl.Text = ""
+        Me.sde_dl.Text = ""
+        Me.sde_ul.Text = ""
+        Me.thn.Text = ""
+        Me.thk.Text = ""
+        Me.yhn.Text = ""
+        Me.yhk.Text = ""
         Me.Combo_rensou.Text = ""
         Me.Combo_kai_tate.Text = ""
         Me.spn_x.Text = ""
@@ -448,7 +455,8 @@ Partial Public Class Form_Wal_Ele
         ' 作成日: 2012/09/10
         Dim KeyCode As Short = eventArgs.KeyCode
         ' KeyDown fires before the selection moves, so the neighbouring item is loaded here.
-        ' Unlike a click, the current member is not saved first.
+        ' Like a click, the current member is saved first.
+        If (KeyCode = System.Windows.Forms.Keys.Up Or KeyCode = System.Windows.Forms.Keys.Down) And VB.Len(VB.Trim(Me.bfu.Text)) > 0 Then Call Put_data()
         If KeyCode = System.Windows.Forms.Keys.Up Then
             If Me.List_no.SelectedIndex > 0 Then
                 Me.bfu.Text = VB.Trim(VB.Left(Me.List_no.Items(Me.List_no.SelectedIndex - 1), 10))
@@ -510,6 +518,7 @@ Partial Public Class Form_Wal_Ele
             Call Wal_Ele_Get(List_no_Copy_fu)
             Call Set_Ele_Text()
             Call List_no_Up(bfu.Text, wpl.Text, Combo_Typ.Text, "")
+            Call Set_Ele_Text()
         ElseIf Ans = MsgBoxResult.No Then
         End If
 

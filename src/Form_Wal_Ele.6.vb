@@ -191,8 +191,8 @@ Partial Public Class Form_Wal_Ele
             Select Case Tool_pos
                 Case "Opn"
                     With DataGridView_Opn
-                        On Error Resume Next
                         For Each r In .SelectedRows
+                            If r.IsNewRow Then Continue For
                             For colY = 0 To Grid_Opn_Col_n
                                 HiroiGrid_Select_y(colY, rowY) = .Item(colY, r.Index).Value
                             Next
@@ -202,8 +202,8 @@ Partial Public Class Form_Wal_Ele
                     End With
                 Case "Srt"
                     With DataGridView_Srt
-                        On Error Resume Next
                         For Each r In .SelectedRows
+                            If r.IsNewRow Then Continue For
                             For colY = 0 To Grid_Srt_Col_n
                                 HiroiGrid_Select_y(colY, rowY) = .Item(colY, r.Index).Value
                             Next
@@ -212,6 +212,7 @@ Partial Public Class Form_Wal_Ele
                         Next
                     End With
             End Select
+            HiroiGrid_Select_n = rowY
 
             Put_data()
 
@@ -294,10 +295,9 @@ Partial Public Class Form_Wal_Ele
             List_no_Up(bfu.Text, wpl.Text, Combo_Typ.Text, "")
         ElseIf master_nam = "壁ｽﾘｯﾄ" Then
             ' When the current row is the new-row placeholder, a real row is added first. The
-            ' stored row index then steps back by one, never below 0.
+            ' stored row index is then set to the added row.
             If DataGridView_Srt.CurrentRow.IsNewRow Then
-                DataGridView_Srt.Rows.Add()
-                If Grid_Srt_Cell_Y > 0 Then Grid_Srt_Cell_Y -= 1
+                Grid_Srt_Cell_Y = DataGridView_Srt.Rows.Add()
             End If
             DataGridView_Srt.Item(0, Grid_Srt_Cell_Y).Value = E_Master_KOU
 

@@ -178,7 +178,7 @@ Partial Public Class Form_Wal_Ele
                 ElseIf InStr(1, UpDown, "水平") <> 0 Then  '水平スリットの場合
 
                     If Len(Typ1) <= 0 Then '指定-指定無は鉛直の下
-                        Typ1 = "D"
+                        Typ2 = "D"
                     ElseIf Len(Typ1) > 0 Then '指定-幅上下
                         Typ2 = Mid(Typ1, 1, 1)
                         If Typ2 <> "D" And Typ2 <> "U" Then
@@ -255,7 +255,7 @@ Next1_W:
                     ans = MessageBox.Show("開口左右の指定<" & Spn_30 & ">摘要外です。 頭1文字目は、L か R のみです", Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     GoTo Next2_W
                 End If
-                If Len(Lrf_) > 1 Then Xop2 = Val(Mid(Lrf_, 2)) * Scale_
+                If Len(Lrf_) > 1 Then Xop2 = Val(Mid(Lrf_, 2)) * Scale_ Else Xop2 = 0
             End If
 
             If Len(Pic1_) <= 0 Then '寸法２(上下)開始指定無
@@ -266,7 +266,7 @@ Next1_W:
                     ans = MessageBox.Show("開口上下の指定<" & Spn_31 & ">摘要外です。 頭1文字目は、D か U のみです", Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     GoTo Next2_W
                 End If
-                If Len(Pic1_) > 1 Then Yop2 = Val(Mid(Pic1_, 2)) * Scale_
+                If Len(Pic1_) > 1 Then Yop2 = Val(Mid(Pic1_, 2)) * Scale_ Else Yop2 = 0
             End If
 
             ' L gives the gap from the left edge to the opening, and R the gap from the right edge
@@ -348,6 +348,8 @@ Next2_W:
         ' The label sits 4 px up and left of the picture centre; it is not measured to be centred.
         Bufw_ = (Pict1.Size.Width / 2) - 4 : Bufh_ = (Pict1.Size.Height / 2) - 4
         e.Graphics.DrawString(Trim(wpl.Text), DrawFont, Brushes.Black, Bufw_, Bufh_)
+        Pen2.Dispose()
+        DrawFont.Dispose()
     End Sub
 
 End Class

@@ -249,9 +249,9 @@ Public Class Form_Wpl_Ele
 
         'read write 
         If Len(Dir(Data_path_Out)) > 0 Then
-            ' Only a non-empty work file replaces the list file. If nothing was written, the old
-            ' list file stays as it was.
-            If FileLen(Data_path_Out) > 0 Then
+            ' A non-empty work file, or an empty list, replaces the list file. If nothing was
+            ' written for listed members, the old list file stays as it was.
+            If FileLen(Data_path_Out) > 0 Or List_no.Items.Count = 0 Then
                 If Len(Dir(Data_path_Lst)) > 0 Then
                     ' Rename fails if the target exists, so the old list file is deleted first.
                     Kill(Data_path_Lst)
@@ -279,7 +279,7 @@ Public Class Form_Wpl_Ele
                 If Len(Trim(List_no.Items.Item(i))) > 0 Then
                     Nam = ""
                     If Len(Trim(List_no.Items.Item(i))) > 10 Then Nam = Microsoft.VisualBasic.Mid(List_no.Items.Item(i), 1, 10) Else Nam = List_no.Items.Item(i)
-                    If Microsoft.VisualBasic.Trim(Nam) = Microsoft.VisualBasic.Trim(bfu.Text) Then
+                    If Microsoft.VisualBasic.Trim(Nam) = Microsoft.VisualBasic.Trim(fu) Then
                         List_no.Items.Item(i) = f1 & " " & b0w & "  " & hh
                         List_no.SelectedIndex = i
                         Exit Sub
@@ -439,11 +439,16 @@ Public Class Form_Wpl_Ele
 
     ''' <summary>
     ''' KeyDown runs before the list moves its selection, so the row above (38, Up) or below (40,
-    ''' Down) is loaded ahead of the move. Unlike Click, this handler does not save the fields shown
-    ''' first.
+    ''' Down) is loaded ahead of the move. Like Click, this handler first saves the fields shown.
     ''' </summary>
     Private Sub List_no_KeyDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles List_no.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
+
+        If (KeyCode = 38 Or KeyCode = 40) And Len(Trim(bfu.Text)) > 0 Then
+            Dim action As Object
+            action = 0
+            Call Put_data(action)
+        End If
 
         If KeyCode = 38 Then
             If List_no.SelectedIndex > 0 Then
@@ -476,6 +481,7 @@ Public Class Form_Wpl_Ele
     Private Sub コピーToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles コピーToolStripMenuItem.Click
         ' A row whose trimmed text is 10 characters or fewer (code only) is not taken as a copy
         ' source, and List_no_Copy_fu keeps its previous value.
+        If List_no.SelectedIndex < 0 Then Exit Sub
         If Len(Trim(List_no.Items.Item(List_no.SelectedIndex))) > 10 Then
             List_no_Copy_fu = Trim(Microsoft.VisualBasic.Mid(List_no.Items.Item(List_no.SelectedIndex), 1, 10))
         End If
@@ -500,6 +506,7 @@ Public Class Form_Wpl_Ele
                 Call Wpl_Ele_Get(List_no_Copy_fu)
                 Call Set_Ele_Text()
                 Call List_no_Up(bfu.Text, atu.Text, Combo_typ.Text, "")
+                Call Set_Ele_Text()
             ElseIf answer = MsgBoxResult.No Then
                 Exit Sub
             End If
@@ -513,7 +520,8 @@ Public Class Form_Wpl_Ele
         Dim answer As MsgBoxResult
         taitl = "部材定義"
         Dim delfu As String
-        delfu = Trim(Microsoft.VisualBasic.Left(List_no.Items.Item(List_no.SelectedIndex), 10))
+        delfu = ""
+        If List_no.SelectedIndex >= 0 Then delfu = Trim(Microsoft.VisualBasic.Left(List_no.Items.Item(List_no.SelectedIndex), 10))
         If Len(Trim(delfu)) <= 0 Then
             mesg = "削除符号が指定されていません。"
             answer = MessageBox.Show(mesg, taitl, MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -205,12 +205,14 @@ Public Class Form_user_information
                 ' KeyDown runs before the list moves its selection. SelectedIndex still holds the
                 ' old row, so the neighbour row is loaded.
                 If List_no.SelectedIndex > 0 Then
+                    Call Put_data()
                     userID.Text = Trim(Strings.Left(List_no.Items(List_no.SelectedIndex - 1), 10))
                     Call userID_Ele_Get(userID.Text)
                     Call Set_Ele_Text()
                 End If
             Case System.Windows.Forms.Keys.Down       ' ↓キー
                 If List_no.SelectedIndex < List_no.Items.Count - 1 Then
+                    Call Put_data()
                     userID.Text = Trim(Strings.Left(List_no.Items(List_no.SelectedIndex + 1), 10))
                     Call userID_Ele_Get(userID.Text)
                     Call Set_Ele_Text()
@@ -235,6 +237,8 @@ Public Class Form_user_information
     Private Sub userID_Ele_Get(ByVal In_Bfu As String)
         '
         wk_u_ID = In_Bfu : wk_u_Nam = "" : wk_u_Nam_kana = "" : wk_u_Mod = "" : wk_u_kin = "" : wk_u_lim = ""
+        PCnam_n = 0
+        ReDim PCnam(PCnam_n)
         '
         If Len(Trim(In_Bfu)) <= 0 Then
             Exit Sub
@@ -416,9 +420,9 @@ Public Class Form_user_information
         FileClose(11)
         '
         If Len(Dir(Target_path, FileAttribute.Normal)) > 0 Then
-            ' An empty work file leaves the current data file as it is. The old file is killed
-            ' first because Rename fails when the target exists.
-            If FileLen(Target_path) > 0 Then
+            ' An empty work file leaves the current data file as it is, unless the list is empty.
+            ' The old file is killed first because Rename fails when the target exists.
+            If FileLen(Target_path) > 0 Or List_no.Items.Count = 0 Then
                 If Len(Dir(Data_path, FileAttribute.Normal)) > 0 Then
                     Kill(Data_path)
                 End If

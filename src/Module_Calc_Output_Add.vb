@@ -198,17 +198,17 @@ Module Module_Calc_Output_Add
             handen = True			'SC1　主筋のみ
         End If
 
-        If InStr(1, In_kou, "ｽｸﾗｯﾌﾟ") And InStr(1, bar_Scrap_ton, "ｽｸﾗｯﾌﾟ") Then
+        If InStr(1, In_kou, "ｽｸﾗｯﾌﾟ") > 0 And InStr(1, bar_Scrap_ton, "ｽｸﾗｯﾌﾟ") > 0 Then
             handen = True						'材料集計工区鉄筋数量の計算行　TON
         End If
-        If InStr(1, In_kou, "加工") And InStr(1, bar_Scrap_ton, "加工") Then
+        If InStr(1, In_kou, "加工") > 0 And InStr(1, bar_Scrap_ton, "加工") > 0 Then
             handen = True						'材料集計工区鉄筋数量の計算行　TON
         End If
 
-        If InStr(1, In_kou, "ｽｸﾗｯﾌﾟ") And InStr(1, bar_Scrap_kg, "ｽｸﾗｯﾌﾟ") Then
+        If InStr(1, In_kou, "ｽｸﾗｯﾌﾟ") > 0 And InStr(1, bar_Scrap_kg, "ｽｸﾗｯﾌﾟ") > 0 Then
             handen = True						'材料集計工区鉄筋数量の計算行　KG
         End If
-        If InStr(1, In_kou, "加工") And InStr(1, bar_Scrap_kg, "加工") Then
+        If InStr(1, In_kou, "加工") > 0 And InStr(1, bar_Scrap_kg, "加工") > 0 Then
             handen = True						'材料集計工区鉄筋数量の計算行　KG
         End If
 
@@ -245,32 +245,32 @@ Module Module_Calc_Output_Add
             handen = True			'鉄骨のチャンネル柱　チャンネル大梁　ブレース
         End If
 
-        If InStr(1, In_kou, "ｽｸﾗｯﾌﾟ") And InStr(1, ste_Scrap_ton, "ｽｸﾗｯﾌﾟ") Then
+        If InStr(1, In_kou, "ｽｸﾗｯﾌﾟ") > 0 And InStr(1, ste_Scrap_ton, "ｽｸﾗｯﾌﾟ") > 0 Then
             handen = True						'材料集計工区鉄骨数量の計算行　TON
         End If
-        If InStr(1, In_kou, "加工") And InStr(1, ste_Scrap_ton, "加工") Then
+        If InStr(1, In_kou, "加工") > 0 And InStr(1, ste_Scrap_ton, "加工") > 0 Then
             handen = True						'材料集計工区鉄骨数量の計算行　TON
         End If
         ' In_kou is widened, so half-width katakana becomes full-width メッキ, but the setting is
         ' searched for hiragana めっき. Widening never changes kana type, so this test pairs katakana
         ' in In_kou with hiragana in the setting. The next test covers hiragana in both.
-        If InStr(1, StrConv(In_kou, VbStrConv.Wide), "メッキ") And InStr(1, StrConv(ste_Scrap_ton, VbStrConv.Wide), "めっき") Then
+        If InStr(1, StrConv(In_kou, VbStrConv.Wide), "メッキ") > 0 And InStr(1, StrConv(ste_Scrap_ton, VbStrConv.Wide), "めっき") > 0 Then
             handen = True						'材料集計工区鉄骨数量の計算行　TON
         End If
 
-        If InStr(1, In_kou, "めっき") And InStr(1, ste_Scrap_ton, "めっき") Then
+        If InStr(1, In_kou, "めっき") > 0 And InStr(1, ste_Scrap_ton, "めっき") > 0 Then
             handen = True						'材料集計工区鉄骨数量の計算行　TON
         End If
-        If InStr(1, In_kou, "ｽｸﾗｯﾌﾟ") And InStr(1, ste_Scrap_kg, "ｽｸﾗｯﾌﾟ") Then
+        If InStr(1, In_kou, "ｽｸﾗｯﾌﾟ") > 0 And InStr(1, ste_Scrap_kg, "ｽｸﾗｯﾌﾟ") > 0 Then
             handen = True						'材料集計工区鉄骨数量の計算行　KG
         End If
-        If InStr(1, In_kou, "加工") And InStr(1, ste_Scrap_kg, "加工") Then
+        If InStr(1, In_kou, "加工") > 0 And InStr(1, ste_Scrap_kg, "加工") > 0 Then
             handen = True						'材料集計工区鉄骨数量の計算行　KG
         End If
-        If InStr(1, StrConv(In_kou, VbStrConv.Wide), "メッキ") And InStr(1, StrConv(ste_Scrap_kg, VbStrConv.Wide), "めっき") Then
+        If InStr(1, StrConv(In_kou, VbStrConv.Wide), "メッキ") > 0 And InStr(1, StrConv(ste_Scrap_kg, VbStrConv.Wide), "めっき") > 0 Then
             handen = True						'材料集計工区鉄骨数量の計算行　KG
         End If
-        If InStr(1, In_kou, "めっき") And InStr(1, ste_Scrap_kg, "めっき") Then
+        If InStr(1, In_kou, "めっき") > 0 And InStr(1, ste_Scrap_kg, "めっき") > 0 Then
             handen = True						'材料集計工区鉄骨数量の計算行　KG
         End If
         '端数処理ありの場合
@@ -499,7 +499,7 @@ Module Module_Calc_Output_Add
                 ' The circumference uses 3.14 for pi: a 0.60 m hoop prints 0.60 *3.14, i.e. 1.884
                 ' m per hoop.
                 ksy = ksy & "(  " & RSet(tex, 5) & " *3.14" & RSet(" ", 20) & "  ) *" & RSet(bar, 4)
-                nna = (Val(tex) * 3.14 + (In_nx - 2) * tex + (In_ny - 2) * tex) * Val(bar)
+                nna = Val(tex) * 3.14 * Val(bar)
                 nns_work = Format(Trim_Keta(nna, 2), "0.00")
                 nns = Format(Val(nns_work) * Val(In_bai), "0.00")
                 ksy = ksy & " *" & RSet(In_bai, 3) & " =" & RSet(nns, 8) & " m"
@@ -917,6 +917,18 @@ Module Module_Calc_Output_Add
                 nns_work = Format(Trim_Keta(nna, 2), "0.00")
                 nns = Format(Val(nns_work) * Val(In_bai), "0.00")
                 ksy = ksy & " *" & RSet(In_bai, 3) & " =" & RSet(nns, 8) & " m"
+                If (Mid(In_kei, 1, 1) = "S") Or (Mid(In_kei, 1, 1) = "U") Then
+                    kousyu = "高強度筋"
+                End If
+                Output_Line(ksy)	'out
+
+                Syuukei_Bui = "鉄筋"
+                zairyou = ""
+                komentaku = "m"
+                Kousyu_Num = "2"
+                Bikou = "鉄筋数量"
+
+                Out_Bui_Syuukei(In_sou, In_bui, Syuukei_Bui, kousyu, In_Bkyo, In_kei, zairyou, komentaku, nns, Kousyu_Num, Bikou)
 
             Else
 
@@ -1208,6 +1220,7 @@ Module Module_Calc_Output_Add
                     Out_Bui_Syuukei(In_sou, In_bui, Bikou, In_jnt, komentaku, In_kei, zairyou2, Mas_Bui, jnt_nns, Kousyu_Num, Syuukei_Bui)
                 End If
 
+                nnix = nnix - 2
                 nniy = nniy - 2
                 ' Welded □ stirrups nest only along lx, with Int(In_ny / 2) - 1 levels.
                 bar_kanY = Int(In_ny / 2) - 1

@@ -263,14 +263,15 @@ Module Module_Calc_Rc_Conclusion
                     File_Name = Data_Dir & "\mas_Katawaku.dat"
 
                 ElseIf InStr(1, mas_Koj_syu_nam(i), "躯体") Then
-                    ' A frame category reads no file of its own. Only its name, slot and index are
-                    ' recorded here, and its column is filled after this loop from the other RC
-                    ' files.
+                    ' A frame category reads no file of its own. Its name, slot and index are
+                    ' recorded here and its slot is reserved, and its column is filled after this
+                    ' loop from the other RC files.
                     ikatawaku_no = mas_Koj_syu_nam(i)
                     ikatawaku_pos = j
                     oya_no = i
                     File_Name = ""
                     tab_pos = True
+                    j = j + 1
                 End If
                 If Len(File_Name) > 0 Then
                     '----データーを読込む
@@ -328,9 +329,9 @@ Module Module_Calc_Rc_Conclusion
                             End While
 
                             FileClose(1)
-                            ' j advances only when a file was actually read, so columns are packed
-                            ' over categories that have data rather than following mas_Koj_syu_n
-                            ' indices.
+                            ' j advances when a file was actually read or a frame slot is reserved,
+                            ' so columns are packed over categories that have data rather than
+                            ' following mas_Koj_syu_n indices.
                             j = j + 1
                         End If
                     End If

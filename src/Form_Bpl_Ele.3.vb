@@ -32,9 +32,9 @@ Partial Public Class Form_Bpl_Ele
                 Else
                     Values = List_no.Items(i)
                 End If
-                If Trim(Values) = Trim(bfu.Text) Then
-                    ' An existing row is matched on its first 10 characters against bfu.Text, not
-                    ' against fu. A matching row is rewritten in place and selected.
+                If Trim(Values) = Trim(fu) Then
+                    ' An existing row is matched on its first 10 characters against fu. A matching
+                    ' row is rewritten in place and selected.
                     List_no.Items(i) = curr & " " & Texts & " " & FixStr(bzx, 18) & " " & FixStr(bzy, 18)
                     List_no.SelectedIndex = i
                     Exit Sub
@@ -238,9 +238,10 @@ Partial Public Class Form_Bpl_Ele
         Dim sa As Object
         Dim curr, strs As String
         ' KeyDown runs before the ListBox moves its selection, so the row the arrow will move to
-        ' is loaded here. The current entry is not saved first.
+        ' is loaded here. As in the click handler, the current entry is saved first.
         If KeyCode = System.Windows.Forms.Keys.Up Then
             If List_no.SelectedIndex > 0 Then
+                Call Put_data(0)
                 bfu.Text = Trim(Microsoft.VisualBasic.Left(List_no.Items(List_no.SelectedIndex - 1), 10))
                 Call Bpl_Ele_Get(bfu.Text)
                 Call Set_Ele_Text()
@@ -249,6 +250,7 @@ Partial Public Class Form_Bpl_Ele
         If KeyCode = System.Windows.Forms.Keys.Down Then
             ' At the last row Down loads nothing, and at the first row Up loads nothing.
             If List_no.SelectedIndex < List_no.Items.Count - 1 Then
+                Call Put_data(0)
                 bfu.Text = Trim(Microsoft.VisualBasic.Left(List_no.Items(List_no.SelectedIndex + 1), 10))
                 Call Bpl_Ele_Get(bfu.Text)
                 Call Set_Ele_Text()
@@ -317,7 +319,7 @@ Partial Public Class Form_Bpl_Ele
         message = "< " & curr & " >を削除します。よろしいですか？"
         i = MessageBox.Show(message, taitl, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
         If i = MsgBoxResult.Yes Then
-            dat = Data_Dir & "\Bpl_Ele_" & Set_Ident_Code(curr) & ".tmp"
+            dat = Data_Dir & "\Temp\Bpl_Ele_" & Set_Ident_Code(curr) & ".tmp"
             ' Kill raises an error for a missing file, so the file is removed only when Dir finds
             ' it.
             If Len(Dir(dat)) > 0 Then

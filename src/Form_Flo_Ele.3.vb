@@ -159,10 +159,10 @@ Partial Public Class Form_Flo_Ele
 
         FileClose(11)
 
-        ' The old data file is replaced only when the merge produced something. An empty list or
-        ' only empty temp files leave the previous data file untouched.
+        ' The old data file is replaced when the merge produced something or the list is empty.
+        ' A list whose temp files are all empty leaves the previous data file untouched.
         If Len(Dir(Work_Path)) > 0 Then
-            If FileLen(Work_Path) > 0 Then
+            If FileLen(Work_Path) > 0 Or List_no.Items.Count = 0 Then
                 'データ作成されていたら
                 If Len(Dir(Data_path)) > 0 Then Kill(Data_path)
                 Rename(Work_Path, Data_path)
@@ -307,6 +307,7 @@ Partial Public Class Form_Flo_Ele
         If KeyCode = System.Windows.Forms.Keys.Up Then
 
             If List_no.SelectedIndex > 0 Then
+                If Len(Trim(bfu.Text)) > 0 Then Put_data()
                 bfu.Text = Trim(Microsoft.VisualBasic.Left(List_no.Items.Item(List_no.SelectedIndex - 1), 10))
                 Call Flo_Ele_Get(bfu.Text)
                 Call Set_Ele_Text()
@@ -315,6 +316,7 @@ Partial Public Class Form_Flo_Ele
         ElseIf KeyCode = System.Windows.Forms.Keys.Down Then
 
             If List_no.SelectedIndex < List_no.Items.Count - 1 Then
+                If Len(Trim(bfu.Text)) > 0 Then Put_data()
                 bfu.Text = Trim(Microsoft.VisualBasic.Left(List_no.Items.Item(List_no.SelectedIndex + 1), 10))
                 Call Flo_Ele_Get(bfu.Text)
                 Call Set_Ele_Text()

@@ -593,8 +593,8 @@ Partial Public Class Form_Bpl_Ele
 
         If Len(Dir(Data_path)) > 0 Then
 
-            ' An empty merge result leaves the existing list file in place.
-            If FileLen(Data_path) > 0 Then
+            ' An empty merge result leaves the existing list file in place, unless the list is empty.
+            If FileLen(Data_path) > 0 Or List_no.Items.Count = 0 Then
 
                 Dim wfile As String
 

@@ -400,9 +400,10 @@ Partial Friend Class Form_Col_Ele
         FileClose(11)
 
         If Len(Dir(filenameWt)) > 0 Then
-            ' The list file is replaced only when the joined result has content. If every member
-            ' file is empty or absent, the existing list file is kept.
-            If FileLen(filenameWt) > 0 Then
+            ' The list file is replaced when the joined result has content or the list is empty. If
+            ' the list has codes but every member file is empty or absent, the existing list file is
+            ' kept.
+            If FileLen(filenameWt) > 0 Or List_no.Items.Count = 0 Then
                 If Len(Dir(Data_path_Lst)) > 0 Then
                     ' Rename fails if the target exists, so the old list file is deleted first.
                     Kill(Data_path_Lst)
@@ -449,10 +450,8 @@ Partial Friend Class Form_Col_Ele
                     w_fu = List_no.Items(i)
                 End If
 
-                ' The row matched is the one whose first 10 characters equal bfu.Text, not fu.
-                ' When the two differ, that row is rewritten under the new code fu, and no row is
-                ' looked up by fu itself.
-                If Trim(w_fu) = Trim(bfu.Text) Then
+                ' The row matched is the one whose first 10 characters equal fu.
+                If Trim(w_fu) = Trim(fu) Then
                     '同じ場所が存在する場合
 
                     If Len(Trim(b0)) <= 0 And Len(Trim(d0)) <= 0 Then

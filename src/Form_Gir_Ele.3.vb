@@ -337,9 +337,9 @@ Partial Friend Class Form_Gir_Ele
 
         'データ置き場の統括ファイルに書き込み
         If Len(Dir(Data_path_Work)) > 0 Then
-            ' The list file is replaced only when the merge produced data, so an empty merge
-            ' leaves the saved list unchanged.
-            If FileLen(Data_path_Work) > 0 Then
+            ' The list file is replaced when the merge produced data or the list is empty, so an
+            ' empty merge of a non-empty list leaves the saved list unchanged.
+            If FileLen(Data_path_Work) > 0 Or List_no.Items.Count = 0 Then
 
                 ' Rename fails when the destination already exists, so the old list is deleted
                 ' first.

@@ -252,10 +252,11 @@ Partial Public Class Form_Gmas_Ele
         Next
         FileClose(11)
 
-        ' The list file is replaced only when the merged work file has content. If every member
-        ' file is missing or empty, the existing list file stays as it was.
+        ' The list file is replaced when the merged work file has content or the list is empty. If
+        ' the list has members but every member file is missing or empty, the existing list file
+        ' stays as it was.
         If Len(Dir$(WorkFile)) > 0 Then      'テンポラリファイルがあれば
-            If FileLen(WorkFile) > 0 Then    'ファイルサイズが０ではない場合
+            If FileLen(WorkFile) > 0 Or List_no.Items.Count = 0 Then    'ファイルサイズが０ではない場合
                 '作業ファイルをリストデータに変える
                 If Len(Dir$(Data_path_Lst)) > 0 Then
                     ' Rename cannot overwrite an existing file, so the old list file is removed
@@ -297,9 +298,9 @@ Partial Public Class Form_Gmas_Ele
                 Else
                     znam = List_no.Items(ii)
                 End If
-                ' A row whose symbol matches the symbol box is rewritten in place and selected,
-                ' and no new row is added.
-                If Trim(znam) = Trim(bfu.Text) Then 'リストに既に同じ名が存在する場合
+                ' A row whose symbol matches fu is rewritten in place and selected, and no new
+                ' row is added.
+                If Trim(znam) = Trim(fu) Then 'リストに既に同じ名が存在する場合
 
                     ' With no width and no height, the W and H markers become spaces of the same
                     ' length, so the later columns stay aligned.

@@ -28,10 +28,10 @@ Partial Public Class Form_Wal_Ele
 
         ' Cancel falls through and does nothing, the same as No.
         If kaku = MsgBoxResult.Yes Then
-            ' The saved definition is one file per code under Data_Dir, and the name is built from
-            ' Set_Ident_Code(kigo). Dir is checked first because Kill raises an error when the
+            ' The saved definition is one file per code under Data_Dir\Temp, and the name is built
+            ' from Set_Ident_Code(kigo). Dir is checked first because Kill raises an error when the
             ' file does not exist.
-            Dim del_file As String = Data_Dir & "\" & "Wal_Ele_" & Set_Ident_Code(kigo) & ".tmp"
+            Dim del_file As String = Data_Dir & "\Temp\" & "Wal_Ele_" & Set_Ident_Code(kigo) & ".tmp"
             If Len(Dir(del_file)) > 0 Then Kill(del_file)
 
             ' The list entry is removed only after the file delete returns. If Kill fails, the

@@ -96,15 +96,15 @@ Partial Friend Class Form_Gir_Ele
 	
 	''' <summary>
 	''' Leaving the first flange field copies its value according to the Combo_Ste_syu mode. "全断面"
-	''' copies it to sections 1 and 2, "両端･中央" copies it only to section 2, and any other mode
-	''' copies nothing. The copy overwrites whatever the target fields held.
+	''' copies it to sections 1 and 2, "両端･中央" and "基端･先端" copy it only to section 2, and any
+	''' other mode copies nothing. The copy overwrites whatever the target fields held.
 	''' </summary>
 	Private Sub Zf0_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles zf0.Leave
 		''''''鋼種と板厚を同時に押さえるために
 		If Combo_Ste_syu.Text = "全断面" Then
 			zf1.Text = zf0.Text
 			zf2.Text = zf0.Text
-		ElseIf Combo_Ste_syu.Text = "両端･中央" Then 
+		ElseIf Combo_Ste_syu.Text = "両端･中央" Or Combo_Ste_syu.Text = "基端･先端" Then 
 			zf2.Text = zf0.Text
 		End If
 	End Sub
@@ -238,7 +238,7 @@ Partial Friend Class Form_Gir_Ele
 		If Combo_Ste_syu.Text = "全断面" Then
 			zw1.Text = zw0.Text
 			zw2.Text = zw0.Text
-		ElseIf Combo_Ste_syu.Text = "両端･中央" Then 
+		ElseIf Combo_Ste_syu.Text = "両端･中央" Or Combo_Ste_syu.Text = "基端･先端" Then 
 			zw2.Text = zw0.Text
 		End If
 	End Sub
@@ -367,10 +367,10 @@ Partial Friend Class Form_Gir_Ele
 		End If
 	End Sub
 	''' <summary>
-	''' Joints have only two sections, so both named modes copy section 0 into section 1.
+	''' Joints have only two sections, so the named modes copy section 0 into section 1.
 	''' </summary>
 	Private Sub Jt0_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles jt0.Leave
-		If Combo_Ste_syu.Text = "全断面" Or Combo_Ste_syu.Text = "両端･中央" Then
+		If Combo_Ste_syu.Text = "全断面" Or Combo_Ste_syu.Text = "両端･中央" Or Combo_Ste_syu.Text = "基端･先端" Then
 			jt1.Text = jt0.Text
 		End If
 	End Sub
@@ -456,7 +456,7 @@ Partial Friend Class Form_Gir_Ele
 	''' Connection fields follow the same two-section copy rule as joints.
 	''' </summary>
 	Private Sub Sg0_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles sg0.Leave
-		If Combo_Ste_syu.Text = "全断面" Or Combo_Ste_syu.Text = "両端･中央" Then
+		If Combo_Ste_syu.Text = "全断面" Or Combo_Ste_syu.Text = "両端･中央" Or Combo_Ste_syu.Text = "基端･先端" Then
 			sg1.Text = sg0.Text
 		End If
 	End Sub
@@ -625,7 +625,11 @@ Partial Friend Class Form_Gir_Ele
 			std_h.Text = "H="
 		End If
 		
-		std_h.SelectAll()
+		If std_h.Text = "H=" Then
+			std_h.Select(Len(std_h.Text), 0)
+		Else
+			std_h.SelectAll()
+		End If
 	End Sub
 	Private Sub Std_h_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles std_h.KeyDown
 		Dim KeyCode As Short = eventArgs.KeyCode

@@ -64,6 +64,7 @@ Partial Class Form_Gir_Ele
                 Next
                 ' kyodo indexes both mas_koz_name and mas_koz_file, so both need entries up to 13.
                 Combo_master.Text = mas_koz_name(kyodo)
+                ListBox_mas.Items.Clear()
                 kyo_name = Data_Dir & "\" & mas_koz_file(kyodo)
                 ' A missing or zero-length file leaves the list empty while the combo still shows
                 ' the shape name.

@@ -356,7 +356,7 @@ Partial Public Class Form_Check_List2
                         ' 0 and this loop does not run.
                         For n = Grid_Select_n - 1 To 0 Step -1
                             Me.DataGridView1.Rows.Insert(strow)
-                            For c = 0 To Grid_Col_n
+                            For c = 0 To Math.Min(Grid_Col_n, Grid_Select_y.GetUpperBound(0))
                                 Me.DataGridView1(c, strow).Value = Grid_Select_y(c, n)
                             Next
                             strow += 1
@@ -365,7 +365,7 @@ Partial Public Class Form_Check_List2
                         Dim strow = Me.DataGridView2.CurrentCell.RowIndex
                         For n = Grid_Select_n - 1 To 0 Step -1
                             Me.DataGridView2.Rows.Insert(strow)
-                            For c = 0 To Grid_Col_n
+                            For c = 0 To Math.Min(Grid_Col_n, Grid_Select_y.GetUpperBound(0))
                                 Me.DataGridView2(c, strow).Value = Grid_Select_y(c, n)
                             Next
                             strow += 1
@@ -374,7 +374,7 @@ Partial Public Class Form_Check_List2
                         Dim strow = Me.DataGridView3.CurrentCell.RowIndex
                         For n = Grid_Select_n - 1 To 0 Step -1
                             Me.DataGridView3.Rows.Insert(strow)
-                            For c = 0 To Grid_Col_n
+                            For c = 0 To Math.Min(Grid_Col_n, Grid_Select_y.GetUpperBound(0))
                                 Me.DataGridView3(c, strow).Value = Grid_Select_y(c, n)
                             Next
                             strow += 1
@@ -383,7 +383,7 @@ Partial Public Class Form_Check_List2
                         Dim strow = Me.DataGridView4.CurrentCell.RowIndex
                         For n = Grid_Select_n - 1 To 0 Step -1
                             Me.DataGridView4.Rows.Insert(strow)
-                            For c = 0 To Grid_Col_n
+                            For c = 0 To Math.Min(Grid_Col_n, Grid_Select_y.GetUpperBound(0))
                                 Me.DataGridView4(c, strow).Value = Grid_Select_y(c, n)
                             Next
                             strow += 1
@@ -392,7 +392,7 @@ Partial Public Class Form_Check_List2
                         Dim strow = Me.DataGridView5.CurrentCell.RowIndex
                         For n = Grid_Select_n - 1 To 0 Step -1
                             Me.DataGridView5.Rows.Insert(strow)
-                            For c = 0 To Grid_Col_n
+                            For c = 0 To Math.Min(Grid_Col_n, Grid_Select_y.GetUpperBound(0))
                                 Me.DataGridView5(c, strow).Value = Grid_Select_y(c, n)
                             Next
                             strow += 1
@@ -401,7 +401,7 @@ Partial Public Class Form_Check_List2
                         Dim strow = Me.DataGridView6.CurrentCell.RowIndex
                         For n = Grid_Select_n - 1 To 0 Step -1
                             Me.DataGridView6.Rows.Insert(strow)
-                            For c = 0 To Grid_Col_n
+                            For c = 0 To Math.Min(Grid_Col_n, Grid_Select_y.GetUpperBound(0))
                                 Me.DataGridView6(c, strow).Value = Grid_Select_y(c, n)
                             Next
                             strow += 1
@@ -410,7 +410,7 @@ Partial Public Class Form_Check_List2
                         Dim strow = Me.DataGridView7.CurrentCell.RowIndex
                         For n = Grid_Select_n - 1 To 0 Step -1
                             Me.DataGridView7.Rows.Insert(strow)
-                            For c = 0 To Grid_Col_n
+                            For c = 0 To Math.Min(Grid_Col_n, Grid_Select_y.GetUpperBound(0))
                                 Me.DataGridView7(c, strow).Value = Grid_Select_y(c, n)
                             Next
                             strow += 1

@@ -113,6 +113,19 @@ Public Class MasterScreenTests
         Assert.Equal("1.23", r)
     End Sub
 
+    ' Loss rows typed into the entry row are saved past the grid's preset rows; the next load
+    ' reads them all, so closing again keeps them.
+    <Fact>
+    Public Sub Loss_rows_added_past_the_grid_are_read_and_saved_again()
+        Dim t = Sample()
+        Dim p = t.InWork("サンプル", "Calc_Condition.dat")
+        IO.File.AppendAllLines(p, {"ロス|A|1|", "ロス|B|2|"})
+        Dim f = Open(GetType(Form_Calc_Add_Conditions))
+        Close(f)
+        Assert.Equal(9, IO.File.ReadAllLines(p).Count(Function(l) l.StartsWith("ロス|")))
+        Assert.Contains("ロス|B|2|", IO.File.ReadAllLines(p))
+    End Sub
+
     <Theory>
     <InlineData(GetType(Form_Mas_Kojsyu), "DataGridView101", "mas_Koj_Syu.dat")>
     <InlineData(GetType(Form_Mas_Buinam_kutai), "Rc_View", "mas_Bui_Nam_Kutai.dat")>

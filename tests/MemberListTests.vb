@@ -91,6 +91,32 @@ Public Class MemberListTests
         End Try
     End Sub
 
+    <Theory>
+    <InlineData("Form_Cig_Ele")>
+    <InlineData("Form_Col_Ele")>
+    <InlineData("Form_Bpl_Ele")>
+    <InlineData("Form_Flo_Ele")>
+    <InlineData("Form_Gir_Ele")>
+    <InlineData("Form_Gmas_Ele")>
+    Public Sub J30_The_last_member_deleted_stays_deleted_after_close(form As String)
+        Dim main = Project()
+        Dim f = Open(form)
+        Try
+            Add(f, "A1")
+            f.Close()
+            f = Open(form)
+            CType(Ctl(f, "List_no"), ListBox).SelectedIndex = 0
+            Click(f, "List_no")
+            Click(f, "削除ToolStripMenuItem")
+            f.Close()
+            f = Open(form)
+            Assert.Empty(Codes(f))
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            main.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub J30_Pasted_member_takes_the_copied_members_data()
         Dim main = Project()

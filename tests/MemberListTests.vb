@@ -117,6 +117,24 @@ Public Class MemberListTests
         End Try
     End Sub
 
+    ''' <summary>One sub bar a side puts the single bar on the corner; the section is drawn
+    ''' without an error.</summary>
+    <Fact>
+    Public Sub J19_Column_section_with_one_sub_bar_a_side_is_drawn()
+        Dim main = Project()
+        Dim f = Open("Form_Col_Ele")
+        Try
+            Add(f, "C1")
+            For Each v In {({"bb0", "600"}), ({"dd0", "600"}), ({"snk", "D13"}), ({"sn_kx", "50"}), ({"sn_ky", "50"}), ({"sn_xn", "1"}), ({"sn_yn", "1"})}
+                Ctl(f, v(0)).Text = v(1)
+            Next
+            Ui.Raise(f, "Draw_Pict1_Col_Ele")
+        Finally
+            f.Close()
+            main.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub J30_Pasted_member_takes_the_copied_members_data()
         Dim main = Project()

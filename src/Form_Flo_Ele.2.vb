@@ -268,8 +268,8 @@ Partial Public Class Form_Flo_Ele
                     buhin = List_no.Items(i)
                 End If
 
-                ' The match is against the current text in the bfu box, not against fu.
-                If Trim(buhin) = Trim(bfu.Text) Then 'データがある場合 '更新
+                ' The match is against fu.
+                If Trim(buhin) = Trim(fu) Then 'データがある場合 '更新
                     '部材符号が同じ場合
                     If Len(Trim(bx)) <= 0 And Len(Trim(by)) <= 0 Then   'X、Yがない場合
                         List_no.Items(i) = str_fu + " " + buzai_X + "  " + buzai_Y

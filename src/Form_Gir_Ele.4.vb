@@ -28,9 +28,8 @@ Partial Class Form_Gir_Ele
             Else
                 wk = List_no.Items(ptr)
             End If
-            ' The row key is compared with the code in bfu, not with fu. A rename through fu
-            ' updates the row that holds the old code.
-            If Trim(wk) = Trim(bfu.Text) Then
+            ' The row key is compared with fu.
+            If Trim(wk) = Trim(fu) Then
                 ' When both b0 and d0 are blank, two spaces replace "x ". Both separators are two
                 ' characters wide, so the rest of the row keeps the same offset.
                 If Len(Trim(b0)) <= 0 And Len(Trim(d0)) <= 0 Then

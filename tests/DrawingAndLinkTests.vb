@@ -75,6 +75,25 @@ Public Class DrawingAndLinkTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Foundation_list_with_a_code_twice_keeps_one_row_and_saves_that_member_once()
+        Dim t As New TestFolder("物件")
+        File.WriteAllLines(t.InWork("物件", "Fnd_Ele_Lst.dat"), Footing("F1", 2000).Concat(Footing("F2", 3000)).Concat(Footing("F1", 2000)))
+        Dialogs.Start()
+        MyProject.Forms.Form_Es_Pro_2017.Show()
+        Dim f = MyProject.Forms.Form_Fnd_Ele
+        Try
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal(2, f.List_no.Items.Count)
+            f.Close()
+            Assert.Single(File.ReadAllLines(t.InWork("物件", "Fnd_Ele_Lst.dat")), Function(l) l = "F1|部材符号")
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            MyProject.Forms.Form_Es_Pro_2017.Close()
+        End Try
+    End Sub
+
     Private Shared Function Link(t As TestFolder) As Form_Manual_Link
         File.WriteAllLines(Path.Combine(t.Common, "mas_Koj_Syu.dat"), {"コンクリート|RC|C|", "型枠|RC|K|"})
         File.WriteAllLines(Path.Combine(t.Root, "link.txt"), {"B1:C:Fc21:12.5:m3", "B2:K::40:m2", "B9:C:Fc21:1:m3"})

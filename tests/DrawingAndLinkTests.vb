@@ -94,6 +94,26 @@ Public Class DrawingAndLinkTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Foundation_with_ten_piles_in_two_rows_is_drawn_without_error()
+        Dim t As New TestFolder("物件")
+        Dialogs.Start()
+        MyProject.Forms.Form_Es_Pro_2017.Show()
+        Dim f = MyProject.Forms.Form_Fnd_Ele
+        Try
+            f.Show()
+            Application.DoEvents()
+            f.Combo_Ktyp.Text = "杭基礎" : f.Combo_Ftyp.Text = "四角並列"
+            f.flx.Text = "6000" : f.fly.Text = "3000" : f.kku.Text = "300" : f.gll.Text = "800"
+            f.k_n.Text = "10"
+            Ui.Raise(f, "k_n_Leave", f.k_n, EventArgs.Empty)
+            Assert.Equal("10", f.k_n.Text)
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            MyProject.Forms.Form_Es_Pro_2017.Close()
+        End Try
+    End Sub
+
     Private Shared Function Link(t As TestFolder) As Form_Manual_Link
         File.WriteAllLines(Path.Combine(t.Common, "mas_Koj_Syu.dat"), {"コンクリート|RC|C|", "型枠|RC|K|"})
         File.WriteAllLines(Path.Combine(t.Root, "link.txt"), {"B1:C:Fc21:12.5:m3", "B2:K::40:m2", "B9:C:Fc21:1:m3"})

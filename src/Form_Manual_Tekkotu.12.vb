@@ -228,7 +228,7 @@ Partial Public Class Form_Manual_Tekkotu
                     Kbn = CStr(txt(2))
                     List_Serch.SelectedIndex = List_Serch.Items.Add(Trim("■No." & Kbn & "--------------------------------------"))
                 End If
-                If txt(1) = "拾い" Then
+                If txt(1) = "拾い" And (RadioButton11.Checked = False Or Trim(Kbn) = Top_select) Then
 
                     ' Slots 0 to 7 are written below, so Search_Col_n must be at least 7. Search
                     ' column k is compared with txt(k + 2), except memo, which is compared with

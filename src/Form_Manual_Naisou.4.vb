@@ -332,9 +332,7 @@ Partial Public Class Form_Manual_Naisou
                             If InStr(1, Gen_data, "区分番号") <> 0 Then
                                 '出力ファイルのオープン、クローズ
                                 If Sech_data.Length > 0 Then
-                                    If Sech_data <> Head_data Then
-                                        FileClose(1)
-                                    End If
+                                    FileClose(1)
                                 End If
                                 Sech_data = Head_data
                                 Dim Temp_path As String = Data_Dir & "\Temp\" & Temp_Path_name_Header & "_" & Set_Ident_Code(Sech_data) & ".tmp"

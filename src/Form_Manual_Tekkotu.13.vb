@@ -82,23 +82,21 @@ Partial Public Class Form_Manual_Tekkotu
         k = 0
         k1 = 0
         For j = n To 0 Step -1
-            ' The selected block is written starting one row below the lowest selected row.
-            ' Changing j inside the inner loop skips those rows so the outer loop does not
-            ' overwrite them.
-            If j = scroll_line + 1 Then
-                For k = 0 To max_j
-                    For i = 0 To Grid101_Col_n
-                        DataGridView101.Item(i, j).Value = line_data(i, k)
-                        DataGridView101.Rows(j).Selected = True
-                    Next i
-                    j = j - 1
-                Next k
+            ' A row whose upper neighbour is selected takes that row, so each selected row moves
+            ' down one and the other rows keep their order.
+            If j > 0 AndAlso DataGridView101.Rows(j - 1).Selected Then
+                For i = 0 To Grid101_Col_n
+                    DataGridView101.Item(i, j).Value = line_data(i, k)
+                    DataGridView101.Rows(j).Selected = True
+                Next i
+                k += 1
+            Else
+                For i = 0 To Grid101_Col_n
+                    DataGridView101.Item(i, j).Value = line_k_data(i, k1)
+                    DataGridView101.Rows(j).Selected = False
+                Next i
+                k1 += 1
             End If
-            For i = 0 To Grid101_Col_n
-                DataGridView101.Item(i, j).Value = line_k_data(i, k1)
-                DataGridView101.Rows(j).Selected = False
-            Next i
-            k1 += 1
         Next j
 
 

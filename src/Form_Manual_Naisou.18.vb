@@ -371,9 +371,8 @@ Partial Public Class Form_Manual_Naisou
                     ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     Exit Sub
                 End If
-                ' Only the last row is tested. Once it is known to be unselected, jyo + 1 is at
-                ' most rc. The sel_n + 1 selected rows all lie at or above jyo, so the block ends
-                ' at jyo + 1 - sel_n, which is at least 1.
+                ' Only the last row is tested. Once it is known to be unselected, every selected
+                ' row has a row below it to move to.
                 For r = rc To 0 Step -1
                     If r = rc Then
                         If DataGridView101.Rows(r).Selected = True Then
@@ -499,25 +498,22 @@ Partial Public Class Form_Manual_Naisou
                 Next r
                 n1 = 0 : n2 = 0
                 For r = rc To 0 Step -1
-                    ' The block starts one row below the bottommost selection and is written
-                    ' upward in the order it was read, which keeps the rows' top-to-bottom order.
-                    ' Rows 0..4 with rows 0 and 2 selected (jyo = 2) end up as 1, 3, 0, 2, 4.
-                    If r = jyo + 1 Then ' 選択行より下の行
-                        For n1 = 0 To sel_n
-                            For m = 0 To HiroiGrid_Col_n
-                                DataGridView101.Item(m, r).Value = cpy_All(m, n1)
-                                DataGridView101.Rows(r).Selected = True
-                            Next m
-                            ' Decrementing r inside the For skips the rows just filled before Step
-                            ' -1 continues.
-                            r = r - 1
-                        Next n1
+                    ' A row whose upper neighbour is selected takes that row, so each selected row
+                    ' moves down one and the other rows keep their order. Rows 0..4 with rows 0
+                    ' and 2 selected end up as 1, 0, 3, 2, 4.
+                    If r > 0 AndAlso DataGridView101.Rows(r - 1).Selected = True Then ' 選択行より下の行
+                        For m = 0 To HiroiGrid_Col_n
+                            DataGridView101.Item(m, r).Value = cpy_All(m, n1)
+                            DataGridView101.Rows(r).Selected = True
+                        Next m
+                        n1 = n1 + 1
+                    Else
+                        For m = 0 To HiroiGrid_Col_n
+                            DataGridView101.Item(m, r).Value = cpy_Rem(m, n2)
+                            DataGridView101.Rows(r).Selected = False
+                        Next m
+                        n2 = n2 + 1
                     End If
-                    For m = 0 To HiroiGrid_Col_n
-                        DataGridView101.Item(m, r).Value = cpy_Rem(m, n2)
-                        DataGridView101.Rows(r).Selected = False
-                    Next m
-                    n2 = n2 + 1
                 Next r
 
             ' This case and the following ones repeat Case 0 for the other grids, so keep all five
@@ -543,20 +539,19 @@ Partial Public Class Form_Manual_Naisou
                 Next r
                 n1 = 0 : n2 = 0
                 For r = rc To 0 Step -1
-                    If r = jyo + 1 Then ' 選択行より下の行
-                        For n1 = 0 To sel_n
-                            For m = 0 To HiroiGrid_Col_n
-                                DataGridView102.Item(m, r).Value = cpy_All(m, n1)
-                                DataGridView102.Rows(r).Selected = True
-                            Next m
-                            r = r - 1
-                        Next n1
+                    If r > 0 AndAlso DataGridView102.Rows(r - 1).Selected = True Then ' 選択行より下の行
+                        For m = 0 To HiroiGrid_Col_n
+                            DataGridView102.Item(m, r).Value = cpy_All(m, n1)
+                            DataGridView102.Rows(r).Selected = True
+                        Next m
+                        n1 = n1 + 1
+                    Else
+                        For m = 0 To HiroiGrid_Col_n
+                            DataGridView102.Item(m, r).Value = cpy_Rem(m, n2)
+                            DataGridView102.Rows(r).Selected = False
+                        Next m
+                        n2 = n2 + 1
                     End If
-                    For m = 0 To HiroiGrid_Col_n
-                        DataGridView102.Item(m, r).Value = cpy_Rem(m, n2)
-                        DataGridView102.Rows(r).Selected = False
-                    Next m
-                    n2 = n2 + 1
                 Next r
 
             Case 2
@@ -580,20 +575,19 @@ Partial Public Class Form_Manual_Naisou
                 Next r
                 n1 = 0 : n2 = 0
                 For r = rc To 0 Step -1
-                    If r = jyo + 1 Then ' 選択行より下の行
-                        For n1 = 0 To sel_n
-                            For m = 0 To HiroiGrid_Col_n
-                                DataGridView103.Item(m, r).Value = cpy_All(m, n1)
-                                DataGridView103.Rows(r).Selected = True
-                            Next m
-                            r = r - 1
-                        Next n1
+                    If r > 0 AndAlso DataGridView103.Rows(r - 1).Selected = True Then ' 選択行より下の行
+                        For m = 0 To HiroiGrid_Col_n
+                            DataGridView103.Item(m, r).Value = cpy_All(m, n1)
+                            DataGridView103.Rows(r).Selected = True
+                        Next m
+                        n1 = n1 + 1
+                    Else
+                        For m = 0 To HiroiGrid_Col_n
+                            DataGridView103.Item(m, r).Value = cpy_Rem(m, n2)
+                            DataGridView103.Rows(r).Selected = False
+                        Next m
+                        n2 = n2 + 1
                     End If
-                    For m = 0 To HiroiGrid_Col_n
-                        DataGridView103.Item(m, r).Value = cpy_Rem(m, n2)
-                        DataGridView103.Rows(r).Selected = False
-                    Next m
-                    n2 = n2 + 1
                 Next r
 
             Case 3
@@ -617,20 +611,19 @@ Partial Public Class Form_Manual_Naisou
                 Next r
                 n1 = 0 : n2 = 0
                 For r = rc To 0 Step -1
-                    If r = jyo + 1 Then ' 選択行より下の行
-                        For n1 = 0 To sel_n
-                            For m = 0 To HiroiGrid_Col_n
-                                DataGridView104.Item(m, r).Value = cpy_All(m, n1)
-                                DataGridView104.Rows(r).Selected = True
-                            Next m
-                            r = r - 1
-                        Next n1
+                    If r > 0 AndAlso DataGridView104.Rows(r - 1).Selected = True Then ' 選択行より下の行
+                        For m = 0 To HiroiGrid_Col_n
+                            DataGridView104.Item(m, r).Value = cpy_All(m, n1)
+                            DataGridView104.Rows(r).Selected = True
+                        Next m
+                        n1 = n1 + 1
+                    Else
+                        For m = 0 To HiroiGrid_Col_n
+                            DataGridView104.Item(m, r).Value = cpy_Rem(m, n2)
+                            DataGridView104.Rows(r).Selected = False
+                        Next m
+                        n2 = n2 + 1
                     End If
-                    For m = 0 To HiroiGrid_Col_n
-                        DataGridView104.Item(m, r).Value = cpy_Rem(m, n2)
-                        DataGridView104.Rows(r).Selected = False
-                    Next m
-                    n2 = n2 + 1
                 Next r
 
             Case 4
@@ -654,20 +647,19 @@ Partial Public Class Form_Manual_Naisou
                 Next r
                 n1 = 0 : n2 = 0
                 For r = rc To 0 Step -1
-                    If r = jyo + 1 Then ' 選択行より下の行
-                        For n1 = 0 To sel_n
-                            For m = 0 To HiroiGrid_Col_n
-                                DataGridView105.Item(m, r).Value = cpy_All(m, n1)
-                                DataGridView105.Rows(r).Selected = True
-                            Next m
-                            r = r - 1
-                        Next n1
+                    If r > 0 AndAlso DataGridView105.Rows(r - 1).Selected = True Then ' 選択行より下の行
+                        For m = 0 To HiroiGrid_Col_n
+                            DataGridView105.Item(m, r).Value = cpy_All(m, n1)
+                            DataGridView105.Rows(r).Selected = True
+                        Next m
+                        n1 = n1 + 1
+                    Else
+                        For m = 0 To HiroiGrid_Col_n
+                            DataGridView105.Item(m, r).Value = cpy_Rem(m, n2)
+                            DataGridView105.Rows(r).Selected = False
+                        Next m
+                        n2 = n2 + 1
                     End If
-                    For m = 0 To HiroiGrid_Col_n
-                        DataGridView105.Item(m, r).Value = cpy_Rem(m, n2)
-                        DataGridView105.Rows(r).Selected = False
-                    Next m
-                    n2 = n2 + 1
                 Next r
 
         End Select

@@ -236,6 +236,16 @@ Public Class ManualInputTests
         Assert.Contains(saved, File.ReadAllText(t.InWork("サンプル", data)))
     End Sub
 
+    <Fact>
+    Public Sub J35_A_sigma_line_takes_the_sum_of_the_lines_from_its_first_to_its_last_variable()
+        MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Rc)(0)
+        Dim g = Kubun(f, "1,柱,C1,1F,1F,1")
+        Lines(f, g, 6, {"", "", "", "", "", "", "2*3", "A"}, {"", "", "", "", "", "", "4", "B"}, {"", "", "", "", "", "", "Σ(A:B)*2"})
+        Assert.Equal("20.00", CStr(g.Item(8, 2).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
     <Theory>
     <InlineData(GetType(Form_Manual_Rc), 0, "1,柱,C1,1F,1F,1")>
     <InlineData(GetType(Form_Manual_Tekkotu), 1, "1,梁,G1,2F,2F,1")>

@@ -247,6 +247,17 @@ Public Class ManualInputTests
     End Sub
 
     <Theory>
+    <InlineData(GetType(Form_Manual_Rc), 0, "ＲＣ_Input.dat")>
+    <InlineData(GetType(Form_Manual_Naisou), 3, "内装_Input.dat")>
+    Public Sub A_data_file_holding_one_kubun_twice_opens(form As Type, kbn As Short, data As String)
+        Dim t = MasterScreenTests.Sample()
+        File.WriteAllText(t.InWork("サンプル", data), "1|区分番号|1|A|1F|1F|1||" & vbLf & "1|区分番号|1|A|1F|1F|1||" & vbLf)
+        Dim f = Open(form, kbn)
+        Assert.Equal("1", CStr(C(Of DataGridView)(f, "DataGridView1").Item(0, 0).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Theory>
     <InlineData(GetType(Form_Manual_Rc), 0, "1,柱,C1,1F,1F,1")>
     <InlineData(GetType(Form_Manual_Tekkotu), 1, "1,梁,G1,2F,2F,1")>
     Public Sub Replacing_an_item_keeps_the_memo_of_the_line(form As Type, kbn As Short, kubunRow As String)

@@ -212,6 +212,7 @@ Next_X:
 
         message = "<選択行>を削除します。よろしいですか？"
         result = MessageBox.Show(message, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+        If result <> MsgBoxResult.Yes Then Exit Sub
         ' Delete also fills the copy buffer with the removed rows, so a later paste works as the
         ' paste half of a cut.
         DataGrid101_Select_n = DataGridView101.Rows.GetRowCount(DataGridViewElementStates.Selected)
@@ -230,9 +231,11 @@ Next_X:
                 For i = 0 To Grid101_Col_n
                     DataGrid101_Select_y(i, Row_Cnt) = DataGridView101.Item(i, row.Index).Value
                 Next
-                Row_Cnt = Row_Cnt + 1
+                Err.Clear()
                 DataGridView101.Rows.Remove(DataGridView101.Rows.Item(row.Index))
+                If Err.Number = 0 Then Row_Cnt = Row_Cnt + 1
             Next
+            DataGrid101_Select_n = Row_Cnt
         ElseIf result = MsgBoxResult.No Then
             Exit Sub
         Else

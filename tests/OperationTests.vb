@@ -351,4 +351,18 @@ Public Class OperationTests
             Shut(f)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub J59_A_row_given_only_its_まとめ_is_kept_in_the_Sort_file()
+        Dim t = Project()
+        Dim f = Run(Open())
+        Try
+            Dim g = EditTab(f, "コンクリート")
+            Ui.Type(g, g.RowCount - 1, 0, "基礎部")
+            Application.DoEvents()
+            Assert.StartsWith("基礎部|", File.ReadAllLines(t.InWork("P", "Temp", "コンクリート_Sort.dat")).Last())
+        Finally
+            Shut(f)
+        End Try
+    End Sub
 End Class

@@ -365,4 +365,19 @@ Public Class OperationTests
             Shut(f)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub J57_More_than_100_global_names_in_the_Sort_files_are_all_read_on_opening()
+        Dim t = Project()
+        Directory.CreateDirectory(t.InWork("P", "Temp"))
+        File.WriteAllLines(t.InWork("P", "Temp", "コンクリート_Sort.dat"), Enumerable.Range(0, 120).Select(Function(i) "柱||||||計算行|" & i & "|" & i & "|$v" & i & "|"))
+        Dim f = Open()
+        Try
+            Ui.Raise(f, "Set_Grobal_Hensuu")
+            Dim names = CType(GetType(Form_Operation_execution).GetField("Global_hen", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), String())
+            Assert.Contains("$v119", names)
+        Finally
+            Shut(f)
+        End Try
+    End Sub
 End Class

@@ -94,6 +94,14 @@ Public Class RcCalcTests
     End Sub
 
     <Fact>
+    Public Sub J40_Round_column_600_takes_its_hoops()
+        ' C1 with RC柱背 0: a round column of diameter 600, plain hoops.
+        Dim lst = Sample("Col_Ele_Lst.dat").Select(Function(l) If(l.StartsWith("C1|RC柱背|"), "C1|RC柱背|0|", l)).ToArray()
+        Dim r = Run(New Dictionary(Of String, String()) From {{"Col_Ele_Lst.dat", lst}, {"RC個別柱_Input.dat", Col}}).Rec
+        Assert.Equal(52.75, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)        ' hoops 23*0.60*3.14 = 43.33, panel hoops 5*1.884 = 9.42
+    End Sub
+
+    <Fact>
     Public Sub J41_Beam_400x700_clear_span_5400_with_a_slab_on_one_side()
         Dim r = Kobetu("梁", Gir).Rec
         Assert.Equal(1.51, Sum(r, "コンクリート|普通||Fc21"))             ' 0.4*0.7*5.4

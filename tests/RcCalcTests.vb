@@ -294,4 +294,14 @@ Public Class RcCalcTests
         ' 土工 is not an RC trade of this project: reported, not summed.
         Assert.Contains("ＲＣ集計ﾏｽﾀｰに無い項目です。集計しません。 ◆2F|床|土工|GL下数量", c.Err)
     End Sub
+
+    <Fact>
+    Public Sub J57_A_frame_trade_listed_before_rebar_keeps_the_rebar_master_rows()
+        ' 躯体 just ahead of 鉄筋: it gathers the rows of the other RC masters, and the bar sizes stay on 鉄筋.
+        Dim c = Run(New Dictionary(Of String, String()) From {{"mas_Koj_Syu.dat", {"コンクリート|RC||", "躯体|RC||", "鉄筋|RC||", "型枠|RC||"}},
+            {"RC個別梁_Input.dat", Gir}})
+        Dim t = File.ReadAllText(Path.Combine(c.Temp, "ＲＣ_部位集計表.txt")).Replace(" ", "")
+        Assert.Contains("鉄筋異形鉄筋SD345D22一連0.00個別55.52手拾0.00計55.52m0.169t", t)
+        Assert.DoesNotContain("ＲＣ集計ﾏｽﾀｰに無い項目", c.Err)
+    End Sub
 End Class

@@ -206,6 +206,30 @@ Public Class CheckSheetAndUserTests
     End Sub
 
     <Fact>
+    Public Sub J87_A_user_without_PC_names_shown_after_one_with_them_shows_none()
+        Dim t As New TestFolder()
+        Dialogs.Start()
+        Dim f = MyProject.Forms.Form_user_information
+        f.Show()
+        Try
+            AddUser(f, "T01")
+            f.userID.Text = "T02"
+            Ui.Raise(f, "userID_Leave", f.userID, EventArgs.Empty)
+            f.userNam.Text = "試験T02"
+            Ui.Raise(f, "userNam_Leave", f.userNam, EventArgs.Empty)
+            f.List_no.SelectedIndex = 0
+            Ui.Raise(f, "List_no_Click", f.List_no, EventArgs.Empty)
+            Assert.Equal("OTHER-PC", f.DataGridView1.Item(0, 0).Value)
+            f.List_no.SelectedIndex = 1
+            Ui.Raise(f, "List_no_Click", f.List_no, EventArgs.Empty)
+            Assert.Equal("試験T02", f.userNam.Text)
+            Assert.Null(f.DataGridView1.Item(0, 0).Value)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J83_J85_Moving_without_a_selection_and_a_declined_print_do_nothing()
         Dim t As TestFolder = Nothing
         Dim f = OpenSheet(t)

@@ -267,12 +267,14 @@ Public Class Form_Mas_Concrete
             Dim ii As Int32 = 0
             On Error Resume Next
             For Each Xroww As DataGridViewRow In DataGridView301.SelectedRows
+                If Xroww.IsNewRow Then Continue For
                 For i = 0 To Grid301_Col_n
                     DataGrid301_Select_y(i, ii) = CType(DataGridView301(i, Xroww.Index).Value, String)
                 Next
                 ii += 1
                 DataGridView301.Rows.Remove(DataGridView301.Rows(Xroww.Index))
             Next
+            DataGrid301_Select_n = ii
 
         ElseIf ans = MsgBoxResult.No Then
             Return

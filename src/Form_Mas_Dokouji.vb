@@ -267,12 +267,14 @@ Public Class Form_Mas_Dokouji
             Dim j As Integer = 0
             On Error Resume Next
             For Each r In Me.DataGridView301.SelectedRows
+                If r.IsNewRow Then Continue For
                 For i = 0 To Grid301_Col_n
                     DataGrid301_Select_y(i, j) = DataGridView301(i, r.Index).Value
                 Next
                 j = j + 1
                 Me.DataGridView301.Rows.Remove(DataGridView301.Rows(r.Index))
             Next
+            DataGrid301_Select_n = j
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If

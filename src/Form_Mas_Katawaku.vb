@@ -261,12 +261,14 @@ Public Class Form_Mas_Katawaku
             Dim j As Integer = 0
             On Error Resume Next
             For Each row As DataGridViewRow In DataGridView301.SelectedRows
+                If row.IsNewRow Then Continue For
                 For i = 0 To Grid301_Col_n
                     DataGrid301_Select_y(i, j) = DataGridView301.Item(i, row.Index).Value
                 Next
                 j += 1
                 DataGridView301.Rows.Remove(DataGridView301.Rows(row.Index))
             Next
+            DataGrid301_Select_n = j
         ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If

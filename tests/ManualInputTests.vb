@@ -308,6 +308,16 @@ Public Class ManualInputTests
     End Sub
 
     <Fact>
+    Public Sub A_variable_set_on_a_WEI_line_gives_its_value_to_the_lines_below()
+        MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Tekkotu)(1)
+        Dim g = Kubun(f, "1,梁,G1,2F,2F,1")
+        Lines(f, g, 7, {"", "", "", "", "", "", "", "WEI+5", "A"}, {"", "", "", "", "", "", "", "A*2"})
+        Assert.Equal("10.00", CStr(g.Item(9, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Fact>
     Public Sub Closing_the_main_window_saves_and_closes_the_finishes_screen()
         Dim t = MasterScreenTests.Sample()
         Dim m = MyProject.Forms.Form_Es_Pro_2017

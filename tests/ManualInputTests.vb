@@ -318,6 +318,17 @@ Public Class ManualInputTests
     End Sub
 
     <Fact>
+    Public Sub Cutting_with_the_blank_kubun_row_current_keeps_the_kubun()
+        MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Tekkotu)(1)
+        Kubun(f, "1,梁,G1,2F,2F,1")
+        f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 1)
+        Ui.Raise(f, "削除ToolStripMenuItem_Click", f, EventArgs.Empty)
+        Assert.Equal({"1", Nothing}, f.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Fact>
     Public Sub Closing_the_main_window_saves_and_closes_the_finishes_screen()
         Dim t = MasterScreenTests.Sample()
         Dim m = MyProject.Forms.Form_Es_Pro_2017

@@ -194,7 +194,7 @@ Partial Public Class Form_SKobetu_Gir
         Dim file_name As String
 
         ' The target row must already have a 区分No in column 0.
-        If Len(Trim(DataGridView1(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse Len(Trim(DataGridView1(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
             smsg = "貼付け先の区分Noが空白です。処理中止"
             ans = MessageBox.Show(smsg, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -376,7 +376,7 @@ Partial Public Class Form_SKobetu_Gir
             DelLnam = Trim(DataGridView1(0, DataGridView1.CurrentCellAddress.Y).Value) & "  " & Trim(DataGridView1(1, DataGridView1.CurrentCellAddress.Y).Value)
             smsg = "< " & DelLnam & " >を切取ります。よろしいですか？"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
-            If ans = vbYes Then
+            If ans = vbYes AndAlso Not DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y).IsNewRow Then
                 DataGridView1.Rows.Remove(DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y))
             ElseIf ans = vbNo Then
             End If

@@ -63,6 +63,22 @@ Public Class MasterScreenTests
         Close(f)
     End Sub
 
+    ' With the H-section master gone from both folders the S conditions are not read; closing
+    ' the screen then leaves the saved conditions as they were.
+    <Fact>
+    Public Sub J17_S_conditions_are_kept_when_a_missing_master_stops_their_reading()
+        Dim t = Sample()
+        Dim f = Open(GetType(Form_S_Condition))
+        Grid(f, "DataGridView1").Item(1, 2).Value = "25"
+        Close(f)
+        IO.File.Delete(t.InWork("サンプル", "mas_koz_H.dat"))
+        IO.File.Delete(Path.Combine(t.Master, "mas_koz_H.dat"))
+        f = Open(GetType(Form_S_Condition))
+        Close(f)
+        Assert.True(Dialogs.Saw("H形鋼ﾏｽﾀｰ"))
+        Assert.Contains("|25", Text(t, "S_Condition.dat"))
+    End Sub
+
     <Fact>
     Public Sub A_storey_typed_into_the_blank_row_is_totalled_and_offered_as_design_GL()
         Sample()

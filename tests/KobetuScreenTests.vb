@@ -154,6 +154,26 @@ Public Class KobetuScreenTests
         Assert.StartsWith("1|区分番号|1|", Input(t, "RC個別柱_Input.dat"))
     End Sub
 
+    ' With 2F as the GL storey, a column from 1F to 2F worked out from the storey heights
+    ' (自動) spans 1F's 3500, not that plus 2F's level.
+    <Fact>
+    Public Sub J48_A_column_spans_its_storeys_when_GL_is_not_the_lowest_storey()
+        Dim t = MasterScreenTests.Sample()
+        IO.File.WriteAllLines(t.InWork("サンプル", "rc_vol_gl.dat"), {"対象GL層名|2F", "設計GLﾚﾍﾞﾙ|0", "現況GLﾚﾍﾞﾙ|-100"})
+        Dim f = CType(Open(GetType(Form_SKobetu_Col)), Form_SKobetu_Col)
+        Dim g = f.DataGridView1
+        Ui.Type(g, 0, 0, "1")
+        Ui.Type(g, 0, 3, "1F")
+        Ui.Type(g, 0, 4, "2F")
+        Ui.Type(g, 0, 5, "1")
+        g.CurrentCell = g.Item(0, 0)
+        f.Combo_calc.SelectedIndex = 3
+        f.cfu.Text = "C1" : f.inam.Text = "G1" : f.jnam.Text = "G2"
+        Ui.Raise(f, "Calc_Keisan")
+        Assert.Equal("3500", f.spnl.Text)
+        MasterScreenTests.Close(f)
+    End Sub
+
     ' A 増打ち typed into the blank row of beam G1's 増打ち grid keeps its 符号 and is saved
     ' as a 増打ち配置 line.
     <Fact>

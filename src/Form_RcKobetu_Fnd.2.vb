@@ -53,12 +53,11 @@ Partial Public Class Form_RcKobetu_Fnd
                     Dim Buf As String
                     Buf = LineInput(1)
                     If InStr(1, Buf, "区分番号") Then
-                        ' The row is added before the key is checked. If the key is blank, i is
-                        ' not advanced and the next record fills this same row.
-                        DataGridView1.Rows.Add()
                         ReDim stArray(co_n)
                         Call Line_Analysis_IO(Buf, stArray, co_n)
+                        ' A row is added and i advanced only for a record with a key.
                         If Len(Trim(stArray(0))) > 0 Then
+                            DataGridView1.Rows.Add()
                             Dim j As Short
                             For j = 0 To Grid1_Col_n
                                 ' Field 0 of each record is the row key and field 1 is the "区分番号"

@@ -125,13 +125,11 @@ Partial Public Class Form_RcKobetu_Slb
                     N_Rec = LineInput(1)
                     '区分番号のレコードだけを表示する
                     If InStr(1, N_Rec, "区分番号") Then
-                        ' The row is added before the record is parsed. A record with a blank
-                        ' first field does not advance N_line, so the next record is written into
-                        ' the same row.
-                        DataGridView1.Rows.Add()
+                        ' A row is added and N_line advanced only for a record with a key.
                         ReDim S_cel(mCol_n)
                         Line_Analysis_IO(N_Rec, S_cel, mCol_n) '行解析
                         If VB.Len(Trim(CStr(S_cel(0)))) > 0 Then
+                            DataGridView1.Rows.Add()
                             '表示
                             For c = 0 To Grid1_Col_n
                                 ' Field 0 is the section ident and field 1 is the "区分番号" marker,

@@ -109,13 +109,12 @@ Partial Public Class Form_SKobetu_Col
                     'データー項目処理
                     If InStr(1, sRec, "区分番号") <> 0 Then
 
-                        DataGridView1.Rows.Add()
                         ReDim strw(taima)
 
                         Line_Analysis_IO(sRec, strw, taima)
-                        ' r counts only records with a division number, so the row added for a
-                        ' record without one is filled by the next record.
+                        ' A row is added and r counted only for records with a division number.
                         If Len(Trim(strw(0))) > 0 Then
+                            DataGridView1.Rows.Add()
                             Dim c As Short
                             For c = 0 To Grid1_Col_n
                                 ' Fields 0 and 1 are the element id and the record tag written by

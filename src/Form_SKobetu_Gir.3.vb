@@ -356,10 +356,10 @@ Partial Public Class Form_SKobetu_Gir
                 Do Until EOF(1)
                     Line_Inp = LineInput(1)
                     If InStr(1, Line_Inp, "区分番号") Then
-                        DataGridView1.Rows().Add()
                         ReDim M_Line_I(code)
                         Call Line_Analysis_IO(Line_Inp, M_Line_I, code)
                         If Len(Trim(M_Line_I(0))) Then
+                            DataGridView1.Rows().Add()
                             ' Grid column i takes field i + 2, so fields 0 and 1 of the saved line
                             ' are not shown. A line is kept only if it contains "区分番号" and has a
                             ' non-blank field 0.

@@ -172,9 +172,9 @@ Partial Public Class Form_RcKobetu_Col
                             ' line before the first such line is dropped, because Temp is still
                             ' empty and cannot match its key.
                             If InStr(1, buf, "区分番号") <> 0 Then
-                                ' File 1 is closed only when the key changes, so the first header
-                                ' never closes anything.
-                                If Temp.Length > 0 And Temp <> mae Then
+                                ' File 1 is closed before each header but the first, which has
+                                ' nothing to close.
+                                If Temp.Length > 0 Then
                                     FileClose(1)
                                 End If
                                 Temp = mae

@@ -140,7 +140,7 @@ Partial Public Class Form_RcKobetu_Fnd
                         ' A new division key closes the previous division's file. Each following
                         ' line is routed by its key, so a division's lines must come after its own
                         ' 区分番号 line or they are dropped.
-                        If kno_old.Length > 0 And kno_old <> ekb Then FileClose(1)
+                        If kno_old.Length > 0 Then FileClose(1)
                         kno_old = ekb
                         Pbuf = Data_Dir & "\Temp\" & Taitol & "_" & Set_Ident_Code(kno_old) & ".tmp"
                         FileOpen(1, Pbuf, OpenMode.Output)
@@ -269,7 +269,7 @@ Partial Public Class Form_RcKobetu_Fnd
     Private Sub 貼付けToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 貼付けToolStripMenuItem.Click
 
         '貼付けする前にGrid1に前の要素のデータがあり、貼付け先のGrid1の欄が未記入の場合想定必須データが無いと判断する 
-        If Len(VB.Trim(DataGridView1.Item(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse Len(VB.Trim(DataGridView1.Item(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
             smsg = "貼付け先の区分Noが空白です。処理中止"
             ans = MessageBox.Show(smsg, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -384,7 +384,7 @@ Partial Public Class Form_RcKobetu_Fnd
         '削除対象物質名の表示 
         Dim ele As String = ""
         ' Y is -1 when there is no current cell.
-        If DataGridView1.CurrentCellAddress.Y < 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y).IsNewRow Then
             smsg = "切取行が指定されていません。"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub

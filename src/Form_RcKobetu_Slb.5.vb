@@ -182,9 +182,9 @@ Partial Public Class Form_RcKobetu_Slb
                 strKey3 = Mid(strDat, 1, InStr(1, strDat, Ele_k) - 1)
                 If Len(Trim(strKey3)) > 0 Then
                     If InStr(1, strDat, "区分番号") <> 0 Then
-                        ' A header line with a new key closes the previous item's file before the
-                        ' next one is opened on the same file number 1.
-                        If Ele_sv.Length > 0 And Ele_sv <> strKey3 Then
+                        ' A header line closes the previous item's file before the next one is
+                        ' opened on the same file number 1.
+                        If Ele_sv.Length > 0 Then
                             FileClose(1)
                         End If
                         Ele_sv = strKey3

@@ -126,7 +126,7 @@ Partial Public Class Form_RcKobetu_Wpl
         Dim st, st1, st2 As String
         Dim inp_data_n, d_count, on_off_count As Integer
 
-        If Len(Trim(DataGridView1.Item(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse Len(Trim(DataGridView1.Item(0, DataGridView1.CurrentCellAddress.Y).Value)) <= 0 Then
             smsg = "貼付け先の区分Noが空白です。処理中止"
             ans = MessageBox.Show(smsg, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
@@ -295,7 +295,7 @@ Partial Public Class Form_RcKobetu_Wpl
         Dim Message1 As String
 
         ' -1 means no current row.
-        If DataGridView1.CurrentCellAddress.Y < 0 Then
+        If DataGridView1.CurrentCellAddress.Y < 0 OrElse DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y).IsNewRow Then
             smsg = "切取行が指定されていません。"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return

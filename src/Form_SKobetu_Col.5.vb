@@ -142,9 +142,9 @@ Partial Public Class Form_SKobetu_Col
                             '名前がある????
                             If InStr(1, wrt_S, "区分番号") Then
 
-                                ' Handle 1 is closed only when the section number changes, so
-                                ' every line up to the next 区分番号 line goes to the same temp file.
-                                If Save_Ident_Code.Length > 0 And Save_Ident_Code <> Ident_Code Then
+                                ' Handle 1 is closed at each 区分番号 line, so every line up to the
+                                ' next 区分番号 line goes to the same temp file.
+                                If Save_Ident_Code.Length > 0 Then
                                     FileClose(1)
                                 End If
                                 Save_Ident_Code = Ident_Code

@@ -329,11 +329,9 @@ Partial Public Class Form_Manual_Naisou
                 Select Case TabControl1.SelectedIndex
                     Case 0
                         ' A pick on the new-row placeholder first adds a real row. The tracked row
-                        ' index then moves back one, but never below 0, before anything is
-                        ' written.
+                        ' index is then set to the added row before anything is written.
                         If DataGridView101.CurrentRow.IsNewRow Then
-                            DataGridView101.Rows.Add()
-                            If DataGrid101_Cell_Y > 0 Then DataGrid101_Cell_Y -= 1
+                            DataGrid101_Cell_Y = DataGridView101.Rows.Add()
                         End If
                         ' In column 2 the pick is split by Set_Koumoku and fills columns 2 to 6 at
                         ' once. In any other column only the current cell gets the text.
@@ -353,8 +351,7 @@ Partial Public Class Form_Manual_Naisou
 
                     Case 1
                         If DataGridView102.CurrentRow.IsNewRow Then
-                            DataGridView102.Rows.Add()
-                            If DataGrid102_Cell_Y > 0 Then DataGrid102_Cell_Y -= 1
+                            DataGrid102_Cell_Y = DataGridView102.Rows.Add()
                         End If
                         If DataGridView102.CurrentCellAddress.X = 2 Then
                             Set_Koumoku(k_k, k_name_k, k_s_k, k_T_k, k_Tani1_k, k_Tani2_k)
@@ -370,8 +367,7 @@ Partial Public Class Form_Manual_Naisou
 
                     Case 2
                         If DataGridView103.CurrentRow.IsNewRow Then
-                            DataGridView103.Rows.Add()
-                            If DataGrid103_Cell_Y > 0 Then DataGrid103_Cell_Y -= 1
+                            DataGrid103_Cell_Y = DataGridView103.Rows.Add()
                         End If
                         If DataGridView103.CurrentCellAddress.X = 2 Then
                             Set_Koumoku(k_k, k_name_k, k_s_k, k_T_k, k_Tani1_k, k_Tani2_k)
@@ -387,8 +383,7 @@ Partial Public Class Form_Manual_Naisou
 
                     Case 3
                         If DataGridView104.CurrentRow.IsNewRow Then
-                            DataGridView104.Rows.Add()
-                            If DataGrid104_Cell_Y > 0 Then DataGrid104_Cell_Y -= 1
+                            DataGrid104_Cell_Y = DataGridView104.Rows.Add()
                         End If
                         If DataGridView104.CurrentCellAddress.X = 2 Then
                             Set_Koumoku(k_k, k_name_k, k_s_k, k_T_k, k_Tani1_k, k_Tani2_k)
@@ -404,8 +399,7 @@ Partial Public Class Form_Manual_Naisou
 
                     Case 4
                         If DataGridView105.CurrentRow.IsNewRow Then
-                            DataGridView105.Rows.Add()
-                            If DataGrid105_Cell_Y > 0 Then DataGrid105_Cell_Y -= 1
+                            DataGrid105_Cell_Y = DataGridView105.Rows.Add()
                         End If
                         If DataGridView105.CurrentCellAddress.X = 2 Then
                             Set_Koumoku(k_k, k_name_k, k_s_k, k_T_k, k_Tani1_k, k_Tani2_k)

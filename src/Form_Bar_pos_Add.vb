@@ -1208,10 +1208,7 @@ Public Class Form_Bar_pos_Add
         Select Case DataGrid_pos
             Case "1"
                 If DataGridView1.CurrentRow.IsNewRow Then
-                    Call DataGridView1.Rows.Add()
-                    If DataGrid1_Cell_Y > 0 Then
-                        DataGrid1_Cell_Y -= 1
-                    End If
+                    DataGrid1_Cell_Y = DataGridView1.Rows.Add()
                 End If
                 ' Only fields 0-5 of the master line are copied into the row, so column 6 (継手)
                 ' keeps its value.

@@ -111,6 +111,26 @@ Public Class KobetuScreenTests
         Assert.Equal(rows("1|"), rows("2|"))
     End Sub
 
+    ' Cut with the blank row current: the blank row cannot be removed, and the 区分 above stays
+    ' and is saved.
+    <Theory>
+    <InlineData(GetType(Form_RcKobetu_Fnd), "RC個別基礎_Input.dat")>
+    <InlineData(GetType(Form_RcKobetu_Col), "RC個別柱_Input.dat")>
+    <InlineData(GetType(Form_RcKobetu_Gir), "RC個別梁_Input.dat")>
+    <InlineData(GetType(Form_RcKobetu_Slb), "RC個別ｽﾗﾌﾞ_Input.dat")>
+    <InlineData(GetType(Form_RcKobetu_Wpl), "RC個別壁_Input.dat")>
+    Public Sub J39_J43_Cutting_the_blank_row_leaves_the_kubun_above_alone(form As Type, file As String)
+        Dim t = MasterScreenTests.Sample()
+        Dim f = Open(form)
+        Dim g = Grid(f)
+        Ui.Type(g, 0, 0, "1")
+        Pick(g, g.RowCount - 1)
+        Menu(f, "削除ToolStripMenuItem")
+        Assert.Equal("1", CStr(g.Item(0, 0).Value))
+        MasterScreenTests.Close(f)
+        Assert.StartsWith("1|区分番号|1|", Input(t, file))
+    End Sub
+
     ' One 400-deep bracket at 3000 with 13 mm flanges: each flange is 13 thick, which is first
     ' met by PL-16 in the standard plates 6…25 and goes up two sizes (condition 2ｻｲｽﾞｱｯﾌﾟ) to 22,
     ' above the 19 minimum; the upper plate hangs from 3000, the lower one stands on 2600 and

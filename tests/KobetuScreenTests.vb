@@ -213,6 +213,28 @@ Public Class KobetuScreenTests
         Assert.Contains("1|増打ち配置|ZU1||50|", Input(t, "RC個別梁_Input.dat"))
     End Sub
 
+    ' Two slits picked from the list, each with the blank row of the slit grid current: the
+    ' second goes into a row of its own below the first, and both are saved.
+    <Fact>
+    Public Sub J43_A_slit_picked_for_the_blank_row_goes_below_the_slits_above()
+        Dim t = MasterScreenTests.Sample()
+        IO.File.WriteAllLines(t.InWork("サンプル", "Srt_Ele_Lst.dat"), {"構造ｽﾘｯﾄ|SW1|鉛直|25|", "構造ｽﾘｯﾄ|SW2|下端|25|"})
+        Dim f = Open(GetType(Form_RcKobetu_Wpl))
+        Ui.Type(Grid(f), 0, 0, "1")
+        Pick(Grid(f), 0)
+        Dim s = MasterScreenTests.Grid(f, "DataGridView_Srt")
+        Dim l = CType(Box(f, "List_mas"), ListBox)
+        For Each i In {0, 1}
+            s.CurrentCell = s.Item(0, s.RowCount - 1)
+            l.SelectedIndex = i
+            Ui.Raise(f, "List_mas_Click", l, EventArgs.Empty)
+        Next
+        MasterScreenTests.Close(f)
+        Dim d = Input(t, "RC個別壁_Input.dat")
+        Assert.Contains("1|スリット配置|構造ｽﾘｯﾄ__SW1__鉛直__25|鉛直|", d)
+        Assert.Contains("1|スリット配置|構造ｽﾘｯﾄ__SW2__下端__25|下端|", d)
+    End Sub
+
     ' Opened as the first screen after start: the member lists stand as the program starts them.
     <Fact>
     Public Sub The_beam_screen_opens_before_the_member_lists_have_been_read()

@@ -98,6 +98,11 @@ Public Class MemberListTests
     <InlineData("Form_Flo_Ele")>
     <InlineData("Form_Gir_Ele")>
     <InlineData("Form_Gmas_Ele")>
+    <InlineData("Form_Fnd_Ele")>
+    <InlineData("Form_Kui_Ele")>
+    <InlineData("Form_Slb_Ele")>
+    <InlineData("Form_Wal_Ele")>
+    <InlineData("Form_Wpl_Ele")>
     Public Sub J30_The_last_member_deleted_stays_deleted_after_close(form As String)
         Dim main = Project()
         Dim f = Open(form)

@@ -309,30 +309,18 @@ Partial Public Class Form_RcKobetu_Gir
         ' blank entries that Set_List_master leaves out of the list.
         Dim inx As Integer = List_mas.SelectedIndex
         Dim pos As Integer = List_mas.SelectedIndex
-        Dim k As Integer
+        Dim mas_fu() As String = Nothing
+        Dim mas_n As Integer
         If master_nam = "増打符号" Then
-            For k = 0 To Gmas_n
-                If VB.Len(VB.Trim(Gmas_fu(k))) > 0 Then
-                    If pos = 0 Then
-                        inx = k
-                        Exit For
-                    End If
-                    pos -= 1
-                End If
-            Next
+            mas_fu = Gmas_fu : mas_n = Gmas_n
         ElseIf InStr(1, master_nam, "スラブ", CompareMethod.Binary) Then
-            For k = 0 To Slb_n
-                If VB.Len(VB.Trim(Slb_fu(k))) > 0 Then
-                    If pos = 0 Then
-                        inx = k
-                        Exit For
-                    End If
-                    pos -= 1
-                End If
-            Next
+            mas_fu = Slb_fu : mas_n = Slb_n
         ElseIf InStr(1, master_nam, "壁", CompareMethod.Binary) Then
-            For k = 0 To Wpl_n
-                If VB.Len(VB.Trim(Wpl_fu(k))) > 0 Then
+            mas_fu = Wpl_fu : mas_n = Wpl_n
+        End If
+        If mas_fu IsNot Nothing Then
+            For k As Integer = 0 To mas_n
+                If VB.Len(VB.Trim(mas_fu(k))) > 0 Then
                     If pos = 0 Then
                         inx = k
                         Exit For

@@ -363,7 +363,7 @@ Partial Module Module_Calc_Rc_Fnd
             ' rc_sGl_lvl and rc_gGl_lvl. For example, rc_sGl_lvl 0, d_cigen -1.500 and rc_gGl_lvl
             ' 300 give -1.800. Every GL-below split, fill and rapple height after this line uses
             ' the shifted value.
-            d_cigen = ((rc_sGl_lvl / 1000) + d_cigen) - (rc_gGl_lvl / 1000)
+            If l = i_sou Then d_cigen = ((rc_sGl_lvl / 1000) + d_cigen) - (rc_gGl_lvl / 1000)
             bb_hz = Val(knx) + Val(cww)
             bb_sum = bb_hz + d_cigen
             ' This picks how much of the footing body lies below GL. With knx 0.5 and no base
@@ -399,7 +399,7 @@ Partial Module Module_Calc_Rc_Fnd
             ' s_hb stays "" when nothing lies below GL. Val("") is 0, so no GL-below entry is
             ' filed.
             If Val(s_hb) > 0 Then
-                Call Out_Bui_Syuukei(sou1, "独立基礎", "土工", "GL下数量", "", "ｺﾝｸﾘｰﾄ", "", "m3", s_hb, "2", "")
+                Call Out_Bui_Syuukei(rc_vol_Z_nam(l), "独立基礎", "土工", "GL下数量", "", "ｺﾝｸﾘｰﾄ", "", "m3", s_hb, "2", "")
             End If
 
             '-ベース
@@ -465,10 +465,10 @@ Partial Module Module_Calc_Rc_Fnd
                     gno = gno & "    GL下 " & FixStr("ｺﾝｸﾘｰﾄ", 6) & "：" & RSet(s_hb, 7) & FixStr(" ", 27)
                     gno = gno & " =" & RSet(s_hb, 8) & " m3"
                 ElseIf bbb > 0 Then
-                    ' For a partial share, the haunch volume is scaled by (hunchi_h - bbb) /
-                    ' hunchi_h. For example, h 0.3 and bbb 0.1 give 0.667 of gl.
-                    s_hb = Format(Val(gl) * ((hunchi_h - bbb) / hunchi_h), "0.00")
-                    gno = gno & "    GL下 " & FixStr("ｺﾝｸﾘｰﾄ", 6) & "：" & RSet(gl, 7) & RSet("*", 11) & RSet(Format((hunchi_h - bbb) / hunchi_h, "0.000"), 11)
+                    ' For a partial share, the haunch volume is scaled by bbb /
+                    ' hunchi_h. For example, h 0.3 and bbb 0.1 give 0.333 of gl.
+                    s_hb = Format(Val(gl) * (bbb / hunchi_h), "0.00")
+                    gno = gno & "    GL下 " & FixStr("ｺﾝｸﾘｰﾄ", 6) & "：" & RSet(gl, 7) & RSet("*", 11) & RSet(Format(bbb / hunchi_h, "0.000"), 11)
                     gno = gno & "      =" & RSet(s_hb, 8) & " m3"
                 End If
                 Output_Line(gno)
@@ -729,7 +729,7 @@ Partial Module Module_Calc_Rc_Fnd
 
             '盛土
             If ok Then
-                Dim mt_h As Double = ((d_cigen) - stc_t) + sai_t
+                Dim mt_h As Double = ((d_cigen) - stc_t) - sai_t
                 If mt_h > 0 Then
                     Dim mt_bui, mt_zai, mt_kn As String
                     bui_kbn = "土工" : mt_bui = "盛土" : mt_zai = "総量" : mt_kn = ""
@@ -799,8 +799,8 @@ Partial Module Module_Calc_Rc_Fnd
                     Output_Line(gno)
                 End If
 
-                knx_gl = Val(fdf) / 1000 + rc_sGl_lvl
-                knx_mgl = knx_gl / 1000 - Val(Fnd_fds) / 1000
+                knx_gl = (Val(If(Len(Trim(fdf)) > 0, fdf, Fnd_fdf)) + rc_sGl_lvl) / 1000
+                knx_mgl = knx_gl - Val(Fnd_fds) / 1000
                 For ii = 0 To 3
                     If gbb(ii) * gdd(ii) > 1 Then
                         Dim f_pi As Double = gdd(ii) - glv(ii)
@@ -986,7 +986,7 @@ Partial Module Module_Calc_Rc_Fnd
                                     Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)
                                     Exit For
                                 End If
-                                Calc_Bar_Length(bkn, bal, phi, Fnd_btu, bn, si_fc, b_len, err_string)
+                                Calc_Bar_Length(bkn, bal, phi, fuk_len, bn, si_fc, b_len, err_string)
                                 If Len(Trim(err_string)) > 0 Then
                                     PrintLine(111, err_string)
                                     Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)
@@ -1310,7 +1310,7 @@ Partial Module Module_Calc_Rc_Fnd
                     End If
                     If b_hon > 0 Then
                         If Len(Trim(h_tookei)) > 0 Then
-                            Calc_Bar_Length(Fnd_hkx, bal, phi, h_tookei, bn, si_fc, b_len, err_string)
+                            Calc_Bar_Length(Fnd_hky, bal, phi, h_tookei, bn, si_fc, b_len, err_string)
                             If Len(Trim(err_string)) > 0 Then
                                 PrintLine(111, err_string)
                                 Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)
@@ -1386,7 +1386,11 @@ Partial Module Module_Calc_Rc_Fnd
                         b_joint = 0
                         If InStr(1, h_jnt_kei, "重ね") <> 0 Then
                             Calc_Bar_Length(bkn, bal, phi, h_jnt_len, bn, si_fc, b_joint, err_string)
-                            If Len(Trim(err_string)) > 0 Then Exit Sub
+                            If Len(Trim(err_string)) > 0 Then
+                                PrintLine(111, err_string)
+                                Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)
+                                Exit Sub
+                            End If
                             b_joint = b_joint * ritu
                         ElseIf InStr(1, b_jnt_kei, "圧接") <> 0 Then
                             bgi = ritu
@@ -1507,7 +1511,7 @@ Partial Module Module_Calc_Rc_Fnd
             c_cig_h = 0
             ' Column height is (-fdf - fdk - fdb + Fnd_c_h) / 1000, rounded to 2 digits. For
             ' example, fdf -1500, fdk 500, fdb 0 and Fnd_c_h -100 give 0.90.
-            c_cig_h = Trim_Keta((((-1 * Val(fdf)) - Val(Fnd_fdk) - Val(Fnd_fdb)) + Val(Fnd_c_h)) / 1000, 2)
+            c_cig_h = Trim_Keta((((-1 * Val(If(Len(Trim(fdf)) > 0, fdf, Fnd_fdf))) - Val(Fnd_fdk) - Val(Fnd_fdb)) + Val(Fnd_c_h)) / 1000, 2)
             If c_cig_h <= 0 Then
                 '高さマイナス数量は集計しない
                 GoTo fnd_next
@@ -1533,6 +1537,11 @@ Partial Module Module_Calc_Rc_Fnd
 
             si_fc = 0
             Call Get_Mas_con_Fc(mkg, si_fc, err_string)
+            If Len(Trim(err_string)) > 0 Then
+                PrintLine(111, err_string)
+                Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)
+                Exit For
+            End If
 
             Dim v_flg2 As Double = 0, s_ms$ = ""
             Dim mVal As Double = 0, d_msk As String = ""
@@ -1607,7 +1616,7 @@ Partial Module Module_Calc_Rc_Fnd
 
                 '- 柱スリを除く基礎部分計算 20110122
                 Dim skn_gl, skn_kgl As Double
-                skn_gl = Val(fdf) + rc_sGl_lvl : skn_kgl = skn_gl - Val(Fnd_fdk) / 1000 - Val(Fnd_fdb) / 1000
+                skn_gl = (Val(If(Len(Trim(fdf)) > 0, fdf, Fnd_fdf)) + rc_sGl_lvl) / 1000 : skn_kgl = skn_gl - Val(Fnd_fdk) / 1000 - Val(Fnd_fdb) / 1000
                 Dim cnst_mgl As Double = rc_sGl_lvl - (Val(Fnd_c_h) / 1000)
                 For ii = 0 To 3
                     If gbb(ii) * gdd(ii) > 1 Then
@@ -1928,10 +1937,10 @@ Partial Module Module_Calc_Rc_Fnd
                         Dim h_kas As Double
                         bkn = "" : bal = "" : dhp_pit = "" : h_kas = 0
 
-                        If Len(Trim(Cj_hop_da2)) > 0 Then
-                            If InStr(1, Cj_hop_da2, "@") <> 0 Then
-                                bkn = Trim(Mid(Cj_hop_da2, 1, (InStr(1, Cj_hop_da2, "@") - 1)))
-                                dhp_pit = Trim(Mid(Cj_hop_da2, (InStr(1, Cj_hop_da2, "@") + 1)))
+                        If Len(Trim(dhp_da2)) > 0 Then
+                            If InStr(1, dhp_da2, "@") <> 0 Then
+                                bkn = Trim(Mid(dhp_da2, 1, (InStr(1, dhp_da2, "@") - 1)))
+                                dhp_pit = Trim(Mid(dhp_da2, (InStr(1, dhp_da2, "@") + 1)))
                                 h_kas = Val(dhp_pit) / 1000
                             End If
                         End If
@@ -1977,10 +1986,12 @@ Partial Module Module_Calc_Rc_Fnd
                             s_x = Trim_Keta(Math.Sqrt(Math.Pow(c_dx, 2) + Math.Pow(c_dy, 2)), 2)
                             s_y = s_x
                         End If
+                        Dim bd_org As Boolean = bd_typ
                         If bd_typ Then bd_typ = False
                         If s_x > 0 Then
                             Call Bar_Output_hoop("柱", rc_vol_Z_nam(l), "D.HOOP", bkn, bal, Col_Pan_t(1), pans, pang, h_pit2, c_dx, c_dy, h_pit, bd_typ, bai)
                         End If
+                        bd_typ = bd_org
                     End If
                 End If
             End If

@@ -84,6 +84,7 @@ Partial Module Module_Calc_Rc_Fnd
                 area_cig2 = Flx2 * Fly2
                 area_cig4 = fx2 * fy2
                 Syuucyou_len = 2 * (fx + fy)
+                Syuucyou_cig2 = 2 * (Flx2 + Fly2)
                 bar_x_cen = fx
                 bar_y_cen = fy
 
@@ -116,6 +117,10 @@ Partial Module Module_Calc_Rc_Fnd
                 area = fx * fy
                 area_cig2 = Flx2 * Fly2
                 area_cig4 = fx2 * fy2
+                Syuucyou_len = 2 * (fx + fy)
+                Syuucyou_cig2 = 2 * (Flx2 + Fly2)
+                bar_x_cen = fx
+                bar_y_cen = fy
 
                 ' "三角" is tested before "直角", so a type string holding both takes the triangle
                 ' path.

@@ -455,13 +455,13 @@ Partial Module Module_Calc_Rc_Ichiren
                 End If
                 gir_kaku0 = 0 : gir_kaku1 = 0 : gir_kaku2 = 0
                 If schs = False And chgs = False Then GoTo 1130
-                ' The arguments are (dx, dy), so the tangent is dx/dy, the plan offset per unit
-                ' along Y. A reversed neighbour gives the same tangent, so direction of input does
-                ' not matter.
-                sc_kaku = Math.Atan2(.jx - .ix, .jy - .iy)    '角度の生成（三角関数）	
+                ' For an X beam the arguments are (dy, dx), so the tangent is dy/dx, the plan offset
+                ' per unit along X; for a Y beam they are (dx, dy), giving dx/dy. A reversed
+                ' neighbour gives the same tangent, so direction of input does not matter.
+                sc_kaku = If(.hou = "X", Math.Atan2(.jy - .iy, .jx - .ix), Math.Atan2(.jx - .ix, .jy - .iy))    '角度の生成（三角関数）	
                 gir_kaku0 = Math.Tan(sc_kaku)
                 If schs Then
-                    scan_kaku = Math.Atan2(Gir_Calc_Db(schng).jx - Gir_Calc_Db(schng).ix, Gir_Calc_Db(schng).jy - Gir_Calc_Db(schng).iy)
+                    scan_kaku = If(.hou = "X", Math.Atan2(Gir_Calc_Db(schng).jy - Gir_Calc_Db(schng).iy, Gir_Calc_Db(schng).jx - Gir_Calc_Db(schng).ix), Math.Atan2(Gir_Calc_Db(schng).jx - Gir_Calc_Db(schng).ix, Gir_Calc_Db(schng).jy - Gir_Calc_Db(schng).iy))
                     gir_kaku1 = Math.Tan(scan_kaku)
                     ' A neighbour whose plan slope differs by more than dw_cross is unlinked. Its
                     ' name and level are cleared and it takes no part in the elevation test.
@@ -471,7 +471,7 @@ Partial Module Module_Calc_Rc_Ichiren
                     End If
                 End If
                 If chgs Then
-                    gir_kaku = Math.Atan2(Gir_Calc_Db(chgng).jx - Gir_Calc_Db(chgng).ix, Gir_Calc_Db(chgng).jy - Gir_Calc_Db(chgng).iy)
+                    gir_kaku = If(.hou = "X", Math.Atan2(Gir_Calc_Db(chgng).jy - Gir_Calc_Db(chgng).iy, Gir_Calc_Db(chgng).jx - Gir_Calc_Db(chgng).ix), Math.Atan2(Gir_Calc_Db(chgng).jx - Gir_Calc_Db(chgng).ix, Gir_Calc_Db(chgng).jy - Gir_Calc_Db(chgng).iy))
                     gir_kaku2 = Math.Tan(gir_kaku)
                     If Math.Abs(gir_kaku0 - gir_kaku2) > dw_cross Then
                         '角度が15度以上に	
@@ -1018,15 +1018,15 @@ Partial Module Module_Calc_Rc_Ichiren
                     '-------------ラインの基点が予定と分割分が異なる場合（面積影響）の配慮-----------
                     If Mid(flor1, 1, 1) = "X" Then
                         Dim ix As Integer
-                        ix = CInt(Mid(flor1, 2, 1))
-                        ' Only the single digit after the axis letter is checked. Beam lines must
+                        ix = CInt(Val(Mid(flor1, 2)))
+                        ' The number after the axis letter is checked. Beam lines must
                         ' be numbered 2 to divisions + 1.
                         If ix <= 1 Or ix > Flo_Bun_x + 1 Then
                             smsg = "<" & flor1 & ">には梁は配置できません。処理中止"
                         End If
                     ElseIf Mid(flor1, 1, 1) = "Y" Then
                         Dim ix As Integer
-                        ix = CInt(Mid(flor1, 2, 1))
+                        ix = CInt(Val(Mid(flor1, 2)))
                         If ix <= 1 Or ix > Flo_Bun_y + 1 Then
                             smsg = "<" & flor1 & ">には梁は配置できません。処理中止"
                         End If
@@ -1036,18 +1036,23 @@ Partial Module Module_Calc_Rc_Ichiren
 
                     If Mid(flor2, 1, 1) = "X" Then
                         Dim ix As Integer
-                        ix = CInt(Mid(flor2, 2, 1))
+                        ix = CInt(Val(Mid(flor2, 2)))
                         If ix <= 1 Or ix > Flo_Bun_x + 1 Then
                             smsg = "<" & flor2 & ">には梁は配置できません。処理中止"
                         End If
                     ElseIf Mid(flor2, 1, 1) = "Y" Then
                         Dim ix As Integer
-                        ix = CInt(Mid(flor2, 2, 1))
+                        ix = CInt(Val(Mid(flor2, 2)))
                         If ix <= 1 Or ix > Flo_Bun_y + 1 Then
                             smsg = "<" & flor2 & ">には梁は配置できません。処理中止"
                         End If
                     Else
                         smsg = "<" & flor2 & ">指定された ﾛｰｶﾙ軸名が不正です。処理中止"
+                    End If
+                    Dim kmax As Integer
+                    If Mid(flor1, 1, 1) = "X" Then kmax = Flo_Bun_y + 1 Else kmax = Flo_Bun_x + 1
+                    If Val(Mid(flok1, 2)) < 1 Or Val(Mid(flok1, 2)) > kmax Or Val(Mid(flok2, 2)) < 1 Or Val(Mid(flok2, 2)) > kmax Then
+                        smsg = "<" & flok1 & "-" & flok2 & ">には梁は配置できません。処理中止"
                     End If
                     ' Any message skips the whole line, so none of its beams are written.
                     If Len(smsg) > 0 Then GoTo 198
@@ -1175,7 +1180,7 @@ Partial Module Module_Calc_Rc_Ichiren
                     '----------------------------------x
                     If Mid(slbx1, 1, 1) = "X" Then
                         Dim ix As Integer
-                        ix = CInt(Mid(slbx1, 2, 1))
+                        ix = CInt(Val(Mid(slbx1, 2)))
                         If ix <= 0 Or ix > Flo_Bun_x + 1 Then
                             smsg = "<" & slbx1 & ">にはスラブは配置できません。処理中止"
                         End If
@@ -1185,7 +1190,7 @@ Partial Module Module_Calc_Rc_Ichiren
                     '----------------------------------x
                     If Mid(slbx2, 1, 1) = "X" Then
                         Dim ix As Integer
-                        ix = CInt(Mid(slbx2, 2, 1))
+                        ix = CInt(Val(Mid(slbx2, 2)))
                         If ix <= 0 Or ix > Flo_Bun_x + 1 Then
                             smsg = "<" & slbx2 & ">にはスラブは配置できません。処理中止"
                         End If
@@ -1195,7 +1200,7 @@ Partial Module Module_Calc_Rc_Ichiren
                     '----------------------------------y
                     If Mid(slby1, 1, 1) = "Y" Then
                         Dim ix As Integer
-                        ix = CInt(Mid(slby1, 2, 1))
+                        ix = CInt(Val(Mid(slby1, 2)))
                         If ix <= 0 Or ix > Flo_Bun_y + 1 Then
                             smsg = "<" & slby1 & ">にはスラブは配置できません。処理中止"
                         End If
@@ -1205,7 +1210,7 @@ Partial Module Module_Calc_Rc_Ichiren
                     '----------------------------------y
                     If Mid(slby2, 1, 1) = "Y" Then
                         Dim ix As Integer
-                        ix = CInt(Mid(slby2, 2, 1))
+                        ix = CInt(Val(Mid(slby2, 2)))
                         If ix <= 0 Or ix > Flo_Bun_y + 1 Then
                             smsg = "<" & slby2 & ">にはスラブは配置できません。処理中止"
                         End If

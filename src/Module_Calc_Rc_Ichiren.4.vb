@@ -468,7 +468,7 @@ Partial Module Module_Calc_Rc_Ichiren
             If in_fug = Col_fu(i) Then
                 ret_B = Val(Col_bb(i))
                 ret_D = Val(Col_dd(i))
-                If Val(Col_dd(i)) <= 0 And Val(Col_bb(i)) > 0 Then ret_B = Val(Col_bb(i))
+                If Val(Col_dd(i)) <= 0 And Val(Col_bb(i)) > 0 Then ret_D = Val(Col_bb(i))
                 If Abs(in_ro) = 90 Or Abs(in_ro) = 270 Then
                     Dim bbb As Integer
                     bbb = ret_B

@@ -565,7 +565,8 @@ Partial Module Module_Calc_Rc_Wal
         ' here therefore leaves the wall before any quantity is written.
         Get_Mas_con_Fc(mark, kachi_bkt, err_mass)
         If Len(Trim(err_mass)) > 0 Then
-            PrintLine(111, err_mass)
+            err_string = err_mass
+            PrintLine(111, err_string)
             Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string) ' 2016/01/28 検索行設定
             GoTo Rc_Wal_Err
         End If
@@ -1103,10 +1104,10 @@ Partial Module Module_Calc_Rc_Wal
                         tuff2 = Val(sota2)
 
                         splitmes = 0
-                        ' The lap follows the same rule: the larger of the w_len and w_jnt_len
+                        ' The lap follows the same rule: the larger of the set_teniho and w_jnt_len
                         ' results is used.
-                        l_bar_ts = set_teniho
-                        Calc_Bar_Length(bar_kei, Mo_tei1, SJ_atu, w_len, "壁", kachi_bkt, l_bar_ts, err_mass)
+                        l_bar_ts = ""
+                        Calc_Bar_Length(bar_kei, Mo_tei1, SJ_atu, set_teniho, "壁", kachi_bkt, l_bar_ts, err_mass)
                         If Len(Trim(w_jnt_len)) > 0 Then
                             Dim s2 As String = ""
                             Calc_Bar_Length(bar_kei, Mo_tei1, SJ_atu, w_jnt_len, "壁", kachi_bkt, s2, err_mass)
@@ -1517,7 +1518,7 @@ Bar_Skip:
                     ElseIf InStr(1, Kai_ko_tate(i), "両") Then
                         Flg_ko = 2
                     End If
-                    If Flg_ko >= 0 Then
+                    If Flg_ko > 0 Then
                         kai_men = Flg_ko * Rc_atu * Kai_h0(i)
                         bunbo2 = " " & RSet(Format(Flg_ko, "0"), 1) _
                             & " * " & RSet(Format(Rc_atu, "0.00"), 6) & " *" & RSet(Format(Kai_h0(i), "0.00"), 6) & " "
@@ -2257,7 +2258,7 @@ Kai_Bar_Skip:
                             str_rep = "  " & FixStr(hok_name, 6) & " " & FixStr(kai_kei, 3) & " " & FixStr(kai_Mo_tei1, 7) & ":"
                             str_rep = str_rep & "(" & RSet(str_s1, 5) & "+" & RSet(str_s3, 6) _
                                     & "+" & RSet(str_s2, 5) & "+" & RSet(str_s4, 5) & ")*" & RSet(CStr(hok_hon), 4)
-                            wk_cal1 = (hok_tei + hok_len + hok_jnt + hok_tei) * Val(hok_hon)
+                            wk_cal1 = (hok_tei + hok_len + hok_jnt + hok_ws) * Val(hok_hon)
                             wk_cal2 = 2
                             kgk_m = Format(Trim_Keta(wk_cal1, wk_cal2), "0.00")
                             bunbo_m = Format(Val(kgk_m) * Val(bai), "0.00")
@@ -2885,7 +2886,7 @@ Srt_U_Skip:
                 wk_cal2 = 2
                 sl_kgk = Format(Trim_Keta(wk_cal1, wk_cal2), "0.00")
                 If sa_hon > 0 Then
-                    If InStr(1, Srt_sn(i), "拾う") And Len(Trim(Srt_sn(i))) <= 0 Then
+                    If InStr(1, Srt_sn(i), "拾う") <= 0 Then
                         Dim sl_sum2 As String = Format(Val(sl_kgk) * Val(bai), "0.00")
                         str_rep = str_rep & " *" & RSet(bai, 3) & " =" & RSet(sl_sum2, 8) & " m "
                         Out_Bui_Syuukei(sou3, LR, "鉄筋", "異形鉄筋", sl_Mo, Srt_sk(i), "", "m", sl_sum2, "2", "鉄筋数量")

@@ -261,10 +261,9 @@ RTN:
 
                     Kotei_col = Kotei_col + 1
                     ' Max_rec_count ends as the highest 固定変数 position within one section whose
-                    ' fields 2 and 4 are both non-blank. The e_* arrays below take it as their
+                    ' field 2 is non-blank. The e_* arrays below take it as their
                     ' upper bound.
-                    If Len(Trim(Input_Field(2))) > 0 And _
-                        Len(Trim(Input_Field(4))) > 0 Then
+                    If Len(Trim(Input_Field(2))) > 0 Then
                         Max_rec_count = Math.Max(Max_rec_count, Kotei_col)
                     End If
                 End If

@@ -94,6 +94,7 @@ Partial Module Module_Calc_S_Col
         If Len(Dir(inp_path)) <= 0 Then Exit Sub
         If FileLen(inp_path) <= 0 Then Exit Sub
         FileOpen(131, err_path, OpenMode.Output)
+        Try
         Dim ttt As String = ""
         If Len(Trim(koj_kbn)) > 0 Then ttt = "≪ " & Trim(FixStr(koj_kbn, 20)) & " ≫"
         ' "個別" picks the heading from Skobetu_nam(0); any other case uses Sichiren_nam(0). The
@@ -269,6 +270,8 @@ Partial Module Module_Calc_S_Col
                 If Len(Trim(wrd(3))) <= 0 Then
                     err_string = "war: 部材符号が空白です。" & "◆" & no
                     PrintLine(111, err_string)
+                    pan_idx = 0
+                    tkei_idx = 0
                     Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)
                 Else
                     fug = wrd(3) : com = wrd(4) : sou1 = wrd(5) : sou2 = wrd(6) : bai = wrd(7) : kbn = wrd(8)
@@ -375,8 +378,10 @@ gg:
         End While
         If in_match Then Call S_Col(In_case)
 
-        FileClose(1)
-        FileClose(131)
+        Finally
+            FileClose(1)
+            FileClose(131)
+        End Try
     End Sub
 
     ''' <summary>

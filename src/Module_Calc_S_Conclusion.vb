@@ -286,12 +286,12 @@ Module Module_Calc_S_Conclusion
                     wKey = arr(4) & Ele_k & arr(6)
                     If mKey = wKey Then
                         '集計候補名称を作成する
-                        wbuf = arr(2) & Ele_k & arr(3) & Ele_k & arr(4) & Ele_k & Ele_k & arr(6) & Ele_k & arr(7) & Ele_k & arr(8) & Ele_k &
+                        wbuf = mArr(0) & Ele_k & mArr(1) & Ele_k & mArr(2) & Ele_k & Ele_k & mArr(4) & Ele_k & arr(7) & Ele_k & mArr(6) & Ele_k &
                         mArr(7) & Ele_k & mArr(8) & Ele_k & mArr(9) & Ele_k & mArr(10) & Ele_k & mArr(11)
 
                         '新規候補の確認
                         Dim wflag As Boolean = False
-                        For jCd = 0 To blt_mmax
+                        For jCd = 0 To UBound(blt_wrk)
                             ' A candidate is skipped when an identical string is already stored in
                             ' the work list.
                             If blt_wrk(jCd) = wbuf Then
@@ -303,7 +303,10 @@ Module Module_Calc_S_Conclusion
                         'newの場合
                         If wflag = False Then
                             '新規品名候補の登録
-                            blt_wrk(koz_cnt) = mArr(0) & Ele_k & mArr(1) & Ele_k & mArr(2) & Ele_k & Ele_k & mArr(4) & Ele_k & arr(7) & Ele_k & mArr(6) & Ele_k & mArr(7) & Ele_k & mArr(8) & Ele_k & mArr(9) & Ele_k & mArr(10) & Ele_k & mArr(11)
+                            If koz_cnt > UBound(blt_wrk) Then
+                                ReDim Preserve blt_wrk(koz_cnt)
+                            End If
+                            blt_wrk(koz_cnt) = wbuf
                             koz_cnt = koz_cnt + 1
                         End If
                     End If
@@ -315,7 +318,7 @@ Module Module_Calc_S_Conclusion
         '集計行数の確認
         Dim mVal As Integer = 0
         '外部集計候補数
-        For mCd = 0 To blt_mmax
+        For mCd = 0 To UBound(blt_wrk)
             If Len(Trim(blt_wrk(mCd))) > 0 Then
                 mVal = mVal + 1
             End If
@@ -333,7 +336,7 @@ Module Module_Calc_S_Conclusion
         End If
 
         '集計行マスタの設定
-        For mCd = 0 To mVal
+        For mCd = 0 To mVal - 1
             If Len(Trim(blt_wrk(mCd))) > 0 Then
                 ' Bolt rows go into category index mas_koz_n - 1. The miscellaneous method writes
                 ' index mas_koz_n.
@@ -438,12 +441,12 @@ Module Module_Calc_S_Conclusion
                     wKey = arr(4)
                     If mKey = wKey Then
                         '集計候補名称を作成する
-                        wbuf = arr(2) & Ele_k & arr(3) & Ele_k & arr(4) & Ele_k & Ele_k & arr(6) & Ele_k & arr(7) & Ele_k & arr(8) & Ele_k &
+                        wbuf = mArr(0) & Ele_k & mArr(1) & Ele_k & mArr(2) & Ele_k & Ele_k & arr(6) & Ele_k & arr(7) & Ele_k & mArr(6) & Ele_k &
                         mArr(7) & Ele_k & mArr(8) & Ele_k & mArr(9) & Ele_k & mArr(10) & Ele_k & mArr(11)
 
                         '新規候補の確認
                         Dim wflag As Boolean = False
-                        For jCd = 0 To els_mmax
+                        For jCd = 0 To UBound(mai_wrk)
                             If mai_wrk(jCd) = wbuf Then
                                 '確認　新規候補と合致した場合
                                 wflag = True
@@ -453,7 +456,7 @@ Module Module_Calc_S_Conclusion
                         'newの場合
                         If wflag = False Then
                             '新規品名候補の登録
-                            mai_wrk(koz_cnt) = mArr(0) & Ele_k & mArr(1) & Ele_k & mArr(2) & Ele_k & Ele_k & arr(6) & Ele_k & arr(7) & Ele_k & mArr(6) & Ele_k & mArr(7) & Ele_k & mArr(8) & Ele_k & mArr(9) & Ele_k & mArr(10) & Ele_k & mArr(11)
+                            mai_wrk(koz_cnt) = wbuf
                             koz_cnt = koz_cnt + 1
                         End If
                     End If
@@ -465,7 +468,7 @@ Module Module_Calc_S_Conclusion
         '集計行数の確認
         Dim mVal As Integer = 0
         '外部集計候補数
-        For mCd = 0 To els_mmax
+        For mCd = 0 To UBound(mai_wrk)
             If Len(Trim(mai_wrk(mCd))) > 0 Then
                 mVal = mVal + 1
             End If
@@ -479,7 +482,7 @@ Module Module_Calc_S_Conclusion
         End If
 
         '集計行マスタの設定
-        For mCd = 0 To mVal
+        For mCd = 0 To mVal - 1
             If Len(Trim(mai_wrk(mCd))) > 0 Then
                 ' Miscellaneous rows go into the last category index, mas_koz_n.
                 koz_nam(mas_koz_n, mCd) = mai_wrk(mCd)

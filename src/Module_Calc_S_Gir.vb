@@ -116,6 +116,7 @@ Partial Module Module_Calc_S_Gir
                             ' Each name is searched from the top of the file. Without rewinding,
                             ' the second name would be sought only in the lines after the first
                             ' match.
+                            f_f = False
                             Seek(201, 1)
                             Do Until EOF(201)
                                 lin = LineInput(201)
@@ -173,6 +174,7 @@ Partial Module Module_Calc_S_Gir
                     For i = 0 To 1
                         If VB.Len(Trim(sig_nam(i))) = 0 Then
                         Else
+                            f_f = False
                             Seek(201, 1) '読込位置を復元
                             Do Until EOF(201)
                                 lin = LineInput(201)
@@ -407,6 +409,7 @@ Lngth_Calc_end:
         Dim j_Len2, i_Len2, d, e As Double
         j_Len2 = 0 : i_Len2 = 0
         d = boz_Length(0)
+        e = boz_Length(2)
         ' 基準 means the entry is measured from the grid. The whole entry comes off the span, and
         ' the steel end shrinks by the offset and half the support. Worked: entry 1.000 m, offset
         ' 0, support 0.600 m gives 1.000 off the span and an i-end length of 0.700 m.
@@ -828,7 +831,7 @@ Band_Calc_end:
                             Case "LD" : db_gokei = fiber + Koz_B(i) + t_h / 2 + (Koz_H(i) + t_h / 2)
                             Case "RD" : db_gokei = fiber + Koz_B(i) + t_h / 2 + (Koz_B(i) - Koz_tf(i)) * 2 + (Koz_H(i) + t_h / 2) + Koz_tw(i) * 4
                         End Select
-                    Case "○-" : db_gokei = (Koz_H(i) + t_h) * 3.14 / 4
+                    Case "○-" : db_gokei = (Koz_H(i) + t_h) * 3.14
                     Case "□-" '角形鋼管
                         Select Case Taika_Mode
                             Case "LRUD" : db_gokei = (Koz_B(i) + t_h) * 2 + (Koz_H(i) + t_h) * 2
@@ -861,7 +864,7 @@ Band_Calc_end:
                 Else
                     end_sp = end_sp & " 被覆面: " & FixStr(Taika_Mode, 4)
                 End If
-                If Not InStr(1, Kom2, "ｺﾏ") And VB.Len(Trim(k1)) > 0 Then
+                If InStr(1, Kom2, "ｺﾏ") = 0 And VB.Len(Trim(k1)) > 0 Then
                     ' The last fireproofing item is kept in Kot_* so the plates inside a support
                     ' can reuse it for their covering.
                     Kot_nam1 = k1 : Kot_nam2 = k2 : Kot_yok3 = k3 : Kot_tan = k4
@@ -1565,8 +1568,9 @@ Next_i_Mk:
                                         If InStr(1, yok, "横使い") <> 0 Then
                                             Sig_full = False
                                             sig_schifuna(i) = "拾う"
+                                        Else
+                                            Sig_full = True
                                         End If
-                                        Sig_full = True
                                     Else
                                         Jyaku = "弱軸縦"
                                         If InStr(1, yok, "横使い") <> 0 Then Jyaku = "弱軸横"
@@ -1790,7 +1794,7 @@ Next_i_Mk:
                 Dim G_n As Integer = 1
                 Dim C_H As Double = 0 : Dim C_B As Double = 0 : Dim C_tw As Double = 0 : Dim C_tf As Double = 0
                 Dim C_dsp As String = ""
-                Call Calc_Koz_Section(crs_Bu(i), C_dsp, C_H, C_B, C_tw, C_tf, err_string)
+                Call Calc_Koz_Section(crs_koz(i), C_dsp, C_H, C_B, C_tw, C_tf, err_string)
                 ' The support depth is in m and the beam depth in mm, hence × 1000. A beam at
                 ' least as deep as the support gets both flanges as HB1; otherwise one HB1 and one
                 ' HT1.
@@ -1976,7 +1980,7 @@ Next_i_Mk:
                         Else
                             Continue For
                         End If
-                        If InStr(1, bui, "端") <> 0 Then Continue For
+                        If i = 0 And InStr(1, bui, "ｊ端") <> 0 Or i = 2 And InStr(1, bui, "ｉ端") <> 0 Then Continue For
                     End If
                     Dim Std_hon As Integer = 0
                     Dim Std_ret As Integer = CInt(Val(Gir_std_ret))

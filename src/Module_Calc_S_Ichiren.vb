@@ -116,6 +116,7 @@ Module Module_Calc_S_Ichiren
         ' File number 12 is reused for the girder file, so it must be closed before that file is
         ' opened.
         FileOpen(12, input_Sichiren_Data_path(i), OpenMode.Output)
+        Try
         For j = 0 To Col_Calc_sCount
             With Col_Calc_sDb(j)
                 If Len(Trim$(.fug)) <= 0 Then Continue For
@@ -253,6 +254,7 @@ Module Module_Calc_S_Ichiren
                             ' Each matching girder takes the next of the ten slots. An eleventh
                             ' match at one column top would index past the arrays and raise an
                             ' exception. Only girders whose fug is found in Gir_fu take a slot.
+                            Dim nsu0 As Integer = nsu
                             For l = 0 To Gir_n
                                 If Gir_Calc_sDb(k).fug = Gir_fu(l) Then
                                     nsu = nsu + 1
@@ -289,6 +291,7 @@ Module Module_Calc_S_Ichiren
                             ' = jx, Double division gives Infinity, or NaN when both differences
                             ' are 0, and both fall to the U/D branch. Example: (0,0)-(6000,0)
                             ' gives 0, so R or L.
+                            If nsu = nsu0 Then Continue For
                             Dim gr As Double = (Gir_Calc_sDb(k).iy - Gir_Calc_sDb(k).jy) / (Gir_Calc_sDb(k).ix - Gir_Calc_sDb(k).jx)
                             If gr >= -1.0 And gr <= 1.0 Then
                                 If Gir_Calc_sDb(k).jx > Gir_Calc_sDb(k).ix Then
@@ -341,6 +344,7 @@ Module Module_Calc_S_Ichiren
                             tk2kz(nsu) = Gir_Calc_sDb(k).lv
 
                         ElseIf Gir_Calc_sDb(k).jx = .jx And Gir_Calc_sDb(k).jy = .jy And Len(Trim$(Gir_Calc_sDb(k).sig_R)) <= 0 Then
+                            Dim nsu0 As Integer = nsu
 
 
                             For l = 0 To Gir_n
@@ -377,6 +381,7 @@ Module Module_Calc_S_Ichiren
                             ' Same side test for a girder whose j end is at the column. Here the i
                             ' end is the far end, so the R/U choice compares ix and iy against jx
                             ' and jy.
+                            If nsu = nsu0 Then Continue For
                             Dim gr As Double = (Gir_Calc_sDb(k).iy - Gir_Calc_sDb(k).jy) / (Gir_Calc_sDb(k).ix - Gir_Calc_sDb(k).jx)
                             If gr >= -1.0 And gr <= 1.0 Then
                                 If Gir_Calc_sDb(k).ix > Gir_Calc_sDb(k).jx Then
@@ -623,8 +628,8 @@ Module Module_Calc_S_Ichiren
                         td1 = td1 & Ele_k & tk2kz(k)
                         td1 = td1 & Ele_k & thy(k)
                         td1 = td1 & Ele_k & thy_pos(k)
-                        td1 = td1 & Ele_k & ttai(k)
-                        td1 = td1 & Ele_k & ttai_pos(k)
+                        td1 = td1 & Ele_k & gtaik
+                        td1 = td1 & Ele_k & gtaip
                         td1 = td1 & Ele_k & ttai_kbn(k)
                         td1 = td1 & Ele_k & ttai_tenpu(k)
                         td1 = td1 & Ele_k & ttyo_hyo(k)
@@ -642,7 +647,9 @@ Module Module_Calc_S_Ichiren
 
             End With
         Next
-        FileClose(12)
+        Finally
+            FileClose(12)
+        End Try
 
 Ole_Cclose:
 
@@ -996,9 +1003,9 @@ Ole_Cclose:
                     tzs2 = "Y " & CStr(.jy)
                 End If
                 Dim dis As Double
-                ' Length is the 3D distance between the ends, scaled by the floor slope factor
+                ' Length is the plan distance between the ends, scaled by the floor slope factor
                 ' when that is non-zero. Example: 6000 * 1.0541 ≈ 6324.6.
-                Call Calc_3DB_point_Dist(.ix, .iy, .iz, .jx, .jy, .jz, dis)
+                Call Calc_3DB_point_Dist(.ix, .iy, .iz, .jx, .jy, .iz, dis)
                 If .slope <> 0 Then dis *= .slope
                 td1 = td1 & Ele_k & tzs1 & Ele_k & CStr(dis) & Ele_k & tzs2
                 PrintLine(12, td1)
@@ -1590,16 +1597,15 @@ Ole_gclose:
                     smsg = ""
                     Dim jh1, jh2 As Integer
                     If Mid(tif, 1, 1) = "X" Then
-                        ' Only the single character after the axis letter is read. Index 1 is the
-                        ' boundary line and is rejected, as is anything above Bun+1. A non-digit
-                        ' there makes CInt raise an exception.
-                        jh1 = CInt(Mid(tif, 2, 1))
+                        ' The number after the axis letter is read. Index 1 is the boundary line
+                        ' and is rejected, as is anything above Bun+1.
+                        jh1 = CInt(Val(Mid(tif, 2)))
                         If jh1 <= 1 Or jh1 > Flo_Bun_x + 1 Then
                             smsg = "<" & tif & ">には梁は配置できません。処理中止"
                         End If
 
                     ElseIf Mid(tif, 1, 1) = "Y" Then
-                        jh2 = CInt(Mid(tif, 2, 1))
+                        jh2 = CInt(Val(Mid(tif, 2)))
                         If jh2 <= 1 Or jh2 > Flo_Bun_y + 1 Then
                             smsg = "<" & tif & ">には梁は配置できません。処理中止"
                         End If
@@ -1608,17 +1614,22 @@ Ole_gclose:
                     End If
                     Dim sh1, sh2 As Integer
                     If Mid(tjf, 1, 1) = "X" Then
-                        sh1 = CInt(Mid(tjf, 2, 1))
+                        sh1 = CInt(Val(Mid(tjf, 2)))
                         If sh1 <= 1 Or sh1 > Flo_Bun_x + 1 Then
                             smsg = "<" & tjf & ">には梁は配置できません。処理中止"
                         End If
                     ElseIf Mid(tjf, 1, 1) = "Y" Then
-                        sh2 = CInt(Mid(tjf, 2, 1))
+                        sh2 = CInt(Val(Mid(tjf, 2)))
                         If sh2 <= 1 Or sh2 > Flo_Bun_y + 1 Then
                             smsg = "<" & tjf & ">には梁は配置できません。処理中止"
                         End If
                     Else
                         smsg = "<" & tjf & ">指定された ﾛｰｶﾙ軸名が不正です。処理中止"
+                    End If
+                    Dim kmax As Integer
+                    If Mid(tif, 1, 1) = "X" Then kmax = Flo_Bun_y + 1 Else kmax = Flo_Bun_x + 1
+                    If Val(Mid(tik, 2)) < 1 Or Val(Mid(tik, 2)) > kmax Or Val(Mid(tjk, 2)) < 1 Or Val(Mid(tjk, 2)) > kmax Then
+                        smsg = "<" & tik & "-" & tjk & ">には梁は配置できません。処理中止"
                     End If
 
                     ' An invalid axis skips only this sub-beam row. smsg keeps the last message

@@ -1924,7 +1924,7 @@ Error01:
                 ' Here xxd needs In_barKei > 0 and becomes a product: 25d with In_barKei 19 gives
                 ' 25*0.019. With In_barKei 0 the token stays and, since it holds a letter, is
                 ' rejected below.
-                If KatuaBarKei > 0 And In_barKei > 0 Then
+                If KatuaBarKei > 0 And In_barKei > 0 AndAlso IsNumeric(Mid(Youso(i), 1, KatuaBarKei - 1)) Then
                     tmp_txt = Mid(Youso(i), 1, KatuaBarKei - 1)
                     Youso(i) = tmp_txt & "*" & In_barKei / 1000
                 End If
@@ -2440,6 +2440,11 @@ Error01:
                         End If
                     Next
 
+                    If division_position < 2 Then                       '@の相手値が１番目
+                        err_mes = "<ｴﾗｰ:＠で割られる対象数値が特定できません：計算ﾙｰﾁﾝ>"
+                        Exit Sub
+                    End If
+
                     ' The count rule is the same as in Calculation_Line2: 3700 @200 gives 20.
                     If div_num > 0 Then '割る数が０でない
 
@@ -2581,7 +2586,7 @@ Error01:
                     If Len(Trim(Youso(i))) > 0 Then
                         '定着関連はSteelbar_teicyakuで
                         bar_kei_pos = InStr(1, Youso(i), "d")          'Youso(i)に"d"があれば
-                        If bar_kei_pos > 1 Then
+                        If bar_kei_pos > 1 AndAlso IsNumeric(Mid(Youso(i), 1, bar_kei_pos - 1)) Then
                             bar_kei_out = Val(Mid(Youso(i), 1, bar_kei_pos - 1))
                             If bar_kei_out <= 0 Then
                                 err_mes = ("xxd の計算において、鉄筋径が取得できません--> " & Youso(i) & " ")
@@ -3159,13 +3164,13 @@ Error01:
         If InStr(1, In_keta, "切上") > 0 Then                               '切上
             tmp_keta = 0
             StrTemp = Mid(In_keta, InStr(1, In_keta, "切上") + 2)
-            ' No digits after the keyword means 2 places, and 切上 is capped at 5 places. A negative
+            ' No digits after the keyword means 2 places, and 切上 is capped at 6 places. A negative
             ' count matches no case and leaves Out_suu as passed in. 切捨3 gives three places,
             ' "0.000".
             If Len(Trim(StrTemp)) <= 0 Then
                 tmp_keta = 2
-            ElseIf Val(StrTemp) > 5 Then
-                tmp_keta = 5
+            ElseIf Val(StrTemp) > 6 Then
+                tmp_keta = 6
             Else
                 tmp_keta = Val(StrTemp)
             End If

@@ -224,8 +224,8 @@ Module Module_Sharing_Condition
 #End Region
 #Region "< ｽﾗﾌﾞ条件 定義宣言 >"
     ''' <summary>
-    ''' The slab variants _slb, _can and _f_s come from columns 2 to 4 of one ｽﾗﾌﾞ条件 row; any later
-    ''' 梁条件 row resets most of them.
+    ''' The slab variants _slb, _can and _f_s come from columns 2 to 4 of one ｽﾗﾌﾞ条件 row; 梁条件
+    ''' rows read before any ｽﾗﾌﾞ条件 row reset most of them to their defaults.
     ''' </summary>
     Public Sj_tei_up_slb As String           '主筋定着長（上端）
     Public Sj_tei_up_can As String
@@ -489,6 +489,7 @@ Module Module_Sharing_Condition
         '''' IOパス名セット
         Dim In_Filename As String
         In_Filename = Data_Dir & "\Rc_Condition.dat"
+        Dim slb_read As Boolean = False
 
         ''''  入力換算ファイルの有無確認
         If Len(Dir(In_Filename, vbNormal)) <= 0 Then Exit Sub '？ファイルがない時
@@ -621,20 +622,23 @@ Module Module_Sharing_Condition
                         Case "●床付け" : Gj_tok_gir = l_data(2) : Gj_tok_can = l_data(3) : Gj_tok_cbe = l_data(4)
                     End Select
                     'スラブ条件　####################################
-                    Sj_tei_up_slb = "L2" : Sj_tei_up_can = "L2" : Sj_tei_up_f_s = "L2"
-                    ' Every 梁条件 row, whatever its key, puts the slab settings on this line, the
-                    ' line above and the lines below back to their defaults. A ｽﾗﾌﾞ条件 row
-                    ' therefore only takes effect if it comes after the last 梁条件 row in the file.
-                    ' Sj_tok, Sj_kuu and Sj_bar are not reset here.
-                    Sj_sig_up_slb = "Lb" : Sj_sig_up_can = "Lb" : Sj_sig_up_f_s = "Lb"
-                    Sj_tel_up_slb = "8d" : Sj_tel_up_can = "8d" : Sj_tel_up_f_s = "8d"
-                    Sj_tei_dn_slb = "L3" : Sj_tei_dn_can = "L3" : Sj_tei_dn_f_s = "L2"
-                    Sj_sig_dn_f_s = "1/1"
-                    Sj_tel_dn_f_s = "L2"
-                    Sj_jtl_slb = "L1" : Sj_jtl_can = "L1" : Sj_jtl_f_s = "L1"
-                    Sj_uke_slb = "D13" : Sj_uke_can = "D13" : Sj_uke_f_s = "D16" : Sj_uke_can2 = "D16"
+                    If Not slb_read Then
+                        Sj_tei_up_slb = "L2" : Sj_tei_up_can = "L2" : Sj_tei_up_f_s = "L2"
+                        ' Until a ｽﾗﾌﾞ条件 row has been read, every 梁条件 row, whatever its key, puts
+                        ' the slab settings on this line, the line above and the lines below back to
+                        ' their defaults. Slab values already read from the file are kept.
+                        ' Sj_tok, Sj_kuu and Sj_bar are not reset here.
+                        Sj_sig_up_slb = "Lb" : Sj_sig_up_can = "Lb" : Sj_sig_up_f_s = "Lb"
+                        Sj_tel_up_slb = "8d" : Sj_tel_up_can = "8d" : Sj_tel_up_f_s = "8d"
+                        Sj_tei_dn_slb = "L3" : Sj_tei_dn_can = "L3" : Sj_tei_dn_f_s = "L2"
+                        Sj_sig_dn_f_s = "1/1"
+                        Sj_tel_dn_f_s = "L2"
+                        Sj_jtl_slb = "L1" : Sj_jtl_can = "L1" : Sj_jtl_f_s = "L1"
+                        Sj_uke_slb = "D13" : Sj_uke_can = "D13" : Sj_uke_f_s = "D16" : Sj_uke_can2 = "D16"
+                    End If
 
                 ElseIf d1 = "ｽﾗﾌﾞ条件" Then
+                    slb_read = True
                     Select Case d2
                         ' Columns 2, 3 and 4 fill the _slb, _can and _f_s variants of each slab
                         ' setting.

@@ -150,7 +150,7 @@ Module Module_Sharing_DB_Position
     End Structure
 
     ''' <summary>
-    ''' Small beam record. The file has hh before bb, and lv and chk are converted without Val.
+    ''' Small beam record. The file has hh before bb; lv goes through Val and an empty chk gives False.
     ''' </summary>
     Public Structure Gmas_Pos_Db_Lst
         Public fug, kai As String
@@ -273,6 +273,7 @@ Module Module_Sharing_DB_Position
         Dim wr As String = ""
         Dim strm_path As String
         Dim cnt As Integer
+        Try
 
         '=====通り芯データベースのデータ取得======================================================================================
         Grd_Db_Count = ((rc_vol_X_n + 1) * (rc_vol_Y_n + 1) * (rc_vol_Z_n + 1)) * 2
@@ -323,12 +324,13 @@ Module Module_Sharing_DB_Position
                 div = 0
 
                 Do While Not EOF(201)
-                    ' Every line in this pass takes the next slot, blank or not. c is ReDim'd
+                    ' Every non-blank line in this pass takes the next slot. c is ReDim'd
                     ' first so the previous row's values are discarded before this line is parsed.
                     wr = LineInput(201) : ReDim c(member_data_max)
 
                     Line_Analysis_IO(Trim(wr), c, member_data_max)
 
+                    If Len(Trim(wr)) = 0 Then Continue Do
                     With Grd_Pos_Db(div)
                         ' .no is a String but receives Val's number, so it holds that number's
                         ' text; "007" is stored as "7".
@@ -383,6 +385,7 @@ Module Module_Sharing_DB_Position
 
                     Line_Analysis_IO(Trim(wr), c, member_data_max)
 
+                    If Len(Trim(wr)) = 0 Then Continue Do
                     With Col_Pos_Db(div)
 
                         .fug = c(0)
@@ -567,6 +570,7 @@ Module Module_Sharing_DB_Position
 
                     Line_Analysis_IO(Trim(wr), c, member_data_max)
 
+                    If Len(Trim(wr)) = 0 Then Continue Do
                     With Col_Pos_sDb(div)
 
                         .fug = c(0)
@@ -722,6 +726,7 @@ Module Module_Sharing_DB_Position
 
                     Line_Analysis_IO(Trim(wr), c, member_data_max)
 
+                    If Len(Trim(wr)) = 0 Then Continue Do
                     With Gir_Pos_Db(div)
 
                         .fug = c(0)
@@ -930,6 +935,7 @@ Module Module_Sharing_DB_Position
 
                     Line_Analysis_IO(Trim(wr), c, member_data_max)
 
+                    If Len(Trim(wr)) = 0 Then Continue Do
                     With Gir_Pos_sDb(div)
 
                         .fug = c(0)
@@ -1022,6 +1028,7 @@ Module Module_Sharing_DB_Position
 
                     Line_Analysis_IO(Trim(wr), c, member_data_max)
 
+                    If Len(Trim(wr)) = 0 Then Continue Do
                     With Fnd_Pos_Db(div)
                         .fug = c(0)
                         .kai = c(1)
@@ -1078,6 +1085,7 @@ Module Module_Sharing_DB_Position
                     wr = LineInput(201)
                     ReDim c(member_data_max)
                     Line_Analysis_IO(Trim(wr), c, member_data_max)
+                    If Len(Trim(wr)) = 0 Then Continue Do
                     With Flo_Pos_Db(div)
                         .fug = CStr(c(0))
                         .kai = CStr(c(1))
@@ -1140,6 +1148,7 @@ Module Module_Sharing_DB_Position
                     wr = LineInput(201)
                     ReDim c(member_data_max)
                     Line_Analysis_IO(Trim(wr), c, member_data_max)
+                    If Len(Trim(wr)) = 0 Then Continue Do
                     With Flo_Pos_sDb(div)
                         .fug = CStr(c(0))
                         .kai = CStr(c(1))
@@ -1204,6 +1213,7 @@ Module Module_Sharing_DB_Position
                     wr = LineInput(201)
                     ReDim c(member_data_max)
                     Line_Analysis_IO(Trim(wr), c, member_data_max)
+                    If Len(Trim(wr)) = 0 Then Continue Do
                     With Wal_Pos_Db(div)
                         .fug = CStr(c(0))
                         .kai = CStr(c(1))
@@ -1270,6 +1280,7 @@ Module Module_Sharing_DB_Position
                     ReDim c(member_data_max)
                     Line_Analysis_IO(Trim(wr), c, member_data_max)
 
+                    If Len(Trim(wr)) = 0 Then Continue Do
                     With Gmas_Pos_Db(div)
                         .fug = CStr(c(0))
                         .kai = CStr(c(1))
@@ -1281,20 +1292,23 @@ Module Module_Sharing_DB_Position
                         .jz = Val(c(7))
                         .sx = Val(c(8))
                         .ll = Val(c(9))
-                        ' lv and chk take c directly instead of going through Val, so they rely on
-                        ' implicit conversion. Text that is not a number (lv), or cannot convert
-                        ' to Boolean (chk), throws InvalidCastException where Val would give 0.
-                        .lv = c(10)
+                        ' lv goes through Val like the other numbers. chk relies on implicit
+                        ' conversion: an empty field gives False, and other text that cannot
+                        ' convert to Boolean throws InvalidCastException.
+                        .lv = Val(c(10))
                         ' hh is read before bb, the reverse of their declaration order.
                         .hh = Val(c(11))
                         .bb = Val(c(12))
-                        .chk = c(13)
+                        .chk = Len(Trim(CStr(c(13)))) > 0 AndAlso CBool(c(13))
                     End With
                     div = div + 1
                 Loop
                 FileClose(201)
             End If
         End If
+        Finally
+            FileClose(201)
+        End Try
 
     End Sub
 

@@ -121,7 +121,7 @@ Module Module_Sharing_Draw
                 y2 = y
             End If
             If pos_y = "Center" Then
-                x2 = x - mh / 2
+                x2 = x + mh / 2
             ElseIf pos_y = "Top" Then
                 x2 = x + mh
             Else
@@ -138,7 +138,7 @@ Module Module_Sharing_Draw
             If pos_y = "Center" Then
                 x2 = x - mh / 2
             ElseIf pos_y = "Top" Then
-                x2 = x + mh
+                x2 = x - mh
             Else
                 x2 = x
             End If
@@ -187,10 +187,10 @@ Module Module_Sharing_Draw
         Dim col As String = "赤"
         Dim typ As String = "破線"
         ' Margins are taken in paper millimetres first and scaled afterwards, so the scaling loop
-        ' must follow the assignments. Example: A3 gives w = 420 - 35 = 385 and h = 297 - 15 =
-        ' 282.
+        ' must follow the assignments. Example: A3 gives w = 420 - 35 = 385 and h = 297 - 30 =
+        ' 267.
         Dim w As Double = Draw_yousi_x - Draw_yo_left - Draw_yo_right
-        Dim h As Double = Draw_yousi_y - Draw_yo_top
+        Dim h As Double = Draw_yousi_y - Draw_yo_top - Draw_yo_down
         zp(0) = Draw_yo_left '左上x
         zp(1) = Draw_yo_down '左上y
         zp(2) = w

@@ -10,6 +10,7 @@ Module Module_Sharing_Dxf
         ' OpenMode.Output creates the file or empties an existing one. Every writer in this module
         ' prints to number 110, so it has to stay open from the header until the footer.
         FileOpen(110, Draw_Dxf_name, OpenMode.Output)
+        Try
         ' Only the exact value "JWC" takes the JW header; every other value, "JWW" included, takes
         ' the JWW2 header. The header has to be written before the loop because it ends by opening
         ' the ENTITIES section that the loop writes into.
@@ -148,15 +149,17 @@ Module Module_Sharing_Dxf
                     Call Out_DXF_Point(deta(0), deta(1))
             End Select
         Loop
-        ' Only JWC and JWW get the closing ENDSEC and EOF, and both use the JWC footer. That
+        ' Every type gets the closing ENDSEC and EOF, and all use the JWC footer. That
         ' footer also closes file 110, before the FileClose(110) below runs.
         If Dxf_typ = "JWC" Then
             Call Out_DXF_EOF_JWC()
-        ElseIf Dxf_typ = "JWW" Then
+        Else
             Call Out_DXF_EOF_JWC()
         End If
+        Finally
         FileClose(51)
         FileClose(110)
+        End Try
     End Sub
     ''' <summary>
     ''' DXFデータの出力JWC系
@@ -198,8 +201,8 @@ Module Module_Sharing_Dxf
     ''' 線分
     ''' </summary>
     Private Sub Out_DXF_Line(ByRef sx As Double, ByRef sy As Double, ByRef ex As Double, ByRef ey As Double)
-        ' A segment whose end point is exactly (0, 0) writes no coordinates after its header.
-        If ex = 0 And ey = 0 Then Exit Sub
+        ' A segment whose start and end points are both exactly (0, 0) writes no coordinates after its header.
+        If sx = 0 And sy = 0 And ex = 0 And ey = 0 Then Exit Sub
         PrintLine(110, " 10")
         PrintLine(110, Trim(sx))
         PrintLine(110, " 20")

@@ -38,6 +38,7 @@ Module Module_Sharing_Ele_Bpl
         If Len(Dir(In_path, FileAttribute.Normal)) > 0 Then
             If FileLen(In_path) > 0 Then
                 FileOpen(1, In_path, OpenMode.Input)
+                Try
                 Dim Io_buf As String
                 Dim Fnam As String = ""
                 Dim Inam As String = ""
@@ -50,7 +51,7 @@ Module Module_Sharing_Ele_Bpl
                             ' A line holding 部材符号 starts that mark's file. OpenMode.Output
                             ' overwrites any file of the same name left by an earlier run.
                             If InStr(1, Io_buf, "部材符号") <> 0 Then
-                                If Fnam.Length > 0 And Fnam <> Inam Then
+                                If Fnam.Length > 0 Then
                                     FileClose(11)
                                 End If
                                 Fnam = Inam
@@ -67,9 +68,11 @@ Module Module_Sharing_Ele_Bpl
                         End If
                     End If
                 Loop
+                Finally
                 ' Closes the file of the last mark, since no later header will close it.
                 FileClose(11)
                 FileClose(1)
+                End Try
             End If
         End If
     End Sub

@@ -174,6 +174,7 @@ Module Module_Sharing_Ele_Fnd
                 ' File number 11 is also used by Fnd_Ele_Put, so the two must not run while the
                 ' other holds it open.
                 FileOpen(11, In_path, OpenMode.Input)
+                Try
                 Do Until EOF(11)
                     buf = LineInput(11)
 
@@ -190,7 +191,7 @@ Module Module_Sharing_Ele_Fnd
                             ' A line with the "部材符号" tag starts a member. Lines before the first
                             ' such header never match Fug, which is still "", so they are skipped.
                             If InStr(1, buf, "部材符号", CompareMethod.Binary) Then
-                                If Fug.Length > 0 And Fug <> fug_ Then
+                                If Fug.Length > 0 Then
                                     FileClose(201)
                                 End If
 
@@ -213,9 +214,11 @@ Module Module_Sharing_Ele_Fnd
                     End If
 
                 Loop
+                Finally
                 ' Closes the last member's file, which stays open after the final header.
                 FileClose(201)
                 FileClose(11)
+                End Try
             End If
         End If
     End Sub

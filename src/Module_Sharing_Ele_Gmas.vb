@@ -129,6 +129,7 @@ Module Module_Sharing_Ele_Gmas
 
         '一般的な梁リスト分解
         FileOpen(1, In_path, OpenMode.Input)
+        Try
         temp = ""
         Do While EOF(1) = False
             test = LineInput(1)
@@ -143,7 +144,7 @@ Module Module_Sharing_Ele_Gmas
             Else '該当部分の先頭を見つけた場合名称の検査を行う
                 ' A "部材符号" line starts a new member. The previous member's file is closed before
                 ' channel 11 is reopened for the next name.
-                If temp.Length > 0 And temp <> temp_bfu Then
+                If temp.Length > 0 Then
                     FileClose(11)
                 End If
                 temp = temp_bfu
@@ -154,8 +155,10 @@ Module Module_Sharing_Ele_Gmas
 
             End If
         Loop
+        Finally
         FileClose(11)
         FileClose(1)
+        End Try
 
 
     End Sub

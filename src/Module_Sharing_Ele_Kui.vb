@@ -80,6 +80,7 @@ Module Module_Sharing_Ele_Kui
         If Len(Dir(In_path, vbNormal)) > 0 Then
             If FileLen(In_path) > 0 Then
                 FileOpen(11, In_path, OpenMode.Input)
+                Try
                 In_Code = ""
                 Wk_Bfu1 = ""
 
@@ -93,7 +94,7 @@ Module Module_Sharing_Ele_Kui
 
                         If Len(Trim(In_Code)) > 0 Then
                             If InStr(1, Wk_Buf, "部材符号") <> 0 Then
-                                If Wk_Bfu1.Length > 0 And Wk_Bfu1 <> In_Code Then
+                                If Wk_Bfu1.Length > 0 Then
                                     ' OpenしているFileを閉じる
                                     FileClose(101)
                                 End If
@@ -111,8 +112,10 @@ Module Module_Sharing_Ele_Kui
                         End If
                     End If
                 Loop
+                Finally
                 FileClose(101)
                 FileClose(11)
+                End Try
             End If
         End If
     End Sub

@@ -130,6 +130,7 @@ Module Module_Sharing_Ele_Slb
         If Len(Dir$(In_path)) > 0 Then
             If FileLen(In_path) > 0 Then
                 FileOpen(1, In_path, OpenMode.Input)
+                Try
                 While Not EOF(1)                           ' EOF(end of file)
                     stn = LineInput(1)
                     If InStr(1, stn, Ele_k, vbBinaryCompare) Then
@@ -145,7 +146,7 @@ Module Module_Sharing_Ele_Slb
                                 ' Lines whose prefix differs from the member last opened are
                                 ' dropped. This includes any lines before the first marker, since
                                 ' idn is still empty then.
-                                If idn.Length > 0 And idn <> dbl Then
+                                If idn.Length > 0 Then
                                     FileClose(201)
                                 End If
                                 idn = dbl
@@ -160,8 +161,10 @@ Module Module_Sharing_Ele_Slb
                         End If
                     End If
                 End While
+                Finally
                 FileClose(201)
                 FileClose(1)
+                End Try
             End If
         End If
 

@@ -132,6 +132,7 @@ Module Module_Sharing_Ele_Wal
             If (FileLen(In_path) > 0) Then
 
                 FileOpen(1, In_path, OpenMode.Input)
+                Try
                 nm = ""
                 Do While Not EOF(1)                          ' Check for the end of file.
                     str = LineInput(1)
@@ -143,7 +144,7 @@ Module Module_Sharing_Ele_Wal
                             ' file is closed and a new one opened for output, replacing any
                             ' earlier file with that name.
                             If InStr(1, str, "部材符号") Then
-                                If nm.Length > 0 And nm <> strTmp Then
+                                If nm.Length > 0 Then
                                     FileClose(11)
                                 End If
                                 nm = strTmp
@@ -166,9 +167,11 @@ Module Module_Sharing_Ele_Wal
 
                 Loop
 
+                Finally
                 ' Closes the last member's file, which no later header closed.
                 FileClose(11)
                 FileClose(1)
+                End Try
             End If
 
         End If

@@ -361,18 +361,21 @@ Module Module_Sharing_Element_Add
         If Len(Dir(path, FileAttribute.Normal)) > 0 Then
             If FileLen(path) > 0 Then
                 FileOpen(1, path, OpenMode.Input)
+                Try
                 Do While Not EOF(1)
                     buf = LineInput(1)
                     ' Each line is split at the first Ele_k into a key and a value. Any key
                     ' other than these two is ignored.
-                    Select Case Mid(buf, 1, InStr(1, buf, Ele_k) - 1)
+                    Select Case Mid(buf, 1, Math.Max(InStr(1, buf, Ele_k) - 1, 0))
                         Case "対象GL層名"
                             SGL_nam = Mid(buf, InStr(1, buf, Ele_k) + 1)
                         Case "設計GLﾚﾍﾞﾙ"
                             SGL_lvl = Val(Mid(buf, InStr(1, buf, Ele_k) + 1))
                     End Select
                 Loop
+                Finally
                 FileClose(1)
+                End Try
             End If
         End If
 

@@ -110,6 +110,7 @@ Module Module_Sharing_Flo
         If Len(Dir(In_path)) > 0 AndAlso FileLen(In_path) > 0 Then
 
             FileOpen(1, In_path, OpenMode.Input)
+            Try
 
             Dim tmp_line_data As String
 
@@ -126,7 +127,7 @@ Module Module_Sharing_Flo
                         If InStr(1, tmp_line_data, "部材符号") <> 0 Then
                             ' Closes the previous member's file before output number 11 is reused
                             ' for the next member.
-                            If ck_ele.Length > 0 And ck_ele <> tmp_ele Then
+                            If ck_ele.Length > 0 Then
                                 FileClose(11)
                             End If
                             ck_ele = tmp_ele
@@ -148,10 +149,12 @@ Module Module_Sharing_Flo
                 End If
             Loop
 
+            Finally
             ' Closes the file of the last member, which no code change closed inside the loop.
             FileClose(11)
 
             FileClose(1)
+            End Try
 
         End If
 
@@ -175,6 +178,7 @@ Module Module_Sharing_Flo
                     Dim Line_Maxln As Short = 30
 
                     FileOpen(11, In_path, OpenMode.Input)
+                    Try
 
                     Dim Line_data() As Object
                     ReDim Line_data(Line_Maxln)
@@ -317,7 +321,9 @@ Module Module_Sharing_Flo
                         End Select
                     Loop
 
+                    Finally
                     FileClose(11)
+                    End Try
 
                 End If
 

@@ -50,7 +50,7 @@ Module Module_Sharing_Material_Add
                         Satu = Math.Round(Latu * Val(kyo(6)), 2)
                         Ssen = Math.Round(Lsen * Val(kyo(7)), 2)
                         Sfup = Math.Round(Lfup * Val(kyo(8)), 2)
-                        Sfel = Math.Round(Lfel * Val(kyo(8)), 2)
+                        Sfel = Math.Round(Lfel * Val(kyo(9)), 2)
                         Exit Do
                     End If
                 Loop
@@ -235,11 +235,14 @@ Module Module_Sharing_Material_Add
             End If
         End If
 
-        ' These built-in bands are used when the file is missing or zero-length. steelBar_te_gn
-        ' stays 6 with only rows 0–5 filled, and row 6 matches no positive strength. An empty cell
+        ' These built-in bands are used when the file yields no non-blank line. steelBar_te_gn
+        ' is 6 with only rows 0–5 filled, and row 6 matches no positive strength. An empty cell
         ' means the grade has no value in that band: it becomes "d" in Calc_Bar_Length and yields
         ' a length of zero.
         If Not FR Then
+
+            steelBar_te_gn = 6
+            ReDim steelBar_te(steelBar_te_rn, steelBar_te_gn)
 
             igyo = 0
             steelBar_te(0, igyo) = "18"
@@ -467,6 +470,8 @@ Module Module_Sharing_Material_Add
         End If
 
         If Not FR Then
+            steelBar_fu_gn = 10
+            ReDim steelBar_fu(steelBar_fu_rn, steelBar_fu_gn)
             igyo = 0
             ' Column 0 holds the bar name that Set_Bar_Fuk matches. Columns 1–3 hold the 180°
             ' factor D for SD295, SD345 and SD390. Columns 4–7 hold the 90° factor for SD295,
@@ -1235,8 +1240,8 @@ Module Module_Sharing_Material_Add
                             Bolt_M12 = CStr(kyo(11))
                             Bolt_M16 = CStr(kyo(12))
                             Bolt_M20 = CStr(kyo(13))
-                            Bolt_M22 = CStr(kyo(15))
-                            Bolt_M24 = CStr(kyo(16))
+                            Bolt_M22 = CStr(kyo(14))
+                            Bolt_M24 = CStr(kyo(15))
 
                         Case "めっきボルト材質"
                             Bolt_def_mekki = CStr(kyo(1))
@@ -1287,7 +1292,7 @@ Module Module_Sharing_Material_Add
     ''' copy is first replaced from the master folder. Steel_Zai_n ends as an upper bound, so 0
     ''' means either one row or none.
     ''' </summary>
-    Sub Get_Steel_Zsyu_Add(ret_String As String)
+    Sub Get_Steel_Zsyu_Add(ByRef ret_String As String)
 
         Steel_Zai_n = 0
         ReDim Steel_Zai_nam(Steel_Zai_n)

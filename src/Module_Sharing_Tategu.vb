@@ -86,9 +86,9 @@ Module Module_Sharing_Tategu
                     str_l = LineInput(1)
                     ReDim strary_l(i)
                     Line_Analysis_IO(str_l, strary_l, i)
-                    ' This counts every line with a symbol, whatever its member, so Tategu_n can
-                    ' exceed the number of entries filled below and the unfilled slots stay
-                    ' Nothing.
+                    ' This counts every line with a symbol, whatever its member, so the arrays can
+                    ' be larger than the number of entries filled below; Tategu_n is set to the
+                    ' last filled index after the fill pass.
                     If Len(Trim(strary_l(0))) > 0 Then Tategu_n = Tategu_n + 1
                 Loop
                 '==================================
@@ -138,10 +138,11 @@ Module Module_Sharing_Tategu
                             Tategu_a(ln) = Trim(strary_l(14))
                             Tategu_l(ln) = Trim(strary_l(16))
                             Tategu_w(ln) = Trim(strary_l(17))
-                            ' ln counts matched entries only and is not kept after the loop.
+                            ' ln counts matched entries only; Tategu_n is set from it after the loop.
                             ln = ln + 1
                         End If
                     Loop
+                    Tategu_n = ln - 1
 
                 End If
                 FileClose(1)

@@ -114,8 +114,10 @@ Module Module_Sharing_Zairyou
         Dim out_line() As Object
         Dim co_flg As Integer
 
-        If Len(Trim(In_master)) < 0 Then Exit Sub
-        If Len(Trim(In_menber)) < 0 Then Exit Sub
+        If Len(Trim(In_master)) = 0 Or Len(Trim(In_menber)) = 0 Then
+            tan_wei = 0.0#
+            Exit Sub
+        End If
 
         Master_file = ""
         For i = 0 To mas_koz_n

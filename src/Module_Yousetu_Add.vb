@@ -707,7 +707,7 @@ Module Module_Yousetu_Add
                 a = 6.0
             End If
 
-            D2 = D0 + a / Math.Cos(Rad0) + (t - a - 1.0) * Math.Tan(Rad0)
+            D2 = D0 + a / Math.Cos(Rad0) + (t - a - 2.0) * Math.Tan(Rad0)
             D1 = D2
             A1 = D0 * t
             A2 = D1 * T1 / 2.0

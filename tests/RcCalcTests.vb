@@ -304,4 +304,17 @@ Public Class RcCalcTests
         Assert.Contains("鉄筋異形鉄筋SD345D22一連0.00個別55.52手拾0.00計55.52m0.169t", t)
         Assert.DoesNotContain("ＲＣ集計ﾏｽﾀｰに無い項目", c.Err)
     End Sub
+
+    <Fact>
+    Public Sub J39_Foundation_over_two_storeys_files_the_same_GL_quantity_under_each_storey()
+        ' F1 counted in 1F(基礎) and 1F, bottom -300; 設計GL ±0, 現況GL +100, so 0.4 of its 0.5 lies below GL.
+        Dim inp = {"F1|区分番号|F1|F1|基礎|1F(基礎)|1F|1|", "F1|基礎配置|F1|-300|", "F1|柱配置|C1||", "F1|梁配置||||||||||||||||"}
+        Dim r = Run(New Dictionary(Of String, String()) From {{"rc_vol_gl.dat", {"対象GL層名|1F", "設計GLﾚﾍﾞﾙ|0", "現況GLﾚﾍﾞﾙ|100"}},
+            {"RC個別基礎_Input.dat", inp}}).Rec
+        ' In each storey the body 2.0*2.0*0.4 = 1.60 and the 捨ｺﾝ (condition defaults) 2.2*2.2*0.05 = 0.24.
+        For Each sou In {"1F(基礎)", "1F"}
+            Assert.Equal(1.84, Sum(r.Where(Function(l) l.Split("|"c)(0) = sou).ToArray(), "土工|GL下数量||ｺﾝｸﾘｰﾄ"), 2)
+        Next
+    End Sub
+
 End Class

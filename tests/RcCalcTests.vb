@@ -317,4 +317,20 @@ Public Class RcCalcTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub J39_Foundation_on_fill_and_a_haunched_one_partly_below_GL()
+        ' F1 bottom +300 on 捨ｺﾝ 50 and 砕石 100; F2 bottom -600 with a 300 haunch (800 over 500) on
+        ' the 600 column C1; 設計GL and 現況GL ±0.
+        Dim lst = Sample("Fnd_Ele_Lst.dat").Concat({"F1|地業||50|100||", "F2|部材符号||F2", "F2|タイプ|直接基礎|四角|",
+            "F2|基礎形状|2000|2000|800|500|0||"}).ToArray()
+        Dim inp = {"F1|区分番号|F1|F1|基礎|1F(基礎)|1F(基礎)|1|", "F1|基礎配置|F1|300|", "F1|柱配置|C1||", "F1|梁配置||||||||||||||||",
+            "F2|区分番号|F2|F2|基礎|1F(基礎)|1F(基礎)|1|", "F2|基礎配置|F2|-600|", "F2|柱配置|C1||", "F2|梁配置||||||||||||||||"}
+        Dim r = Run(New Dictionary(Of String, String()) From {{"rc_vol_gl.dat", {"対象GL層名|1F", "設計GLﾚﾍﾞﾙ|0", "現況GLﾚﾍﾞﾙ|0"}},
+            {"Fnd_Ele_Lst.dat", lst}, {"RC個別基礎_Input.dat", inp}}).Rec
+        ' Fill from GL up to the gravel bottom: 2.0*2.0*(0.3-0.05-0.1).
+        Assert.Equal(0.6, Sum(r, "土工|盛土||総量"), 2)
+        ' F2 body 2.0*2.0*0.5 = 2.00; haunch 0.3/6*((2*2.0+0.6)*2.0+(2*0.6+2.0)*0.6) = 0.56, its lower 0.1 of 0.3
+        ' below GL: 0.19; 捨ｺﾝ (condition defaults) 2.2*2.2*0.05 = 0.24.
+        Assert.Equal(2.43, Sum(r, "土工|GL下数量||ｺﾝｸﾘｰﾄ"), 2)
+    End Sub
 End Class

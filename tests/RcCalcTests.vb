@@ -333,4 +333,12 @@ Public Class RcCalcTests
         ' below GL: 0.19; 捨ｺﾝ (condition defaults) 2.2*2.2*0.05 = 0.24.
         Assert.Equal(2.43, Sum(r, "土工|GL下数量||ｺﾝｸﾘｰﾄ"), 2)
     End Sub
+
+    <Fact>
+    Public Sub J39_Three_pile_footing_of_plain_outline_takes_its_side_formwork()
+        ' F1 as a 杭基礎 六角 on 3 piles: no 三角 or 直角 corner is cut, so it stays 2.0 x 2.0.
+        Dim lst = Sample("Fnd_Ele_Lst.dat").Select(Function(l) If(l.StartsWith("F1|タイプ|"), "F1|タイプ|杭基礎|六角|", l)).Concat({"F1|杭形状|3|"}).ToArray()
+        Dim r = Run(New Dictionary(Of String, String()) From {{"Fnd_Ele_Lst.dat", lst}, {"RC個別基礎_Input.dat", Fnd}}).Rec
+        Assert.Equal(4.0, Sum(r, "型枠|普通型枠||基礎部"))                 ' (2.0+2.0)*2*0.5
+    End Sub
 End Class

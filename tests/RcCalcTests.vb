@@ -341,4 +341,14 @@ Public Class RcCalcTests
         Dim r = Run(New Dictionary(Of String, String()) From {{"Fnd_Ele_Lst.dat", lst}, {"RC個別基礎_Input.dat", Fnd}}).Rec
         Assert.Equal(4.0, Sum(r, "型枠|普通型枠||基礎部"))                 ' (2.0+2.0)*2*0.5
     End Sub
+
+    <Fact>
+    Public Sub J43_Y_wall_between_round_columns_takes_their_diameter_off_its_span()
+        ' C1 with RC柱背 0: a round column of diameter 600 at each end of a Y wall on the 6000 span.
+        Dim lst = Sample("Col_Ele_Lst.dat").Select(Function(l) If(l.StartsWith("C1|RC柱背|"), "C1|RC柱背|0|", l)).ToArray()
+        Dim inp = {"W1|区分番号|W1|W1|1F壁|1F|1F|1|", "W1|壁配置|基本ｽﾊﾟﾝ直接入力|Y|Y1|6000|Y2|3000|0|0|0|0",
+            "W1|ｉ端柱配置|C1||0|600|", "W1|ｊ端柱配置|C1||0|600|", "W1|上部梁配置|G1|0|700|", "W1|下部梁配置|||"}
+        Dim r = Run(New Dictionary(Of String, String()) From {{"Col_Ele_Lst.dat", lst}, {"RC個別壁_Input.dat", inp}}).Rec
+        Assert.Equal(1.86, Sum(r, "コンクリート|普通||Fc21"), 2)          ' 0.15*(6.0-0.6)*(3.0-0.7)
+    End Sub
 End Class

@@ -331,13 +331,13 @@ Partial Public Class Form_Flo_Ele
                     Dim wkdata As Integer
                     ' The letter of the first name sets the direction; for both letters, only
                     ' numbers 2 through the division count plus 1 pass this check.
-                    wkdata = Val(Mid(Name_X1, 2, 1))
+                    wkdata = Val(Mid(Name_X1, 2))
                     If wkdata <= 1 Or wkdata > bunx + 1 Then
                         smsg = "<" & Name_X1 & ">には梁は配置できません。処理中止"
                     End If
                 ElseIf Mid(Name_X1, 1, 1) = "Y" Then
                     Dim wkdata As Integer
-                    wkdata = Val(Mid(Name_X1, 2, 1))
+                    wkdata = Val(Mid(Name_X1, 2))
                     If wkdata <= 1 Or wkdata > buny + 1 Then
                         smsg = "<" & Name_X1 & ">には梁は配置できません。処理中止"
                     End If
@@ -349,13 +349,13 @@ Partial Public Class Form_Flo_Ele
                     smsg = "<" & Name_X2 & ">指定された ﾛｰｶﾙ軸名が不正です。処理中止"
                 ElseIf Mid(Name_X2, 1, 1) = "X" Then
                     Dim wkdata As Integer
-                    wkdata = Val(Mid(Name_X2, 2, 1))
+                    wkdata = Val(Mid(Name_X2, 2))
                     If wkdata <= 1 Or wkdata > bunx + 1 Then
                         smsg = "<" & Name_X2 & ">には梁は配置できません。処理中止"
                     End If
                 ElseIf Mid(Name_X2, 1, 1) = "Y" Then
                     Dim wkdata As Integer
-                    wkdata = Val(Mid(Name_X2, 2, 1))
+                    wkdata = Val(Mid(Name_X2, 2))
                     If wkdata <= 1 Or wkdata > buny + 1 Then
                         smsg = "<" & Name_X2 & ">には梁は配置できません。処理中止"
                     End If

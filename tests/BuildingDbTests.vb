@@ -177,4 +177,39 @@ Public Class BuildingDbTests
         Assert.Equal({"FG", "1F", "2F", "RF"}, rc_vol_Z_nam)
         Assert.Equal({3500.0, 3500.0, 0.0}, rc_vol_Z_spn)
     End Sub
+
+    <Fact>
+    Public Sub Rc_Ichiren_takes_the_sub_beam_on_line_X10_of_a_floor_of_ten_divisions()
+        Dim t = Project()
+        File.WriteAllLines(Path.Combine(Data_Dir, "Flo_Ele_Lst.dat"), {"FL1|部材符号|FL1", "FL1|分割数|10|1|False", "FL1|梁配置|2G1|X10|X10|Y1|Y2|"})
+        Place()
+        ' FL1 on 2FL over X1/Y1 to X2/Y2.
+        Dim f = MyProject.Forms.Form_DB_Position
+        f.Show()
+        Application.DoEvents()
+        f.ComboBox_Kai.SelectedIndex = 1
+        f.ComboBox_Bui.SelectedIndex = 3
+        f.ComboBox_Fug.SelectedItem = "FL1"
+        f.DataGridView1.ClearSelection()
+        f.DataGridView1(0, 0).Selected = True
+        f.DataGridView1(1, 1).Selected = True
+        f.Button1.PerformClick()
+        f.Button4.PerformClick()
+        Application.DoEvents()
+        Get_rc_vol_XY()
+        Get_rc_vol_Z()
+        Get_Fnd_Lst_Count()
+        Get_Gir_Lst_Count()
+        Get_Col_Lst_Count()
+        Get_Flo_Lst_Count()
+        Get_Slb_Lst_Count()
+        Get_Wal_Lst_Count()
+        Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
+        Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
+        Flo_Ele_Development(Data_Dir & "\" & Flo_Ele_Lst_path)
+        input_Rcichiren_Data_path = {"基礎", "柱", "梁", "ｽﾗﾌﾞ", "壁"}.Select(Function(n) Data_Dir & "\RC一連" & n & "_Input.dat").ToArray()
+        input_Rcichiren_Temp_path = input_Rcichiren_Data_path.Select(Function(p) Path.ChangeExtension(p, "tmp")).ToArray()
+        Calc_Rc_Ichiren()
+        Assert.Contains(File.ReadAllLines(input_Rcichiren_Data_path(2)), Function(l) l.Contains("|区分番号|B_") AndAlso l.Contains("床組符号:FL1"))
+    End Sub
 End Class

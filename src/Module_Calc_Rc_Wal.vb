@@ -282,6 +282,7 @@ Partial Module Module_Calc_Rc_Wal
                 If Microsoft.VisualBasic.Len(Microsoft.VisualBasic.Trim(c(3))) <= 0 Then
                     err_string = "war: 部材符号が空白です。" & "◆" & no
                     PrintLine(111, err_string)
+                    nccs1 = 0 : nccs2 = 0
                     Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)
                 Else
                     ' nccs1 and nccs2 restart at 0 so openings and slits are stored from index 0

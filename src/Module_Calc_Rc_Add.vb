@@ -227,10 +227,10 @@ Module Module_Calc_Rc_Add
                     Call Line_Analysis_IO(j_hairetu, io_buf, io_max)
                     kotei_cnt = kotei_cnt + 1
                     ' kotei_cnt counts every fixed-variable line in the section, but kotei_max
-                    ' takes its value only when name and value are both filled. It is therefore
-                    ' the position of the last filled line: lines (a,1), blank, (b,2) give 3. The
-                    ' arrays below are sized from it.
-                    If Len(Trim(io_buf(2))) > 0 And Len(Trim(io_buf(4))) > 0 Then kotei_max = Math.Max(kotei_max, kotei_cnt)
+                    ' takes its value only when the name is filled. It is therefore the position
+                    ' of the last named line: lines a, blank, b give 3. The arrays below are sized
+                    ' from it.
+                    If Len(Trim(io_buf(2))) > 0 Then kotei_max = Math.Max(kotei_max, kotei_cnt)
                 End If
             Loop
 

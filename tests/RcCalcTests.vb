@@ -351,4 +351,17 @@ Public Class RcCalcTests
         Dim r = Run(New Dictionary(Of String, String()) From {{"Col_Ele_Lst.dat", lst}, {"RC個別壁_Input.dat", inp}}).Rec
         Assert.Equal(1.86, Sum(r, "コンクリート|普通||Fc21"), 2)          ' 0.15*(6.0-0.6)*(3.0-0.7)
     End Sub
+
+    <Fact>
+    Public Sub J43_A_seismic_wall_laps_its_bars_by_its_own_lap_length()
+        ' The J43 wall (耐震壁) with the 継手長 of 耐震壁 set to 500 mm in the RC conditions.
+        Try
+            Dim c = Run(New Dictionary(Of String, String()) From {{"Rc_Condition.dat", {"壁条件|●継手長|L1|500||"}}, {"RC個別壁_Input.dat", Wal}})
+            ' 28 * (0.35+2.3+0.35+0.50) = 98.0 and 13 * (0.35+5.4+0.35+0.50) = 85.8, less 12.0 + 12.6.
+            Assert.Equal(159.2, Sum(c.Rec, "鉄筋|異形鉄筋|SD295A|D10"), 2)
+        Finally
+            ' Get_Rc_Condition gives this column no default, so later projects would keep the 500.
+            Wj_jnt_len_tai = Nothing
+        End Try
+    End Sub
 End Class

@@ -364,4 +364,14 @@ Public Class RcCalcTests
             Wj_jnt_len_tai = Nothing
         End Try
     End Sub
+
+    <Fact>
+    Public Sub J43_Slit_dowels_with_no_place_count_are_totalled_in_metres()
+        ' The J43 wall with a vertical slit 2300 long at its left end: width 25, dowels D10 @200
+        ' 400 long, 差筋か所 left blank.
+        Dim r = Kobetu("壁", Wal.Concat({"W1|スリット配置|SL1|鉛直|L||2300|25|D10|200|400||0||"}).ToArray()).Rec
+        ' 155.1 less the 13 horizontal anchorages 0.35 cut by the slit, plus 13 dowels @200 over
+        ' 2.3 * (0.40 + 0.025) = 5.53.
+        Assert.Equal(156.08, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)
+    End Sub
 End Class

@@ -113,4 +113,20 @@ Public Class SteelCalcTests
             Shut()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub A_hand_take_off_section_with_fixed_variables_not_yet_given_a_formula_is_computed()
+        Project()
+        Try
+            File.WriteAllLines(Path.Combine(P, "鉄骨_InputList.dat"), {"鉄骨_Input.dat|○||※"})
+            Run("鉄骨_Input.dat", "1|区分番号|1|柱|C1|1F|1F|1||", "1|固定変数|H|||||", "1|固定変数|W|||||",
+                "1|拾い|鉄骨|鉄骨|H形鋼|SS400|H-300*300*10*15||m|3.5||3.50|3.50|3|||")
+            Dim m = Temp("鉄骨_手拾_明細.txt")
+            Assert.Contains("固定変数: H", m)
+            Assert.Contains("固定変数: W", m)
+            Assert.Contains("1F|柱|鉄骨|鉄骨|H形鋼|SS400|H-300*300*10*15||m|3.50|", Temp("鉄骨_手拾_集計.tmp"))
+        Finally
+            Shut()
+        End Try
+    End Sub
 End Class

@@ -129,4 +129,22 @@ Public Class SteelCalcTests
             Shut()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub A_column_block_with_no_member_code_after_one_with_hand_lines_is_passed_over()
+        Project()
+        Try
+            Dim q = Run("S個別柱_Input.dat", "1|区分番号|1|C1|柱1|1F|1F|1||", "1|柱配置|内法長さ直接入力|全域|C1|1F|3500|2F||",
+                        "1|柱部材長|0|3500|", "1|オプション|なし|||||",
+                        "1|手計算|鉄骨||ｽﾀｯﾄﾞ||φ16|L=100|本|4||4|4|0||", "1|手計算|鉄骨||ｽﾀｯﾄﾞ||φ19|L=100|本|2||2|2|0||",
+                        "2|区分番号|2||柱2|1F|1F|1||",
+                        "2|手計算|鉄骨||ｽﾀｯﾄﾞ||φ16|L=100|本|6||6|6|0||", "2|手計算|鉄骨||ｽﾀｯﾄﾞ||φ19|L=100|本|8||8|8|0||")
+            Assert.Contains("1F|柱|H形鋼|鉄骨|H形鋼|SS400|H-300*300*10*15||m|3.500|3|", q)
+            Assert.Equal(2, q.Count(Function(l) l.Contains("|ｽﾀｯﾄﾞ|")))
+            Dim errs = String.Join(vbLf, f.List_err.Items.Cast(Of Object))
+            Assert.Contains("war: 部材符号が空白です。◆2", errs)
+        Finally
+            Shut()
+        End Try
+    End Sub
 End Class

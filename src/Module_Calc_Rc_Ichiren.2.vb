@@ -933,7 +933,7 @@ Partial Module Module_Calc_Rc_Ichiren
                     ' b91 is the span length taken from both end points. A positive slope scales
                     ' it, so 5000 with slope 1.2 gives 6000. A slope of 0 or less leaves it
                     ' unscaled.
-                    Calc_3DB_point_Dist(.ix, .iy, .iz, .jx, .jy, .jz, b91)
+                    Calc_3DB_point_Dist(.ix, .iy, .iz, .jx, .jy, .iz, b91)
 
                     If .slope > 0 Then
                         b91 *= .slope

@@ -147,4 +147,18 @@ Public Class SteelCalcTests
             Shut()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Two_bolt_grades_of_one_size_still_give_the_summary()
+        Project()
+        File.WriteAllLines(Path.Combine(P, "mas_koz_Bolt.dat"), {"材料|鉄骨|高力ﾎﾞﾙﾄ|S10T|M20||本||||", "材料|鉄骨|高力ﾎﾞﾙﾄ|F10T|M20||本||||"})
+        Try
+            Run("S個別柱_Input.dat", "1|区分番号|1|C1|柱1|1F|1F|1||", "1|柱配置|内法長さ直接入力|全域|C1|1F|3500|2F||",
+                "1|柱脚|BP1|0|", "1|柱継手|J1|1000|", "1|柱部材長|1000|3500|", "1|オプション|なし|||||")
+            ' Both masters match each bolt line; the summary still lists the 8 flange bolt sets.
+            Assert.Matches("高力ﾎﾞﾙﾄ +M20 .* 計 +8\.000 本", Temp("鉄骨_部位集計表.txt"))
+        Finally
+            Shut()
+        End Try
+    End Sub
 End Class

@@ -161,4 +161,20 @@ Public Class SteelCalcTests
             Shut()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Span_mode_beam_without_end_conditions_keeps_its_j_end_length()
+        Project()
+        File.WriteAllLines(Path.Combine(P, "Gir_Ele_Lst.dat"), {"G1|部材符号|2F|G1|", "G1|梁種別|大梁|S|",
+            "G1|S母材|H-300*300*10*15|H-300*300*10*15|H-300*300*10*15|", "G1|Sﾌﾗﾝｼﾞ工種|SS400|SS400|SS400|", "G1|Sｳｴｯﾌﾞ工種|SS400|SS400|SS400|"})
+        Try
+            Dim q = Run("S個別梁_Input.dat", "1|区分番号|1|G1|梁1|2F|2F|1||", "1|梁配置|基本ｽﾊﾟﾝ直接入力|X|中央材+ｊ端||G1|X1|6000|X2||",
+                        "1|梁部材長|1000|4000|1000|", "1|オプション|||||||||なし||なし|||||")
+            ' No end condition: the span is the centre and the entered 1.0 m j end is kept.
+            Assert.Contains("2F|大梁|H形鋼|鉄骨|H形鋼|SS400|H-300*300*10*15||m|6.000|3|", q)
+            Assert.Contains("2F|大梁|H形鋼|鉄骨|H形鋼|SS400|H-300*300*10*15||m|1.000|3|", q)
+        Finally
+            Shut()
+        End Try
+    End Sub
 End Class

@@ -177,4 +177,21 @@ Public Class SteelCalcTests
             Shut()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Round_tube_beam_fireproofing_takes_the_whole_circumference()
+        Project()
+        File.WriteAllLines(Path.Combine(P, "Gir_Ele_Lst.dat"), {"G1|部材符号|2F|G1|", "G1|梁種別|大梁|S|",
+            "G1|S母材||○-165.2*5.0||", "G1|Sﾌﾗﾝｼﾞ工種||STK400||", "G1|Sｳｴｯﾌﾞ工種||STK400||"})
+        ' The beam's fireproofing is left blank, so 演算処理 takes 2F's from the S conditions.
+        File.WriteAllLines(Path.Combine(P, "S_Condition.dat"), {"耐火被覆|2F|||||耐火被覆___吹付ﾛｯｸｳｰﾙ___厚20___m2||LRUD||"})
+        Try
+            Dim q = Run("S個別梁_Input.dat", "1|区分番号|1|G1|梁1|2F|2F|1||", "1|梁配置|内法長さ直接入力|X|中央材のみ||G1|||||",
+                        "1|梁部材長|0|4000|0|", "1|オプション|||||||||なし||||||")
+            ' (165.2 + 20) × 3.14 = 581.5 mm, so 4.000 m × 0.582 = 2.328 m2.
+            Assert.Contains("2F|大梁|その他|鉄骨|耐火被覆||吹付ﾛｯｸｳｰﾙ|厚20|m2|2.328|3|", q)
+        Finally
+            Shut()
+        End Try
+    End Sub
 End Class

@@ -238,4 +238,30 @@ Public Class BuildingDbTests
         ' Plan 6000 × slope factor sqrt(6000² + 2000²) / 6000 = 6324.6, the sloped length.
         Assert.Contains(File.ReadAllLines(input_Sichiren_Data_path(1)), Function(l) l.Contains("|梁配置|") AndAlso l.Contains("|X 0|6324.55"))
     End Sub
+
+    <Fact>
+    Public Sub Rc_Ichiren_sub_beam_on_a_floor_sloped_along_it_is_its_sloped_length()
+        Dim t = Project()
+        File.WriteAllLines(Path.Combine(Data_Dir, "Gir_Ele_Lst.dat"), {"B1|部材符号|2|B1", "B1|梁種別|小梁|RC|", "B1|RC梁幅|300|300|300", "B1|RC梁背|600|600|600"})
+        File.WriteAllLines(Path.Combine(Data_Dir, "Flo_Ele_Lst.dat"), {"F1|部材符号|2|F1", "F1|分割数|2|2|False|", "F1|梁配置|B1|Y2|Y2|X1|X3|"})
+        File.WriteAllLines(Path.Combine(Data_Dir, "rc_vol_z.dat"), {"1FL|FG|3500|", "2FL||3500|", "RFL||0|"})
+        ' Corners 1 and 4 at 3500, corners 2 and 3 at 5500: a 6000 run rising 2000 along X.
+        File.WriteAllLines(Path.Combine(Data_Dir, "Flo_Pos_DB.dat"), {"F1|2FL|3500|0|0|5500|6000|0|5500|6000|5000|3500|0|5000|0|0|0|0|0"})
+        Get_rc_vol_XY()
+        Get_rc_vol_Z()
+        Get_Fnd_Lst_Count()
+        Get_Gir_Lst_Count()
+        Get_Col_Lst_Count()
+        Get_Flo_Lst_Count()
+        Get_Slb_Lst_Count()
+        Get_Wal_Lst_Count()
+        Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
+        Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
+        Flo_Ele_Development(Data_Dir & "\" & Flo_Ele_Lst_path)
+        input_Rcichiren_Data_path = {"基礎", "柱", "梁", "ｽﾗﾌﾞ", "壁"}.Select(Function(n) Data_Dir & "\RC一連" & n & "_Input.dat").ToArray()
+        input_Rcichiren_Temp_path = input_Rcichiren_Data_path.Select(Function(p) Path.ChangeExtension(p, "tmp")).ToArray()
+        Calc_Rc_Ichiren()
+        ' Plan 6000 × slope factor sqrt(6000² + 2000²) / 6000 = 6324.6, the sloped length.
+        Assert.Contains(File.ReadAllLines(input_Rcichiren_Data_path(2)), Function(l) l.Contains("|梁配置|") AndAlso l.Contains("|X 0|6324.55"))
+    End Sub
 End Class

@@ -363,4 +363,24 @@ Public Class ManualInputTests
         Assert.Equal("2.00", CStr(g.Item(5, 1).Value))
         MasterScreenTests.Close(f)
     End Sub
+
+    <Fact>
+    Public Sub J51_A_variable_whose_name_holds_a_lowercase_d_is_used_under_a_bar_item()
+        MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Naisou)(3)
+        Dim g = Kubun(f, "1,事務室,1F,1")
+        Lines(f, g, {"事務室", "内装", "異形鉄筋", "D13", "t"}, {"", "", "", "2*3", "Wd"}, {"", "", "", "Wd*2"})
+        Assert.Equal("12.00", CStr(g.Item(5, 2).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub J35_A_variable_whose_name_holds_a_lowercase_d_is_used_on_an_RC_line()
+        MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Rc)(0)
+        Dim g = Kubun(f, "1,柱,C1,1F,1F,1")
+        Lines(f, g, 6, {"", "", "", "", "", "", "2*3", "Wd"}, {"", "", "", "", "", "", "Wd*2"})
+        Assert.Equal("12.00", CStr(g.Item(8, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
 End Class

@@ -383,4 +383,14 @@ Public Class ManualInputTests
         Assert.Equal("12.00", CStr(g.Item(8, 1).Value))
         MasterScreenTests.Close(f)
     End Sub
+
+    <Fact>
+    Public Sub J51_Rounding_up_to_6_places_gives_6_places()
+        MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Naisou)(3)
+        Dim g = Kubun(f, "1,事務室,1F,1")
+        Lines(f, g, {"事務室", "内装", "ﾌﾛｰﾘﾝｸﾞ張り", "", "m2"}, {"", "", "", "1/3", "", "", "切上6"})
+        Assert.Equal("0.333333", CStr(g.Item(5, 1).Value))
+        MasterScreenTests.Close(f)
+    End Sub
 End Class

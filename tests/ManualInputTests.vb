@@ -393,4 +393,13 @@ Public Class ManualInputTests
         Assert.Equal("0.333333", CStr(g.Item(5, 1).Value))
         MasterScreenTests.Close(f)
     End Sub
+
+    <Fact>
+    Public Sub J35_An_anchorage_file_of_blank_lines_opens_with_the_built_in_table()
+        Dim t = MasterScreenTests.Sample()
+        File.WriteAllText(t.InWork("サンプル", "SteelBar_tei.dat"), vbCrLf & vbCrLf)
+        File.WriteAllText(t.InWork("サンプル", "SteelBar_fuk.dat"), vbCrLf & vbCrLf)
+        Dim f = Open(Of Form_Manual_Rc)(0)
+        MasterScreenTests.Close(f)
+    End Sub
 End Class

@@ -346,4 +346,16 @@ Public Class MasterScreenTests
         Assert.Equal({"内装", CStr(k.List_mas.SelectedItem)}, {CStr(g.Item(0, 0).Value), CStr(g.Item(0, 1).Value)})
         Close(k)
     End Sub
+
+    <Fact>
+    Public Sub J15_Plain_bolt_allowances_of_M22_and_M24_survive_reopening()
+        Sample()
+        Dim f = Open(GetType(Form_Ste_pos_Add))
+        Grid(f, "DataGridView2").Item(2, 3).Value = "35"
+        Grid(f, "DataGridView2").Item(2, 4).Value = "40"
+        Close(f)
+        f = Open(GetType(Form_Ste_pos_Add))
+        Assert.Equal({"35", "40"}, {CStr(Grid(f, "DataGridView2").Item(2, 3).Value), CStr(Grid(f, "DataGridView2").Item(2, 4).Value)})
+        Close(f)
+    End Sub
 End Class

@@ -358,4 +358,13 @@ Public Class MasterScreenTests
         Assert.Equal({"35", "40"}, {CStr(Grid(f, "DataGridView2").Item(2, 3).Value), CStr(Grid(f, "DataGridView2").Item(2, 4).Value)})
         Close(f)
     End Sub
+
+    <Fact>
+    Public Sub J16_Slab_conditions_written_before_the_beam_conditions_are_read()
+        Dim t = Sample()
+        IO.File.WriteAllLines(t.InWork("サンプル", "Rc_Condition.dat"), {"ｽﾗﾌﾞ条件|●（上端）主筋定着長|L3|L3|L3|", "梁条件|●床付け|拾う|拾う|拾う|"})
+        Dim f = Open(GetType(Form_Rc_Condition))
+        Assert.Equal("L3", CStr(Grid(f, "DataGridView_Slb").Item(0, 0).Value))
+        Close(f)
+    End Sub
 End Class

@@ -264,4 +264,21 @@ Public Class BuildingDbTests
         ' Plan 6000 × slope factor sqrt(6000² + 2000²) / 6000 = 6324.6, the sloped length.
         Assert.Contains(File.ReadAllLines(input_Rcichiren_Data_path(2)), Function(l) l.Contains("|梁配置|") AndAlso l.Contains("|X 0|6324.55"))
     End Sub
+
+    <Fact>
+    Public Sub A_beam_addition_with_an_empty_level_loads_with_level_0()
+        Dim t = Project()
+        File.WriteAllLines(Path.Combine(Data_Dir, "Gmas_Pos_DB.dat"), {"B1|2|0|0|3500|6000|0|3500|0|6000||700|300|"})
+        Reload()
+        Assert.Equal({"B1", "0", "700"}, {Gmas_Pos_Db(0).fug, CStr(Gmas_Pos_Db(0).lv), CStr(Gmas_Pos_Db(0).hh)})
+        Reload()
+    End Sub
+
+    <Fact>
+    Public Sub Blank_lines_in_a_placement_file_take_no_slot()
+        Dim t = Project()
+        File.WriteAllLines(Path.Combine(Data_Dir, "Wal_Pos_DB.dat"), {"W1|1|0|0|0", "", "W2|1|0|0|5000", "", ""})
+        Reload()
+        Assert.Equal({"W1", "W2"}, {Wal_Pos_Db(0).fug, Wal_Pos_Db(1).fug})
+    End Sub
 End Class

@@ -402,4 +402,15 @@ Public Class ManualInputTests
         Dim f = Open(Of Form_Manual_Rc)(0)
         MasterScreenTests.Close(f)
     End Sub
+
+    <Fact>
+    Public Sub An_AT2_weld_on_a_steel_line_is_turned_into_its_weld_length()
+        MasterScreenTests.Sample()
+        Dim f = Open(Of Form_Manual_Tekkotu)(1)
+        Dim g = Kubun(f, "1,梁,G1,2F,2F,1")
+        Lines(f, g, 7, {"材料", "鉄骨", "溶接", "", "", "", "m", "(AT2-12)"})
+        ' Back side at depth t - a - 2 as in its trapezoid: 7.38 for t = 12 (7.61 at t - a - 1).
+        Assert.Equal("(7.38)", CStr(g.Item(7, 0).Value))
+        MasterScreenTests.Close(f)
+    End Sub
 End Class

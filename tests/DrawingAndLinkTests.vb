@@ -173,4 +173,16 @@ Public Class DrawingAndLinkTests
             m.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub J88_The_paper_frame_stops_at_the_top_margin()
+        Dim t As New TestFolder("物件")
+        DrawFndList(t)
+        Try
+            ' A3 at 1/100 with 15 mm margins above and below: the frame spans y 1500 to 28200.
+            Assert.Contains("用紙枠|線分|赤|破線|2000|28200|40500|28200|0|0", File.ReadAllLines(t.InWork("物件", "Temp", "Drawing_Element.tmp")))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
 End Class

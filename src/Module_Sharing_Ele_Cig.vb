@@ -16,6 +16,7 @@ Module Module_Sharing_Ele_Cig
         If Len(Dir(In_path, FileAttribute.Normal)) > 0 Then
             If FileLen(In_path) > 0 Then
                 FileOpen(1, In_path, OpenMode.Input)
+                Try
                 Dim Io_buf As String
                 Dim Fnam As String = ""
                 Dim Inam As String = ""
@@ -26,7 +27,7 @@ Module Module_Sharing_Ele_Cig
                         Inam = Mid(Io_buf, 1, InStr(1, Io_buf, Ele_k) - 1)
                         If Len(Trim(Inam)) > 0 Then
                             If InStr(1, Io_buf, "部材符号") <> 0 Then
-                                If Fnam.Length > 0 And Fnam <> Inam Then
+                                If Fnam.Length > 0 Then
                                     FileClose(11)
                                 End If
                                 Fnam = Inam
@@ -41,9 +42,11 @@ Module Module_Sharing_Ele_Cig
                         End If
                     End If
                 Loop
+                Finally
                 ' Closes the last mark's file, which no later header closes.
                 FileClose(11)
                 FileClose(1)
+                End Try
             End If
         End If
     End Sub

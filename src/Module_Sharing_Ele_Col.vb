@@ -214,6 +214,7 @@ Module Module_Sharing_Ele_Col
         If Len(Dir(In_path, vbNormal)) > 0 Then
             If FileLen(In_path) > 0 Then
                 FileOpen(11, In_path, OpenMode.Input)
+                Try
                 Bkai = ""
                 Do While EOF(11) = False
                     data = LineInput(11)
@@ -227,9 +228,8 @@ Module Module_Sharing_Ele_Col
                         If Len(Trim(fug)) > 0 Then
                             '柱一般部
                             If InStr(1, data, "部材符号") <> 0 Then
-                                ' The previous mark's file is closed only when the mark changes.
-                                ' File number 201 stays open across lines of the same mark.
-                                If Bkai.Length > 0 And Bkai <> fug Then
+                                ' The previous mark's file is closed before number 201 is reopened.
+                                If Bkai.Length > 0 Then
                                     FileClose(201)
                                 End If
                                 Bkai = fug
@@ -251,9 +251,11 @@ Module Module_Sharing_Ele_Col
                         End If
                     End If
                 Loop
+                Finally
                 ' Closing after the loop flushes the last mark's file.
                 FileClose(201)
                 FileClose(11)
+                End Try
             End If
         End If
     End Sub

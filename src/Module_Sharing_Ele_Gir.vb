@@ -174,6 +174,7 @@ Module Module_Sharing_Ele_Gir
             If FileLen(In_path) > 0 Then
                 'ファイルオープン
                 FileOpen(1, In_path, OpenMode.Input)
+                Try
                 Do While Not EOF(1)
                     Tmp_element = LineInput(1)
                     'データ区切り存在
@@ -188,8 +189,8 @@ Module Module_Sharing_Ele_Gir
                             '部材符号
                             If InStr(1, Tmp_element, "部材符号") Then
                                 ' Any line containing 部材符号 starts a new member block. The previous
-                                ' member's file is closed only when the token changes.
-                                If Tmp_token.Length > 0 And Tmp_token <> Tmp_sub Then
+                                ' member's file is closed first.
+                                If Tmp_token.Length > 0 Then
                                     FileClose(201)
                                 End If
                                 Tmp_token = Tmp_sub
@@ -210,9 +211,11 @@ Module Module_Sharing_Ele_Gir
                         End If
                     End If
                 Loop
+                Finally
                 ' Closes the last member's file, which stays open after the loop ends.
                 FileClose(201)
                 FileClose(1)
+                End Try
             End If
         End If
     End Sub

@@ -142,6 +142,7 @@ Module Module_Sharing_Ele_Wpl
                 ' Fixed file numbers: 1 for the source and 201 for the current output. Another
                 ' open on either number during this loop would collide.
                 FileOpen(1, In_path, OpenMode.Input)
+                Try
                 Do Until EOF(1)
                     buf = LineInput(1)
                     '------------------------------
@@ -152,7 +153,7 @@ Module Module_Sharing_Ele_Wpl
                         If Len(Trim(gname)) > 0 Then
                             If InStr(1, buf, "部材符号") <> 0 Then
                                 'ブレイク
-                                If Ffn.Length > 0 And Ffn <> gname Then
+                                If Ffn.Length > 0 Then
                                     FileClose(201)
                                 End If
                                 '新規
@@ -169,8 +170,10 @@ Module Module_Sharing_Ele_Wpl
                         End If
                     End If
                 Loop
+                Finally
                 FileClose(201)
                 FileClose(1)
+                End Try
             End If
         End If
 

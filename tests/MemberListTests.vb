@@ -254,4 +254,34 @@ Public Class MemberListTests
         Dim rows = File.ReadAllLines(t.InWork("サンプル", "Cig_Ele_Lst.dat"))
         Assert.Equal(2, rows.Count(Function(r) r.StartsWith("C1|データ|K1|X1|")))
     End Sub
+
+    ''' <summary>A list holding a member's block twice in a row, the same code's 部材符号 header
+    ''' repeated, opens with its members.</summary>
+    <Theory>
+    <InlineData("Form_Kui_Ele", "Kui_Ele_Lst.dat")>
+    <InlineData("Form_Fnd_Ele", "Fnd_Ele_Lst.dat")>
+    <InlineData("Form_Col_Ele", "Col_Ele_Lst.dat")>
+    <InlineData("Form_Gir_Ele", "Gir_Ele_Lst.dat")>
+    <InlineData("Form_Gmas_Ele", "Gmas_Ele_Lst.dat")>
+    <InlineData("Form_Slb_Ele", "Slb_Ele_Lst.dat")>
+    <InlineData("Form_Cig_Ele", "Cig_Ele_Lst.dat")>
+    <InlineData("Form_Flo_Ele", "Flo_Ele_Lst.dat")>
+    <InlineData("Form_Wpl_Ele", "Wpl_Ele_Lst.dat")>
+    <InlineData("Form_Wal_Ele", "Wal_Ele_Lst.dat")>
+    <InlineData("Form_Bpl_Ele", "Bpl_Ele_Lst.dat")>
+    Public Sub List_with_a_members_block_twice_in_a_row_opens_with_its_members(form As String, list As String)
+        Dim main = Project()
+        Dim f = Open(form)
+        Try
+            Add(f, "A1", "A2")
+            f.Close()
+            Dim rows = File.ReadAllLines(Path.Combine(Data_Dir, list))
+            File.WriteAllLines(Path.Combine(Data_Dir, list), rows.Where(Function(r) r.StartsWith("A1|")).Concat(rows))
+            f = Open(form)
+            Assert.Equal({"A1", "A2"}, Codes(f).Distinct())
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            main.Close()
+        End Try
+    End Sub
 End Class

@@ -20,8 +20,9 @@ Partial Public Class Form_Operation_execution
         ReDim Calc_Skobetu_Data_path(Calc_Koj_Kbn_n, Skobetu_n)
 
         List_err.Items.Clear()
-        '部材リストのTempへの展開（一連の生成が読む）とRC条件
+        '部材リストのTempへの展開（一連の生成が読む）とRC・S条件
         If Check_box_c(0) Then Call Get_Rc_Condition()
+        If Check_box_c(1) Then Call Get_S_Condition()
         For i = 0 To 1
             If Check_box_c(i) Then Call Ele_Lst_Development(i)
         Next

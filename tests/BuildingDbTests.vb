@@ -178,6 +178,26 @@ Public Class BuildingDbTests
         Assert.Equal({3500.0, 3500.0, 0.0}, rc_vol_Z_spn)
     End Sub
 
+    ''' <summary>Reads the grid, storeys and member lists and builds RC 一連 as 演算処理 does;
+    ''' returns its beam lines.</summary>
+    Private Function RcIchirenBeams() As String()
+        Get_rc_vol_XY()
+        Get_rc_vol_Z()
+        Get_Fnd_Lst_Count()
+        Get_Gir_Lst_Count()
+        Get_Col_Lst_Count()
+        Get_Flo_Lst_Count()
+        Get_Slb_Lst_Count()
+        Get_Wal_Lst_Count()
+        Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
+        Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
+        Flo_Ele_Development(Data_Dir & "\" & Flo_Ele_Lst_path)
+        input_Rcichiren_Data_path = {"基礎", "柱", "梁", "ｽﾗﾌﾞ", "壁"}.Select(Function(n) Data_Dir & "\RC一連" & n & "_Input.dat").ToArray()
+        input_Rcichiren_Temp_path = input_Rcichiren_Data_path.Select(Function(p) Path.ChangeExtension(p, "tmp")).ToArray()
+        Calc_Rc_Ichiren()
+        Return File.ReadAllLines(input_Rcichiren_Data_path(2))
+    End Function
+
     <Fact>
     Public Sub Rc_Ichiren_takes_the_sub_beam_on_line_X10_of_a_floor_of_ten_divisions()
         Dim t = Project()
@@ -196,21 +216,7 @@ Public Class BuildingDbTests
         f.Button1.PerformClick()
         f.Button4.PerformClick()
         Application.DoEvents()
-        Get_rc_vol_XY()
-        Get_rc_vol_Z()
-        Get_Fnd_Lst_Count()
-        Get_Gir_Lst_Count()
-        Get_Col_Lst_Count()
-        Get_Flo_Lst_Count()
-        Get_Slb_Lst_Count()
-        Get_Wal_Lst_Count()
-        Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
-        Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
-        Flo_Ele_Development(Data_Dir & "\" & Flo_Ele_Lst_path)
-        input_Rcichiren_Data_path = {"基礎", "柱", "梁", "ｽﾗﾌﾞ", "壁"}.Select(Function(n) Data_Dir & "\RC一連" & n & "_Input.dat").ToArray()
-        input_Rcichiren_Temp_path = input_Rcichiren_Data_path.Select(Function(p) Path.ChangeExtension(p, "tmp")).ToArray()
-        Calc_Rc_Ichiren()
-        Assert.Contains(File.ReadAllLines(input_Rcichiren_Data_path(2)), Function(l) l.Contains("|区分番号|B_") AndAlso l.Contains("床組符号:FL1"))
+        Assert.Contains(RcIchirenBeams(), Function(l) l.Contains("|区分番号|B_") AndAlso l.Contains("床組符号:FL1"))
     End Sub
 
     <Fact>
@@ -247,22 +253,8 @@ Public Class BuildingDbTests
         File.WriteAllLines(Path.Combine(Data_Dir, "rc_vol_z.dat"), {"1FL|FG|3500|", "2FL||3500|", "RFL||0|"})
         ' Corners 1 and 4 at 3500, corners 2 and 3 at 5500: a 6000 run rising 2000 along X.
         File.WriteAllLines(Path.Combine(Data_Dir, "Flo_Pos_DB.dat"), {"F1|2FL|3500|0|0|5500|6000|0|5500|6000|5000|3500|0|5000|0|0|0|0|0"})
-        Get_rc_vol_XY()
-        Get_rc_vol_Z()
-        Get_Fnd_Lst_Count()
-        Get_Gir_Lst_Count()
-        Get_Col_Lst_Count()
-        Get_Flo_Lst_Count()
-        Get_Slb_Lst_Count()
-        Get_Wal_Lst_Count()
-        Col_Ele_Development(Data_Dir & "\" & Col_Ele_Lst_path)
-        Gir_Ele_Development(Data_Dir & "\" & Gir_Ele_Lst_path)
-        Flo_Ele_Development(Data_Dir & "\" & Flo_Ele_Lst_path)
-        input_Rcichiren_Data_path = {"基礎", "柱", "梁", "ｽﾗﾌﾞ", "壁"}.Select(Function(n) Data_Dir & "\RC一連" & n & "_Input.dat").ToArray()
-        input_Rcichiren_Temp_path = input_Rcichiren_Data_path.Select(Function(p) Path.ChangeExtension(p, "tmp")).ToArray()
-        Calc_Rc_Ichiren()
         ' Plan 6000 × slope factor sqrt(6000² + 2000²) / 6000 = 6324.6, the sloped length.
-        Assert.Contains(File.ReadAllLines(input_Rcichiren_Data_path(2)), Function(l) l.Contains("|梁配置|") AndAlso l.Contains("|X 0|6324.55"))
+        Assert.Contains(RcIchirenBeams(), Function(l) l.Contains("|梁配置|") AndAlso l.Contains("|X 0|6324.55"))
     End Sub
 
     <Fact>

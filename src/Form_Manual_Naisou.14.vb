@@ -88,23 +88,26 @@ Partial Public Class Form_Manual_Naisou
                 Exit Sub
 
             End If
+        End If
 
-            ' The name is kept without extension. Data_path and the caption add ".dat" back.
-            Temp_Path_name_Header = In_nam
-            '作成jしたPath名を保存
-            Me.Data_path = Module_Sharing_Element_Add.Data_Dir & "\" & Me.Temp_Path_name_Header & ".dat"
-            Clr_Text(0)  'メモリのクリア
-            DataGridView1.Rows.Clear()
-            DataGridView2.Rows.Clear()
-            DataGridView101.Rows.Clear()
-            DataGridView102.Rows.Clear()
-            DataGridView103.Rows.Clear()
-            DataGridView104.Rows.Clear()
-            DataGridView105.Rows.Clear()
-            '選択行の選択状態解除
-            DataGridView1.ClearSelection()
+        ' The name is kept without extension. Data_path and the caption add ".dat" back.
+        Temp_Path_name_Header = In_nam
+        '作成jしたPath名を保存
+        Me.Data_path = Module_Sharing_Element_Add.Data_Dir & "\" & Me.Temp_Path_name_Header & ".dat"
+        Clr_Text(0)  'メモリのクリア
+        DataGridView1.Rows.Clear()
+        DataGridView2.Rows.Clear()
+        DataGridView101.Rows.Clear()
+        DataGridView102.Rows.Clear()
+        DataGridView103.Rows.Clear()
+        DataGridView104.Rows.Clear()
+        DataGridView105.Rows.Clear()
+        '選択行の選択状態解除
+        DataGridView1.ClearSelection()
 
-            Set_DataGridview100_Color() '100番台の色付け
+        Set_DataGridview100_Color() '100番台の色付け
+
+        If New_file = True Then
             Start_DataGridview1()
             '並び替え順(Name asc)のtopの目次データを抽出
             Me.Top_select = Trim(DataGridView1(0, DataGridView1.CurrentCellAddress.Y).Value)
@@ -122,19 +125,6 @@ Partial Public Class Form_Manual_Naisou
             End If
 
         Else
-            Temp_Path_name_Header = In_nam
-            Me.Data_path = Module_Sharing_Element_Add.Data_Dir & "\" & Me.Temp_Path_name_Header & ".dat"
-            Clr_Text(0)  'メモリのクリア
-            DataGridView1.Rows.Clear()
-            DataGridView2.Rows.Clear()
-            DataGridView101.Rows.Clear()
-            DataGridView102.Rows.Clear()
-            DataGridView103.Rows.Clear()
-            DataGridView104.Rows.Clear()
-            DataGridView105.Rows.Clear()
-            DataGridView1.ClearSelection()
-            Set_DataGridview100_Color() '100番台の色付け
-
             Me.Current_Data.Text = Me.Temp_Path_name_Header & ".dat"
             Me.TabControl1.TabPages(8).Text = "入力ﾃﾞｰﾀ 【 " & Me.Temp_Path_name_Header & " 】"
             smsg = Me.Temp_Path_name_Header & " を新規作成します。"

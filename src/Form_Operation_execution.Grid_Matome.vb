@@ -103,7 +103,7 @@ Partial Public Class Form_Operation_execution
             End If
 
             '//「マスター」データファイルの設定
-            Dim Five_Exist As Boolean = False '//ファイルの存在の有無を確認（有:True, 無:False）
+            Dim File_Exist As Boolean = False '//ファイルの存在の有無を確認（有:True, 無:False）
             If Len(Dir(Data_nam, FileAttribute.Normal)) > 0 Then
                 If FileLen(Data_nam) > 0 Then
 
@@ -176,7 +176,7 @@ Partial Public Class Form_Operation_execution
                                     Sort_mas_nam3(p_sysu) = lbuff(0)
                             End Select
                             p_sysu = p_sysu + 1
-                            Five_Exist = True '//ファイルの存在の有無を確認（有:True, 無:False）
+                            File_Exist = True '//ファイルの存在の有無を確認（有:True, 無:False）
                         End If
 
                     Loop
@@ -201,7 +201,7 @@ Partial Public Class Form_Operation_execution
             End If
 
             '//ファイルのデータが無かった時、規定値を設定する。
-            If Five_Exist = False Then
+            If File_Exist = False Then
                 Select Case i
                     Case 0
                         ' The bound must equal the last index assigned below: 26 means 27 entries.

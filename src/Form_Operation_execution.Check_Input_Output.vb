@@ -244,11 +244,11 @@ Partial Public Class Form_Operation_execution
         CheckBox_c8.Enabled = False
 
         For i = 0 To Add_kbn_n
-            Dim Dahc_Flg As Boolean = True
+            Dim No_Input_Flg As Boolean = True
 
             If VB.Len(Dir(input_path(i))) > 0 Then
                 If FileLen(input_path(i)) > 0 Then
-                    Dahc_Flg = False
+                    No_Input_Flg = False
                     Select Case i
                         ' Checkboxes c1 to c8 map to categories 0 to 7. A category past 7 enables
                         ' nothing.
@@ -275,7 +275,7 @@ Partial Public Class Form_Operation_execution
             ' Reached only when this category produced no non-empty temp file. Its old estimate
             ' outputs are then deleted below, unless the position databases or individual price
             ' files still feed category 0 or 1.
-            If Dahc_Flg Then
+            If No_Input_Flg Then
 
                 '2015/04/27　ファイル存在ﾁｪｯｸ
                 If i = 0 Or i = 1 Then

@@ -87,7 +87,7 @@ Partial Module Module_Calc_Rc_Ichiren
         Dim dz1 As Integer
         Dim gir_flg As Boolean
         Dim cbe_flg As Boolean
-        Dim b91 As Double
+        Dim span_len As Double
 
         '##################################################################################
         '         基礎・柱・梁の最終データ作成
@@ -565,30 +565,30 @@ Partial Module Module_Calc_Rc_Ichiren
                     ' into 0, so that entry is skipped.
                     Dim wfu(3) As String
                     Dim wat(3) As String
-                    Dim wab9(3) As String
+                    Dim whh(3) As String
                     Dim mmt = 0
                     If Val(.wat1) > 0 Then
                         wfu(mmt) = .wfu1
                         wat(mmt) = .wat1
-                        wab9(mmt) = ""
+                        whh(mmt) = ""
                         mmt += 1
                     End If
                     If Val(.wat2) > 0 Then
                         wfu(mmt) = .wfu2
                         wat(mmt) = .wat2
-                        wab9(mmt) = ""
+                        whh(mmt) = ""
                         mmt += 1
                     End If
                     If Val(.wat3) > 0 Then
                         wfu(mmt) = .wfu3
                         wat(mmt) = .wat3
-                        wab9(mmt) = ""
+                        whh(mmt) = ""
                         mmt += 1
                     End If
                     If Val(.wat4) > 0 Then
                         wfu(mmt) = .wfu4
                         wat(mmt) = .wat4
-                        wab9(mmt) = ""
+                        whh(mmt) = ""
                         mmt += 1
                     End If
 
@@ -596,25 +596,25 @@ Partial Module Module_Calc_Rc_Ichiren
                     If Val(.wkat0) > 0 And mmt <= 3 Then
                         wfu(mmt) = .wkfu0
                         wat(mmt) = .wkat0
-                        wab9(mmt) = .wkhh0
+                        whh(mmt) = .wkhh0
                         mmt += 1
                     End If
                     If Val(.wkat1) > 0 And mmt <= 3 Then
                         wfu(mmt) = .wkfu1
                         wat(mmt) = .wkat1
-                        wab9(mmt) = .wkhh1
+                        whh(mmt) = .wkhh1
                         mmt += 1
                     End If
                     If Val(.wkat2) > 0 And mmt <= 3 Then
                         wfu(mmt) = .wkfu2
                         wat(mmt) = .wkat2
-                        wab9(mmt) = .wkhh2
+                        whh(mmt) = .wkhh2
                         mmt += 1
                     End If
                     If Val(.wkat3) > 0 And mmt <= 3 Then
                         wfu(mmt) = .wkfu3
                         wat(mmt) = .wkat3
-                        wab9(mmt) = .wkhh3
+                        whh(mmt) = .wkhh3
                     End If
 
 
@@ -626,7 +626,7 @@ Partial Module Module_Calc_Rc_Ichiren
                     Do
 
                         If Len(Trim(wat(mmt))) > 0 Then
-                            bb = bb & "|" & wfu(mmt) & "|" & wat(mmt) & "|" & wab9(mmt) & "|"
+                            bb = bb & "|" & wfu(mmt) & "|" & wat(mmt) & "|" & whh(mmt) & "|"
                         End If
 
                         mmt += 1
@@ -930,16 +930,16 @@ Partial Module Module_Calc_Rc_Ichiren
                         o2 = "Y " & .jy
                     End If
 
-                    ' b91 is the span length taken from both end points. A positive slope scales
+                    ' span_len is the span length taken from both end points. A positive slope scales
                     ' it, so 5000 with slope 1.2 gives 6000. A slope of 0 or less leaves it
                     ' unscaled.
-                    Calc_3DB_point_Dist(.ix, .iy, .iz, .jx, .jy, .iz, b91)
+                    Calc_3DB_point_Dist(.ix, .iy, .iz, .jx, .jy, .iz, span_len)
 
                     If .slope > 0 Then
-                        b91 *= .slope
+                        span_len *= .slope
                     End If
 
-                    temp_line = temp_line & ele_k & o1 & ele_k & CStr(b91) & ele_k & o2
+                    temp_line = temp_line & ele_k & o1 & ele_k & CStr(span_len) & ele_k & o2
                     PrintLine(12, temp_line)
 
                     temp_line = data_line & "梁絶対座標値"

@@ -235,7 +235,7 @@ Partial Public Class Form_Manual_Naisou
         Dim Data_path_Work As String
         Dim i_cn As Integer
         Dim Counter As Integer
-        Dim atack As String
+        Dim Temp_path As String
         ' Merged first into a work file so the data file is only replaced after all items are
         ' written.
         Data_path_Work = Data_Dir + "\Temp\" + "Manual_Naisou_Work.tmp"
@@ -246,13 +246,13 @@ Partial Public Class Form_Manual_Naisou
             ' Rows without an item number are skipped; the merged file follows the row order of
             ' DataGridView1.
             If Len(Trim(DataGridView1.Item(0, i_cn).Value)) > 0 Then
-                atack = Data_Dir + "\Temp\" + Temp_Path_name_Header + "_" + Set_Ident_Code(Trim(DataGridView1.Item(0, i_cn).Value)) + ".tmp"
+                Temp_path = Data_Dir + "\Temp\" + Temp_Path_name_Header + "_" + Set_Ident_Code(Trim(DataGridView1.Item(0, i_cn).Value)) + ".tmp"
                 ' Missing or zero-length temp files are skipped, so items never saved add nothing.
-                If Len(Dir(atack)) > 0 Then
-                    If FileLen(atack) > 0 Then
+                If Len(Dir(Temp_path)) > 0 Then
+                    If FileLen(Temp_path) > 0 Then
 
 
-                        FileOpen(1, atack, OpenMode.Input)
+                        FileOpen(1, Temp_path, OpenMode.Input)
 
                         Do Until EOF(1)
                             work = LineInput(1)

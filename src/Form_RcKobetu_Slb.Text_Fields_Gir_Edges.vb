@@ -47,7 +47,7 @@ Partial Public Class Form_RcKobetu_Slb
     ''' Every Leave handler tidies the text first and then calls Put_Data, so the value passed on is
     ''' the tidied one. Swapping the two steps would save the raw text.
     ''' </summary>
-    Private Sub Gfu_R_Reave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gfu_R.Leave
+    Private Sub Gfu_R_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gfu_R.Leave
         gfu_R.Text = Trim(gfu_R.Text)
         Call Put_Data()
 
@@ -89,7 +89,7 @@ Partial Public Class Form_RcKobetu_Slb
         End If
 
     End Sub
-    Private Sub Gyo_R_Reave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gyo_R.Leave
+    Private Sub Gyo_R_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gyo_R.Leave
         ' Upper-casing runs only for non-blank text, so " g1 " becomes "G1". The second Trim
         ' covers the blank case and turns leftover padding into "".
         If Len(Trim(gyo_R.Text)) > 0 Then gyo_R.Text = Trim(gyo_R.Text.ToUpper)
@@ -406,7 +406,7 @@ Partial Public Class Form_RcKobetu_Slb
         End If
 
     End Sub
-    Private Sub Tei_Ru_Reave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tei_Ru.Leave
+    Private Sub Tei_Ru_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tei_Ru.Leave
         If InStr(1, tei_Ru.Text, "l") > 0 Then tei_Ru.Text = Trim(tei_Ru.Text.ToUpper)
         Call Put_Data()
 
@@ -440,7 +440,7 @@ Partial Public Class Form_RcKobetu_Slb
         End If
 
     End Sub
-    Private Sub Tei_Rd_Reave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tei_Rd.Leave
+    Private Sub Tei_Rd_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tei_Rd.Leave
         If InStr(1, tei_Rd.Text, "l") > 0 Then tei_Rd.Text = Trim(tei_Rd.Text.ToUpper)
         Call Put_Data()
     End Sub
@@ -505,7 +505,7 @@ Partial Public Class Form_RcKobetu_Slb
         End If
 
     End Sub
-    Private Sub Tei_Uu_Ueave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tei_Uu.Leave
+    Private Sub Tei_Uu_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tei_Uu.Leave
         If InStr(1, tei_Uu.Text, "l") > 0 Then tei_Uu.Text = Trim(tei_Uu.Text.ToUpper)
         Call Put_Data()
 
@@ -540,7 +540,7 @@ Partial Public Class Form_RcKobetu_Slb
         End If
 
     End Sub
-    Private Sub Tei_Ud_Ueave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tei_Ud.Leave
+    Private Sub Tei_Ud_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tei_Ud.Leave
         If InStr(1, tei_Ud.Text, "l") > 0 Then tei_Ud.Text = Trim(tei_Ud.Text.ToUpper)
         Call Put_Data()
 

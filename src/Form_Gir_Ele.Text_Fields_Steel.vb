@@ -966,7 +966,7 @@ Partial Friend Class Form_Gir_Ele
 			End If
 		End If
 	End Sub
-	Private Sub Hj_teLRLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles hj_teR.Leave
+	Private Sub Hj_teR_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles hj_teR.Leave
 		
 	End Sub
 	

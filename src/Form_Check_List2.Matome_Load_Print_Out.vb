@@ -27,8 +27,8 @@ Partial Public Class Form_Check_List2
 
         ' Dir returns an empty name when the file is missing, and FileLen is 0 for an empty file.
         ' Both cases stop before anything is read.
-        If CBool(Len(Dir(date_file, vbNormal))) = True Then
-            If CBool(FileLen(date_file)) = True Then
+        If Len(Dir(date_file, vbNormal)) > 0 Then
+            If FileLen(date_file) > 0 Then
                 dataread_flg = True
             Else
                 dataread_flg = False
@@ -151,9 +151,9 @@ Partial Public Class Form_Check_List2
                 Line_Analysis_IO(Data_Load_Str, obj, Max_gyo)
                 ' Fields 1–3 of a matching line must equal grid columns 0–2. Every line that
                 ' matches adds to the same Suu_Val, so duplicate lines are summed.
-                If CBool(aite_Koumoku = obj(1)) = True _
-                    And CBool(aite_Syu = obj(2)) = True _
-                    And CBool(aite_Syousai = obj(3)) = True Then
+                If aite_Koumoku = obj(1) _
+                    And aite_Syu = obj(2) _
+                    And aite_Syousai = obj(3) Then
                     Hinmei = obj(4)
                     Seihin_No = obj(5)
                     Syu = obj(6)
@@ -169,8 +169,8 @@ Partial Public Class Form_Check_List2
                     ' empty, no parts are read for this product.
                     date_file = Data_Dir & "\Temp\" & kouji_kbn_str & Hinmei & "_Sort.dat"
 
-                    If CBool(Len(Dir(date_file, vbNormal))) = True Then
-                        If CBool(FileLen(date_file)) = True Then
+                    If Len(Dir(date_file, vbNormal)) > 0 Then
+                        If FileLen(date_file) > 0 Then
                             FileOpen(11, date_file, OpenMode.Input)
                             Max_gyo1 = 50
                             ReDim obj1(Max_gyo1)
@@ -179,10 +179,10 @@ Partial Public Class Form_Check_List2
                                 Data_Load_Str1 = LineInput(11)
                                 ReDim obj1(Max_gyo1)
                                 Line_Analysis_IO(Data_Load_Str1, obj1, Max_gyo1)
-                                If CBool(Seihin_No = obj1(0)) = True _
-                                    And CBool(Syu = obj1(1)) = True _
-                                    And CBool(Syousai = obj1(2)) = True _
-                                    And CBool(attibute = obj1(4)) = True Then
+                                If Seihin_No = obj1(0) _
+                                    And Syu = obj1(1) _
+                                    And Syousai = obj1(2) _
+                                    And attibute = obj1(4) Then
                                     ' A positive Suryou is a multiplier: a part quantity of 12.5
                                     ' with Suryou 2 adds 25.0. Zero or a negative value adds the
                                     ' part quantity unscaled.
@@ -204,8 +204,8 @@ Partial Public Class Form_Check_List2
                     ' is read only while no part row has matched this item yet.
                     If Not Suryou_file_flg Then
                         Data_File = Data_Dir & "\Temp\" & "建具ﾁｪｯｸｼｰﾄ_" & Koj_Kbn_file & ".dat"
-                        If CBool(Len(Dir(Data_File, vbNormal))) = True Then
-                            If CBool(FileLen(Data_File)) = True Then
+                        If Len(Dir(Data_File, vbNormal)) > 0 Then
+                            If FileLen(Data_File) > 0 Then
                                 FileOpen(11, Data_File, OpenMode.Input)
                                 ' Slots 0–10 are allocated. Only fields 0–5 are compared or summed
                                 ' from the fallback file.
@@ -216,11 +216,11 @@ Partial Public Class Form_Check_List2
                                     Data_Load_Str_kenn = LineInput(11)
                                     ReDim obj1(Max_Cnt)
                                     Line_Analysis_IO(Data_Load_Str_kenn, obj1, Max_Cnt)
-                                    If CBool(Hinmei = obj1(0)) = True _
-                                        And CBool(Seihin_No = obj1(1)) = True _
-                                        And CBool(Syu = obj1(2)) = True _
-                                        And CBool(Syousai = obj1(3)) = True _
-                                        And CBool(attibute = obj1(4)) = True Then
+                                    If Hinmei = obj1(0) _
+                                        And Seihin_No = obj1(1) _
+                                        And Syu = obj1(2) _
+                                        And Syousai = obj1(3) _
+                                        And attibute = obj1(4) Then
                                         Suu_Val += Val(Del_Kanma(obj1(5)))
                                         Suryou_file_flg = -1.0#
                                     End If
@@ -274,15 +274,15 @@ Partial Public Class Form_Check_List2
 
 
         ' A blank work-category selection uses the base file name with no suffix.
-        If CBool(Len(Trim(ComboBox_koujikubun.Text))) <> True Then
+        If Len(Trim(ComboBox_koujikubun.Text)) = 0 Then
             Strstr = Data_Dir & "\Check_List_" & Koj_kind & ".dat"
         Else
             Strstr = Data_Dir & "\Check_List_" & Koj_kind & "_" & Trim(ComboBox_koujikubun.Text) & ".dat"
         End If
 
 
-        If CBool(Len(Dir(Strstr, vbNormal))) = True Then
-            If CBool(FileLen(Strstr)) = True Then
+        If Len(Dir(Strstr, vbNormal)) > 0 Then
+            If FileLen(Strstr) > 0 Then
 
             Else
                 ans1 = MessageBox.Show("出力データがありません。" & vbCrLf & "処理中止します。", Taitol, MessageBoxButtons.OK, _
@@ -297,7 +297,7 @@ Partial Public Class Form_Check_List2
 
         End If
 
-        If CBool(Len(Trim(ComboBox_koujikubun.Text))) <> True Then
+        If Len(Trim(ComboBox_koujikubun.Text)) = 0 Then
             smsg = "チェックシートを出力します。" & vbCrLf & "よろしいですか？"
         Else
             smsg = "【" & Trim(ComboBox_koujikubun.Text) & "】チェックシートを出力します。" & vbCrLf & "よろしいですか？"

@@ -309,8 +309,8 @@ L_Exit:
         smsg = "< " & LineDataSet(3) & " >を上書き貼付けます。よろしいですか？"
         ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
-        ' 6 is the value of Yes, so both No and Cancel stop the paste.
-        If ans <> 6 Then
+        ' Both No and Cancel stop the paste.
+        If ans <> MsgBoxResult.Yes Then
             ans = MessageBox.Show("処理中止", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             FileClose(201)
             Exit Sub

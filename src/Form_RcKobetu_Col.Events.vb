@@ -80,8 +80,8 @@ Partial Public Class Form_RcKobetu_Col
         If DataGridView1.RowCount = 1 And Len(Dir(Data_path)) > 0 Then
             smsg = "拾い区分が<ｾﾞﾛ件>です。入力ﾃﾞｰﾀ 計算結果など関連ﾌｧｲﾙを消去します。よろしいですか？"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
-            ' 6 is DialogResult.Yes, so both No and Cancel keep every related file.
-            If ans <> 6 Then
+            ' Both No and Cancel keep every related file.
+            If ans <> MsgBoxResult.Yes Then
                 ans = MessageBox.Show("関連ﾌｧｲﾙの消去せずに終了します", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 Dim ipos_s As String, jj_d As String

@@ -106,8 +106,8 @@ Partial Public Class Form_Manual_Tekkotu
     End Sub
 
     Private Sub ComboBox_koz_size_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles ComboBox_koz_size.KeyDown
-        Dim eventSender_KeyCode As Short = eventArgs.KeyCode - 0
-        Select Case eventSender_KeyCode
+        Dim KeyCode As Short = eventArgs.KeyCode
+        Select Case KeyCode
             ' Right arrow (39) or Enter (13) moves focus to the section box.
             Case 39, 13
                 koz_sec.Focus()
@@ -255,8 +255,8 @@ Partial Public Class Form_Manual_Tekkotu
     End Sub
 
     Private Sub Koz_sec_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles koz_sec.KeyDown
-        Dim eventSender_KeyCode As Short = eventArgs.KeyCode - 0
-        Select Case eventSender_KeyCode
+        Dim KeyCode As Short = eventArgs.KeyCode
+        Select Case KeyCode
             ' Left arrow (37) or Up arrow (38) returns focus to the size box.
             Case 37, 38
                 ComboBox_koz_size.Focus()

@@ -301,7 +301,7 @@ Partial Public Class Form_Operation_execution
         End Select
 
         For k = 0 To mas_Koj_syu_n
-            ReDim rows(k)(15, 0)
+            ReDim rows(k)(DataGrid11_Col_n, 0)
         Next
         For f = 0 To UBound(fil)
             If Len(Dir(fil(f))) <= 0 Then Continue For
@@ -344,9 +344,9 @@ Partial Public Class Form_Operation_execution
             End If
             If String.CompareOrdinal(key, key_r) < 0 Then Exit For
         Next
-        Dim w(15, n) As String
+        Dim w(DataGrid11_Col_n, n) As String
         For c = 0 To n - 1
-            For k As Integer = 0 To 15
+            For k As Integer = 0 To DataGrid11_Col_n
                 w(k, IIf(c < r, c, c + 1)) = rows(k, c)
             Next
         Next
@@ -366,7 +366,7 @@ Partial Public Class Form_Operation_execution
         FileOpen(101, fnam, OpenMode.Output)
         For r = 0 To n - 1
             s = rows(0, r)
-            For c = 1 To 15
+            For c = 1 To DataGrid11_Col_n
                 s = s & Ele_k & rows(c, r)
             Next
             PrintLine(101, s)
@@ -387,7 +387,7 @@ Partial Public Class Form_Operation_execution
         Dim keep As New List(Of Object())
 
         n = 0
-        ReDim rows(15, 0)
+        ReDim rows(DataGrid11_Col_n, 0)
         For i = 0 To Add_kbn_n
             Dim f As String = tmp & Add_kbn_nam(i) & "_" & ksy & "_Sort.dat"
             If Len(Dir(f)) <= 0 Then Continue For
@@ -411,7 +411,7 @@ Partial Public Class Form_Operation_execution
             FileClose(1)
         End If
 
-        sort_ret_n = 15
+        sort_ret_n = DataGrid11_Col_n
         sort_gyo_n = n + keep.Count - 1
         ReDim sort_org(sort_ret_n, Math.Max(sort_gyo_n, 0))
         ReDim sort_syo(sort_ret_n, Math.Max(sort_gyo_n, 0))

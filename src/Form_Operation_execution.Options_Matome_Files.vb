@@ -30,7 +30,7 @@ Partial Public Class Form_Operation_execution
         DataGridView11.Columns(8).DefaultCellStyle.BackColor = Color.LightGray
         DataGridView11.Columns(9).DefaultCellStyle.BackColor = Color.LightPink
 
-        ' This loop runs before the colours at 37-39. It never reaches columns 3, 5 or 10, so
+        ' This loop runs before the colours below. It never reaches columns 3, 5 or 10, so
         ' their colours stand as set below.
         For i As Integer = 11 To DataGrid11_Col_n
             DataGridView11.Columns(i).DefaultCellStyle.BackColor = Color.LightGray

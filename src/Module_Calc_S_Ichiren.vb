@@ -700,7 +700,7 @@ Ole_Cclose:
                 ts1 = Trim$(Gir_Ste_sig(0)) : ts2 = Trim$(Gir_Ste_sig(1))
                 If Len(Trim$(.sig_L)) > 0 Then ts1 = Trim$(.sig_L)
                 If Len(Trim$(.sig_R)) > 0 Then ts2 = Trim$(.sig_R)
-                Dim http As String : http = "中央材のみ"
+                Dim pos As String : pos = "中央材のみ"
                 '0              1                2     
                 'base      中央材のみ         全域     
                 '             中央材+i端      ｉ端
@@ -710,27 +710,27 @@ Ole_Cclose:
                     ' Connections at both ends and no joint at either end: the girder is a single
                     ' centre piece, and neither end carries a joint distance.
                     kz1 = "" : kz2 = ""
-                    http = "中央材のみ"
+                    pos = "中央材のみ"
 
                 ElseIf Len(Trim$(ts1)) > 0 And Len(Trim$(ty1)) <= 0 Then
                     kz1 = ""
-                    http = "中央材+ｉ端"
+                    pos = "中央材+ｉ端"
                 ElseIf Len(Trim$(ts2)) > 0 And Len(Trim$(ty2)) <= 0 Then
                     kz2 = ""
-                    http = "中央材+ｊ端"
+                    pos = "中央材+ｊ端"
                 End If
 
                 ' Still a single centre piece: a joint at an end supported by another girder
                 ' rather than a column turns that end into a separate end piece. Serch_sCol_sGir
                 ' checks girders first, so a name in both lists counts as 梁.
-                If http = "中央材のみ" Then
+                If pos = "中央材のみ" Then
                     Dim w1 As String : w1 = ""
                     If Len(zt1) > 0 Then
                         Call Serch_sCol_sGir(zt1, w1)
                         If w1 = "柱" Or w1 = "" Then
                         ElseIf w1 = "梁" Then
                             If Len(Trim$(ty1)) > 0 Then
-                                kz1 = "" : http = "中央材+ｉ端"
+                                kz1 = "" : pos = "中央材+ｉ端"
                             End If
                         End If
                     End If
@@ -740,7 +740,7 @@ Ole_Cclose:
                         If w2 = "柱" Or w2 = "" Then
                         ElseIf w2 = "梁" Then
                             If Len(Trim$(ty2)) > 0 Then
-                                kz2 = "" : http = "中央材+ｊ端"
+                                kz2 = "" : pos = "中央材+ｊ端"
                             End If
                         End If
                     End If
@@ -748,7 +748,7 @@ Ole_Cclose:
                     ' set just above.
                     If w1 = "梁" And w2 = "梁" Then
                         If Len(Trim$(ty1)) > 0 And Len(Trim$(ty2)) > 0 Then
-                            kz1 = "" : kz2 = "" : http = "中央材+両端"
+                            kz1 = "" : kz2 = "" : pos = "中央材+両端"
                         End If
                     End If
                 End If
@@ -779,7 +779,7 @@ Ole_Cclose:
                 td1 = td0 & "梁配置"
                 td1 = td1 & Ele_k & "基本ｽﾊﾟﾝ直接入力"
                 td1 = td1 & Ele_k & .hou
-                td1 = td1 & Ele_k & http
+                td1 = td1 & Ele_k & pos
 
                 ' A rotation of 90 or 270 is written as 横使い; any other angle leaves the field
                 ' empty so the field count stays fixed.
@@ -981,15 +981,15 @@ Ole_Cclose:
                     End If
                 End If
 
-                Dim http As String : http = "中央材のみ"
-                http = "全域"
+                Dim pos As String : pos = "中央材のみ"
+                pos = "全域"
                 ' Sub-beams are always written as one full-length piece (全域) with joint distances
                 ' 0, whatever was computed above.
                 kz1 = 0 : kz2 = 0
                 td1 = td0 & "梁配置"
                 td1 = td1 & Ele_k & "基本ｽﾊﾟﾝ直接入力"
                 td1 = td1 & Ele_k & .hou
-                td1 = td1 & Ele_k & http
+                td1 = td1 & Ele_k & pos
                 td1 = td1 & Ele_k
 
                 td1 = td1 & Ele_k & .fug

@@ -95,14 +95,14 @@ Partial Module Module_Calc_S_Col
         If FileLen(inp_path) <= 0 Then Exit Sub
         FileOpen(131, err_path, OpenMode.Output)
         Try
-        Dim ttt As String = ""
-        If Len(Trim(koj_kbn)) > 0 Then ttt = "≪ " & Trim(FixStr(koj_kbn, 20)) & " ≫"
+        Dim kbn_mei As String = ""
+        If Len(Trim(koj_kbn)) > 0 Then kbn_mei = "≪ " & Trim(FixStr(koj_kbn, 20)) & " ≫"
         ' "個別" picks the heading from Skobetu_nam(0); any other case uses Sichiren_nam(0). The
         ' category is shown only when koj_kbn is not blank.
         If In_case = "個別" Then
-            err_string = "■■■" & ttt & Skobetu_nam(0) & " ｴﾗｰﾒｯｾｰｼﾞ"
+            err_string = "■■■" & kbn_mei & Skobetu_nam(0) & " ｴﾗｰﾒｯｾｰｼﾞ"
         Else
-            err_string = "■■■" & ttt & Sichiren_nam(0) & " ｴﾗｰﾒｯｾｰｼﾞ"
+            err_string = "■■■" & kbn_mei & Sichiren_nam(0) & " ｴﾗｰﾒｯｾｰｼﾞ"
         End If
         PrintLine(111, err_string)
         Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)

@@ -401,9 +401,9 @@ Module Module_Calc_S_Conclusion
             End If
         Loop
 
-        Dim mai_key(els_mmax) As String
+        Dim els_key(els_mmax) As String
         ' Sized for up to els_mmax * 10 + 1 entries.
-        Dim mai_wrk(els_mmax * 10) As String
+        Dim els_wrk(els_mmax * 10) As String
 
         Dim ii As Integer = 0
         Seek(2, 1)
@@ -413,7 +413,7 @@ Module Module_Calc_S_Conclusion
             ReDim arr(ITEM_MAX)
             Call Line_Analysis_IO(sWork, arr, ITEM_MAX)
             If arr(2) = "その他" Then
-                mai_key(ii) = sWork
+                els_key(ii) = sWork
                 ii = ii + 1
             End If
         Loop
@@ -437,7 +437,7 @@ Module Module_Calc_S_Conclusion
                 mKey = mArr(2)
                 For iCd = 0 To els_mmax
                     ReDim arr(ITEM_MAX)
-                    Call Line_Analysis_IO(mai_key(iCd), arr, ITEM_MAX)
+                    Call Line_Analysis_IO(els_key(iCd), arr, ITEM_MAX)
                     wKey = arr(4)
                     If mKey = wKey Then
                         '集計候補名称を作成する
@@ -446,8 +446,8 @@ Module Module_Calc_S_Conclusion
 
                         '新規候補の確認
                         Dim wflag As Boolean = False
-                        For jCd = 0 To UBound(mai_wrk)
-                            If mai_wrk(jCd) = wbuf Then
+                        For jCd = 0 To UBound(els_wrk)
+                            If els_wrk(jCd) = wbuf Then
                                 '確認　新規候補と合致した場合
                                 wflag = True
                                 Exit For
@@ -456,7 +456,7 @@ Module Module_Calc_S_Conclusion
                         'newの場合
                         If wflag = False Then
                             '新規品名候補の登録
-                            mai_wrk(koz_cnt) = wbuf
+                            els_wrk(koz_cnt) = wbuf
                             koz_cnt = koz_cnt + 1
                         End If
                     End If
@@ -468,8 +468,8 @@ Module Module_Calc_S_Conclusion
         '集計行数の確認
         Dim mVal As Integer = 0
         '外部集計候補数
-        For mCd = 0 To UBound(mai_wrk)
-            If Len(Trim(mai_wrk(mCd))) > 0 Then
+        For mCd = 0 To UBound(els_wrk)
+            If Len(Trim(els_wrk(mCd))) > 0 Then
                 mVal = mVal + 1
             End If
         Next mCd
@@ -483,9 +483,9 @@ Module Module_Calc_S_Conclusion
 
         '集計行マスタの設定
         For mCd = 0 To mVal - 1
-            If Len(Trim(mai_wrk(mCd))) > 0 Then
+            If Len(Trim(els_wrk(mCd))) > 0 Then
                 ' Miscellaneous rows go into the last category index, mas_koz_n.
-                koz_nam(mas_koz_n, mCd) = mai_wrk(mCd)
+                koz_nam(mas_koz_n, mCd) = els_wrk(mCd)
             End If
         Next mCd
 

@@ -335,15 +335,15 @@ Public Class Form_Mas_SteelBar
     ''' </summary>
     Private Sub DataGridView301_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles DataGridView301.MouseUp
 
-        ' MouseButtons.Right is &H200000 and Left is &H100000, so Shift is 2 for a right-button
+        ' MouseButtons.Right is &H200000 and Left is &H100000, so Button is 2 for a right-button
         ' release and 1 for a left one.
-        Dim Shift As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
         Dim Ctrl As Short = CShort(System.Windows.Forms.Control.ModifierKeys \ &H10000)
         Dim mPosx As Single = CShort(eventArgs.X)
         Dim mPosy As Single = CShort(eventArgs.Y)
 
         ' Only a right-button release opens the menu.
-        If Shift = 2 Then
+        If Button = 2 Then
             Dim pos As Point = System.Windows.Forms.Control.MousePosition
             ' Paste stays enabled even with an empty buffer; the check in the paste handler covers
             ' that case.

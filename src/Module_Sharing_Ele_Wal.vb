@@ -200,7 +200,7 @@ Module Module_Sharing_Ele_Wal
         FileOpen(11, str, OpenMode.Input)
 
         Dim l_max As Short = 20
-        Dim intAry(l_max) As Object
+        Dim l_data(l_max) As Object
         Dim l_Str As String = ""
         Dim l_Ident As String = ""
         Dim Wal_Opn_m As Integer = 0
@@ -211,10 +211,10 @@ Module Module_Sharing_Ele_Wal
         ' are filled.
         Do While Not EOF(11)                          ' Check for the end of file.
             l_Str = LineInput(11)
-            ReDim intAry(l_max)
-            Line_Analysis_IO(l_Str, intAry, l_max)
+            ReDim l_data(l_max)
+            Line_Analysis_IO(l_Str, l_data, l_max)
             ' Field 1 names the record kind; lines of any other kind are ignored in both passes.
-            l_Ident = intAry(1)
+            l_Ident = l_data(1)
             Select Case l_Ident
                 Case "開口配置"
                     Wal_Opn_m = Wal_Opn_m + 1
@@ -273,71 +273,71 @@ Module Module_Sharing_Ele_Wal
 
         Do While Not EOF(11)                          ' Check for the end of file.
             l_Str = LineInput(11)
-            ReDim intAry(l_max)
-            Line_Analysis_IO(l_Str, intAry, l_max)
-            l_Ident = intAry(1)
+            ReDim l_data(l_max)
+            Line_Analysis_IO(l_Str, l_data, l_max)
+            l_Ident = l_data(1)
             Select Case l_Ident
                 ' Single-value records: if a kind appears more than once, the last line wins.
                 Case "壁板"
-                    Wal_Wpl = intAry(2)
-                    Wal_Typ = intAry(3)
+                    Wal_Wpl = l_data(2)
+                    Wal_Typ = l_data(3)
 
                 Case "垂腰袖壁"
-                    Wal_Sde_L = intAry(2)
-                    Wal_Sde_R = intAry(3)
-                    Wal_Sde_D = intAry(4)
-                    Wal_Sde_U = intAry(5)
-                    Wal_Sde_thn = intAry(6)
-                    Wal_Sde_thk = intAry(7)
-                    Wal_Sde_yhn = intAry(8)
-                    Wal_Sde_yhk = intAry(9)
-                    Wal_Sde_futa = intAry(10)
+                    Wal_Sde_L = l_data(2)
+                    Wal_Sde_R = l_data(3)
+                    Wal_Sde_D = l_data(4)
+                    Wal_Sde_U = l_data(5)
+                    Wal_Sde_thn = l_data(6)
+                    Wal_Sde_thk = l_data(7)
+                    Wal_Sde_yhn = l_data(8)
+                    Wal_Sde_yhk = l_data(9)
+                    Wal_Sde_futa = l_data(10)
 
                 Case "作図スパン"
-                    Wal_Spn_x = intAry(2)
-                    Wal_Spn_z = intAry(3)
+                    Wal_Spn_x = l_data(2)
+                    Wal_Spn_z = l_data(3)
 
                 Case "開口配置"
-                    Wal_Opn_tfu(Wal_Opn_m) = intAry(2)
-                    Wal_Opn_typ(Wal_Opn_m) = intAry(3)
-                    Wal_Opn_lr(Wal_Opn_m) = intAry(4)
-                    Wal_Opn_ud(Wal_Opn_m) = intAry(5)
-                    Wal_Opn_w0(Wal_Opn_m) = intAry(6)
-                    Wal_Opn_h0(Wal_Opn_m) = intAry(7)
-                    Wal_Opn_kh(Wal_Opn_m) = intAry(8)
-                    Wal_Opn_dw(Wal_Opn_m) = intAry(9)
-                    Wal_Opn_dw2(Wal_Opn_m) = intAry(10)
-                    Wal_Opn_ww(Wal_Opn_m) = intAry(11)
-                    Wal_Opn_wh(Wal_Opn_m) = intAry(12)
-                    Wal_Opn_ht(Wal_Opn_m) = intAry(13)
-                    Wal_Opn_hy(Wal_Opn_m) = intAry(14)
-                    Wal_Opn_hn(Wal_Opn_m) = intAry(15)
-                    Wal_Opn_ko_yoko(Wal_Opn_m) = intAry(16)
-                    Wal_Opn_ko_tate(Wal_Opn_m) = intAry(17)
-                    Wal_Opn_bik(Wal_Opn_m) = intAry(18)
+                    Wal_Opn_tfu(Wal_Opn_m) = l_data(2)
+                    Wal_Opn_typ(Wal_Opn_m) = l_data(3)
+                    Wal_Opn_lr(Wal_Opn_m) = l_data(4)
+                    Wal_Opn_ud(Wal_Opn_m) = l_data(5)
+                    Wal_Opn_w0(Wal_Opn_m) = l_data(6)
+                    Wal_Opn_h0(Wal_Opn_m) = l_data(7)
+                    Wal_Opn_kh(Wal_Opn_m) = l_data(8)
+                    Wal_Opn_dw(Wal_Opn_m) = l_data(9)
+                    Wal_Opn_dw2(Wal_Opn_m) = l_data(10)
+                    Wal_Opn_ww(Wal_Opn_m) = l_data(11)
+                    Wal_Opn_wh(Wal_Opn_m) = l_data(12)
+                    Wal_Opn_ht(Wal_Opn_m) = l_data(13)
+                    Wal_Opn_hy(Wal_Opn_m) = l_data(14)
+                    Wal_Opn_hn(Wal_Opn_m) = l_data(15)
+                    Wal_Opn_ko_yoko(Wal_Opn_m) = l_data(16)
+                    Wal_Opn_ko_tate(Wal_Opn_m) = l_data(17)
+                    Wal_Opn_bik(Wal_Opn_m) = l_data(18)
                     Wal_Opn_m = Wal_Opn_m + 1
 
                 Case "スリット配置"
-                    Wal_Srt_fu(Wal_Srt_m) = intAry(2)
-                    Wal_Srt_pos(Wal_Srt_m) = intAry(3)
-                    Wal_Srt_dis(Wal_Srt_m) = intAry(4)
-                    Wal_Srt_sta(Wal_Srt_m) = intAry(5)
-                    Wal_Srt_l0(Wal_Srt_m) = intAry(6)
-                    Wal_Srt_w0(Wal_Srt_m) = intAry(7)
-                    Wal_Srt_sk(Wal_Srt_m) = intAry(8)
-                    Wal_Srt_sp(Wal_Srt_m) = intAry(9)
-                    Wal_Srt_sl(Wal_Srt_m) = intAry(10)
-                    Wal_Srt_sn(Wal_Srt_m) = intAry(11)
-                    Wal_Srt_hn(Wal_Srt_m) = intAry(12)
-                    Wal_Srt_hk(Wal_Srt_m) = intAry(13)
-                    Wal_Srt_sa(Wal_Srt_m) = intAry(14)
+                    Wal_Srt_fu(Wal_Srt_m) = l_data(2)
+                    Wal_Srt_pos(Wal_Srt_m) = l_data(3)
+                    Wal_Srt_dis(Wal_Srt_m) = l_data(4)
+                    Wal_Srt_sta(Wal_Srt_m) = l_data(5)
+                    Wal_Srt_l0(Wal_Srt_m) = l_data(6)
+                    Wal_Srt_w0(Wal_Srt_m) = l_data(7)
+                    Wal_Srt_sk(Wal_Srt_m) = l_data(8)
+                    Wal_Srt_sp(Wal_Srt_m) = l_data(9)
+                    Wal_Srt_sl(Wal_Srt_m) = l_data(10)
+                    Wal_Srt_sn(Wal_Srt_m) = l_data(11)
+                    Wal_Srt_hn(Wal_Srt_m) = l_data(12)
+                    Wal_Srt_hk(Wal_Srt_m) = l_data(13)
+                    Wal_Srt_sa(Wal_Srt_m) = l_data(14)
                     Wal_Srt_m = Wal_Srt_m + 1
 
                 Case "連層耐震壁"
-                    Wal_rensou = intAry(2)
+                    Wal_rensou = l_data(2)
 
                 Case "開口補強縦筋"
-                    Wal_kai_tate = intAry(2)
+                    Wal_kai_tate = l_data(2)
 
             End Select
 

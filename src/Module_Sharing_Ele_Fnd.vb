@@ -232,51 +232,51 @@ Module Module_Sharing_Ele_Fnd
 
             ' Every line is prefixed with Fnd_Bfu, while the file name comes from In_fug, so the
             ' code stored inside the file is whatever Fnd_Bfu holds.
-            Dim ele_n As String = Trim(Fnd_Bfu) + Ele_k
+            Dim Wk_Bfu As String = Trim(Fnd_Bfu) + Ele_k
 
             buf = ""
             ' This gives the same name as the files from Fnd_Ele_Development.
             fn = Data_Dir + "\Temp\Fnd_Ele_" + Set_Ident_Code(In_fug) + ".tmp"
             FileOpen(11, fn, OpenMode.Output)
             ' The header line carries no values. On reading, index 0 gives the member code back.
-            buf = ele_n + "部材符号"
+            buf = Wk_Bfu + "部材符号"
             PrintLine(11, buf)
             ' Each line is code, tag, then values from index 2 onward. The value order here must
             ' match the indices Fnd_Ele_Get reads.
-            buf = ele_n + "作図符号" + Ele_k + Fnd_Sfu
+            buf = Wk_Bfu + "作図符号" + Ele_k + Fnd_Sfu
             PrintLine(11, buf)
-            buf = ele_n + "タイプ" + Ele_k + Fnd_Ktyp + Ele_k + Fnd_Ftyp + Ele_k + Fnd_Bhou
+            buf = Wk_Bfu + "タイプ" + Ele_k + Fnd_Ktyp + Ele_k + Fnd_Ftyp + Ele_k + Fnd_Bhou
             PrintLine(11, buf)
-            buf = ele_n + "ダミー" + Ele_k + Fnd_dammy
+            buf = Wk_Bfu + "ダミー" + Ele_k + Fnd_dammy
             PrintLine(11, buf)
-            buf = ele_n + "杭形状" + Ele_k + Fnd_k_n + Ele_k + Fnd_knam + Ele_k + Fnd_kku + Ele_k + Fnd_kkd + Ele_k + Fnd_kcv
+            buf = Wk_Bfu + "杭形状" + Ele_k + Fnd_k_n + Ele_k + Fnd_knam + Ele_k + Fnd_kku + Ele_k + Fnd_kkd + Ele_k + Fnd_kcv
             PrintLine(11, buf)
-            buf = ele_n + "杭位置" + Ele_k + Fnd_kpx + Ele_k + Fnd_kpy + Ele_k + Fnd_kel + Ele_k + Fnd_ker + Ele_k + Fnd_ked + Ele_k + Fnd_keu
+            buf = Wk_Bfu + "杭位置" + Ele_k + Fnd_kpx + Ele_k + Fnd_kpy + Ele_k + Fnd_kel + Ele_k + Fnd_ker + Ele_k + Fnd_ked + Ele_k + Fnd_keu
             PrintLine(11, buf)
             ' fdf is written before gll, so Fnd_Ele_Get reads fdf at index 7 and gll at index 8.
-            buf = ele_n + "基礎形状" + Ele_k + Fnd_flx + Ele_k + Fnd_fly + Ele_k + Fnd_fdk + Ele_k + Fnd_fds + Ele_k + Fnd_fdb + Ele_k + Fnd_fdf + Ele_k + Fnd_gll
+            buf = Wk_Bfu + "基礎形状" + Ele_k + Fnd_flx + Ele_k + Fnd_fly + Ele_k + Fnd_fdk + Ele_k + Fnd_fds + Ele_k + Fnd_fdb + Ele_k + Fnd_fdf + Ele_k + Fnd_gll
             PrintLine(11, buf)
-            buf = ele_n + "ﾍﾞｰｽ筋X" + Ele_k + Fnd_bkx + Ele_k + Fnd_bnx + Ele_k + Fnd_bpx + Ele_k + Fnd_btl + Ele_k + Fnd_btr + Ele_k + Fnd_bzx
+            buf = Wk_Bfu + "ﾍﾞｰｽ筋X" + Ele_k + Fnd_bkx + Ele_k + Fnd_bnx + Ele_k + Fnd_bpx + Ele_k + Fnd_btl + Ele_k + Fnd_btr + Ele_k + Fnd_bzx
             PrintLine(11, buf)
-            buf = ele_n + "ﾍﾞｰｽ筋Y" + Ele_k + Fnd_bky + Ele_k + Fnd_bny + Ele_k + Fnd_bpy + Ele_k + Fnd_btd + Ele_k + Fnd_btu + Ele_k + Fnd_bzy
+            buf = Wk_Bfu + "ﾍﾞｰｽ筋Y" + Ele_k + Fnd_bky + Ele_k + Fnd_bny + Ele_k + Fnd_bpy + Ele_k + Fnd_btd + Ele_k + Fnd_btu + Ele_k + Fnd_bzy
             PrintLine(11, buf)
-            buf = ele_n + "ﾊｶﾏ筋X" + Ele_k + Fnd_hkx + Ele_k + Fnd_hnx + Ele_k + Fnd_hpx + Ele_k + Fnd_hzx
+            buf = Wk_Bfu + "ﾊｶﾏ筋X" + Ele_k + Fnd_hkx + Ele_k + Fnd_hnx + Ele_k + Fnd_hpx + Ele_k + Fnd_hzx
             PrintLine(11, buf)
-            buf = ele_n + "ﾊｶﾏ筋Y" + Ele_k + Fnd_hky + Ele_k + Fnd_hny + Ele_k + Fnd_hpy + Ele_k + Fnd_hzy
+            buf = Wk_Bfu + "ﾊｶﾏ筋Y" + Ele_k + Fnd_hky + Ele_k + Fnd_hny + Ele_k + Fnd_hpy + Ele_k + Fnd_hzy
             PrintLine(11, buf)
-            buf = ele_n + "ﾊｶﾏ筋Z" + Ele_k + Fnd_hkz + Ele_k + Fnd_hnz + Ele_k + Fnd_hpz + Ele_k + Fnd_hzz
+            buf = Wk_Bfu + "ﾊｶﾏ筋Z" + Ele_k + Fnd_hkz + Ele_k + Fnd_hnz + Ele_k + Fnd_hpz + Ele_k + Fnd_hzz
             PrintLine(11, buf)
-            buf = ele_n + "柱型" + Ele_k + Fnd_Cnam + Ele_k + Fnd_cdx + Ele_k + Fnd_cdy + Ele_k + Fnd_cex + Ele_k + Fnd_cey + Ele_k + Fnd_c_h + Ele_k + Fnd_Ctyp + Ele_k + Fnd_Thop
+            buf = Wk_Bfu + "柱型" + Ele_k + Fnd_Cnam + Ele_k + Fnd_cdx + Ele_k + Fnd_cdy + Ele_k + Fnd_cex + Ele_k + Fnd_cey + Ele_k + Fnd_c_h + Ele_k + Fnd_Ctyp + Ele_k + Fnd_Thop
             PrintLine(11, buf)
-            buf = ele_n + "地業" + Ele_k + Fnd_Cig + Ele_k + Fnd_stc + Ele_k + Fnd_sai + Ele_k + Fnd_dew + Ele_k + Fnd_kai + Ele_k + Fnd_Wrap
+            buf = Wk_Bfu + "地業" + Ele_k + Fnd_Cig + Ele_k + Fnd_stc + Ele_k + Fnd_sai + Ele_k + Fnd_dew + Ele_k + Fnd_kai + Ele_k + Fnd_Wrap
             PrintLine(11, buf)
-            buf = ele_n + "基礎材料" + Ele_k + Fnd_Fcon + Ele_k + Fnd_Fwak
+            buf = Wk_Bfu + "基礎材料" + Ele_k + Fnd_Fcon + Ele_k + Fnd_Fwak
             PrintLine(11, buf)
-            buf = ele_n + "柱型材料" + Ele_k + Fnd_Ccon + Ele_k + Fnd_Cwak
+            buf = Wk_Bfu + "柱型材料" + Ele_k + Fnd_Ccon + Ele_k + Fnd_Cwak
             PrintLine(11, buf)
-            buf = ele_n + "ﾗｯﾌﾟﾙ材料" + Ele_k + Fnd_Rcon + Ele_k + Fnd_Rwak
+            buf = Wk_Bfu + "ﾗｯﾌﾟﾙ材料" + Ele_k + Fnd_Rcon + Ele_k + Fnd_Rwak
             PrintLine(11, buf)
-            buf = ele_n + "面積" + Ele_k + Fnd_men + Ele_k + Fnd_Check_men
+            buf = Wk_Bfu + "面積" + Ele_k + Fnd_men + Ele_k + Fnd_Check_men
             PrintLine(11, buf)
 
             FileClose(11)

@@ -1692,8 +1692,7 @@ Module Module_Sharing_Material_Add
         End If
         Dim i As Short, FC As Short, k_FC As Short
 
-        Dim yawaku_suu As Short = Len(in_size)
-        For i = 1 To yawaku_suu
+        For i = 1 To Len(in_size)
             ' The count covers the whole string, prefix included.
             If Mid(in_size, i, 1) = "*" Then FC = FC + 1
         Next

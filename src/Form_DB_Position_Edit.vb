@@ -1103,7 +1103,7 @@ Public Class Form_DB_Position_Edit
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim f As Integer
         Dim Fname As String = ""
-        Dim Fnam1 As String = ""
+        Dim Out_line As String = ""
 
 
         ans = MessageBox.Show("加えた変更を更新して終了します。よろしいですか？", Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
@@ -1133,8 +1133,8 @@ Public Class Form_DB_Position_Edit
                     ' Fields are joined with Ele_k in the order no, x, y, z. That order is the
                     ' line layout of the file, and it differs from the Z, X, Y order of the table.
                     If Len(Trim(.no)) > 0 Then
-                        Fnam1 = .no & Ele_k & .x & Ele_k & .y & Ele_k & .z
-                        PrintLine(1, Fnam1)
+                        Out_line = .no & Ele_k & .x & Ele_k & .y & Ele_k & .z
+                        PrintLine(1, Out_line)
                     End If
                 End With
             Next
@@ -1150,8 +1150,8 @@ Public Class Form_DB_Position_Edit
                     ' Of these fields, this form can change only ix to jz. All the others are
                     ' written back as they are held in Col_Pos_Db.
                     If Len(Trim(.fug)) > 0 Then
-                        Fnam1 = .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .jx & Ele_k & .jy & Ele_k & .jz & Ele_k & .lx & Ele_k & .ly & Ele_k & .ro & Ele_k & .yox & Ele_k & .yoy & Ele_k & .koz & Ele_k & .bui & Ele_k & .hyo & Ele_k & .hyo_pos & Ele_k & .tai & Ele_k & .tai_pos & Ele_k & .sig_L & Ele_k & .jnt_L & Ele_k & .jnl_L & Ele_k & .sig_R & Ele_k & .bpl_fu & Ele_k & .bpl_lv & Ele_k & .ptp0 & Ele_k & .pat0 & Ele_k & .psy0 & Ele_k & .pdx0 & Ele_k & .pdy0 & Ele_k & .plv0 & Ele_k & .pps0 & Ele_k & .ptp1 & Ele_k & .pat1 & Ele_k & .psy1 & Ele_k & .pdx1 & Ele_k & .pdy1 & Ele_k & .plv1 & Ele_k & .pps1 & Ele_k & .ptp2 & Ele_k & .pat2 & Ele_k & .psy2 & Ele_k & .pdx2 & Ele_k & .pdy2 & Ele_k & .plv2 & Ele_k & .pps2 & Ele_k & .ptp3 & Ele_k & .pat3 & Ele_k & .psy3 & Ele_k & .pdx3 & Ele_k & .pdy3 & Ele_k & .plv3 & Ele_k & .pps3 & Ele_k & .ptp4 & Ele_k & .pat4 & Ele_k & .psy4 & Ele_k & .pdx4 & Ele_k & .pdy4 & Ele_k & .plv4 & Ele_k & .pps4 & Ele_k & .ptp5 & Ele_k & .pat5 & Ele_k & .psy5 & Ele_k & .pdx5 & Ele_k & .pdy5 & Ele_k & .plv5 & Ele_k & .pps5 & Ele_k & .ptp6 & Ele_k & .pat6 & Ele_k & .psy6 & Ele_k & .pdx6 & Ele_k & .pdy6 & Ele_k & .plv6 & Ele_k & .pps6 & Ele_k & .ptp7 & Ele_k & .pat7 & Ele_k & .psy7 & Ele_k & .pdx7 & Ele_k & .pdy7 & Ele_k & .plv7 & Ele_k & .pps7 & Ele_k & .ptp8 & Ele_k & .pat8 & Ele_k & .psy8 & Ele_k & .pdx8 & Ele_k & .pdy8 & Ele_k & .plv8 & Ele_k & .pps8 & Ele_k & .ptp9 & Ele_k & .pat9 & Ele_k & .psy9 & Ele_k & .pdx9 & Ele_k & .pdy9 & Ele_k & .plv9 & Ele_k & .pps9
-                        PrintLine(1, Fnam1)
+                        Out_line = .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .jx & Ele_k & .jy & Ele_k & .jz & Ele_k & .lx & Ele_k & .ly & Ele_k & .ro & Ele_k & .yox & Ele_k & .yoy & Ele_k & .koz & Ele_k & .bui & Ele_k & .hyo & Ele_k & .hyo_pos & Ele_k & .tai & Ele_k & .tai_pos & Ele_k & .sig_L & Ele_k & .jnt_L & Ele_k & .jnl_L & Ele_k & .sig_R & Ele_k & .bpl_fu & Ele_k & .bpl_lv & Ele_k & .ptp0 & Ele_k & .pat0 & Ele_k & .psy0 & Ele_k & .pdx0 & Ele_k & .pdy0 & Ele_k & .plv0 & Ele_k & .pps0 & Ele_k & .ptp1 & Ele_k & .pat1 & Ele_k & .psy1 & Ele_k & .pdx1 & Ele_k & .pdy1 & Ele_k & .plv1 & Ele_k & .pps1 & Ele_k & .ptp2 & Ele_k & .pat2 & Ele_k & .psy2 & Ele_k & .pdx2 & Ele_k & .pdy2 & Ele_k & .plv2 & Ele_k & .pps2 & Ele_k & .ptp3 & Ele_k & .pat3 & Ele_k & .psy3 & Ele_k & .pdx3 & Ele_k & .pdy3 & Ele_k & .plv3 & Ele_k & .pps3 & Ele_k & .ptp4 & Ele_k & .pat4 & Ele_k & .psy4 & Ele_k & .pdx4 & Ele_k & .pdy4 & Ele_k & .plv4 & Ele_k & .pps4 & Ele_k & .ptp5 & Ele_k & .pat5 & Ele_k & .psy5 & Ele_k & .pdx5 & Ele_k & .pdy5 & Ele_k & .plv5 & Ele_k & .pps5 & Ele_k & .ptp6 & Ele_k & .pat6 & Ele_k & .psy6 & Ele_k & .pdx6 & Ele_k & .pdy6 & Ele_k & .plv6 & Ele_k & .pps6 & Ele_k & .ptp7 & Ele_k & .pat7 & Ele_k & .psy7 & Ele_k & .pdx7 & Ele_k & .pdy7 & Ele_k & .plv7 & Ele_k & .pps7 & Ele_k & .ptp8 & Ele_k & .pat8 & Ele_k & .psy8 & Ele_k & .pdx8 & Ele_k & .pdy8 & Ele_k & .plv8 & Ele_k & .pps8 & Ele_k & .ptp9 & Ele_k & .pat9 & Ele_k & .psy9 & Ele_k & .pdx9 & Ele_k & .pdy9 & Ele_k & .plv9 & Ele_k & .pps9
+                        PrintLine(1, Out_line)
                     End If
                 End With
             Next
@@ -1165,8 +1165,8 @@ Public Class Form_DB_Position_Edit
             For f = 0 To Gir_Db_Count
                 With Gir_Pos_Db(f)
                     If Len(Trim(.fug)) > 0 Then
-                        Fnam1 = .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .jx & Ele_k & .jy & Ele_k & .jz & Ele_k & .lx & Ele_k & .lv & Ele_k & .ro & Ele_k & .ij & Ele_k & .jj & Ele_k & .yox & Ele_k & .yoz & Ele_k & .koz & Ele_k & .hyo & Ele_k & .hyo_pos & Ele_k & .tai & Ele_k & .tai_pos & Ele_k & .sig_L & Ele_k & .jnt_L & Ele_k & .jnl_L & Ele_k & .sig_R & Ele_k & .jnt_R & Ele_k & .jnl_R
-                        PrintLine(1, Fnam1)
+                        Out_line = .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .jx & Ele_k & .jy & Ele_k & .jz & Ele_k & .lx & Ele_k & .lv & Ele_k & .ro & Ele_k & .ij & Ele_k & .jj & Ele_k & .yox & Ele_k & .yoz & Ele_k & .koz & Ele_k & .hyo & Ele_k & .hyo_pos & Ele_k & .tai & Ele_k & .tai_pos & Ele_k & .sig_L & Ele_k & .jnt_L & Ele_k & .jnl_L & Ele_k & .sig_R & Ele_k & .jnt_R & Ele_k & .jnl_R
+                        PrintLine(1, Out_line)
                     End If
                 End With
             Next
@@ -1180,8 +1180,8 @@ Public Class Form_DB_Position_Edit
             For f = 0 To Fnd_Db_Count
                 With Fnd_Pos_Db(f)
                     If Len(Trim(.fug)) > 0 Then
-                        Fnam1 = .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .lx & Ele_k & .ly & Ele_k & .lv & Ele_k & .ro & Ele_k & .yox & Ele_k & .yoy
-                        PrintLine(1, Fnam1)
+                        Out_line = .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .lx & Ele_k & .ly & Ele_k & .lv & Ele_k & .ro & Ele_k & .yox & Ele_k & .yoy
+                        PrintLine(1, Out_line)
                     End If
                 End With
             Next
@@ -1201,8 +1201,8 @@ Public Class Form_DB_Position_Edit
                         ' + 3600) / 2 = 3600.
                         .wx = (.x2 - .x1 + (.x3 - .x4)) / 2
                         .wy = (.y4 - .y1 + (.y3 - .y2)) / 2
-                        Fnam1 = .fug & Ele_k & .kai & Ele_k & .z1 & Ele_k & .x1 & Ele_k & .y1 & Ele_k & .z2 & Ele_k & .x2 & Ele_k & .y2 & Ele_k & .z3 & Ele_k & .x3 & Ele_k & .y3 & Ele_k & .z4 & Ele_k & .x4 & Ele_k & .y4 & Ele_k & .sx & Ele_k & .sy & Ele_k & .wx & Ele_k & .wy & Ele_k & .lv
-                        PrintLine(1, Fnam1)
+                        Out_line = .fug & Ele_k & .kai & Ele_k & .z1 & Ele_k & .x1 & Ele_k & .y1 & Ele_k & .z2 & Ele_k & .x2 & Ele_k & .y2 & Ele_k & .z3 & Ele_k & .x3 & Ele_k & .y3 & Ele_k & .z4 & Ele_k & .x4 & Ele_k & .y4 & Ele_k & .sx & Ele_k & .sy & Ele_k & .wx & Ele_k & .wy & Ele_k & .lv
+                        PrintLine(1, Out_line)
                     End If
                 End With
             Next
@@ -1219,8 +1219,8 @@ Public Class Form_DB_Position_Edit
                         ' sx and sy are reset to corner 1, so they follow a converted x1 or y1.
                         .sx = .x1
                         .sy = .y1
-                        Fnam1 = .fug & Ele_k & .kai & Ele_k & .z1 & Ele_k & .x1 & Ele_k & .y1 & Ele_k & .z2 & Ele_k & .x2 & Ele_k & .y2 & Ele_k & .z3 & Ele_k & .x3 & Ele_k & .y3 & Ele_k & .z4 & Ele_k & .x4 & Ele_k & .y4 & Ele_k & .sx & Ele_k & .sy & Ele_k & .ll & Ele_k & .lh & Ele_k & .lx & Ele_k & .yox
-                        PrintLine(1, Fnam1)
+                        Out_line = .fug & Ele_k & .kai & Ele_k & .z1 & Ele_k & .x1 & Ele_k & .y1 & Ele_k & .z2 & Ele_k & .x2 & Ele_k & .y2 & Ele_k & .z3 & Ele_k & .x3 & Ele_k & .y3 & Ele_k & .z4 & Ele_k & .x4 & Ele_k & .y4 & Ele_k & .sx & Ele_k & .sy & Ele_k & .ll & Ele_k & .lh & Ele_k & .lx & Ele_k & .yox
+                        PrintLine(1, Out_line)
                     End If
                 End With
             Next
@@ -1234,8 +1234,8 @@ Public Class Form_DB_Position_Edit
             For f = 0 To Gmas_Db_Count
                 With Gmas_Pos_Db(f)
                     If Len(Trim(.fug)) > 0 Then
-                        Fnam1 = .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .jx & Ele_k & .jy & Ele_k & .jz & Ele_k & .sx & Ele_k & .ll & Ele_k & .lv & Ele_k & .hh
-                        PrintLine(1, Fnam1)
+                        Out_line = .fug & Ele_k & .kai & Ele_k & .ix & Ele_k & .iy & Ele_k & .iz & Ele_k & .jx & Ele_k & .jy & Ele_k & .jz & Ele_k & .sx & Ele_k & .ll & Ele_k & .lv & Ele_k & .hh
+                        PrintLine(1, Out_line)
                     End If
                 End With
             Next

@@ -30,7 +30,7 @@ Module Module_Calc_Rc_Add
         Dim err_mes As String = ""
         Dim TEX_WRI_page_output_path As String = ""
         Dim TEX_WRI_Mokuji_output_path As String = ""
-        Dim j_hairetu As String = ""
+        Dim io_line As String = ""
         Dim out_mes As String = ""
         Dim before_flg As Boolean = False              'フラグ(true/false)
 
@@ -43,11 +43,11 @@ Module Module_Calc_Rc_Add
                     FileOpen(1, Calc_Data_path(koj_kbn, mo), OpenMode.Input)
                     Dim fut_mei As String = ""
                     Do While Not EOF(1)
-                        j_hairetu = LineInput(1)
-                        If InStr(1, j_hairetu, "附帯", CompareMethod.Binary) Then
+                        io_line = LineInput(1)
+                        If InStr(1, io_line, "附帯", CompareMethod.Binary) Then
                             '２次元配列行数の文解析
                             ReDim io_buf(io_max)
-                            Call Line_Analysis_IO(j_hairetu, io_buf, io_max)
+                            Call Line_Analysis_IO(io_line, io_buf, io_max)
 
                             fut_mei = Trim(io_buf(2))
                             If Len(fut_mei) > 0 Then
@@ -76,19 +76,19 @@ Module Module_Calc_Rc_Add
                 Dim temp_path As String = Data_Dir & "\Temp\mas_Temp.tmp"
                 Dim fut_kakko As String = ""
                 Do While Not EOF(1)
-                    j_hairetu = LineInput(1)
+                    io_line = LineInput(1)
                     ' A new section clears the annotation, so an annotation applies only to
                     ' takeoff lines after it within the same section.
-                    If InStr(1, j_hairetu, "区分番号", CompareMethod.Binary) Then fut_kakko = ""
-                    If InStr(1, j_hairetu, "附帯", CompareMethod.Binary) Then
+                    If InStr(1, io_line, "区分番号", CompareMethod.Binary) Then fut_kakko = ""
+                    If InStr(1, io_line, "附帯", CompareMethod.Binary) Then
                         ReDim io_buf(io_max)
-                        Call Line_Analysis_IO(j_hairetu, io_buf, io_max)
+                        Call Line_Analysis_IO(io_line, io_buf, io_max)
                         fut_kakko = "(" & io_buf(2) & ")"
                     End If
                     If Len(fut_kakko) > 0 Then
-                        If InStr(1, j_hairetu, "拾い", CompareMethod.Binary) Then
+                        If InStr(1, io_line, "拾い", CompareMethod.Binary) Then
                             ReDim io_buf(io_max)
-                            Call Line_Analysis_IO(j_hairetu, io_buf, io_max)
+                            Call Line_Analysis_IO(io_line, io_buf, io_max)
                             Dim hiroi_kbn As String = io_buf(2)
                             ' The category in field 2 selects one of five master files; a category
                             ' outside these five adds nothing.
@@ -217,14 +217,14 @@ Module Module_Calc_Rc_Add
             Dim kotei_cnt As Integer = 0
             FileOpen(1, Calc_Data_path(koj_kbn, mo), OpenMode.Input)
             Do While Not EOF(1)
-                j_hairetu = LineInput(1)
-                If InStr(1, j_hairetu, "区分番号", CompareMethod.Binary) Then
+                io_line = LineInput(1)
+                If InStr(1, io_line, "区分番号", CompareMethod.Binary) Then
                     kotei_cnt = 0
                     kbn_cnt = kbn_cnt + 1
                 End If
-                If InStr(1, j_hairetu, "固定変数", CompareMethod.Binary) Then
+                If InStr(1, io_line, "固定変数", CompareMethod.Binary) Then
                     ReDim io_buf(io_max)
-                    Call Line_Analysis_IO(j_hairetu, io_buf, io_max)
+                    Call Line_Analysis_IO(io_line, io_buf, io_max)
                     kotei_cnt = kotei_cnt + 1
                     ' kotei_cnt counts every fixed-variable line in the section, but kotei_max
                     ' takes its value only when the name is filled. It is therefore the position
@@ -273,10 +273,10 @@ Module Module_Calc_Rc_Add
             ' from the first line.
             Seek(1, 1)
             Do While Not EOF(1)
-                j_hairetu = LineInput(1)
-                If Len(Trim(j_hairetu)) > 0 Then
+                io_line = LineInput(1)
+                If Len(Trim(io_line)) > 0 Then
                     ReDim io_buf(io_max)
-                    Call Line_Analysis_IO(j_hairetu, io_buf, io_max)
+                    Call Line_Analysis_IO(io_line, io_buf, io_max)
                     Dim top_str As String = io_buf(0)
                     If Len(Trim(top_str)) <= 0 Then
                         Continue Do
@@ -310,7 +310,7 @@ Module Module_Calc_Rc_Add
                         sta_sou = io_buf(5)
                         end_sou = io_buf(6)
                         If Len(Trim(sta_sou)) <= 0 Then
-                            err_mes = "err:★★★ 層名が未入力です。応急処置<第1層>に参入◆RC手拾い中:" & j_hairetu
+                            err_mes = "err:★★★ 層名が未入力です。応急処置<第1層>に参入◆RC手拾い中:" & io_line
                             Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_mes)
                             PrintLine(111, err_mes)
                             ' The fallback is the first floor name; the header below still prints
@@ -482,10 +482,10 @@ Module Module_Calc_Rc_Add
             Output_Flg = True
             Seek(2, 1)
             Do While Not EOF(2)
-                j_hairetu = LineInput(2)
-                If Len(Trim(j_hairetu)) > 0 Then
+                io_line = LineInput(2)
+                If Len(Trim(io_line)) > 0 Then
                     ReDim io_buf(io_max)
-                    Call Line_Analysis_IO(j_hairetu, io_buf, io_max)
+                    Call Line_Analysis_IO(io_line, io_buf, io_max)
                     ' Here Output_Flg makes the column heading print once, above the first index
                     ' entry.
                     If Output_Flg Then

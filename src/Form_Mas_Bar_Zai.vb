@@ -18,7 +18,7 @@ Public Class Form_Mas_Bar_Zai
 
 #Region "<Form  Initial Proceccsing>"
 
-    Private Sub Form_Mas_Kojkbn_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_Mas_Bar_Zai_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Visible = True
         Me.Text = Taitol & "／" & Data_Dir & "　　≪" & Data_Nam & "≫"
         Me.ImeMode = System.Windows.Forms.ImeMode.Off

@@ -29,7 +29,7 @@ Public Class Form_Ste_pos_Add
     Dim Grid4_Cell_X As Integer
     Dim Grid4_Cell_Y As Integer
     '
-    Private Sub Form_Calc_Add_Conditions_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_Ste_pos_Add_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         Visible = True
         Text = Taitol & "／" & Data_Dir & "　　≪" & Data_Nam & "≫"
@@ -246,7 +246,7 @@ Public Class Form_Ste_pos_Add
 
     End Sub
 
-    Private Sub Form_Calc_Add_Conditions_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Form_Ste_pos_Add_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Call Put_data()
         Menu_Rock_Off()                 'ﾒﾆｭｰ＆ﾂｰﾙバーのロック解除
     End Sub

@@ -129,7 +129,7 @@ Public Class Form_S_Condition
     ''' Saves on close, however the form is closed, once the saved values have been loaded, so the data
     ''' file reflects the grids as they stand. Menu_Rock_Off pairs with Menu_Rock_On in Load.
     ''' </summary>
-    Private Sub Form_Rc_Condition_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub Form_S_Condition_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 
         If Data_loaded Then Call Put_Data()
         Call Menu_Rock_Off()

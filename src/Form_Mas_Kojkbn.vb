@@ -250,10 +250,10 @@ Public Class Form_Mas_Kojkbn
 
         ' MouseButtons.Right is &H200000 and Left is &H100000, so the integer division gives 2
         ' only for the right button and 1 for the left; the menu opens on right-click only.
-        Dim Shift As Short = eventArgs.Button \ &H100000
+        Dim Button As Short = eventArgs.Button \ &H100000
         Dim Ctrl_Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 
-        If Shift = &H2S Then
+        If Button = &H2S Then
             'マウス位置にコンテキストメニューを表示する
             Dim p As System.Drawing.Point = System.Windows.Forms.Control.MousePosition
 

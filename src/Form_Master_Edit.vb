@@ -16,11 +16,11 @@ Public Class Form_Master_Edit
         ' Paired with Menu_Rock_Off in FormClosed.
         Menu_Rock_On()
         Dim In_Dat As String = ""
-        Dim Dotx As String = Data_Dir & "\master_Edit.tmp"
+        Dim Tmp_path As String = Data_Dir & "\master_Edit.tmp"
         'ファイルの存在チェック
-        If Len(Dir(Dotx)) > 0 Then
-            If FileLen(Dotx) > 0 Then
-                FileOpen(11, Dotx, OpenMode.Input)
+        If Len(Dir(Tmp_path)) > 0 Then
+            If FileLen(Tmp_path) > 0 Then
+                FileOpen(11, Tmp_path, OpenMode.Input)
                 In_Dat = LineInput(11)
                 FileClose(11)
             End If

@@ -13,15 +13,15 @@ Public Class Form_Title_Output
     Private Sub Form_Output_Title_Load(eventSender As Object, eventArgs As EventArgs) Handles Me.Load
         Dim Data As String = ""
         ' File number 11 is closed before FormClosed opens it again for the output file.
-        Dim Data_Text As String = Data_Dir + "\Output_Title.tmp"
+        Dim Tmp_path As String = Data_Dir + "\Output_Title.tmp"
 
         Call Menu_Rock_On()
 
         ' Dir returns "" when the file does not exist, so this tests for existence before FileLen
         ' is called.
-        If Len(Dir(Data_Text)) > 0 Then
-            If FileLen(Data_Text) > 0 Then
-                FileOpen(11, Data_Text, OpenMode.Input)
+        If Len(Dir(Tmp_path)) > 0 Then
+            If FileLen(Tmp_path) > 0 Then
+                FileOpen(11, Tmp_path, OpenMode.Input)
                 Data = LineInput(11) ''テキストデーター読込み
                 FileClose(11)
             End If

@@ -210,8 +210,8 @@ Module Module_Calc_Rc_Col
         FileOpen(1, inp_path, OpenMode.Input)
         ' data holds fields 0 to 40. It is re-dimensioned for every line so that fields from the
         ' previous line cannot carry over into a shorter one.
-        Dim ash As Integer = 40
-        ReDim data(ash)
+        Dim data_n As Integer = 40
+        ReDim data(data_n)
 
         Dim fl_Ketugou_st As Boolean = False        '内部結合開始フラグ   '2013-07-21
         Dim fl_Title As Boolean = False        '処理対象フラグ   '2013-07-21
@@ -220,8 +220,8 @@ Module Module_Calc_Rc_Col
 
             ' 行データの取り込み
             buf = LineInput(1)
-            ReDim data(ash)
-            Line_Analysis_IO(buf, data, ash)
+            ReDim data(data_n)
+            Line_Analysis_IO(buf, data, data_n)
 
 
             '  区分番号行

@@ -53,13 +53,13 @@ Module Module_Calc_Rc_Gir
         End If
 
         FileOpen(1, inp_path, OpenMode.Input)
-        Dim ash As Integer = 40
+        Dim data_n As Integer = 40
         Dim fl_Ketugou_st As Boolean = False        '対象外の区分
         Dim fl_Title As Boolean = False             '保持中の区分は処理対象
         While Not EOF(1)
             buf = LineInput(1)
-            ReDim data(ash)
-            Line_Analysis_IO(buf, data, ash)
+            ReDim data(data_n)
+            Line_Analysis_IO(buf, data, data_n)
             If InStr(1, buf, "区分番号") Then
                 ' The record held in the fields is computed when the next header arrives.
                 If fl_Title Then Call RC_Gir(In_case)

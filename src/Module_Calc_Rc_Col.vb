@@ -514,7 +514,7 @@ fugSitazuke:
                 Next GC
             End If
         Next i
-        For i = 0 To 3
+        For i = 0 To max
             If Len(Trim(wfu(i))) > 0 Then
                 For Wc As Short = 0 To Wpl_n
                     If wfu(i) = Wpl_fu(Wc) Then
@@ -793,7 +793,7 @@ fugSitazuke:
                     '---------------------------------------
                     '---  壁の高さ未設定時は内法長さ
                     '---------------------------------------
-                    For i = 0 To 3
+                    For i = 0 To max
                         ' A wall with a thickness but no height is taken as full clear-length
                         ' height.
                         If w_t(i) > 0 Then

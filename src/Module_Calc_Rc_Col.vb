@@ -2120,7 +2120,7 @@ Hoj_Set:
         '   x   x
         If un > 0 And tn > 0 And bn > 0 And dn > 0 Then     '
             ' Group 0 covers bars that continue both upward and downward. Example: un=12, tn=16,
-            ' bn=16, dn=12 gives p(0)=12 and leaves un=0, tn=4, bn=4, dn=0. The step at 1871 then
+            ' bn=16, dn=12 gives p(0)=12 and leaves un=0, tn=4, bn=4, dn=0. The group 3 step then
             ' gives p(3)=4, meaning four bars anchored at both ends.
             p(0) = Math.Min(Math.Min(un, tn), Math.Min(bn, dn))
             un = un - p(0)

@@ -449,16 +449,16 @@ Module Module_Sharing_Element_Add
 
     End Sub
     Sub Rotation_Rectangle(ByRef In_sx As Integer, ByRef In_sy As Integer, ByRef In_lx As Integer, ByRef In_ly As Integer, ByRef In_ww As Integer, ByRef p() As System.Drawing.Point, ByRef rot As Double)
-        Dim rt, dg As Double
+        Dim rt, pi As Double
         ' rot is in degrees: 573 / 10 is about 57.3 degrees per radian, and 0.01 * ... * 100
         ' cancels out. For example In_lx = 100 and In_ly = 100 give Atan(1) = 0.7854, so rot
         ' is about 45.0. Atan only returns values between -90 and 90, so the sign of In_lx by
         ' itself never changes the angle.
         rot = 573 * Math.Atan(0.01 * (In_ly / In_lx) * 100) / 10
-        dg = 3.141593
+        pi = 3.141593
         ' Converts back to radians with the same rounded pi, so rot stays within about 0.1
         ' percent of the true angle.
-        rt = rot * dg / 180
+        rt = rot * pi / 180
         Dim kei As Double
         ' Length of the rectangle along its own axis. For example In_lx = 300 and In_ly = 400
         ' give kei = 500.
@@ -490,15 +490,15 @@ Module Module_Sharing_Element_Add
         Next
     End Sub
     Sub Rotation_Rectangle2(ByRef In_sx As Integer, ByRef In_sy As Integer, ByRef In_lx As Integer, ByRef In_ly As Integer, ByRef In_ww As Integer, ByRef p() As System.Drawing.Point, ByRef rot As Double)
-        Dim rt, dg As Double
+        Dim rt, pi As Double
         rot = 573 * Math.Atan(0.01 * (In_ly / In_lx) * 100) / 10
         ' Negative angles are shifted to the opposite side. For example rot = -30 becomes
         ' -(180 - 30) = -150, so the rectangle points the other way from the start point.
         If rot < 0 Then
             rot = (180 + rot) * -1
         End If
-        dg = 3.141593
-        rt = rot * dg / 180
+        pi = 3.141593
+        rt = rot * pi / 180
         Dim kei As Double
         kei = Math.Sqrt(Math.Pow(In_lx, 2) + Math.Pow(In_ly, 2))
         Dim p1x(3), p1y(3) As Double

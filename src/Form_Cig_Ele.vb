@@ -799,7 +799,7 @@ Public Class Form_Cig_Ele
 
     End Sub
     Private Sub DataGridView101_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles DataGridView101.CellPainting
-        '#4158 行番号の表示
+        '行番号の表示
         If e.ColumnIndex < 0 And e.RowIndex >= 0 Then
             ' The header cell is painted in full first and then overdrawn with the 1-based row
             ' number. Handled stops the default painting from running over it.

@@ -445,9 +445,7 @@ Public Class Form_Mas_Concrete
     End Sub
 
     Private Sub Msg_Box(ByRef message, ByRef taitl)
-        Dim stl As Microsoft.VisualBasic.MsgBoxStyle
-        stl = MsgBoxStyle.OkOnly
-        MsgBox(message, stl, taitl)
+        MsgBox(message, MsgBoxStyle.OkOnly, taitl)
     End Sub
 
 End Class

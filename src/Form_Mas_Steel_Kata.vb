@@ -194,7 +194,7 @@ Public Class Form_Mas_Steel_Kata
                     Put_bufa = Put_bufa & Ele_k & Trim(DataGridView301.Item(nn, i).Value)
                 Next
                 ' 101 is the same handle that FileNumber opened.
-                PrintLine(101, Put_bufa)
+                PrintLine(FileNumber, Put_bufa)
             End If
         Next
         FileClose(FileNumber)

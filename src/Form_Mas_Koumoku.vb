@@ -395,26 +395,26 @@ Public Class Form_Mas_Koumoku
 
         ' Mono enters the first cell while it creates the window, before Load has read the lists.
         If mas_Koj_syu_nam Is Nothing Then Exit Sub
-        ' Row receives CurrentCellAddress.X, the column index of the current cell. The start value
+        ' Cell_X receives CurrentCellAddress.X, the column index of the current cell. The start value
         ' 99 matches no case below, so the list stays empty if no tab is selected. Column 0 fills
         ' the list with trade names and column 3 with units; every other column leaves it empty.
-        Dim Row As Integer = 99
+        Dim Cell_X As Integer = 99
         Select Case TabControl1.SelectedIndex
             Case 0
-                Row = DataGridView101.CurrentCellAddress.X
+                Cell_X = DataGridView101.CurrentCellAddress.X
             Case 1
-                Row = DataGridView102.CurrentCellAddress.X
+                Cell_X = DataGridView102.CurrentCellAddress.X
             Case 2
-                Row = DataGridView103.CurrentCellAddress.X
+                Cell_X = DataGridView103.CurrentCellAddress.X
             Case 3
-                Row = DataGridView104.CurrentCellAddress.X
+                Cell_X = DataGridView104.CurrentCellAddress.X
             Case 4
-                Row = DataGridView105.CurrentCellAddress.X
+                Cell_X = DataGridView105.CurrentCellAddress.X
         End Select
 
         List_mas.Items.Clear()
         Dim I As Short
-        Select Case Row
+        Select Case Cell_X
             Case 0          '工種の時
                 ' The loop bound is inclusive. Blank entries are skipped so they never appear as
                 ' choices.

@@ -533,10 +533,10 @@ Public Class Form_Wpl_Ele
             ' Connection_Data. Clr_Text(1) empties bfu, so bfu_Enter and List_no_Click will not
             ' save the deleted code back.
             If answer = MsgBoxResult.Yes Then
-                Dim i, f0 As String
-                i = Data_Dir & "\Temp\Wpl_Ele_" & Set_Ident_Code(delfu) & ".tmp"
-                If Len(Dir(i)) > 0 Then
-                    Kill(i)
+                Dim Tmp_path, f0 As String
+                Tmp_path = Data_Dir & "\Temp\Wpl_Ele_" & Set_Ident_Code(delfu) & ".tmp"
+                If Len(Dir(Tmp_path)) > 0 Then
+                    Kill(Tmp_path)
                 End If
 
                 List_no.Items.RemoveAt(List_no.SelectedIndex)

@@ -41,13 +41,13 @@ Public Class Form_Mas_Katawaku
         Dim i As Short
         Dim j As Short
 
-        Dim mas_Koj_syu As String = ""
-        Call Get_Koj_Syu_master(mas_Koj_syu) '工種マスター入力
+        Dim err_msg As String = ""
+        Call Get_Koj_Syu_master(err_msg) '工種マスター入力
 
         ' A non-empty result means the 工種 master has a problem. Returning here leaves the
         ' pick-lists and grid unfilled.
-        If Len(Trim(mas_Koj_syu)) > 0 Then
-            smsg = mas_Koj_syu & "工種ﾏｽﾀｰを確認ください。"
+        If Len(Trim(err_msg)) > 0 Then
+            smsg = err_msg & "工種ﾏｽﾀｰを確認ください。"
             ans = MessageBox.Show(smsg, Me.Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If

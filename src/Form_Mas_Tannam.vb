@@ -234,17 +234,17 @@ Public Class Form_Mas_Tannam
         Dim n As Integer
         Dim Ws As Short
         Dim Mess As String
-        Dim MsgBoxResult As MsgBoxResult
+        Dim ans As MsgBoxResult
 
         If DataGrid1_Select_n <= 0 Then
             Mess = "<コピー元の行>が指定されていません。"
-            MsgBoxResult = MessageBox.Show(Mess, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            ans = MessageBox.Show(Mess, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
         Mess = "<コピー行>を貼付(挿入)します。よろしいですか？"
-        MsgBoxResult = MessageBox.Show(Mess, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
-        If MsgBoxResult = MsgBoxResult.Yes Then
+        ans = MessageBox.Show(Mess, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+        If ans = MsgBoxResult.Yes Then
 
             n = Me.DataGridView1.CurrentCell.RowIndex
             ' The buffer is walked from its last entry to its first, and each entry goes one row
@@ -258,7 +258,7 @@ Public Class Form_Mas_Tannam
                 n += 1
             Next
 
-        ElseIf MsgBoxResult = MsgBoxResult.No Then
+        ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If
 
@@ -268,15 +268,15 @@ Public Class Form_Mas_Tannam
         Dim n As Short
         Dim Ws As Short
         Dim Mess As String
-        Dim MsgBoxResult As MsgBoxResult
+        Dim ans As MsgBoxResult
         Dim LRow As DataGridViewRow
 
         Mess = "<選択行>を削除します。よろしいですか？"
-        MsgBoxResult = MessageBox.Show(Mess, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+        ans = MessageBox.Show(Mess, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
         ' The buffer is resized only after Yes. Because ReDim without Preserve clears it, No or
         ' Cancel must leave the copy buffer untouched.
-        If MsgBoxResult = MsgBoxResult.Yes Then
+        If ans = MsgBoxResult.Yes Then
 
             DataGrid1_Select_n = Me.DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
             ReDim DataGrid1_Select_y(Grid1_Col_n, DataGrid1_Select_n)
@@ -296,7 +296,7 @@ Public Class Form_Mas_Tannam
             Next
             DataGrid1_Select_n = n
 
-        ElseIf MsgBoxResult = MsgBoxResult.No Then
+        ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If
 
@@ -308,26 +308,26 @@ Public Class Form_Mas_Tannam
     Private Sub Button_Master_Put_Click(sender As Object, e As EventArgs) Handles Button_Master_Put.Click
         Dim dp As String = Master_Dir + "\mas_Tan_nam.dat"
         Dim Mess As String
-        Dim MsgBoxResult As MsgBoxResult
+        Dim ans As MsgBoxResult
 
         ' RowCount includes the blank new-entry row at the bottom, so 1 or less means there are no
         ' data rows.
         If Me.DataGridView1.RowCount <= 1 Then
             Mess = "表示ﾃﾞｰﾀが 0件です。処理中止します。"
-            MsgBoxResult = MessageBox.Show(Mess, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            ans = MessageBox.Show(Mess, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
         Mess = "既存の<工事区分ﾏｽﾀｰ>を上書きします。よろしいですか？"
-        MsgBoxResult = MessageBox.Show(Mess, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
-        If MsgBoxResult = MsgBoxResult.Yes Then
+        ans = MessageBox.Show(Mess, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+        If ans = MsgBoxResult.Yes Then
 
             ' The grid is written to the project file first, so the master copy matches what is on
             ' screen.
             Put_Master_Data()
             FileCopy(Data_path, dp)
 
-        ElseIf MsgBoxResult = MsgBoxResult.No Then
+        ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If
 
@@ -336,24 +336,24 @@ Public Class Form_Mas_Tannam
     Private Sub Button_Master_Get_Click(sender As Object, e As EventArgs) Handles Button_Master_Get.Click
         Dim dp As String = Master_Dir + "\mas_Tan_nam.dat"
         Dim Mess As String
-        Dim MsgBoxResult As MsgBoxResult
+        Dim ans As MsgBoxResult
 
         If Len(Dir(dp, FileAttribute.Normal)) = 0 Then
             Mess = "<工事区分ﾏｽﾀｰ>が見当たりません。処理中止します。"
-            MsgBoxResult = MessageBox.Show(Mess, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            ans = MessageBox.Show(Mess, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
         Mess = "<工事区分ﾏｽﾀｰ>を読込みます。よろしいですか？　現在表示されているデータは消えます！"
-        MsgBoxResult = MessageBox.Show(Mess, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
-        If MsgBoxResult = MsgBoxResult.Yes Then
+        ans = MessageBox.Show(Mess, Taitol, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+        If ans = MsgBoxResult.Yes Then
 
             ' The project's own file is overwritten before reloading, so its previous contents
             ' cannot be recovered from this form.
             FileCopy(dp, Data_path)
             Get_Master_Data()
 
-        ElseIf MsgBoxResult = MsgBoxResult.No Then
+        ElseIf ans = MsgBoxResult.No Then
             Exit Sub
         End If
 

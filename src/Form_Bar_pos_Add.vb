@@ -635,7 +635,7 @@ Public Class Form_Bar_pos_Add
                 For ic = 17 To 19
                     line = line + Ele_k + Trim(DataGridView301.Item(ic, ir).Value)
                 Next
-                For ic = 22 To 25
+                For ic = 22 To Grid301_Col_n
                     line = line + Ele_k + Trim(DataGridView301.Item(ic, ir).Value)
                 Next
 

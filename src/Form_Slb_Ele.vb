@@ -64,8 +64,7 @@ Public Class Form_Slb_Ele
                         hns = member(3)
                         ' "New" keeps List_no_Up from moving the selection while the list is being
                         ' filled.
-                        Dim md As String = "New"
-                        List_no_Up(mark_no, T_No, hns, kzh, md)
+                        List_no_Up(mark_no, T_No, hns, kzh, "New")
 
                     End If
                 End While

@@ -944,7 +944,7 @@ Module Module_Sharing_Addition
         Dim Data_flg As Boolean
         Dim f_path As String
         Dim f_path2 As String
-        Dim Tan_rec As Short
+        Dim Barzai_rec As Short
 
         f_path = Data_Dir & "\mas_SteelBar_zai.dat"  '変更データーマスター
 
@@ -1005,8 +1005,8 @@ Module Module_Sharing_Addition
                         Line_Analysis_IO(line1, ipAllArgv1, AllArgc1)
 
                         If Len(Trim(ipAllArgv1(0))) > 0 Then
-                            mas_Barzai_nam(Tan_rec) = ipAllArgv1(0)
-                            Tan_rec = Tan_rec + 1        '$ﾚｺｰﾄﾞ数の更新
+                            mas_Barzai_nam(Barzai_rec) = ipAllArgv1(0)
+                            Barzai_rec = Barzai_rec + 1        '$ﾚｺｰﾄﾞ数の更新
                         End If
                     End While
                 End If
@@ -1918,14 +1918,14 @@ Error01:
                         End If
                     End If
                 End If
-                Dim KatuaBarKei As Integer
+                Dim bar_kei_pos As Integer
                 Dim tmp_txt As String
-                KatuaBarKei = InStr(1, Youso(i), "d")
+                bar_kei_pos = InStr(1, Youso(i), "d")
                 ' Here xxd needs In_barKei > 0 and becomes a product: 25d with In_barKei 19 gives
                 ' 25*0.019. With In_barKei 0 the token stays and, since it holds a letter, is
                 ' rejected below.
-                If KatuaBarKei > 0 And In_barKei > 0 AndAlso IsNumeric(Mid(Youso(i), 1, KatuaBarKei - 1)) Then
-                    tmp_txt = Mid(Youso(i), 1, KatuaBarKei - 1)
+                If bar_kei_pos > 0 And In_barKei > 0 AndAlso IsNumeric(Mid(Youso(i), 1, bar_kei_pos - 1)) Then
+                    tmp_txt = Mid(Youso(i), 1, bar_kei_pos - 1)
                     Youso(i) = tmp_txt & "*" & In_barKei / 1000
                 End If
             End If

@@ -119,8 +119,8 @@ Module Module_Sharing_Ele_Gmas
     ''' </summary>
     Sub Gmas_Ele_Development(In_path As String)
         '部材リストをグローバル　ディレクトリに該当階分を出力する
-        Dim test As String
-        Dim temp As String
+        Dim Io_buf As String
+        Dim Fnam As String
 
         ' Dir returns an empty string when the file is missing, so a missing or zero-length list
         ' leaves all temp files untouched.
@@ -130,28 +130,28 @@ Module Module_Sharing_Ele_Gmas
         '一般的な梁リスト分解
         FileOpen(1, In_path, OpenMode.Input)
         Try
-        temp = ""
+        Fnam = ""
         Do While EOF(1) = False
-            test = LineInput(1)
-            If InStr(1, test, Ele_k) = 0 Then Continue Do
+            Io_buf = LineInput(1)
+            If InStr(1, Io_buf, Ele_k) = 0 Then Continue Do
             Dim temp_bfu As String = ""
-            temp_bfu = Mid(test, 1, InStr(1, test, Ele_k) - 1) '番号を得る
+            temp_bfu = Mid(Io_buf, 1, InStr(1, Io_buf, Ele_k) - 1) '番号を得る
             If Len(Trim(temp_bfu)) <= 0 Then Continue Do
-            If InStr(1, test, "部材符号") = 0 Then
-                If temp_bfu = temp Then
-                    PrintLine(11, test)
+            If InStr(1, Io_buf, "部材符号") = 0 Then
+                If temp_bfu = Fnam Then
+                    PrintLine(11, Io_buf)
                 End If
             Else '該当部分の先頭を見つけた場合名称の検査を行う
                 ' A "部材符号" line starts a new member. The previous member's file is closed before
                 ' channel 11 is reopened for the next name.
-                If temp.Length > 0 Then
+                If Fnam.Length > 0 Then
                     FileClose(11)
                 End If
-                temp = temp_bfu
-                Dim ta As String = Data_Dir & "\Temp\Gmas_Ele_" & Set_Ident_Code(temp) & ".tmp"
+                Fnam = temp_bfu
+                Dim Temp_file As String = Data_Dir & "\Temp\Gmas_Ele_" & Set_Ident_Code(Fnam) & ".tmp"
                 ' Output mode overwrites any earlier temp file for this member.
-                FileOpen(11, ta, OpenMode.Output)
-                PrintLine(11, test)
+                FileOpen(11, Temp_file, OpenMode.Output)
+                PrintLine(11, Io_buf)
 
             End If
         Loop
@@ -173,42 +173,42 @@ Module Module_Sharing_Ele_Gmas
         If Len(Trim(In_fug)) <= 0 Then Exit Sub
 
         Dim cha_bfu As String
-        Dim test As String
+        Dim Io_buf As String
         cha_bfu = Trim(Gmas_Bfu) & Ele_k
 
-        test = ""
-        Dim temp As String
-        temp = Data_Dir & "\Temp\Gmas_Ele_" & Set_Ident_Code(In_fug) & ".tmp"
-        FileOpen(11, temp, OpenMode.Output)
+        Io_buf = ""
+        Dim Temp_file As String
+        Temp_file = Data_Dir & "\Temp\Gmas_Ele_" & Set_Ident_Code(In_fug) & ".tmp"
+        FileOpen(11, Temp_file, OpenMode.Output)
 
 
         ' The header goes first because Gmas_Ele_Development starts a member's file at the "部材符号"
         ' line.
-        test = cha_bfu & "部材符号" & Ele_k & Gmas_Bfu & Ele_k & Gmas_Com
-        PrintLine(11, test)
-        test = cha_bfu & "形式" & Ele_k & Gmas_pos & Ele_k & Gmas_Kis
-        PrintLine(11, test)
+        Io_buf = cha_bfu & "部材符号" & Ele_k & Gmas_Bfu & Ele_k & Gmas_Com
+        PrintLine(11, Io_buf)
+        Io_buf = cha_bfu & "形式" & Ele_k & Gmas_pos & Ele_k & Gmas_Kis
+        PrintLine(11, Io_buf)
         ' D is written before B, and Gmas_Ele_Get reads them back in that order.
-        test = cha_bfu & "断面" & Ele_k & Gmas_Ddd & Ele_k & Gmas_Www & Ele_k & Gmas_Slb & Ele_k & Gmas_Lll
-        PrintLine(11, test)
-        test = cha_bfu & "補強筋" & Ele_k & Gmas_Hok_k & Ele_k & Gmas_Hok_z & Ele_k & Gmas_Hok_p & Ele_k & Gmas_Hok_n & Ele_k & Gmas_Hok_jnt _
+        Io_buf = cha_bfu & "断面" & Ele_k & Gmas_Ddd & Ele_k & Gmas_Www & Ele_k & Gmas_Slb & Ele_k & Gmas_Lll
+        PrintLine(11, Io_buf)
+        Io_buf = cha_bfu & "補強筋" & Ele_k & Gmas_Hok_k & Ele_k & Gmas_Hok_z & Ele_k & Gmas_Hok_p & Ele_k & Gmas_Hok_n & Ele_k & Gmas_Hok_jnt _
             & Ele_k & Gmas_Hok_jnl & Ele_k & Gmas_Hok_teL_i & Ele_k & Gmas_Hok_teL_j & Ele_k & Gmas_Hok_teT_i & Ele_k & Gmas_Hok_teT_j
-        PrintLine(11, test)
-        test = cha_bfu & "STP" & Ele_k & Gmas_Stp_typ & Ele_k & Gmas_Stp_k & Ele_k & Gmas_Stp_z & Ele_k & Gmas_Stp_p _
+        PrintLine(11, Io_buf)
+        Io_buf = cha_bfu & "STP" & Ele_k & Gmas_Stp_typ & Ele_k & Gmas_Stp_k & Ele_k & Gmas_Stp_z & Ele_k & Gmas_Stp_p _
             & Ele_k & Gmas_Stp_tei_boz & Ele_k & Gmas_Stp_tei_slb
-        PrintLine(11, test)
+        PrintLine(11, Io_buf)
 
-        test = cha_bfu & "腹筋" & Ele_k & Gmas_Har_k & Ele_k & Gmas_Har_z & Ele_k & Gmas_Har_p & Ele_k & Gmas_Har_n _
+        Io_buf = cha_bfu & "腹筋" & Ele_k & Gmas_Har_k & Ele_k & Gmas_Har_z & Ele_k & Gmas_Har_p & Ele_k & Gmas_Har_n _
             & Ele_k & Gmas_Har_jnt & Ele_k & Gmas_Har_jnl & Ele_k & Gmas_Har_teL
-        PrintLine(11, test)
-        test = cha_bfu & "幅止筋" & Ele_k & Gmas_Hab_k & Ele_k & Gmas_Hab_z & Ele_k & Gmas_Hab_p & Ele_k & Gmas_Hab_n
-        PrintLine(11, test)
+        PrintLine(11, Io_buf)
+        Io_buf = cha_bfu & "幅止筋" & Ele_k & Gmas_Hab_k & Ele_k & Gmas_Hab_z & Ele_k & Gmas_Hab_p & Ele_k & Gmas_Hab_n
+        PrintLine(11, Io_buf)
 
 
-        test = cha_bfu & "地業" & Ele_k & Gmas_Cig_Stc & Ele_k & Gmas_Cig_Sai & Ele_k & Gmas_Cig_Dew
-        PrintLine(11, test)
-        test = cha_bfu & "材料" & Ele_k & Gmas_Zcon & Ele_k & Gmas_Zwak
-        PrintLine(11, test)
+        Io_buf = cha_bfu & "地業" & Ele_k & Gmas_Cig_Stc & Ele_k & Gmas_Cig_Sai & Ele_k & Gmas_Cig_Dew
+        PrintLine(11, Io_buf)
+        Io_buf = cha_bfu & "材料" & Ele_k & Gmas_Zcon & Ele_k & Gmas_Zwak
+        PrintLine(11, Io_buf)
 
 
         FileClose(11)
@@ -223,14 +223,14 @@ Module Module_Sharing_Ele_Gmas
         '梁部材データGET 指定部分の値を抜き出す
         Gmas_Ele_Clr()
 
-        Dim test As String
+        Dim Io_buf As String
         If Len(Trim(In_Bfu)) <= 0 Then Exit Sub
-        Dim temp As String
-        temp = Data_Dir & "\Temp\Gmas_Ele_" & Set_Ident_Code(In_Bfu) & ".tmp"
-        If Len(Dir(temp)) <= 0 Then Exit Sub
-        If FileLen(temp) <= 0 Then Exit Sub
+        Dim Temp_file As String
+        Temp_file = Data_Dir & "\Temp\Gmas_Ele_" & Set_Ident_Code(In_Bfu) & ".tmp"
+        If Len(Dir(Temp_file)) <= 0 Then Exit Sub
+        If FileLen(Temp_file) <= 0 Then Exit Sub
 
-        FileOpen(11, temp, OpenMode.Input)
+        FileOpen(11, Temp_file, OpenMode.Input)
 
         ' ## データ分解 用変数群
         Dim max_div As Short : max_div = 15
@@ -238,16 +238,16 @@ Module Module_Sharing_Ele_Gmas
         Dim buffer(max_div) As Object
         Dim cha As String
 
-        test = ""
+        Io_buf = ""
         cha = ""
         Gmas_Bfu = In_Bfu
         Do While EOF(11) = False
             '読み込み
-            test = LineInput(11)
+            Io_buf = LineInput(11)
             '分割 用配列
             ReDim buffer(max_div)
             'データを分解する
-            Line_Analysis_IO(test, buffer, max_div)
+            Line_Analysis_IO(Io_buf, buffer, max_div)
             '先頭文字をセット
             cha = buffer(1)
 

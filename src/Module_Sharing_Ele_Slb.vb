@@ -122,7 +122,7 @@ Module Module_Sharing_Ele_Slb
     Public Sub Slb_Ele_Development(ByVal In_path As String)
 
         Dim stn As String
-        Dim dbl As String
+        Dim temp_bfu As String
         Dim idn As String = ""
         Dim new_file_path As String
 
@@ -134,11 +134,11 @@ Module Module_Sharing_Ele_Slb
                 While Not EOF(1)                           ' EOF(end of file)
                     stn = LineInput(1)
                     If InStr(1, stn, Ele_k, vbBinaryCompare) Then
-                        dbl = ""
+                        temp_bfu = ""
                         ' Text before the first Ele_k is the member prefix. A line with nothing or
                         ' only blanks there is skipped.
-                        dbl = Mid$(stn, 1, InStr(1, stn, Ele_k, vbBinaryCompare) - 1)
-                        If Len(Trim(dbl)) > 0 Then
+                        temp_bfu = Mid$(stn, 1, InStr(1, stn, Ele_k, vbBinaryCompare) - 1)
+                        If Len(Trim(temp_bfu)) > 0 Then
                             ' The marker is searched in the whole line. A line containing it opens
                             ' a new file for that prefix with OpenMode.Output, replacing any
                             ' earlier file of the same name.
@@ -149,12 +149,12 @@ Module Module_Sharing_Ele_Slb
                                 If idn.Length > 0 Then
                                     FileClose(201)
                                 End If
-                                idn = dbl
+                                idn = temp_bfu
                                 new_file_path = Data_Dir & "\Temp\Slb_Ele_" & Set_Ident_Code(idn) & ".tmp"
                                 FileOpen(201, new_file_path, OpenMode.Output)
                                 PrintLine(201, stn)
                             Else
-                                If dbl = idn Then
+                                If temp_bfu = idn Then
                                     PrintLine(201, stn)
                                 End If
                             End If

@@ -233,14 +233,14 @@ Module Module_Calc_Rc_Conclusion
         Dim iii As Integer
         Dim jjj As Integer
         Dim tab_pos As Boolean
-        Dim ikatawaku_pos As Short
-        Dim ikatawaku_no As String
+        Dim kutai_ksy_pos As Short
+        Dim kutai_ksy_nam As String
         Dim oya_no As Short
         Dim j As Integer
         iii = 0
         tab_pos = False
-        ikatawaku_pos = 0
-        ikatawaku_no = ""
+        kutai_ksy_pos = 0
+        kutai_ksy_nam = ""
         oya_no = 0
         j = 0
         For i = 0 To mas_Koj_syu_n
@@ -266,8 +266,8 @@ Module Module_Calc_Rc_Conclusion
                     ' A frame category reads no file of its own. Its name, slot and index are
                     ' recorded here and its slot is reserved, and its column is filled after this
                     ' loop from the other RC files.
-                    ikatawaku_no = mas_Koj_syu_nam(i)
-                    ikatawaku_pos = j
+                    kutai_ksy_nam = mas_Koj_syu_nam(i)
+                    kutai_ksy_pos = j
                     oya_no = i
                     File_Name = ""
                     tab_pos = True
@@ -345,7 +345,7 @@ Module Module_Calc_Rc_Conclusion
         If tab_pos Then
             ' This is set after the second pass, so the frame category's name is the final value
             ' at this slot.
-            rc_mas_ksy(ikatawaku_pos) = ikatawaku_no
+            rc_mas_ksy(kutai_ksy_pos) = kutai_ksy_nam
             For i = 0 To mas_Koj_syu_n
                 If InStr(1, mas_Koj_syu_kbn(i), "RC") Then
                     File_Name = ""
@@ -385,12 +385,12 @@ Module Module_Calc_Rc_Conclusion
                                             ' every copied line is attributed to the combined
                                             ' category. Rebar lines are copied as they stand and
                                             ' are not expanded per bar size here.
-                                            Read_Data = CType(pos_ss(0) & Ele_k & ikatawaku_no & Ele_k & pos_ss(2) & Ele_k & pos_ss(3) & Ele_k & pos_ss(4) & Ele_k & pos_ss(5) & Ele_k & pos_ss(6) & Ele_k & pos_ss(7) & Ele_k & pos_ss(8) & Ele_k & pos_ss(9) & Ele_k & pos_ss(10) & Ele_k & pos_ss(11), String)
+                                            Read_Data = CType(pos_ss(0) & Ele_k & kutai_ksy_nam & Ele_k & pos_ss(2) & Ele_k & pos_ss(3) & Ele_k & pos_ss(4) & Ele_k & pos_ss(5) & Ele_k & pos_ss(6) & Ele_k & pos_ss(7) & Ele_k & pos_ss(8) & Ele_k & pos_ss(9) & Ele_k & pos_ss(10) & Ele_k & pos_ss(11), String)
 
                                             ' Rows are written from 0 upward in the frame column
                                             ' and overwrite whatever the second pass left at those
                                             ' rows.
-                                            rc_mas_nam(tab_max, ikatawaku_pos) = Read_Data
+                                            rc_mas_nam(tab_max, kutai_ksy_pos) = Read_Data
                                             tab_max = tab_max + 1
                                         End If
                                     End While

@@ -240,8 +240,8 @@ Partial Module Module_Calc_Rc_Wal
         '標準鉄筋径サブルーチンマスター設定　Get指示
         Tekkin_master_MakeUp(Komoku, "Get")
 
-        Dim nccs1 As Integer = 0
-        Dim nccs2 As Integer = 0
+        Dim kai_n As Integer = 0
+        Dim srt_n As Integer = 0
 
         Seek(1, 1)
         Dim flg_put As Boolean = False '棟に対する変更を行うかのフラグ
@@ -282,12 +282,12 @@ Partial Module Module_Calc_Rc_Wal
                 If Microsoft.VisualBasic.Len(Microsoft.VisualBasic.Trim(c(3))) <= 0 Then
                     err_string = "war: 部材符号が空白です。" & "◆" & no
                     PrintLine(111, err_string)
-                    nccs1 = 0 : nccs2 = 0
+                    kai_n = 0 : srt_n = 0
                     Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)
                 Else
-                    ' nccs1 and nccs2 restart at 0 so openings and slits are stored from index 0
+                    ' kai_n and srt_n restart at 0 so openings and slits are stored from index 0
                     ' for each section.
-                    fug = c(3) : com = c(4) : sou1 = c(5) : sou2 = c(6) : bai = c(7) : kbn = c(8) : nccs1 = 0 : nccs2 = 0  '部材符号, 記号, 符号1, 符号2, 倍率,名称, 参考図Ｎｏ．,印字有無
+                    fug = c(3) : com = c(4) : sou1 = c(5) : sou2 = c(6) : bai = c(7) : kbn = c(8) : kai_n = 0 : srt_n = 0  '部材符号, 記号, 符号1, 符号2, 倍率,名称, 参考図Ｎｏ．,印字有無
 
                     ' Only sections whose trimmed 区分 equals koj_kbn are collected; others are
                     ' skipped line by line.
@@ -343,24 +343,24 @@ Partial Module Module_Calc_Rc_Wal
             ElseIf flg_renew = False And InStr(1, text, "開口配置") <> 0 Then
                 ' The arrays were sized by the prepass to the largest per-section count of these
                 ' lines.
-                Kai_fug(nccs1) = c(2) '符号　 配置順に保持
-                Kai_typ(nccs1) = c(3) '型式　 配置順に保持
-                Kai_LR(nccs1) = c(4) '左右　 配置順に保持
-                Kai_UD(nccs1) = c(5) '上下　 配置順に保持
-                Kai_w0(nccs1) = Val(c(6)) / 1000 '幅　　 配置順に保持
-                Kai_h0(nccs1) = Val(c(7)) / 1000 '高さ　 配置順に保持
-                Kai_kh(nccs1) = Val(c(8)) / 1000 '下端寸法 配置順に保持
-                Kai_dw(nccs1) = Val(c(9)) / 1000 '度外視幅 配置順に保持
-                Kai_dw2(nccs1) = Val(c(10)) / 1000 '度外視高さ 配置順に保持
-                Kai_ww(nccs1) = Val(c(11)) / 1000 '補強幅 配置順に保持
-                Kai_wh(nccs1) = Val(c(12)) / 1000 '補強高さ 配置順に保持
-                Kai_hkt(nccs1) = c(13) '補強筋径天端 配置順に保持
-                Kai_hky(nccs1) = c(14) '補強筋径脇 配置順に保持
-                Kai_hkn(nccs1) = c(15) '補強筋径隅 配置順に保持
-                Kai_ko_yoko(nccs1) = c(16) '小口補強横筋 配置順に保持
-                Kai_ko_tate(nccs1) = c(17) '小口補強縦筋 配置順に保持
+                Kai_fug(kai_n) = c(2) '符号　 配置順に保持
+                Kai_typ(kai_n) = c(3) '型式　 配置順に保持
+                Kai_LR(kai_n) = c(4) '左右　 配置順に保持
+                Kai_UD(kai_n) = c(5) '上下　 配置順に保持
+                Kai_w0(kai_n) = Val(c(6)) / 1000 '幅　　 配置順に保持
+                Kai_h0(kai_n) = Val(c(7)) / 1000 '高さ　 配置順に保持
+                Kai_kh(kai_n) = Val(c(8)) / 1000 '下端寸法 配置順に保持
+                Kai_dw(kai_n) = Val(c(9)) / 1000 '度外視幅 配置順に保持
+                Kai_dw2(kai_n) = Val(c(10)) / 1000 '度外視高さ 配置順に保持
+                Kai_ww(kai_n) = Val(c(11)) / 1000 '補強幅 配置順に保持
+                Kai_wh(kai_n) = Val(c(12)) / 1000 '補強高さ 配置順に保持
+                Kai_hkt(kai_n) = c(13) '補強筋径天端 配置順に保持
+                Kai_hky(kai_n) = c(14) '補強筋径脇 配置順に保持
+                Kai_hkn(kai_n) = c(15) '補強筋径隅 配置順に保持
+                Kai_ko_yoko(kai_n) = c(16) '小口補強横筋 配置順に保持
+                Kai_ko_tate(kai_n) = c(17) '小口補強縦筋 配置順に保持
 
-                nccs1 = nccs1 + 1
+                kai_n = kai_n + 1
             ElseIf flg_renew = False And InStr(1, text, "連層耐震壁") <> 0 Then
                 ew_rensou = c(2)
 
@@ -387,33 +387,33 @@ Partial Module Module_Calc_Rc_Wal
                 ' row is stored.
                 If sri_ko = 12 Then
                     If Len(Trim(c(2))) > 0 Then
-                        Srt_fu(nccs2) = ""
-                        Srt_pos(nccs2) = c(2)
-                        Srt_LR(nccs2) = c(3)
-                        Srt_LL(nccs2) = c(4)
-                        Srt_ww(nccs2) = c(5)
-                        Srt_sk(nccs2) = c(6)
-                        Srt_sp(nccs2) = Val(c(7)) / 1000
-                        Srt_sl(nccs2) = Val(c(8)) / 1000
-                        Srt_sn(nccs2) = c(9)
-                        Srt_hn(nccs2) = Val(c(10))
-                        Srt_hk(nccs2) = c(11)
-                        nccs2 = nccs2 + 1
+                        Srt_fu(srt_n) = ""
+                        Srt_pos(srt_n) = c(2)
+                        Srt_LR(srt_n) = c(3)
+                        Srt_LL(srt_n) = c(4)
+                        Srt_ww(srt_n) = c(5)
+                        Srt_sk(srt_n) = c(6)
+                        Srt_sp(srt_n) = Val(c(7)) / 1000
+                        Srt_sl(srt_n) = Val(c(8)) / 1000
+                        Srt_sn(srt_n) = c(9)
+                        Srt_hn(srt_n) = Val(c(10))
+                        Srt_hk(srt_n) = c(11)
+                        srt_n = srt_n + 1
                     End If
                 Else
-                    Srt_fu(nccs2) = c(2)
-                    Srt_pos(nccs2) = c(3)
-                    Srt_LR(nccs2) = c(4)
-                    Srt_LL(nccs2) = c(6)
-                    Srt_ww(nccs2) = c(7)
-                    Srt_sk(nccs2) = c(8)
-                    Srt_sp(nccs2) = Val(c(9)) / 1000
-                    Srt_sl(nccs2) = Val(c(10)) / 1000
-                    Srt_sn(nccs2) = c(11)
-                    Srt_hn(nccs2) = Val(c(12))
-                    Srt_hk(nccs2) = c(13)
-                    Srt_sa(nccs2) = c(14)
-                    nccs2 = nccs2 + 1
+                    Srt_fu(srt_n) = c(2)
+                    Srt_pos(srt_n) = c(3)
+                    Srt_LR(srt_n) = c(4)
+                    Srt_LL(srt_n) = c(6)
+                    Srt_ww(srt_n) = c(7)
+                    Srt_sk(srt_n) = c(8)
+                    Srt_sp(srt_n) = Val(c(9)) / 1000
+                    Srt_sl(srt_n) = Val(c(10)) / 1000
+                    Srt_sn(srt_n) = c(11)
+                    Srt_hn(srt_n) = Val(c(12))
+                    Srt_hk(srt_n) = c(13)
+                    Srt_sa(srt_n) = c(14)
+                    srt_n = srt_n + 1
                 End If
 
             End If

@@ -500,11 +500,11 @@ Partial Public Class Form_Manual_Tekkotu
         ' MouseButtons.Left is &H100000 and Right is &H200000, so dividing by &H100000 gives 1 for
         ' left and 2 for right. Left and right pressed together give 3, so the menu does not open
         ' for that combination.
-        Dim Shift As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
 
         Dim CrlShift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         ' RIGHT_BUTTON \ LEFT_BUTTON is 2, so this matches only a plain right-button release.
-        If Shift = (RIGHT_BUTTON \ LEFT_BUTTON) Then
+        If Button = (RIGHT_BUTTON \ LEFT_BUTTON) Then
             Dim pos As Point = MousePosition
             ContextMenuStrip1.Show(pos)
         End If

@@ -481,10 +481,10 @@ Partial Public Class Form_Operation_execution
 
         ' MouseButtons.Right is &H200000, so Right \ &H100000 = 2. Left gives 1 and Middle gives
         ' 4.
-        Dim Shift As Short = eventArgs.Button \ &H100000
+        Dim Button As Short = eventArgs.Button \ &H100000
         Dim ctrShift As Short = ModifierKeys \ &H10000
 
-        If Shift = 2 Then
+        If Button = 2 Then
             '//右ボタンの場合
 
             'パネル上のマウスカーソル位置の座標を取得

@@ -299,11 +299,11 @@ Partial Public Class Form_SKobetu_Col
 
         '右クリックの時のみ動作
 
-        Dim Shift As Short = eventArgs.Button \ &H100000
+        Dim Button As Short = eventArgs.Button \ &H100000
         ' MouseButtons.Right is &H200000, so integer division by &H100000 gives 2 only for the
         ' right button (left gives 1); other buttons do nothing here.
         Dim State As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-        If Shift = 2 Then
+        If Button = 2 Then
             Dim mp As Point = System.Windows.Forms.Control.MousePosition
             ContextMenuStrip1.Show(mp)
         End If

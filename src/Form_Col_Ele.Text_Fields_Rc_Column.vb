@@ -40,7 +40,6 @@ Partial Friend Class Form_Col_Ele
         Dim answer As MsgBoxResult
         Dim message As String
         Dim ln As String
-        Dim secimen As Object
 
         msg_ = "部材定義"
         If List_no.SelectedIndex < 0 Then
@@ -66,8 +65,7 @@ Partial Friend Class Form_Col_Ele
             ' RemoveAt uses SelectedIndex, so the file must be deleted and the list line removed
             ' before anything changes the selection.
             List_no.Items.RemoveAt(List_no.SelectedIndex)
-            secimen = 1
-            Clr_Text(secimen)
+            Clr_Text(1)
         ElseIf answer = MsgBoxResult.No Then
             Exit Sub
         End If

@@ -695,7 +695,6 @@ Partial Public Class Form_Manual_Naisou
         ' r counts the loss lines. More than ros_n + 1 = 7 of them overrun ros_Nam and raise an
         ' index error.
         Dim r As Integer = 0
-        Dim c As Integer ' 検索対象列
         Dim ro_f As Boolean = False
 
         ' Dir returns an empty string when the file does not exist. A zero-length file is treated
@@ -713,9 +712,8 @@ Partial Public Class Form_Manual_Naisou
                     Call Line_Analysis_IO(retstr, para, para_max)            '戻り値と数値の分離
                     Select Case CType(para(0), String)
                         Case "ロス"
-                            ' c is never assigned here, so it is 0 and the name is taken from
-                            ' para(1), the field after the key.
-                            ros_Nam(r) = CStr(para(c + 1)) : r = r + 1
+                            ' The name is para(1), the field after the key.
+                            ros_Nam(r) = CStr(para(1)) : r = r + 1
                     End Select
                 Loop
                 FileClose(1)

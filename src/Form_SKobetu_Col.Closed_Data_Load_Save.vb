@@ -181,7 +181,7 @@ Partial Public Class Form_SKobetu_Col
         '区分
         w_put = Ele_Id & "区分番号"
         For j = 0 To Grid1_Col_n
-            w_put = w_put & Ele_k & DataGridView1.Item(j, CInt(DataGridView1.CurrentCellAddress.Y)).Value
+            w_put = w_put & Ele_k & DataGridView1.Item(j, DataGridView1.CurrentCellAddress.Y).Value
         Next j
         PrintLine(11, w_put)
 
@@ -225,7 +225,7 @@ Partial Public Class Form_SKobetu_Col
         PrintLine(11, w_put)
 
         'パネル集計
-        For i = 0 To CInt(DataGridView2.RowCount - 1)
+        For i = 0 To DataGridView2.RowCount - 1
             w_put = Ele_Id & "ﾊﾟﾈﾙｿﾞｰﾝ"
             Dim flg As Boolean = False
             For j = 0 To Grid2_Col_n
@@ -243,7 +243,7 @@ Partial Public Class Form_SKobetu_Col
         Next
 
         '手計算
-        For i = 0 To CInt(DataGridView101.RowCount - 1)
+        For i = 0 To DataGridView101.RowCount - 1
             w_put = Ele_Id & "手計算"
             Dim flg As Boolean = False
             For j = 0 To Grid101_Col_n
@@ -278,7 +278,7 @@ Partial Public Class Form_SKobetu_Col
         '作業用のデータ作成
         FileOpen(11, file_name_W, OpenMode.Output)
 
-        For i = 0 To CInt(DataGridView1.RowCount - 1)
+        For i = 0 To DataGridView1.RowCount - 1
             ' Rows without a division number have no file and are skipped. A division whose file
             ' is missing or empty contributes nothing to the merged data.
             If Len(Trim(DataGridView1.Item(0, i).Value)) = 0 Then Continue For

@@ -411,7 +411,7 @@ Partial Module Module_Calc_Rc_Ichiren
         pos = Mid$(tp, 1, 1)
         If Len(tp) >= 1 Then
             ' Val reads up to the first non-numeric character, so "L" alone gives an offset of 0.
-            dist = CDbl(Val(Mid$(tp, 2)))
+            dist = Val(Mid$(tp, 2))
         End If
 
         Select Case pos

@@ -54,12 +54,12 @@ Partial Module Module_Calc_S_Gir
         If Len(Dir(inp_path)) <= 0 Then Exit Sub
         If FileLen(inp_path) <= 0 Then Exit Sub
         FileOpen(131, err_path, OpenMode.Output)
-        Dim ttt As String = ""
-        If Len(Trim(koj_kbn)) > 0 Then ttt = "≪ " & Trim(FixStr(koj_kbn, 20)) & " ≫"
+        Dim kbn_mei As String = ""
+        If Len(Trim(koj_kbn)) > 0 Then kbn_mei = "≪ " & Trim(FixStr(koj_kbn, 20)) & " ≫"
         If In_case = "個別" Then
-            err_string = "■■■" & ttt & Skobetu_nam(1) & " ｴﾗｰﾒｯｾｰｼﾞ"
+            err_string = "■■■" & kbn_mei & Skobetu_nam(1) & " ｴﾗｰﾒｯｾｰｼﾞ"
         Else
-            err_string = "■■■" & ttt & Sichiren_nam(1) & " ｴﾗｰﾒｯｾｰｼﾞ"
+            err_string = "■■■" & kbn_mei & Sichiren_nam(1) & " ｴﾗｰﾒｯｾｰｼﾞ"
         End If
         PrintLine(111, err_string)
         Form_Operation_execution.List_err.SelectedIndex = Form_Operation_execution.List_err.Items.Add(err_string)

@@ -228,6 +228,7 @@ Public Class Form_Mas_Ste_Zai
 
         Dim Taitol As String = "鋼種ﾏｽﾀｰ"
         Dim sr As Integer = DataGridView1.CurrentCell.RowIndex
+        If DataGridView1.Rows(sr).IsNewRow Then Exit Sub
         Dim mg As String = "< " & DataGridView1(0, sr).Value & " >を削除します。よろしいですか？"
         Dim ans As MsgBoxResult = MessageBox.Show(mg, Taitol, _
                                   MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)

@@ -276,6 +276,19 @@ Public Class MasterScreenTests
     End Sub
 
     <Fact>
+    Public Sub Steel_grade_master_delete_on_the_blank_row_leaves_the_grid_as_it_was()
+        Dim t = Sample()
+        MyProject.Forms.Form_Es_Pro_2017.鋼種ﾏｽﾀｰToolStripMenuItem.PerformClick()
+        Dim f = MyProject.Forms.Form_Mas_Ste_Zai
+        Dim g = f.DataGridView1
+        Dim n = g.RowCount
+        g.CurrentCell = g.Item(0, g.NewRowIndex)
+        f.Button_x_Gyou_Del.PerformClick()
+        Assert.Equal(n, g.RowCount)
+        Close(f)
+    End Sub
+
+    <Fact>
     Public Sub Each_storey_picked_for_the_blank_row_of_concrete_placing_gets_its_own_row()
         Dim t = Sample()
         Dim f As New Form_Con_Pos_Add

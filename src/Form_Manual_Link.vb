@@ -34,13 +34,12 @@ Partial Public Class Form_Manual_Link
         If sfd.ShowDialog() = DialogResult.OK Then
             'OKボタンがクリックされたとき、選択されたファイル名を表示する
             Console.WriteLine(sfd.FileName)
+            ' Only a chosen file is taken; a cancelled dialog leaves both boxes as they were.
+            inp_TextBox.Text = sfd.FileName
+            ' The output box is preset to the folder plus a trailing separator, leaving only the file
+            ' name to type.
+            Me.out_TextBox.Text = Data_Dir + "\"
         End If
-        ' This runs even when the dialog is cancelled, so the box then shows the initial name
-        ' "default.html".
-        inp_TextBox.Text = sfd.FileName
-        ' The output box is preset to the folder plus a trailing separator, leaving only the file
-        ' name to type.
-        Me.out_TextBox.Text = Data_Dir + "\"
 
 
     End Sub

@@ -156,6 +156,23 @@ Public Class DrawingAndLinkTests
     End Sub
 
     <Fact>
+    Public Sub Link_file_dialog_cancelled_keeps_the_chosen_paths()
+        Dim t As New TestFolder("物件")
+        Dim f = Link(t)
+        Dim cancel As New Timer With {.Interval = 50}
+        AddHandler cancel.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot f AndAlso x.Modal).ToList().ForEach(Sub(x) x.DialogResult = DialogResult.Cancel)
+        Try
+            cancel.Start()
+            f.Button_Master_Dir.PerformClick()
+            Assert.Equal(Path.Combine(t.Root, "link.txt"), f.inp_TextBox.Text)
+            Assert.Equal(Path.Combine(t.Root, "link.dat"), f.out_TextBox.Text)
+        Finally
+            cancel.Dispose()
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Steel_grade_master_opens_from_the_master_menu_and_saves_to_the_master_folder()
         Dim t As New TestFolder("物件")
         Dialogs.Start()

@@ -14,6 +14,7 @@ Public Class Form_Bar_pos_Add
     Dim Kom_n As Integer                                    '項目マスターファイル件数
     Dim Kom_nam(0) As String                                 '項目マスターファイル
     Dim DataGrid_pos As String
+    Dim Data_loaded As Boolean = False
 
     ''' <summary>
     ''' The Col_n values are the last column index, not a count: 6 means columns 0-6, 25 means 0-25,
@@ -67,7 +68,7 @@ Public Class Form_Bar_pos_Add
         Dim msg As String = ""
 
         ' The item master, bar material master and project data are loaded only when
-        ' Set_RcKutai_master returns no message; otherwise the grids stay empty.
+        ' Set_RcKutai_master returns no message; otherwise the grids stay empty and are not saved.
         Call Set_RcKutai_master(msg)
         If Len(Trim(msg)) > 0 Then
             smsg = msg + " ﾏｽﾀｰを確認ください。"
@@ -79,14 +80,15 @@ Public Class Form_Bar_pos_Add
                 ans = MessageBox.Show(msg, "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Else
                 Call Get_Data()
+                Data_loaded = True
             End If
         End If
 
     End Sub
     Private Sub Form_Bar_pos_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
-        ' This runs on every close, including when Load skipped Get_Data, so all four files are
-        ' rewritten from whatever the grids hold at that moment.
-        Call Put_Data()
+        ' The four files are rewritten from the grids only when Load read them in, so a close
+        ' after Load skipped Get_Data leaves them as they were.
+        If Data_loaded Then Call Put_Data()
         Call Menu_Rock_Off()
 
     End Sub

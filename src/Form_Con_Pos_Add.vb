@@ -10,6 +10,7 @@ Public Class Form_Con_Pos_Add
     Dim Kom_n As Integer
     Dim Kom_nam(0) As String
     Dim DataGrid_pos As String
+    Dim Data_loaded As Boolean = False
 
     ''' <summary>
     ''' Highest column index of DataGridView1, so loops cover 12 columns (0 to 11).
@@ -53,13 +54,14 @@ Public Class Form_Con_Pos_Add
             Call Get_Koumoku_master()
             ' データﾌｧｲル読込み
             Call Get_Data()
+            Data_loaded = True
         End If
     End Sub
     ' 113 終了時処理
     Private Sub Form_Mas_Concrete_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
 
-        ' データﾌｧｲル出力
-        Call Put_Data()
+        ' データﾌｧｲル出力 (only when Load read it in, so a master error leaves the file as it was)
+        If Data_loaded Then Call Put_Data()
 
         Menu_Rock_Off()
     End Sub

@@ -67,19 +67,20 @@ Partial Public Class Form_Rc_Condition
         If Len(Trim(bmsg)) > 0 Then
             smsg = bmsg & " ﾏｽﾀｰを確認ください。"
             ans = MessageBox.Show(smsg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ' Returning here skips Get_Data and leaves Label_mes as designed. FormClosed still
-            ' calls Put_Data, so closing the form saves whatever the controls then hold.
+            ' Returning here skips Get_Data and leaves Label_mes as designed. Data_loaded stays
+            ' False, so FormClosed does not save the controls over the data file.
             Exit Sub
         End If
 
         Call Get_Data()
+        Data_loaded = True
 
         Label_mes.Text = ""
     End Sub
 
     Private Sub Form_Rc_Condition_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' This runs on every close, including after the early return in Load.
-        Call Put_Data()
+        ' This saves only when Load read the data file, not after the early return in Load.
+        If Data_loaded Then Call Put_Data()
         ' This pairs with Menu_Rock_On in Load, so the menu stays locked while the form is open.
         Call Menu_Rock_Off()
     End Sub

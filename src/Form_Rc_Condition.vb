@@ -34,6 +34,7 @@ Partial Public Class Form_Rc_Condition
     Private kek As Double
     Private smst As String
     Private Data_path As String
+    Private Data_loaded As Boolean = False
     Private DataGrid_pos As String
 
     ''' <summary>

@@ -63,7 +63,7 @@ Module Module_Sharing_Ele_Cig
                     Dim aitem(Nitems) As Object
                     Dim Io_buf As String = ""
                     Dim itm As String = ""
-                    Slb_Bfu = In_Bfu
+                    Cig_Bfu = In_Bfu
                     Do Until EOF(11)
                         Io_buf = LineInput(11)
                         ' Gives each line a fresh array, so values from the previous line never

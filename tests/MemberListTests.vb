@@ -255,6 +255,19 @@ Public Class MemberListTests
         Assert.Equal(2, rows.Count(Function(r) r.StartsWith("C1|データ|K1|X1|")))
     End Sub
 
+    ''' <summary>Reading a 地業 member sets its own mark, not the slab list's.</summary>
+    <Fact>
+    Public Sub Floor_base_member_read_keeps_its_mark_and_leaves_the_slab_mark()
+        Dim t As New TestFolder("物件")
+        Data_Dir = t.InWork("物件")
+        Directory.CreateDirectory(Path.Combine(Data_Dir, "Temp"))
+        File.WriteAllLines(Path.Combine(Data_Dir, "Cig_Ele_Lst.dat"), {"C1|部材符号|", "C1|コメント|K"})
+        Cig_Ele_Development(Data_Dir & "\Cig_Ele_Lst.dat")
+        Slb_Bfu = "S1"
+        Cig_Ele_Get("C1")
+        Assert.Equal({"C1", "S1", "K"}, {Cig_Bfu, Slb_Bfu, Cig_Com})
+    End Sub
+
     ''' <summary>A list holding a member's block twice in a row, the same code's 部材符号 header
     ''' repeated, opens with its members.</summary>
     <Theory>

@@ -519,11 +519,11 @@ Module Module_Sharing_Ele_Col
             Col_Zero_Flg = True
             If Len(Dir(path, vbNormal)) <= 0 Then
                 path = Data_Dir & "\Temp\Col_Ele_" & Set_Ident_Code(In_fug) & ".tmp"
+                ' The flag is set back to False because the zero-prefixed file is not the one
+                ' loaded, whether the plain mark's file is loaded or nothing is.
+                Col_Zero_Flg = False
                 If Len(Dir(path, vbNormal)) <= 0 Then Exit Sub
                 If FileLen(path) <= 0 Then Exit Sub
-                ' The flag is set back to False because the loaded file is not the zero-prefixed
-                ' one.
-                Col_Zero_Flg = False
             End If
         End If
 

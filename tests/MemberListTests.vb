@@ -140,6 +140,16 @@ Public Class MemberListTests
         End Try
     End Sub
 
+    ''' <summary>A column found under none of its three names leaves the zero flag off.</summary>
+    <Fact>
+    Public Sub Column_found_under_no_name_is_not_flagged_zero()
+        Dim t As New TestFolder("物件")
+        Data_Dir = t.InWork("物件")
+        Directory.CreateDirectory(Path.Combine(Data_Dir, "Temp"))
+        Col_Ele_Get("1C9", "1", "C9")
+        Assert.False(Col_Zero_Flg)
+    End Sub
+
     <Fact>
     Public Sub J30_Pasted_member_takes_the_copied_members_data()
         Dim main = Project()

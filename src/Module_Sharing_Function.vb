@@ -226,7 +226,7 @@ line_END:
         leng = Len(temp)
         j = 0
         For i = 1 To leng
-            moji = Mid(in_n, i, 1)
+            moji = Mid(temp, i, 1)
             If moji = "/" Then
                 j = j + 1
             Else

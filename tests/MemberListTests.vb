@@ -150,6 +150,14 @@ Public Class MemberListTests
         Assert.False(Col_Zero_Flg)
     End Sub
 
+    ''' <summary>A beam's bar counts typed after a space are read whole, layer by layer.</summary>
+    <Fact>
+    Public Sub Beam_bar_counts_after_a_space_are_read_whole()
+        Dim n(2) As Integer
+        Get_Bar_n(" 10/20", n)
+        Assert.Equal({10, 20, 0}, n)
+    End Sub
+
     <Fact>
     Public Sub J30_Pasted_member_takes_the_copied_members_data()
         Dim main = Project()

@@ -344,6 +344,8 @@ LEFT_END:
                                 Exit For
                             End If
                         Next k
+                        ' A sign just after "^" belongs to the exponent, e.g. "2^-1".
+                        If j = i + 1 And (k_right = "-" Or k_right = "+") Then kigou_f = False
                         If kigou_f = False Or j = max Then
                             Index = Index & k_right
                         End If
@@ -372,6 +374,8 @@ RIGHT_END:
                         strX = strX & Mid(tmp_max, k, 1)
                     End If
                 Next k
+            Else
+                Exit Do
             End If
         Loop
 

@@ -395,6 +395,17 @@ Public Class ManualInputTests
     End Sub
 
     <Fact>
+    Public Sub A_power_whose_exponent_starts_with_a_sign_or_a_bracket_is_computed()
+        For Each p In {("2^-1", 0.5), ("2^(1+1)", 4.0)}
+            Dim ans As Double, err As String = ""
+            Dim th As New System.Threading.Thread(Sub() Calculation_Line(p.Item1, ans, err)) With {.IsBackground = True}
+            th.Start()
+            Assert.True(th.Join(5000), p.Item1 & " hangs")
+            Assert.Equal(p.Item2, ans)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub J35_An_anchorage_file_of_blank_lines_opens_with_the_built_in_table()
         Dim t = MasterScreenTests.Sample()
         File.WriteAllText(t.InWork("サンプル", "SteelBar_tei.dat"), vbCrLf & vbCrLf)

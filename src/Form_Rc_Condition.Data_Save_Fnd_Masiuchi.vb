@@ -65,25 +65,25 @@ Partial Public Class Form_Rc_Condition
         PrintLine(11, Str_Data)
 
         Str_Data = "(増打ち)(条件１)"
-        ' Each condition line holds eleven positional fields after its label. Inserting or
-        ' reordering a control here shifts every later field on the line.
+        ' Each condition line holds twelve positional fields after its label, tatd last. Inserting
+        ' or reordering a control here shifts every later field on the line.
         Str_Data = Stack_Data & Ele_k & Str_Data & Ele_k _
                   & mh0.Text & Ele_k & ho0.Text & Ele_k & hotu0.Text & Ele_k & hotd0.Text & Ele_k & hoty0.Text & Ele_k _
-                  & ComboBox_tat0.Text & Ele_k & ta0.Text & Ele_k & tatu0.Text & Ele_k & ComboBox_yok0.Text & Ele_k & yo0.Text & Ele_k & yot0.Text
+                  & ComboBox_tat0.Text & Ele_k & ta0.Text & Ele_k & tatu0.Text & Ele_k & ComboBox_yok0.Text & Ele_k & yo0.Text & Ele_k & yot0.Text & Ele_k & tatd0.Text
         PrintLine(11, Str_Data)
 
         Str_Data = "(増打ち)(条件２)"
         ' Same field order as condition 1, using the controls ending in 1.
         Str_Data = Stack_Data & Ele_k & Str_Data & Ele_k _
                  & mh1.Text & Ele_k & ho1.Text & Ele_k & hotu1.Text & Ele_k & hotd1.Text & Ele_k & hoty1.Text & Ele_k _
-                  & ComboBox_tat1.Text & Ele_k & ta1.Text & Ele_k & tatu1.Text & Ele_k & ComboBox_yok1.Text & Ele_k & yo1.Text & Ele_k & yot1.Text
+                  & ComboBox_tat1.Text & Ele_k & ta1.Text & Ele_k & tatu1.Text & Ele_k & ComboBox_yok1.Text & Ele_k & yo1.Text & Ele_k & yot1.Text & Ele_k & tatd1.Text
         PrintLine(11, Str_Data)
 
         Str_Data = "(増打ち)(条件３)"
         ' Same field order as condition 1, using the controls ending in 2.
         Str_Data = Stack_Data & Ele_k & Str_Data & Ele_k _
                  & mh2.Text & Ele_k & ho2.Text & Ele_k & hotu2.Text & Ele_k & hotd2.Text & Ele_k & hoty2.Text & Ele_k _
-                  & ComboBox_tat2.Text & Ele_k & ta2.Text & Ele_k & tatu2.Text & Ele_k & ComboBox_yok2.Text & Ele_k & yo2.Text & Ele_k & yot2.Text
+                  & ComboBox_tat2.Text & Ele_k & ta2.Text & Ele_k & tatu2.Text & Ele_k & ComboBox_yok2.Text & Ele_k & yo2.Text & Ele_k & yot2.Text & Ele_k & tatd2.Text
         PrintLine(11, Str_Data)
 
         '----------------柱梁

@@ -553,18 +553,18 @@ Module Module_Sharing_Condition
                             Fj_kui_tok = l_data(2) : Fj_cyo_tok = l_data(3)
                         Case "(増打ち)(条件１)"
                             Fj_mas_mh0 = l_data(2) : Fj_mas_ho0 = l_data(3) : Fj_mas_hotu0 = l_data(4) : Fj_mas_hotd0 = l_data(5) : Fj_mas_hoty0 = l_data(6)
-                            ' Column 9 goes to Fj_mas_tatu0; Fj_mas_tatd0 is not read from the row
-                            ' and keeps its default. The same holds for the 条件２ and 条件３ rows.
+                            ' Column 9 goes to Fj_mas_tatu0; Fj_mas_tatd0 comes last, from column 13.
+                            ' The same holds for the 条件２ and 条件３ rows.
                             Fj_mas_tatp0 = l_data(7) : Fj_mas_ta0 = l_data(8) : Fj_mas_tatu0 = l_data(9)
-                            Fj_mas_yotp0 = l_data(10) : Fj_mas_yo0 = l_data(11) : Fj_mas_yot0 = l_data(12)
+                            Fj_mas_yotp0 = l_data(10) : Fj_mas_yo0 = l_data(11) : Fj_mas_yot0 = l_data(12) : Fj_mas_tatd0 = l_data(13)
                         Case "(増打ち)(条件２)"
                             Fj_mas_mh1 = l_data(2) : Fj_mas_ho1 = l_data(3) : Fj_mas_hotu1 = l_data(4) : Fj_mas_hotd1 = l_data(5) : Fj_mas_hoty1 = l_data(6)
                             Fj_mas_tatp1 = l_data(7) : Fj_mas_ta1 = l_data(8) : Fj_mas_tatu1 = l_data(9)
-                            Fj_mas_yotp1 = l_data(10) : Fj_mas_yo1 = l_data(11) : Fj_mas_yot1 = l_data(12)
+                            Fj_mas_yotp1 = l_data(10) : Fj_mas_yo1 = l_data(11) : Fj_mas_yot1 = l_data(12) : Fj_mas_tatd1 = l_data(13)
                         Case "(増打ち)(条件３)"
                             Fj_mas_mh2 = l_data(2) : Fj_mas_ho2 = l_data(3) : Fj_mas_hotu2 = l_data(4) : Fj_mas_hotd2 = l_data(5) : Fj_mas_hoty2 = l_data(6)
                             Fj_mas_tatp2 = l_data(7) : Fj_mas_ta2 = l_data(8) : Fj_mas_tatu2 = l_data(9)
-                            Fj_mas_yotp2 = l_data(10) : Fj_mas_yo2 = l_data(11) : Fj_mas_yot2 = l_data(12)
+                            Fj_mas_yotp2 = l_data(10) : Fj_mas_yo2 = l_data(11) : Fj_mas_yot2 = l_data(12) : Fj_mas_tatd2 = l_data(13)
 
                     End Select
 

@@ -63,6 +63,17 @@ Public Class MasterScreenTests
         Close(f)
     End Sub
 
+    <Fact>
+    Public Sub J16_An_extra_pour_tatd_value_survives_reopening()
+        Sample()
+        Dim f = Open(GetType(Form_Rc_Condition))
+        f.Controls.Find("tatd1", True).Single().Text = "L3"
+        Close(f)
+        f = Open(GetType(Form_Rc_Condition))
+        Assert.Equal("L3", f.Controls.Find("tatd1", True).Single().Text)
+        Close(f)
+    End Sub
+
     ' With the H-section master gone from both folders the S conditions are not read; closing
     ' the screen then leaves the saved conditions as they were.
     <Fact>

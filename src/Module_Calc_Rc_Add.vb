@@ -83,7 +83,7 @@ Module Module_Calc_Rc_Add
                     If InStr(1, io_line, "附帯", CompareMethod.Binary) Then
                         ReDim io_buf(io_max)
                         Call Line_Analysis_IO(io_line, io_buf, io_max)
-                        fut_kakko = "(" & io_buf(2) & ")"
+                        If Len(Trim(io_buf(2))) > 0 Then fut_kakko = "(" & io_buf(2) & ")" Else fut_kakko = ""
                     End If
                     If Len(fut_kakko) > 0 Then
                         If InStr(1, io_line, "拾い", CompareMethod.Binary) Then

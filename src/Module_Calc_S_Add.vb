@@ -121,7 +121,7 @@ next_file_1:
                     ReDim Input_Field(max_col)
                     '行をフィールドに分割
                     Call Line_Analysis_IO(Input_Line, Input_Field, max_col)
-                    koj_kbn_tyu_nam = "(" & Input_Field(2) & ")"
+                    If Len(Trim(Input_Field(2))) > 0 Then koj_kbn_tyu_nam = "(" & Input_Field(2) & ")" Else koj_kbn_tyu_nam = ""
                 End If
                 If Len(koj_kbn_tyu_nam) > 0 Then
                     If InStr(1, Input_Line, "拾い", CompareMethod.Binary) <> 0 Then

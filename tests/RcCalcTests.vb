@@ -306,6 +306,16 @@ Public Class RcCalcTests
     End Sub
 
     <Fact>
+    Public Sub A_blank_hand_take_off_annotation_adds_no_master_row_with_empty_brackets()
+        Dim c = Run(New Dictionary(Of String, String()) From {{"ＲＣ_InputList.dat", {"ＲＣ_Input.dat|○||※"}},
+            {"ＲＣ_Input.dat", {"1|区分番号|1|柱|C1|1F|1F|1||", "1|附帯|A", "1|拾い|コンクリート|普通||Fc21|X|m3|1||1.00|1.00|",
+                               "2|区分番号|2|柱|C2|1F|1F|1||", "2|附帯|", "2|拾い|コンクリート|普通||Fc21|Y|m3|1||1.00|1.00|"}}})
+        Dim m = File.ReadAllText(Path.Combine(Path.GetDirectoryName(c.Temp), "mas_Concrete.dat"))
+        Assert.Contains("|(A)|", m)
+        Assert.DoesNotContain("()", m)
+    End Sub
+
+    <Fact>
     Public Sub J39_Foundation_over_two_storeys_files_the_same_GL_quantity_under_each_storey()
         ' F1 counted in 1F(基礎) and 1F, bottom -300; 設計GL ±0, 現況GL +100, so 0.4 of its 0.5 lies below GL.
         Dim inp = {"F1|区分番号|F1|F1|基礎|1F(基礎)|1F|1|", "F1|基礎配置|F1|-300|", "F1|柱配置|C1||", "F1|梁配置||||||||||||||||"}

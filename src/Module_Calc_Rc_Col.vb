@@ -1226,6 +1226,8 @@ Dox_Set:
                                         ' so the same count is used for the top and base sides.
                                         k_xno = CInt(2 * (Val(Bar2_x) + Val(Bar2_y)))    '2013-07-17
                                         k_yno = k_xno
+                                        k_xno1 = k_xno
+                                        k_yno1 = k_yno
                                         'Add 2013-07-11
                                         u_kHno = CInt(2 * (Val(up_Bar2_x) + Val(up_Bar2_y)))              '柱 全主筋本数　上部
                                         d_kHno = CInt(2 * (Val(dn_Bar2_x) + Val(dn_Bar2_y)))              '柱 全主筋本数　下部
@@ -1243,6 +1245,8 @@ Dox_Set:
                                         ' bars.
                                         k_xno = CInt(2 * (Val(Sin_x) + Val(Sin_y)) - 4)    '2013-09-04 "- 4"追加
                                         k_yno = k_xno
+                                        k_xno1 = k_xno
+                                        k_yno1 = k_yno
                                         'Add 2013-07-11
                                         u_kHno = CInt(2 * (Val(up_Sin_x) + Val(up_Sin_y)) - 4)              '柱 全主筋本数　上部
                                         d_kHno = CInt(2 * (Val(dn_Sin_x) + Val(dn_Sin_y)) - 4)              '柱 全主筋本数　下部

@@ -101,6 +101,14 @@ Public Class RcCalcTests
         Assert.Equal(52.75, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)        ' hoops 23*0.60*3.14 = 43.33, panel hoops 5*1.884 = 9.42
     End Sub
 
+    <Theory>
+    <InlineData("C1|RC第二主筋|D13|1|1|||||")>
+    <InlineData("C1|RC芯筋|D13|2|2|||||||")>
+    Public Sub J40_Second_main_bars_and_core_bars_of_a_column_are_taken(bars As String)
+        Dim r = Run(New Dictionary(Of String, String()) From {{"Col_Ele_Lst.dat", Sample("Col_Ele_Lst.dat").Append(bars).ToArray()}, {"RC個別柱_Input.dat", Col}}).Rec
+        Assert.True(Sum(r, "鉄筋|異形鉄筋|SD295A|D13") > 0)
+    End Sub
+
     <Fact>
     Public Sub J41_Beam_400x700_clear_span_5400_with_a_slab_on_one_side()
         Dim r = Kobetu("梁", Gir).Rec

@@ -40,6 +40,7 @@ Partial Public Class Form_SKobetu_Gir
                     DataGridView101.Item(i, DataGridView101.CurrentCellAddress.Y).Value = DataGridView101.Item(i, DataGridView101.CurrentCellAddress.Y - 1).Value
                 Next
             End If
+        End If
 
 
             ' This runs after the "*" copy, so a row copied while editing column 5 gets its bolt
@@ -85,7 +86,6 @@ Partial Public Class Form_SKobetu_Gir
                 End If
 
             End If
-        End If
 
         ' These length checks only warn. The entry is kept as typed, and they run for row 0 too.
         If Me.DataGridView101.CurrentCellAddress.X = 7 Then '計算式のバイト数

@@ -194,6 +194,21 @@ Public Class KobetuScreenTests
         MasterScreenTests.Close(f)
     End Sub
 
+    ' A bolt length "L=20+30" typed into the first row of the beam's 手計算 grid is worked out
+    ' as on any other row.
+    <Fact>
+    Public Sub J49_A_bolt_length_in_the_first_hand_row_is_worked_out()
+        MasterScreenTests.Sample()
+        Dim f = CType(Open(GetType(Form_SKobetu_Gir)), Form_SKobetu_Gir)
+        Ui.Type(f.DataGridView1, 0, 0, "1")
+        f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
+        Dim h = f.DataGridView101
+        h.Rows.Add("ﾎﾞﾙﾄ", "", "普通ﾎﾞﾙﾄ", "SS400", "M20")
+        Ui.Type(h, 0, 5, "L=20+30")
+        Assert.Equal("L=75", CStr(h.Item(5, 0).Value))
+        MasterScreenTests.Close(f)
+    End Sub
+
     ' A 増打ち typed into the blank row of beam G1's 増打ち grid keeps its 符号 and is saved
     ' as a 増打ち配置 line.
     <Fact>

@@ -4,6 +4,12 @@ Partial Public Class Form_Wal_Ele
     Inherits System.Windows.Forms.Form
 
     Private ans As Microsoft.VisualBasic.MsgBoxResult
+    ' Closing a message box repaints Pict1 and runs Pict1_Paint again, so each message of the
+    ' preview is shown only the first time.
+    Private Paint_Shown As New HashSet(Of String)
+    Private Sub Paint_Message(msg As String)
+        If Paint_Shown.Add(msg) Then ans = MessageBox.Show(msg, Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+    End Sub
 
     ''' <summary>
     ''' Paints the wall preview each time Pict1 repaints. It draws nothing when either span is not
@@ -102,7 +108,7 @@ Partial Public Class Form_Wal_Ele
 
         ' Slit rows use column 1 for orientation, 2 for the offset code, 3 for the start code and
         ' 4 for the length. A row with blank orientation is skipped, and a code with a wrong first
-        ' letter shows a message and skips the row.
+        ' letter shows a message (once) and skips the row.
         For i = 0 To DataGridView_Srt.RowCount - 1
             Dim UpDown As String : Dim Typ1 As String : Dim PcPos As String '寸法文字読込
             Dim Buf_Hei As Integer '小長
@@ -131,7 +137,7 @@ Partial Public Class Form_Wal_Ele
 
                         Typ2 = Mid(Typ1, 1, 1)
                         If Typ2 <> "L" And Typ2 <> "R" Then
-                            ans = MessageBox.Show("ｽﾘｯﾄ左右の間隔<" & Typ2 & ">摘要外です。 頭1文字目は、L か R のみです", Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                            Paint_Message("ｽﾘｯﾄ左右の間隔<" & Typ2 & ">摘要外です。 頭1文字目は、L か R のみです")
                             GoTo Next1_W
                         End If
                         ' The number after the letter is the offset from that edge, so "L300"
@@ -142,7 +148,7 @@ Partial Public Class Form_Wal_Ele
                     If Len(PcPos) > 0 Then '指定-ピース開始位置
                         Typ3 = Mid(PcPos, 1, 1)
                         If Typ3 <> "U" And Typ3 <> "D" Then
-                            ans = MessageBox.Show("ｽﾘｯﾄ開始位置<" & Typ3 & ">摘要外です。 頭1文字目は、D か U のみです", Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                            Paint_Message("ｽﾘｯﾄ開始位置<" & Typ3 & ">摘要外です。 頭1文字目は、D か U のみです")
                             GoTo Next1_W
                         End If
                         If Len(PcPos) > 1 Then Buf_len2 = Val(Mid(PcPos, 2)) * Scale_ '上下からの間隔
@@ -182,7 +188,7 @@ Partial Public Class Form_Wal_Ele
                     ElseIf Len(Typ1) > 0 Then '指定-幅上下
                         Typ2 = Mid(Typ1, 1, 1)
                         If Typ2 <> "D" And Typ2 <> "U" Then
-                            ans = MessageBox.Show("ｽﾘｯﾄ上下の間隔<" & Typ2 & ">摘要外です。 頭1文字目は、D か U のみです", Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                            Paint_Message("ｽﾘｯﾄ上下の間隔<" & Typ2 & ">摘要外です。 頭1文字目は、D か U のみです")
                             GoTo Next1_W
                         End If
                         If Len(Typ1) > 1 Then Buf_len1 = Val(Mid(Typ1, 2)) * Scale_
@@ -191,7 +197,7 @@ Partial Public Class Form_Wal_Ele
                     If Len(PcPos) > 0 Then '指定-ピース開始位置
                         Typ3 = Mid(PcPos, 1, 1)
                         If Typ3 <> "L" And Typ3 <> "R" Then
-                            ans = MessageBox.Show("ｽﾘｯﾄ開始位置<" & Typ3 & ">摘要外です。 頭1文字目は、L か R のみです", Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                            Paint_Message("ｽﾘｯﾄ開始位置<" & Typ3 & ">摘要外です。 頭1文字目は、L か R のみです")
                             GoTo Next1_W
                         End If
                         If Len(PcPos) > 1 Then Buf_len2 = Val(Mid(PcPos, 2)) * Scale_
@@ -252,7 +258,7 @@ Next1_W:
             ElseIf Len(Lrf_) > 0 Then '寸法１(左右)開始指定有=距離
                 Spn_30 = Mid(Lrf_, 1, 1) 'L=左R=右
                 If Spn_30 <> "L" And Spn_30 <> "R" Then
-                    ans = MessageBox.Show("開口左右の指定<" & Spn_30 & ">摘要外です。 頭1文字目は、L か R のみです", Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                    Paint_Message("開口左右の指定<" & Spn_30 & ">摘要外です。 頭1文字目は、L か R のみです")
                     GoTo Next2_W
                 End If
                 If Len(Lrf_) > 1 Then Xop2 = Val(Mid(Lrf_, 2)) * Scale_ Else Xop2 = 0
@@ -263,7 +269,7 @@ Next1_W:
             ElseIf Len(Pic1_) > 0 Then  '寸法２上下開始指定有=距離
                 Spn_31 = Mid(Pic1_, 1, 1)
                 If Spn_31 <> "U" And Spn_31 <> "D" Then
-                    ans = MessageBox.Show("開口上下の指定<" & Spn_31 & ">摘要外です。 頭1文字目は、D か U のみです", Taitol, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                    Paint_Message("開口上下の指定<" & Spn_31 & ">摘要外です。 頭1文字目は、D か U のみです")
                     GoTo Next2_W
                 End If
                 If Len(Pic1_) > 1 Then Yop2 = Val(Mid(Pic1_, 2)) * Scale_ Else Yop2 = 0

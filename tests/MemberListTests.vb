@@ -158,6 +158,28 @@ Public Class MemberListTests
         Assert.Equal({10, 20, 0}, n)
     End Sub
 
+    ''' <summary>A wall slit whose offset code starts with a wrong letter is reported once, not
+    ''' again when the preview repaints (two paints of the hidden screen, which no closed box repaints).</summary>
+    <Fact>
+    Public Sub Wall_preview_reports_a_bad_slit_code_once()
+        Dim main = Project()
+        Dim f = CType(Open("Form_Wal_Ele"), Form_Wal_Ele)
+        Try
+            Add(f, "W1")
+            f.spn_x.Text = "5400" : f.spn_z.Text = "2700" : f.wpl.Text = "W18" : f.Combo_Typ.Text = "全面"
+            f.Hide()
+            f.DataGridView_Srt.Rows.Add("", "鉛直", "X300")
+            Using b As New Drawing.Bitmap(f.Pict1.Width, f.Pict1.Height), g = Drawing.Graphics.FromImage(b)
+                Ui.Raise(f, "Pict1_Paint", f.Pict1, New PaintEventArgs(g, f.Pict1.ClientRectangle))
+                Ui.Raise(f, "Pict1_Paint", f.Pict1, New PaintEventArgs(g, f.Pict1.ClientRectangle))
+            End Using
+            Assert.Equal(1, Dialogs.Texts.Where(Function(t) t.Contains("ｽﾘｯﾄ左右の間隔<X>")).Count())
+        Finally
+            f.Close()
+            main.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub J30_Pasted_member_takes_the_copied_members_data()
         Dim main = Project()

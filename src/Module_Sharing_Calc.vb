@@ -325,6 +325,8 @@ FINISH:
                             GoTo LEFT_END
                         End If
                     Next j
+                    ' A base that runs back to the start of the text ends here too, with k_left empty.
+                    GoTo LEFT_END
                 End If
             Next
 LEFT_END:

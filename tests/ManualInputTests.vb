@@ -406,6 +406,17 @@ Public Class ManualInputTests
     End Sub
 
     <Fact>
+    Public Sub Two_powers_where_the_first_base_starts_the_text_are_both_computed()
+        For Each p In {("2^2+3^2", 13.0), ("2^3*3^2", 72.0)}
+            Dim ans As Double, err As String = ""
+            Dim th As New System.Threading.Thread(Sub() Calculation_Line(p.Item1, ans, err)) With {.IsBackground = True}
+            th.Start()
+            Assert.True(th.Join(5000), p.Item1 & " hangs")
+            Assert.Equal(p.Item2, ans)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub J35_An_anchorage_file_of_blank_lines_opens_with_the_built_in_table()
         Dim t = MasterScreenTests.Sample()
         File.WriteAllText(t.InWork("サンプル", "SteelBar_tei.dat"), vbCrLf & vbCrLf)

@@ -105,6 +105,8 @@ Module Module_Sharing_Calc
                 If kikou = ")" Then
                     kakko_f2 = i
                     strbuf = Mid(tmp_In, kakko_f1 + 1, kakko_f2 - kakko_f1 - 1)
+                    Call Calc_Beki(strbuf)
+                    Call Calc_Sqrt(strbuf)
                     Call Calc_0(strbuf, ans, err_mes)
                     ' On error the sub ends before Out_ans is assigned, leaving the caller's
                     ' value.

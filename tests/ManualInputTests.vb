@@ -417,6 +417,21 @@ Public Class ManualInputTests
     End Sub
 
     <Fact>
+    Public Sub A_power_or_root_inside_brackets_is_computed_before_the_bracket()
+        For Each p In {("(√4+1)", 3.0), ("((1+1)^2+1)", 5.0)}
+            Dim ans As Double, err As String = ""
+            Calculation_Line(p.Item1, ans, err)
+            Assert.Equal(p.Item2, ans)
+        Next
+        ' A ^ sends Calculation_Line2 through its own bracket step first.
+        For Each p In {("(√4+1)^2", 9.0), ("((1+1)^2+1)", 5.0)}
+            Dim ans As Double, ret As String = "", err As String = ""
+            Calculation_Line2(p.Item1, 0, ans, ret, err)
+            Assert.Equal(p.Item2, ans)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub J35_An_anchorage_file_of_blank_lines_opens_with_the_built_in_table()
         Dim t = MasterScreenTests.Sample()
         File.WriteAllText(t.InWork("サンプル", "SteelBar_tei.dat"), vbCrLf & vbCrLf)

@@ -428,6 +428,9 @@ RIGHT_END:
                                 Exit For
                             End If
                         Next k
+                        ' A sign just after "√" belongs to the number, e.g. "√-4" from a bracket.
+                        ' Sqrt gives NaN for it, which Calc_0 reads as 0.
+                        If j = i + 1 And (k_right = "-" Or k_right = "+") Then kigou_f = False
                         If kigou_f = False Or j = max Then
                             Index = Index & k_right
                         End If

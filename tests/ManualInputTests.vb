@@ -432,6 +432,16 @@ Public Class ManualInputTests
     End Sub
 
     <Fact>
+    Public Sub A_root_followed_by_a_sign_takes_the_sign_into_its_number()
+        ' A negative number has no root; like a power without a value it reads as 0.
+        For Each p In {("√+4", 2.0), ("√(1-5)", 0.0), ("1+√(0-9)", 1.0)}
+            Dim ans As Double = -1, err As String = ""
+            Calculation_Line(p.Item1, ans, err)
+            Assert.Equal(p.Item2, ans)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub J35_An_anchorage_file_of_blank_lines_opens_with_the_built_in_table()
         Dim t = MasterScreenTests.Sample()
         File.WriteAllText(t.InWork("サンプル", "SteelBar_tei.dat"), vbCrLf & vbCrLf)

@@ -40,7 +40,7 @@ Module Module_Sharing_Function
     End Function
 
     '桁指定・四捨五入
-    Public Function Trim_Keta(ByRef In_double As Object, ByRef keta As Object) As Double
+    Public Function Trim_Keta(ByVal In_double As Object, ByRef keta As Object) As Double
         Dim sign_moto As Double
         Dim temp_double As Double
         Dim Out_double As Object
@@ -49,7 +49,7 @@ Module Module_Sharing_Function
         sign_moto = 1
 
         ' Both the nudge and the half-up step round halves away from zero, so -0.005 at 2 digits
-        ' gives -0.01. The value is ByRef, so the caller's variable is changed too.
+        ' gives -0.01. The value is ByVal, so the caller's variable is left unchanged.
         In_double = In_double + 0.000000001 '2014/02/05 round(-0.005,2)=0になるため
 
         If In_double < 0 Then

@@ -271,7 +271,7 @@ line_10:
             GoTo line_END
         End If
 
-        ' Only the first comma is removed, so "1,234" gives "1234".
+        ' Every comma is removed, so "1,234,567" gives "1234567".
         temp_KANN = InStr(1, temp, ",")
         If temp_KANN >= 1 Then
             L_moji = ""
@@ -281,7 +281,7 @@ line_10:
                 L_moji = Mid(temp, 1, temp_KANN - 1)
             End If
 
-            R_moji = Mid(temp, temp_KANN + 1)
+            R_moji = Replace(Mid(temp, temp_KANN + 1), ",", "")
             temp = L_moji & R_moji
         Else
             GoTo line_END

@@ -109,6 +109,30 @@ Public Class CheckSheetAndUserTests
     End Sub
 
     <Fact>
+    Public Sub J84_A_summary_quantity_with_two_commas_is_read_whole()
+        Dim t As TestFolder = Nothing
+        Dim f = OpenSheet(t)
+        Try
+            f.TabPage.SelectedIndex = 0
+            f.Button_MakeSheet.PerformClick()
+            File.WriteAllLines(t.InWork("サンプル", "Temp", "防水_Sort.dat"), {"屋上|ｱｽﾌｧﾙﾄ防水||1,250,000.5|m2|||"})
+            f.TabPage.SelectedIndex = 7
+            f.ComboBox_matchi.Text = "直接仮設"
+            f.Button_MakeSheet.PerformClick()
+            f.ComboBox_sougou.Text = "防水"
+            f.DataGridView_matching.CurrentCell = f.DataGridView_matching.Item(0, 0)
+            f.DataGridView_sougou.CurrentCell = f.DataGridView_sougou.Item(0, 0)
+            f.Button_sougou.PerformClick()
+            f.TabPage.SelectedIndex = 0
+            Application.DoEvents()
+            f.Button_matchi.PerformClick()
+            Assert.Equal("1250000.5", f.DataGridView1.Item(3, 0).Value)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J85_Sheet_prints_on_A4_to_the_PDF_printer()
         Dim t As TestFolder = Nothing
         Dim f = OpenSheet(t)

@@ -336,10 +336,10 @@ line_END:
         If in_p <= 0 Then
             Exit Function
         End If
-        ' For a positive input this difference is never negative, so the result is always Int + 1.
-        ' For example, 2.0 gives 3.
+        ' A fraction is rounded up and a whole number is kept. For example, 2.3 gives 3 and 2.0
+        ' gives 2.
         Wkn = in_p - Int(in_p)
-        If Wkn >= 0 Then
+        If Wkn > 0 Then
             ans = Int(in_p) + 1
         Else
             ans = Int(in_p)

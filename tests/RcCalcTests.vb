@@ -110,6 +110,13 @@ Public Class RcCalcTests
     End Sub
 
     <Fact>
+    Public Sub J40_Hook_lengths_round_up_to_whole_d_and_keep_a_whole_d()
+        ' The 180° arc for D = 3 is 6.28d; a 130 mm extension on D13 is exactly 10d.
+        Assert.Equal(7, RoundUp(6.28))
+        Assert.Equal(10, RoundUp(130 / 13))
+    End Sub
+
+    <Fact>
     Public Sub J41_Beam_400x700_clear_span_5400_with_a_slab_on_one_side()
         Dim r = Kobetu("梁", Gir).Rec
         Assert.Equal(1.51, Sum(r, "コンクリート|普通||Fc21"))             ' 0.4*0.7*5.4

@@ -14,9 +14,9 @@ Module Module_Sharing_Function
         objEnc = System.Text.Encoding.GetEncoding("Shift_JIS")
         bytTarget = objEnc.GetBytes(stTarget)
 
-        ' iStart is 1-based, and GetString needs a 0-based index. The byte range must lie inside
-        ' the Shift_JIS bytes, or GetString throws.
-        MidB = objEnc.GetString(bytTarget, iStart - 1, inByteSize)
+        ' iStart is 1-based, and GetString needs a 0-based index. A width past the end of the
+        ' Shift_JIS bytes takes the rest of the text.
+        MidB = objEnc.GetString(bytTarget, iStart - 1, Math.Min(inByteSize, bytTarget.Length - iStart + 1))
 
     End Function
 

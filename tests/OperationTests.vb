@@ -111,6 +111,12 @@ Public Class OperationTests
     End Sub
 
     <Fact>
+    Public Sub J58_A_byte_field_wider_than_the_line_takes_the_rest_of_it()
+        Assert.Equal("ab", LeftB("ab", 5))
+        Assert.Equal("い", MidB("あい", 3, 10))
+    End Sub
+
+    <Fact>
     Public Sub J58_Output_to_the_printer_lands_as_a_PDF()
         Dim t = Project()
         Dim f = Run(Open())

@@ -1766,7 +1766,7 @@ KOZOU:
                     If Len(Trim(tfuzai)) > 0 Then
                         KeisenL2 = tfuzai
                     End If
-                    KeisenL2 = "重ね継手"
+                    If Len(Trim(KeisenL2)) <= 0 Then KeisenL2 = "重ね継手"
 
                     Dim maele As String = ""
                     Dim teele As String = ""

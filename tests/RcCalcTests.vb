@@ -183,6 +183,23 @@ Public Class RcCalcTests
     End Sub
 
     <Theory>
+    <InlineData("Slb_Ele_Lst.dat", "S1|長辺継手（下端）|圧接継手||", "圧接継手", 23.0, 691.4)>
+    <InlineData("SteelBar_zai.dat", "鉄筋|||SD295A|D13||機械継手", "機械継手", 48.0, 678.4)>
+    Public Sub J42_Slab_bars_with_a_welded_or_mechanical_joint_count_their_joints_and_take_no_laps(list As String, line As String, joint As String, n As Double, m As Double)
+        ' The J42 slab 6400 long (clear), so its long bars take one joint each: 圧接継手 for the long
+        ' bottom bars on the slab list, or 機械継手 for D13 in the bar table.
+        Dim lst = Sample(list).Where(Function(l) l <> "鉄筋|||SD295A|D13||").Append(line).ToArray()
+        Dim inp = Slb.Select(Function(l) l.Replace("|6000|5000|5400|4400", "|7000|5000|6400|4400")).ToArray()
+        Dim r = Run(New Dictionary(Of String, String()) From {{list, lst}, {"RC個別ｽﾗﾌﾞ_Input.dat", inp}}).Rec
+        ' Long bottom 23 bars, or long top 23, bottom 23 and support 2.
+        Assert.Equal(n, Sum(r, "鉄筋|" & joint & "||D13"))
+        ' Short top 33 * 5.32 = 175.56, bottom 33 * 4.70 = 155.10; long top 23 * (7.32 + lap 0.52) =
+        ' 180.32, bottom 23 * 6.70 = 154.10; supports 2 * 5.32 = 10.64, 2 * (7.32 + 0.52) = 15.68.
+        ' With 機械継手 the long top and support bars take no lap either: 0.52 * 25 less.
+        Assert.Equal(m, Sum(r, "鉄筋|異形鉄筋|SD295A|D13"), 2)
+    End Sub
+
+    <Theory>
     <InlineData("", "", "", "")>
     <InlineData("200", "+100", "200", "－200")>
     Public Sub J41_Thickenings_on_the_side_and_with_a_signed_width_take_their_own_bars_materials_and_ground_work(d1 As String, b1 As String, d2 As String, b2 As String)

@@ -1196,7 +1196,7 @@ Partial Module Module_Calc_Rc_Fnd
                         ElseIf InStr(1, b_jnt_kei, "圧接") <> 0 Then
                             bgi = ritu
                         End If
-                        Bar_Output(bn, rc_vol_Z_nam(l), "下端-Y", bkn, bal, b_left, zsh, b_right, b_joint, b_hon, "", bg1, 0, bai)
+                        Bar_Output(bn, rc_vol_Z_nam(l), "下端-Y", bkn, bal, b_left, zsh, b_right, b_joint, b_hon, bkn, bg1, bgi, bai)
                     End If
                 End If
 

@@ -385,6 +385,16 @@ Public Class RcCalcTests
     End Sub
 
     <Fact>
+    Public Sub J39_Foundation_base_bars_with_pressure_welded_joints_count_the_welds_of_the_Y_bars()
+        ' F1 2000 x 6000 with its base bars 圧接継手: a Y bar of 6.0 + 0.14 at each end has one weld
+        ' (one per full 6 m of D13), an X bar of 2.28 none.
+        Dim lst = Sample("Fnd_Ele_Lst.dat").Select(Function(l) If(l.StartsWith("F1|基礎形状|"), "F1|基礎形状|2000|6000|500|500|0|1500|", l)).ToArray()
+        Dim r = Run(New Dictionary(Of String, String()) From {{"Rc_Condition.dat", {"基礎条件|(下端筋)(継手形式)|圧接継手|圧接継手|"}},
+            {"Fnd_Ele_Lst.dat", lst}, {"RC個別基礎_Input.dat", Fnd}}).Rec
+        Assert.Equal(10.0, r.Where(Function(l) l.Split("|"c)(10) = "鉄筋継手").Sum(Function(l) Val(l.Split("|"c)(8))))   ' 10 Y bars * 1
+    End Sub
+
+    <Fact>
     Public Sub J43_Y_wall_between_round_columns_takes_their_diameter_off_its_span()
         ' C1 with RC柱背 0: a round column of diameter 600 at each end of a Y wall on the 6000 span.
         Dim lst = Sample("Col_Ele_Lst.dat").Select(Function(l) If(l.StartsWith("C1|RC柱背|"), "C1|RC柱背|0|", l)).ToArray()

@@ -276,6 +276,17 @@ Public Class RcCalcTests
     End Sub
 
     <Fact>
+    Public Sub A_wall_of_another_work_division_or_marked_x_is_not_computed()
+        Dim two = Wal.Concat(Wal.Select(Function(l) ("W2" & l.Substring(2)).Replace("|1F|1F|1|", "|1F|1F|1|別途"))).ToArray()
+        Dim x = Wal.Concat(Wal.Select(Function(l) ("W2" & l.Substring(2)).Replace("|W1|1F壁|", "|W1|×1F壁|"))).ToArray()
+        For Each inp In {two, x}
+            Dim c = Kobetu("壁", inp)
+            Assert.Equal(1.54, Sum(c.Rec, "コンクリート|普通||Fc21"), 2)      ' W1 only
+            Assert.DoesNotContain("err:", c.Err)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub J41_Beam_laid_out_i_end_centre_j_end_on_the_list_takes_each_section_over_its_zone()
         ' G3 on the 梁リスト: ｉ端･中央･ｊ端 chosen and left; 400 wide, ｉ端 900, 中央 700, ｊ端 800 deep;
         ' D22 4/4; STP 2-D10 @100, @200 at the centre. Clear span 5400 as J41's.

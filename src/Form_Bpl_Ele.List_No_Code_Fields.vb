@@ -297,6 +297,7 @@ Partial Public Class Form_Bpl_Ele
             Call Bpl_Ele_Get(List_no_Copy_fu)
             Call Set_Ele_Text()
             Call List_no_Up(bfu.Text, bpl_t.Text, bpl_bx.Text, bpl_by.Text, Bpc_kom.Text, Bpc_te1.Text, bzx0.Text, bzy0.Text, "")
+            Call Set_Ele_Text()
         ElseIf i = MsgBoxResult.No Then
             Exit Sub
         End If

@@ -27,6 +27,7 @@ Partial Friend Class Form_Col_Ele
             ' The list line is written under the current bfu code, not under the source code.
             ' Pasting therefore creates or updates the entry for the member being edited.
             List_no_Up(bfu.Text, bb0.Text, dd0.Text, bzx0.Text, bzy0.Text, "")
+            Set_Ele_Text()
         ElseIf answer = MsgBoxResult.No Then
             Exit Sub
         End If

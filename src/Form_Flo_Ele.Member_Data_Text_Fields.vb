@@ -389,6 +389,7 @@ Partial Public Class Form_Flo_Ele
 
             List_no_Up(bfu.Text, Bun_x.Text, Bun_y.Text, "")
 
+            Call Set_Ele_Text()
         ElseIf Result = vbNo Then
             Exit Sub
         End If

@@ -317,6 +317,7 @@ L0:
             Call Set_Ele_Text()
 
             Call List_no_Up(bfu.Text, Combo_Ftyp.Text, flx.Text, fly.Text, fdk.Text, gll.Text, "")
+            Call Set_Ele_Text()
         ElseIf response = MsgBoxResult.No Then
             Exit Sub
         End If

@@ -85,6 +85,7 @@ Partial Friend Class Form_Gir_Ele
                 Gir_Ele_Get(List_no_Copy_fu, sou.Text, fug.Text, flg)
                 Set_Ele_Text()
                 List_no_Up(bfu.Text, bb0.Text, dd0.Text, bz0.Text, "")
+                Set_Ele_Text()
             ElseIf ans = MsgBoxResult.No Then
                 Exit Sub
             End If

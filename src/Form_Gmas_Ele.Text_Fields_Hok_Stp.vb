@@ -183,6 +183,7 @@ Partial Public Class Form_Gmas_Ele
             ' reach storage only when Put_data(0) later runs for this code, on entering bfu or
             ' clicking the list.
             Call List_no_Up(bfu.Text, Combo_pos.Text, Www.Text, Ddd.Text, com.Text, "")
+            Call Set_Ele_Text() '各テキストボックスにデータをセット
         ElseIf C_Msg = MsgBoxResult.No Then
             Exit Sub
         Else

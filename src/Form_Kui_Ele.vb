@@ -379,6 +379,7 @@ Public Class Form_Kui_Ele
                 Kui_Ele_Get(List_no_Copy_fu)
                 Call Set_Ele_Text()
                 Call List_no_Up(bfu.Text, kku.Text, kkc.Text, kkd.Text, Combo_Ktyp.Text)
+                Call Set_Ele_Text()
             ElseIf ret = MsgBoxResult.No Then
                 Exit Sub
             End If

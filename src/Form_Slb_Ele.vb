@@ -615,6 +615,8 @@ Public Class Form_Slb_Ele
                 Slb_Ele_Get(List_no_Copy_fu)
                 Set_Ele_Text()
                 List_no_Up(bfu.Text, at0.Text, at1.Text, Combo_koz.Text, "")
+                ' List_no_Up clears the fields when it adds a new row, so they are filled again.
+                Set_Ele_Text()
             Case MsgBoxResult.No
                 Exit Sub
         End Select

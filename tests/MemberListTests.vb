@@ -199,6 +199,38 @@ Public Class MemberListTests
         End Try
     End Sub
 
+    ''' <summary>A code typed into bfu is listed only when bfu is left; pasting into it first
+    ''' (the list menu leaves the focus in bfu) adds its row and keeps the copied data shown.</summary>
+    <Theory>
+    <InlineData("Form_Slb_Ele", "tuk0", "D13")>
+    <InlineData("Form_Gir_Ele", "hnc_l", "100")>
+    <InlineData("Form_Col_Ele", "bxn0", "4")>
+    <InlineData("Form_Flo_Ele", "spn_x", "3000")>
+    <InlineData("Form_Fnd_Ele", "kpx", "1000")>
+    <InlineData("Form_Bpl_Ele", "ank_l", "400")>
+    <InlineData("Form_Kui_Ele", "kkf", "10")>
+    <InlineData("Form_Gmas_Ele", "Www", "300")>
+    Public Sub J30_Data_pasted_into_a_typed_code_not_yet_listed_stays_in_the_fields(form As String, field As String, value As String)
+        Dim main = Project()
+        Dim f = Open(form)
+        Try
+            Add(f, "A1")
+            Ctl(f, field).Focus() : Application.DoEvents()
+            Ctl(f, field).Text = value
+            Ctl(f, "bfu").Focus() : Application.DoEvents()
+            CType(Ctl(f, "List_no"), ListBox).SelectedIndex = 0
+            Click(f, "List_no")
+            Click(f, "コピーToolStripMenuItem")
+            Ctl(f, "bfu").Text = "A2"
+            Click(f, "貼付けToolStripMenuItem")
+            Assert.Equal({"A1", "A2"}, Codes(f))
+            Assert.Equal(value, Ctl(f, field).Text)
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            main.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub J27_Slit_list_saves_its_rows_and_shows_them_again()
         Dim main = Project()

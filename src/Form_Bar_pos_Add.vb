@@ -1220,12 +1220,14 @@ Public Class Form_Bar_pos_Add
 
             Case "1-3"
                 ' The whole master line is written into column 3, and the cursor then moves down
-                ' one row in the same column.
+                ' one row in the same column. On the blank row a row is added first, as above.
+                If DataGridView1.CurrentRow.IsNewRow Then DataGrid1_Cell_Y = DataGridView1.Rows.Add()
                 DataGridView1.Item(3, DataGrid1_Cell_Y).Value = stxt
                 DataGridView1.CurrentCell = DataGridView1.Item(3, DataGrid1_Cell_Y + 1)
             Case "1-6"
                 ' The chosen joint type is written into column 6, and the cursor then moves down
                 ' one row.
+                If DataGridView1.CurrentRow.IsNewRow Then DataGrid1_Cell_Y = DataGridView1.Rows.Add()
                 DataGridView1.Item(6, DataGrid1_Cell_Y).Value = stxt
                 DataGridView1.CurrentCell = DataGridView1.Item(6, DataGrid1_Cell_Y + 1)
 

@@ -331,6 +331,24 @@ Public Class MasterScreenTests
         Assert.Equal(picked, IO.File.ReadAllLines(t.InWork("サンプル", "Concrete_pos.dat")).Select(Function(l) l.Split("|"c)(0)))
     End Sub
 
+    <Theory>
+    <InlineData(3)>
+    <InlineData(6)>
+    Public Sub A_bar_material_or_joint_picked_for_the_blank_row_goes_into_an_added_row(col As Integer)
+        Sample()
+        Dim f As New Form_Bar_pos_Add
+        f.Show() : Application.DoEvents()
+        Dim g = f.DataGridView1
+        Dim n = g.RowCount
+        g.CurrentCell = g.Item(col, g.NewRowIndex)
+        f.List_mas.SelectedIndex = 0
+        Dim picked = Trim(CStr(f.List_mas.SelectedItem))
+        Ui.Raise(f, "List_mas_Click", f.List_mas, EventArgs.Empty)
+        Assert.Equal(picked, CStr(g.Item(col, n - 1).Value))
+        Assert.Equal({n + 1, g.NewRowIndex}, {g.RowCount, g.CurrentCell.RowIndex})
+        Close(f)
+    End Sub
+
     <Fact>
     Public Sub The_material_picked_for_the_levelling_row_of_concrete_placing_is_kept_and_shown_again()
         Dim t = Sample()

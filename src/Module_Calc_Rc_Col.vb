@@ -1754,7 +1754,7 @@ Dox_Set:
                                                         Fuk_cnt = 4
                                                         Call Bar_Output(Kgum, zeKcv, f_hoop, k_typ, fZei, Shiki, u_hoop, hitou, jnt_len, Fuk_cnt, Jnt_kei, zaik, neremas, bai)
                                                         If teiD_Flg Then
-                                                            If i = 2 Or i = 3 Or i = 7 Then Call Bar_Output_Kikai_Teicyaku(Kgum, zeKcv, "機械定着", k_typ, Stl_C(i), bai)
+                                                            If i = 2 Or i = 3 Or i = 7 Then Call Bar_Output_Kikai_Teicyaku(Kgum, zeKcv, "機械定着", k_typ, Fuk_cnt, bai)
                                                         End If
                                                         If Stl_C(i) > 4 Then
                                                             Shiki = CStr(puh)
@@ -1762,7 +1762,7 @@ Dox_Set:
                                                             Call Bar_Output(Kgum, zeKcv, f_hoop, k_typ, fZei, Shiki, u_hoop, hitou, jnt_len, Fuk_cnt, Jnt_kei, zaik, neremas, bai)
                                                         End If
                                                         If teiD_Flg Then
-                                                            If i = 2 Or i = 3 Or i = 7 Then Call Bar_Output_Kikai_Teicyaku(Kgum, zeKcv, "機械定着", k_typ, Stl_C(i), bai)
+                                                            If i = 2 Or i = 3 Or i = 7 Then Call Bar_Output_Kikai_Teicyaku(Kgum, zeKcv, "機械定着", k_typ, Stl_C(i) - 4, bai)
                                                         End If
                                                     ElseIf InStr(1, Cj_fuk_jyo, "全てﾌｯｸ付") Then
                                                         Shiki = Fuk_len

@@ -109,6 +109,18 @@ Public Class RcCalcTests
         Assert.True(Sum(r, "鉄筋|異形鉄筋|SD295A|D13") > 0)
     End Sub
 
+    <Theory>
+    <InlineData("G1", "C1|RC主筋径|D22|||機械定着|ﾌｯｸ定着")>
+    Public Sub J40_Base_mechanical_anchors_are_counted_once_per_bar(head As String, bars As String)
+        ' Under beam G1 the top ends are hooked (four corners only); under column C1 all 8 bars
+        ' continue upward and take no anchor at the top. Either way each of the 8 main bars ends
+        ' at the base with one mechanical anchor.
+        Dim lst = Sample("Col_Ele_Lst.dat").Select(Function(l) If(l.StartsWith("C1|RC主筋径|"), bars, l)).ToArray()
+        Dim inp = Col.Select(Function(l) If(l.StartsWith("C1|柱頭接続部材|"), "C1|柱頭接続部材|" & head & "|0", l)).ToArray()
+        Dim r = Run(New Dictionary(Of String, String()) From {{"Col_Ele_Lst.dat", lst}, {"RC個別柱_Input.dat", inp}}).Rec
+        Assert.Equal(8.0, Sum(r, "鉄筋|機械定着||D22"))
+    End Sub
+
     <Fact>
     Public Sub J40_Hook_lengths_round_up_to_whole_d_and_keep_a_whole_d()
         ' The 180° arc for D = 3 is 6.28d; a 130 mm extension on D13 is exactly 10d.

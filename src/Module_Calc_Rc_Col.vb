@@ -1830,7 +1830,7 @@ Dox_Set:
                                                     End If
                                                 End If
                                                 Call Bar_Output(Kgum, zeKcv, f_hoop, k_typ, fZei, Shiki, u_hoop, hitou, jnt_len, Stl_C(i), Jnt_kei, zaik, neremas, bai)
-                                                If InStr(1, k_bar, "機械") Then Call Bar_Output_Kikai_Teicyaku(Kgum, zeKcv, "機械定着", k_typ, Stl_C(i), bai)
+                                                If teiU_Flg Then Call Bar_Output_Kikai_Teicyaku(Kgum, zeKcv, "機械定着", k_typ, Stl_C(i), bai)
                                                 If teiD_Flg Then Call Bar_Output_Kikai_Teicyaku(Kgum, zeKcv, "機械定着", k_typ, Stl_C(i), bai)
                                             End If
                                             ' Only the foundation pass keeps the total bar length

@@ -37,6 +37,10 @@ Public Class RcCalcTests
         For Each kv In Sample.Concat(inputs)
             File.WriteAllLines(Path.Combine(dir, kv.Key), kv.Value)
         Next
+        ' Set_Bar_Data sets the upper-column symbol but never clears it, so a column with something
+        ' above it (or with a foundation part) would give later columns extra head hoops; each run
+        ' starts from a fresh program here.
+        GetType(Module_Calc_Rc_Col).GetField("up_Col_fu", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, "")
         Dialogs.Start()
         MyProject.Forms.Form_Es_Pro_2017.Show()
         Dim f = MyProject.Forms.Form_Operation_execution
@@ -111,6 +115,7 @@ Public Class RcCalcTests
 
     <Theory>
     <InlineData("G1", "C1|RC主筋径|D22|||機械定着|ﾌｯｸ定着")>
+    <InlineData("C1", "C1|RC主筋径|D22|||機械定着|機械定着")>
     Public Sub J40_Base_mechanical_anchors_are_counted_once_per_bar(head As String, bars As String)
         ' Under beam G1 the top ends are hooked (four corners only); under column C1 all 8 bars
         ' continue upward and take no anchor at the top. Either way each of the 8 main bars ends

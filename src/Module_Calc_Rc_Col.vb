@@ -1867,10 +1867,10 @@ Dox_Set:
                                 hp_k = Pan_k(1)
                                 hp_z = Pan_z(1)
                                 hp_t = Pan_t(1)
-                                ' CInt on an empty string throws, so the panel and hoop leg counts
-                                ' must be numeric text.
-                                hp_x = CInt(Pan_x(1))
-                                hp_y = CInt(Pan_y(1))
+                                ' Blank panel leg counts are read as 0, as for the panel hoops
+                                ' above ground.
+                                hp_x = CInt(Val(Pan_x(1)))
+                                hp_y = CInt(Val(Pan_y(1)))
                                 hp_dx = Dx
                                 hp_dy = Dy
                                 hp_p = Val(Pan_p(1)) * 0.001

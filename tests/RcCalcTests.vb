@@ -105,6 +105,16 @@ Public Class RcCalcTests
         Assert.Equal(52.75, Sum(r, "鉄筋|異形鉄筋|SD295A|D10"), 2)        ' hoops 23*0.60*3.14 = 43.33, panel hoops 5*1.884 = 9.42
     End Sub
 
+    <Fact>
+    Public Sub J40_Column_with_a_foundation_part_and_blank_panel_leg_counts_is_taken()
+        ' 500 of the column below the floor (k_h) is taken as its foundation part; the panel leg
+        ' counts of that part are left blank.
+        Dim lst = Sample("Col_Ele_Lst.dat").Select(Function(l) If(l.StartsWith("C1|RCﾊﾟﾈﾙ本数|"), "C1|RCﾊﾟﾈﾙ本数|2|2||", l)).ToArray()
+        Dim inp = Col.Select(Function(l) If(l.StartsWith("C1|直接入力値|"), "C1|直接入力値|2300|700|500|0|500|0", l)).ToArray()
+        Dim r = Run(New Dictionary(Of String, String()) From {{"Col_Ele_Lst.dat", lst}, {"RC個別柱_Input.dat", inp}}).Rec
+        Assert.True(Sum(r, "鉄筋|異形鉄筋|SD345|D22") > 48.4)          ' more than the column alone: the bars run on into the foundation part
+    End Sub
+
     <Theory>
     <InlineData("C1|RC第二主筋|D13|1|1|||||")>
     <InlineData("C1|RC芯筋|D13|2|2|||||||")>

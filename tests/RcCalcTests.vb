@@ -37,10 +37,6 @@ Public Class RcCalcTests
         For Each kv In Sample.Concat(inputs)
             File.WriteAllLines(Path.Combine(dir, kv.Key), kv.Value)
         Next
-        ' Set_Bar_Data sets the upper-column symbol but never clears it, so a column with something
-        ' above it (or with a foundation part) would give later columns extra head hoops; each run
-        ' starts from a fresh program here.
-        GetType(Module_Calc_Rc_Col).GetField("up_Col_fu", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, "")
         Dialogs.Start()
         MyProject.Forms.Form_Es_Pro_2017.Show()
         Dim f = MyProject.Forms.Form_Operation_execution

@@ -75,7 +75,7 @@ Public Class CheckSheetAndUserTests
             f.TabPage.SelectedIndex = 0
             f.Button_MakeSheet.PerformClick()
             ' 総合まとめ of a batch run: part|item|spec|quantity|unit.
-            File.WriteAllLines(t.InWork("サンプル", "Temp", "防水_Sort.dat"), {"屋上|ｱｽﾌｧﾙﾄ防水||1,250.5|m2|||"})
+            File.WriteAllLines(t.InWork("サンプル", "Temp", "防水_Sort.dat"), {"屋上|ｱｽﾌｧﾙﾄ防水||1,250,000.5|m2|||"})
             f.TabPage.SelectedIndex = 7
             f.ComboBox_matchi.Text = "直接仮設"
             f.Button_MakeSheet.PerformClick()
@@ -83,13 +83,13 @@ Public Class CheckSheetAndUserTests
             f.DataGridView_matching.CurrentCell = f.DataGridView_matching.Item(0, 0)
             f.DataGridView_sougou.CurrentCell = f.DataGridView_sougou.Item(0, 0)
             f.Button_sougou.PerformClick()
-            Assert.Contains("マッチング|基本項目|建築面積|m2|防水|屋上|ｱｽﾌｧﾙﾄ防水||m2|1,250.5|",
+            Assert.Contains("マッチング|基本項目|建築面積|m2|防水|屋上|ｱｽﾌｧﾙﾄ防水||m2|1,250,000.5|",
                             File.ReadAllText(t.InWork("サンプル", "Check_List_改修_matchi_直接仮設.dat")))
             f.TabPage.SelectedIndex = 0
             Application.DoEvents()
             f.Button_matchi.PerformClick()
-            Assert.Equal("1250.5", f.DataGridView1.Item(3, 0).Value)
-            Assert.Contains("直接仮設|基本項目|建築面積|m2|1250.5|", File.ReadAllText(t.InWork("サンプル", "Check_List_改修.dat")))
+            Assert.Equal("1250000.5", f.DataGridView1.Item(3, 0).Value)
+            Assert.Contains("直接仮設|基本項目|建築面積|m2|1250000.5|", File.ReadAllText(t.InWork("サンプル", "Check_List_改修.dat")))
             f.TabPage.SelectedIndex = 7
             ' A part the summary no longer holds shows ****.
             File.WriteAllLines(t.InWork("サンプル", "Temp", "防水_Sort.dat"), {"庇|ｱｽﾌｧﾙﾄ防水||10.0|m2|||"})
@@ -103,30 +103,6 @@ Public Class CheckSheetAndUserTests
             f.ComboBox_matchi.Text = "内装改修（床）"
             f.Button_MakeSheet.PerformClick()
             Assert.Equal("床張物撤去", f.DataGridView_matching.Item(1, 0).Value)
-        Finally
-            CloseAll()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub J84_A_summary_quantity_with_two_commas_is_read_whole()
-        Dim t As TestFolder = Nothing
-        Dim f = OpenSheet(t)
-        Try
-            f.TabPage.SelectedIndex = 0
-            f.Button_MakeSheet.PerformClick()
-            File.WriteAllLines(t.InWork("サンプル", "Temp", "防水_Sort.dat"), {"屋上|ｱｽﾌｧﾙﾄ防水||1,250,000.5|m2|||"})
-            f.TabPage.SelectedIndex = 7
-            f.ComboBox_matchi.Text = "直接仮設"
-            f.Button_MakeSheet.PerformClick()
-            f.ComboBox_sougou.Text = "防水"
-            f.DataGridView_matching.CurrentCell = f.DataGridView_matching.Item(0, 0)
-            f.DataGridView_sougou.CurrentCell = f.DataGridView_sougou.Item(0, 0)
-            f.Button_sougou.PerformClick()
-            f.TabPage.SelectedIndex = 0
-            Application.DoEvents()
-            f.Button_matchi.PerformClick()
-            Assert.Equal("1250000.5", f.DataGridView1.Item(3, 0).Value)
         Finally
             CloseAll()
         End Try

@@ -395,19 +395,8 @@ Public Class ManualInputTests
     End Sub
 
     <Fact>
-    Public Sub A_power_whose_exponent_starts_with_a_sign_or_a_bracket_is_computed()
-        For Each p In {("2^-1", 0.5), ("2^(1+1)", 4.0)}
-            Dim ans As Double, err As String = ""
-            Dim th As New System.Threading.Thread(Sub() Calculation_Line(p.Item1, ans, err)) With {.IsBackground = True}
-            th.Start()
-            Assert.True(th.Join(5000), p.Item1 & " hangs")
-            Assert.Equal(p.Item2, ans)
-        Next
-    End Sub
-
-    <Fact>
-    Public Sub Two_powers_where_the_first_base_starts_the_text_are_both_computed()
-        For Each p In {("2^2+3^2", 13.0), ("2^3*3^2", 72.0)}
+    Public Sub A_power_is_computed_when_its_exponent_starts_with_a_sign_or_a_bracket_or_its_base_starts_the_text()
+        For Each p In {("2^-1", 0.5), ("2^(1+1)", 4.0), ("2^2+3^2", 13.0), ("2^3*3^2", 72.0)}
             Dim ans As Double, err As String = ""
             Dim th As New System.Threading.Thread(Sub() Calculation_Line(p.Item1, ans, err)) With {.IsBackground = True}
             th.Start()

@@ -138,19 +138,7 @@ Public Class MasterScreenTests
         Ui.Raise(out, "Get_Calc_Condition")
         Round_Processing("1.2345", "計算行", "", "t", r)
         Assert.Equal("1.23", r)
-    End Sub
-
-    ' A deduction rounded once for the default places and again by the rebar rule keeps its sign.
-    <Fact>
-    Public Sub J12_A_negative_quantity_keeps_its_sign_when_rounded_again()
-        Dim t = Sample()
-        Dim f = New Form_Calc_Add_Conditions
-        f.Show() : Application.DoEvents()
-        f.CheckBox3.Checked = True
-        Close(f)
-        Dim out As New Form_Operation_execution
-        Dim r As String = ""
-        Ui.Raise(out, "Get_Calc_Condition")
+        ' A deduction rounded once for the default places and again by the rebar rule keeps its sign.
         Round_Processing("-1.2345", "計算行", "", "t", r)
         Assert.Equal("-1.23", r)
     End Sub

@@ -2106,9 +2106,7 @@ Error01:
                             ' then stops only at the 10000-pass cap, and the @ step below works on
                             ' the text with its brackets.
                             If InStr(1, wrk_str4, "@") <= 0 Then                             '括弧内に@が含まれていない
-                                Call Calc_Beki(wrk_str4)
-                                Call Calc_Sqrt(wrk_str4)
-                                Call Calc_0(wrk_str4, Out_Answer, kakko_err)
+                                Call Calc_0(Mid(in_str2, start_kakko + 1, end_kakko - start_kakko - 1), Out_Answer, kakko_err)
                                 If Len(kakko_err) > 0 Then
                                     err_mes = "<ｴﾗｰ:" & Trim(kakko_err) & "：計算ﾙｰﾁﾝ>"
                                     Exit Sub
@@ -2376,9 +2374,7 @@ Error01:
                             Dim kakko_err As Object = ""
                             wrk_str4 = Mid(in_str2, start_kakko + 1, end_kakko - start_kakko - 1)
                             If InStr(1, wrk_str4, "@") <= 0 Then                             '括弧内に@が含まれていない
-                                Call Calc_Beki(wrk_str4)
-                                Call Calc_Sqrt(wrk_str4)
-                                Call Calc_0(wrk_str4, Out_Answer, kakko_err)
+                                Call Calc_0(Mid(in_str2, start_kakko + 1, end_kakko - start_kakko - 1), Out_Answer, kakko_err)
                                 If Len(kakko_err) > 0 Then
                                     err_mes = "<ｴﾗｰ:" & Trim(kakko_err) & "：計算ﾙｰﾁﾝ>"
                                     Exit Sub
@@ -2764,9 +2760,7 @@ Error01:
                             Dim kakko_err As Object = ""
                             wrk_str4 = Mid(in_str2, start_kakko + 1, end_kakko - start_kakko - 1)
                             If InStr(1, wrk_str4, "@") <= 0 Then                             '括弧内に@が含まれていない
-                                Call Calc_Beki(wrk_str4)
-                                Call Calc_Sqrt(wrk_str4)
-                                Call Calc_0(wrk_str4, Out_Answer, kakko_err)
+                                Call Calc_0(Mid(in_str2, start_kakko + 1, end_kakko - start_kakko - 1), Out_Answer, kakko_err)
                                 If Len(kakko_err) > 0 Then
                                     err_mes = "<ｴﾗｰ:" & Trim(kakko_err) & "：計算ﾙｰﾁﾝ>"
                                     Exit Sub

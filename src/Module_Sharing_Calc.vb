@@ -105,8 +105,6 @@ Module Module_Sharing_Calc
                 If kikou = ")" Then
                     kakko_f2 = i
                     strbuf = Mid(tmp_In, kakko_f1 + 1, kakko_f2 - kakko_f1 - 1)
-                    Call Calc_Beki(strbuf)
-                    Call Calc_Sqrt(strbuf)
                     Call Calc_0(strbuf, ans, err_mes)
                     ' On error the sub ends before Out_ans is assigned, leaving the caller's
                     ' value.
@@ -170,6 +168,10 @@ Module Module_Sharing_Calc
         Dim buf2 As String = ""
         Dim Ymax As Integer = 101
         ReDim y_s(Ymax)
+
+        ' Powers and roots go first, so a bracket body handed in whole is worked out in full.
+        Call Calc_Beki(strY)
+        Call Calc_Sqrt(strY)
 
         '===== 要素に分解 =====
         strY = Trim(strY)
